@@ -1,0 +1,12 @@
+Namespace App.Licensing
+Partial Class LicenseForm
+
+    ''' <summary>
+    ''' InitializeComponent creates AxCryptoLicense1, so it must run before that control is used.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+End Class
+End Namespace

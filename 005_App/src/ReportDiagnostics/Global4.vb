@@ -1,0 +1,274 @@
+Imports AsbestosReportTools
+Imports LookupTables
+Imports App.IniFile
+Imports App.Folders
+Imports ReportGeneration2
+
+Namespace ReportDiagnostics
+    Module DiagnosticLog
+        ''' <summary>
+        ''' Appends one timestamped line to Logverslag.wed, but only while IsProcessing is set. Any
+        ''' open or write error is ignored, so a lost entry gives no signal.
+        ''' </summary>
+        Public Sub WriteLogEntry(ByRef o As String)
+            If ReportHelpers.IsProcessing = False Then Exit Sub
+
+            ' Errors stay suppressed until FileClose, so a failed open never leaves the caller
+            ' with an exception.
+            On Error Resume Next
+
+            FileOpen(ReportHelpers.lognummer, ZalroRel.General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", OpenMode.Append, OpenAccess.Default, OpenShare.Default)
+            PrintLine(ReportHelpers.lognummer, Now & " - " & o)
+            FileClose(ReportHelpers.lognummer)
+
+            On Error GoTo 0
+        End Sub
+        Public Sub SetTimeoutSeconds(ByVal o As Single)
+            ' Seconds to milliseconds, e.g. 1.5 becomes 1500.
+            ReportHelpers.Sleep(CInt(o * 1000))
+        End Sub
+    End Module
+End Namespace
+Namespace ZalroRel
+Public Module Global4
+
+    Public Sub MaakConfiguratieAan()
+        Dim q As String
+        Dim Tekst As String
+        Dim iError As Short
+        Dim C1 As Boolean
+        Dim Titeltekst As String
+        Dim Voorvulwaarde As String
+        Dim s As String
+
+        Tekst = ""
+
+        ' Repeats until a folder is accepted; an empty choice or missing temp and report
+        ' directories leave the loop instead.
+        Do
+            q = ReportHelpers.ReportTitle
+
+            ' Trailing backslash is stripped because paths below are built by appending
+            ' "\Omega\...".
+            If Right$(Trim$(q), 1) = "\" Then
+                q = Left$(Trim$(q), Len(q) - 1)
+            End If
+
+            Titeltekst = "Selecteer waar u de programma is geinstalleerd"
+            s = "Dit mag alleen gebeuren bij een 'verse' nieuwe installatie"
+            Voorvulwaarde = "c:\"
+
+            General.KiesDirectory(Titeltekst, s, q, Voorvulwaarde, Tekst)
+
+            If Tekst = "" Then
+                ReportBuilder.ShowMessage("Nog niets bepaald.  Het programma moet hierna weer opgestart worden.", MsgBoxStyle.Exclamation, Nothing)
+
+                StaticTables.TextValueX = ""
+                StaticTables.TextValueEA = ""
+                StaticTables.TextValueY = ""
+                StaticTables.TextValueEB = ""
+
+                Exit Do
+            End If
+
+            If Right$(Trim$(Tekst), 1) = "\" Then
+                Tekst = Left$(Trim$(Tekst), Len(Tekst) - 1)
+            End If
+
+            iError = 0
+            ' Err_Intern sets iError to 1 and resumes at the next line, so a drive or folder that
+            ' cannot be entered is reported through iError.
+            On Error GoTo Err_Intern
+            ChDrive(Tekst)
+            ChDir(Tekst)
+            On Error GoTo 0
+
+            If iError <> 0 Then
+                StaticTables.TextValueX = ""
+                StaticTables.TextValueEA = ""
+                StaticTables.TextValueY = ""
+                StaticTables.TextValueEB = ""
+
+                ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+            Else
+                StaticTables.TextValueX = ""
+                StaticTables.TextValueEA = ""
+                StaticTables.TextValueY = ""
+                StaticTables.TextValueEB = ""
+                System.Windows.Forms.Application.DoEvents()
+
+                ' Leaves only when both values are empty; one empty value falls through to the
+                ' comparisons below.
+                If StaticTables.WindowsTempDirectory = "" And StaticTables.TextValueGB = "" Then
+                    ReportBuilder.ShowMessage("Je moet voor mij de Windows-Temp directory en de Report-directory vrijhouden.  Het programma eindigt hierna; maak voor mij de directories aan en start het programma dan opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+
+                    StaticTables.TextValueX = ""
+                    StaticTables.TextValueEA = ""
+                    StaticTables.TextValueY = ""
+                    StaticTables.TextValueEB = ""
+
+                    Exit Do
+                End If
+
+                ' These are exact string comparisons, so a differently cased path takes the other
+                ' branch.
+                If StaticTables.WindowsTempDirectory = "c:\windows\temp\" Then
+                    StaticTables.TextValueY = Tekst & "\Omega\Rapportages\"
+                    If StaticTables.TextValueGB = "c:\windows\" Then
+                        StaticTables.TextValueEB = "Ja"
+                    Else
+                        StaticTables.TextValueEB = ""
+                    End If
+
+                    StaticTables.TextValueX = ""
+                    StaticTables.TextValueEA = ""
+                Else
+                    StaticTables.TextValueX = Tekst & "\Omega\Rapportages\"
+                    If StaticTables.TextValueGB = "c:\winnt\temp\" Then
+                        StaticTables.TextValueEA = "Ja"
+                    Else
+                        StaticTables.TextValueEA = ""
+                    End If
+
+                    StaticTables.TextValueY = ""
+                    StaticTables.TextValueEB = ""
+                End If
+                Exit Do
+            End If
+        Loop
+
+        ' An empty choice shows the message but does not exit, so this loop ends only on a folder
+        ' that can be entered.
+        Do
+            q = ReportHelpers.ReportTitle
+
+            If Right$(Trim$(q), 1) = "\" Then
+                q = Left$(Trim$(q), Len(q) - 1)
+            End If
+
+            Titeltekst = "Selecteer de directory waar de centrale gegevens zich bevinden."
+            s = "Deze directory wordt gedeeld met alle gebruikers van het avt-programma"
+            Voorvulwaarde = "p:\"
+
+            General.KiesDirectory(Titeltekst, s, q, Voorvulwaarde, Tekst)
+
+            If Tekst = "" Then
+                ReportBuilder.ShowMessage("Nog niets bepaald.  Het programma moet hierna weer opgestart worden.", MsgBoxStyle.Exclamation, Nothing)
+            Else
+                If Right$(Trim$(Tekst), 1) = "\" Then
+                    Tekst = Left$(Trim$(Tekst), Len(Tekst) - 1)
+                End If
+
+                iError = 0
+                On Error GoTo Err_Intern
+                ChDrive(Tekst)
+                ChDir(Tekst)
+                On Error GoTo 0
+
+                If iError <> 0 Then
+                    ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+                Else
+                    ReportHelpers.DefaultOutputPath = Tekst & "\AvtData\"
+                    Exit Do
+                End If
+            End If
+        Loop
+
+        ' C1 is set when either Ja flag is written, and it selects B92.dat instead of Std.dat as
+        ' the new Omega.dat.
+        C1 = False
+
+        IniFile2.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
+        IniFile2.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
+        IniFile2.WriteValueChecked("Installatie", "Omega", FolderPaths.LastError)
+        IniFile2.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
+        IniFile2.WriteValueChecked("Installatie", "ReportDirectory", "")
+        If StaticTables.TextValueEA = "Ja" Then
+            IniFile2.WriteValueChecked("Installatie", "B92", "Ja")
+            C1 = True
+        End If
+        IniFile2.WriteValueChecked("Installatie", "Data", StaticTables.TextValueY)
+        IniFile2.WriteValueChecked("Installatie", "DataDirectory", "")
+        If StaticTables.TextValueEB = "Ja" Then
+            IniFile2.WriteValueChecked("Installatie", "B92Data", "Ja")
+            C1 = True
+        End If
+
+        ' Every step below reports failures only through iError and continues. A missing Omega.bak
+        ' on the first run does not stop the copy.
+        iError = 0
+        On Error GoTo Err_Intern
+        ' Works in PendingStatus when Omega.dat exists there, otherwise in LastError. The existing
+        ' Omega.dat is backed up before it is deleted and replaced by the template.
+        If Dir$(FolderPaths.PendingStatus & "Omega.dat", vbNormal) <> "" Then
+            Kill(FolderPaths.PendingStatus & "Omega.bak")
+            FileCopy(FolderPaths.PendingStatus & "Omega.dat", FolderPaths.PendingStatus & "Omega.bak")
+            Kill(FolderPaths.PendingStatus & "Omega.dat")
+            If C1 Then
+                FileCopy(FolderPaths.PendingStatus & "B92.dat", FolderPaths.PendingStatus & "Omega.dat")
+            Else
+                FileCopy(FolderPaths.PendingStatus & "Std.dat", FolderPaths.PendingStatus & "Omega.dat")
+            End If
+        Else
+            Kill(FolderPaths.LastError & "Omega.bak")
+            FileCopy(FolderPaths.LastError & "Omega.dat", FolderPaths.LastError & "Omega.bak")
+            Kill(FolderPaths.LastError & "Omega.dat")
+            If C1 Then
+                FileCopy(FolderPaths.LastError & "B92.dat", FolderPaths.LastError & "Omega.dat")
+            Else
+                FileCopy(FolderPaths.LastError & "Std.dat", FolderPaths.LastError & "Omega.dat")
+            End If
+        End If
+        On Error GoTo 0
+        System.Windows.Forms.Application.DoEvents()
+
+' Keeps normal flow out of the error handler below.
+Exit Sub
+Err_Intern:
+    iError = 1
+    Resume Next
+End Sub
+
+''' <summary>
+''' Turns logging on with file number 50, which WriteLogEntry uses. Logging is turned off again when
+''' no current log exists.
+''' </summary>
+Public Sub OpenDataDump()
+    Dim i As Short
+    Dim iError As Short
+    Dim bestaat As Boolean
+
+    ReportHelpers.IsProcessing = True
+    ReportHelpers.lognummer = 50
+    iError = 0
+    bestaat = ReportHelpers.SystemHelper.FileOrDirExists(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed")
+
+    If bestaat = False Then
+        iError = 1
+        ReportHelpers.IsProcessing = False
+        Exit Sub
+    End If
+
+    ' Counts down so each older copy is moved up before it is overwritten, e.g. 9 to 10, then 8 to
+    ' 9. At most ten numbered generations are kept.
+    For i = 10 To 2 Step -1
+        ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i - 1) & ".wed", General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i) & ".wed")
+    Next
+
+    ' The current log is copied, not moved, so later entries keep appending to it.
+    ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", General.ProperPath(FolderPaths.LastError) & "Logverslag1.wed")
+
+    ' A missing error.log is not an error.
+    On Error Resume Next
+    Kill(General.ProperPath(FolderPaths.LastError) & "error.log")
+    On Error GoTo 0
+
+Exit Sub
+Err_Intern:
+
+    iError = 1
+    Resume Next
+End Sub
+
+End Module
+End Namespace

@@ -1,0 +1,171 @@
+Imports LookupTables
+Imports AsbestosReportTools
+
+Namespace ReportGeneration
+Partial Module ReportBuilder
+    ''' <summary>
+    ''' Writes the items of the chosen list into the report, as a sentence or as a list
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Sub WriteItemList(ByRef prefix As String, ByRef listStyle As String, ByRef listType As String, ByRef ending As String, ByRef emptyText As String, ByRef formatArg1 As String, ByRef formatArg2 As String, ByRef styleArg As String)
+        Dim count As Short
+        Dim joined As String
+        Dim items(0) As String
+        Dim index As Short
+
+        ' A listType that matches none of the three cases leaves count at 0, so the If count > 0
+        ' check below writes nothing and no fallback text appears.
+        Select Case listType
+            Case StringTable.StringTable.WpmPWnm7UF(399212)
+                count = StaticTables.ShortSlotAC
+                If count = 0 Then
+                    ' An empty list writes only the fallback sentence, with no prefix and no list
+                    ' setup, and a blank or whitespace-only emptyText writes nothing at all.
+                    If Trim(emptyText) <> "" Then
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        ' The closing text is added only when ending differs from this table
+                        ' value, the same rule used for the last item of a non-empty list.
+                        If ending <> StringTable.StringTable.WpmPWnm7UF(399230) Then
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399236), StaticTables.NkImbkL7o8)
+                        End If
+                    End If
+                    Exit Sub
+                End If
+                ' Items are stored 1-based so that index matches the slot number, and element 0 is
+                ' never used.
+                ReDim items(count)
+                For index = 1 To count
+                    items(index) = StaticTables.TextSlotsDO(index)
+                Next
+            Case StringTable.StringTable.WpmPWnm7UF(399242)
+                count = StaticTables.ShortSlotAD
+                If count = 0 Then
+                    If Trim(emptyText) <> "" Then
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        If ending <> StringTable.StringTable.WpmPWnm7UF(399256) Then
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399262), StaticTables.NkImbkL7o8)
+                        End If
+                    End If
+                    Exit Sub
+                End If
+                ReDim items(count)
+                For index = 1 To count
+                    items(index) = StaticTables.TextSlotsDP(index)
+                Next
+            Case StringTable.StringTable.WpmPWnm7UF(399268)
+                count = StaticTables.ShortSlotAE
+                If count = 0 Then
+                    If Trim(emptyText) <> "" Then
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        If ending <> StringTable.StringTable.WpmPWnm7UF(399290) Then
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399296), StaticTables.NkImbkL7o8)
+                        End If
+                    End If
+                    Exit Sub
+                End If
+                ReDim items(count)
+                For index = 1 To count
+                    items(index) = StaticTables.TextSlotsDQ(index)
+                Next
+        End Select
+
+        If count > 0 Then
+            If listStyle = StringTable.StringTable.WpmPWnm7UF(399302) Then
+                joined = ""
+                For index = 1 To count
+                    ' The first item is written bare. With a single item this branch wins, so the
+                    ' last-item closing piece at the next branch is never added.
+                    If index = 1 Then
+                        joined &= items(index)
+                    ElseIf index = count Then
+                        ' For three items the result is item1, middle separator, item2, last
+                        ' separator, item3, then the tail piece.
+                        joined = joined & StringTable.StringTable.WpmPWnm7UF(399308) & items(index) & StringTable.StringTable.WpmPWnm7UF(399320)
+                    Else
+                        joined = joined & StringTable.StringTable.WpmPWnm7UF(399326) & items(index)
+                    End If
+                Next
+                ' The prefix is trimmed before joining, and a whitespace-only prefix is skipped.
+                If Trim(prefix) <> "" Then joined = Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399334) & joined
+                ReportHelpers.ProcessInputText(joined, StaticTables.NkImbkL7o8)
+                If ending <> StringTable.StringTable.WpmPWnm7UF(399340) Then
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399346), StaticTables.NkImbkL7o8)
+                End If
+            ElseIf listStyle = StringTable.StringTable.WpmPWnm7UF(399352) Then
+                ' The calls here and after the loop bracket the whole list, so every item is
+                ' written between them.
+                ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399358))
+                If Trim(prefix) <> "" Then
+                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399382), StaticTables.NkImbkL7o8)
+                End If
+                For index = 1 To count
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399388), StaticTables.NkImbkL7o8)
+                    ' Each item repeats the styleArg and formatArg calls before its text, so each
+                    ' bullet gets the same settings.
+                    ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399402) & styleArg & StringTable.StringTable.WpmPWnm7UF(399448))
+                    ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399456) & formatArg1 & StringTable.StringTable.WpmPWnm7UF(399506) & formatArg2 & StringTable.StringTable.WpmPWnm7UF(399540))
+                    ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399548))
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399602) & items(index), StaticTables.NkImbkL7o8)
+                    If index = count Then
+                        If ending <> StringTable.StringTable.WpmPWnm7UF(399616) Then
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399622), StaticTables.NkImbkL7o8)
+                        End If
+                    Else
+                        ' Every item but the last gets a separator, and the ending rule applies
+                        ' only after the final item.
+                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399628), StaticTables.NkImbkL7o8)
+                    End If
+                Next
+                ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399636))
+            Else
+                ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399672))
+                If Trim(prefix) <> "" Then
+                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399696), StaticTables.NkImbkL7o8)
+                End If
+                For index = 1 To count
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399704) & items(index), StaticTables.NkImbkL7o8)
+                    If index = count Then
+                        If ending <> StringTable.StringTable.WpmPWnm7UF(399720) Then
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399726), StaticTables.NkImbkL7o8)
+                        End If
+                    Else
+                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399732), StaticTables.NkImbkL7o8)
+                    End If
+                Next
+                ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399740))
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the marked sections of the text and returns it trimmed
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Function RemoveMarkedSections(ByVal text As String) As String
+        ' Matching is case-insensitive. Positions are found in an uppercased copy and applied to
+        ' the original text.
+        If InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(415952)) > 0 Then
+            ' Each pass repeats until no match remains, so a replacement must not recreate the
+            ' searched text or the loop never ends.
+            Do Until InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(415960)) = 0
+                ' Left keeps the text before the match, and Mid resumes two characters after the
+                ' start of the match found by the last search.
+                text = Left(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(415968)) - 1) & StringTable.StringTable.WpmPWnm7UF(415976) & Mid(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(415996)) + 2)
+            Loop
+        End If
+        If InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416004)) > 0 Then
+            Do Until InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416012)) = 0
+                text = Left(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416020)) - 1) & StringTable.StringTable.WpmPWnm7UF(416028) & Mid(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416048)) + 2)
+            Loop
+        End If
+        If InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416056)) > 0 Then
+            Do Until InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416064)) = 0
+                text = Left(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416072)) - 1) & StringTable.StringTable.WpmPWnm7UF(416080) & Mid(text, InStr(UCase(text), StringTable.StringTable.WpmPWnm7UF(416100)) + 2)
+            Loop
+        End If
+        ' Surrounding spaces are removed after all three passes, including any left by the
+        ' replacements.
+        Return Trim(text)
+    End Function
+End Module
+End Namespace

@@ -1,0 +1,13 @@
+Imports RALVORIA.Asbestos
+Imports Microsoft.Office.Interop
+Imports typen = ZalroRel.AlgemeenVar.tandpaks
+Imports ZalroRel.AlgemeenVar
+Namespace ZalroRel
+Public Module Algemeen2
+    ''' <summary>
+    ''' One shared progress form, created when this module is first accessed.
+    ''' </summary>
+    Public VoortgangRapportfrm As New frmVoortgangRapport
+
+End Module
+End Namespace

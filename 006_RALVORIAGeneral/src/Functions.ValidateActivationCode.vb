@@ -1,0 +1,4 @@
+Partial Public Class RALVORIA_General_Functions
+
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class RALVORIA_General_Functions
+
+End Class

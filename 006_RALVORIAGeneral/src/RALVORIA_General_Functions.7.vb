@@ -1,0 +1,5 @@
+Imports System.Drawing.Imaging
+
+Partial Public Class RALVORIA_General_Functions
+
+End Class

@@ -1,0 +1,507 @@
+Partial Public Class Algemeen
+
+    ''' <summary>
+    ''' Returns True when the part before the last "_" ends in "thumb_". The basename drops that
+    ''' suffix plus the character before it: "foto_thumb_1.jpg" gives "foto" and "jpg". lsExtensie
+    ''' is set even when the result is False, but lsBasisnaam is set only on True.
+    ''' </summary>
+    Public Function FilenameIsThumb(lsFile As String, ByRef lsBasisnaam As String, ByRef lsExtensie As String) As Boolean
+        Dim lsNaam As String = lsFile
+
+        If lsNaam.LastIndexOf(".") = -1 Then Return False
+        lsExtensie = lsNaam.Substring(lsNaam.LastIndexOf(".") + 1)
+        ' With no "_" this yields an empty string, so the name is treated as not a thumb.
+        lsNaam = lsNaam.Substring(0, lsNaam.LastIndexOf("_") + 1)
+        If lsNaam.ToLower.EndsWith("thumb_") Then
+            lsBasisnaam = lsNaam.Substring(0, lsNaam.Length - 7)
+            Return True
+        Else
+            Return False
+        End If
+
+    End Function
+
+    '---------------------------------------------------------------------
+    ' Doel   : Creatie van thumb voor foto's
+    Public Function CreateThumbOfPicture(lsFile As String, lbForceNew As Boolean, ByRef lsFotonaamThumb As String, lsDirProjectAktueel As String) As Boolean
+
+        Dim lbThumb As Boolean = lsFile.ToLower.IndexOf("_thumb.") > 0 And lsFile.ToLower.IndexOf(".jpg") > 0
+
+        If lbThumb Then
+            lsFotonaamThumb = lsFile
+        Else
+            ' This assumes a 4-character extension such as ".jpg": "a.jpg" becomes "a_Thumb.jpg".
+            lsFotonaamThumb = lsFile.Substring(0, lsFile.Length - 4) & "_Thumb" & lsFile.Substring(lsFile.Length - 4)
+        End If
+        ' Only a forward slash counts as a path here. Any name without one gets the project folder
+        ' prefixed.
+        If lsFile.IndexOf("/") = -1 Then
+            lsFotonaamThumb = lsDirProjectAktueel & lsFotonaamThumb
+        End If
+
+        If Not System.IO.Directory.Exists(lsDirProjectAktueel & "Thumbnails") Then
+            Try
+                System.IO.Directory.CreateDirectory(lsDirProjectAktueel & "Thumbnails")
+            Catch ex As Exception
+
+            End Try
+        End If
+        If lsFotonaamThumb.ToLower.IndexOf("thumbnails") < 0 Then
+            ' Inserts the Thumbnails folder before the file name: "C:\p\a_Thumb.jpg" becomes
+            ' "C:\p\Thumbnails\a_Thumb.jpg". The path needs at least one backslash.
+            lsFotonaamThumb = lsFotonaamThumb.Substring(0, lsFotonaamThumb.LastIndexOf("\")) & "\Thumbnails" & lsFotonaamThumb.Substring(lsFotonaamThumb.LastIndexOf("\"))
+        End If
+
+        ' Both the .jpg and .png variants are removed, so the File.Exists check below forces a
+        ' rebuild.
+        If lbForceNew Then
+            Try
+                System.IO.File.Delete(lsFotonaamThumb.Substring(0, lsFotonaamThumb.Length - 4) & ".jpg")
+            Catch ex As Exception
+
+            End Try
+            Try
+                System.IO.File.Delete(lsFotonaamThumb.Substring(0, lsFotonaamThumb.Length - 4) & ".png")
+            Catch ex As Exception
+
+            End Try
+        End If
+        ' An existing thumb is kept and reported as success without reading the source picture.
+        If Not (System.IO.File.Exists(lsFotonaamThumb)) Then
+
+            Try
+                Dim oThumbPic As System.Drawing.Image
+                oThumbPic = Drawing.Image.FromFile(lsFile)
+                Dim lnRatio As Double = 1
+                Dim lnJPGWidth As Integer = oThumbPic.Width
+                Dim lnJPGHeight As Integer = oThumbPic.Height
+                Dim lngWidth As Integer = 200
+                Dim lnHeight As Integer = 100
+                ' At 50 or below, the fixed 200x100 size is used. Above it, the longer side is
+                ' scaled to liThumbSize: 4000x3000 at 400 gives ratio 10 and a 400x300 thumb. A
+                ' square picture takes neither branch and keeps 200x100.
+                If liThumbSize > 50 Then
+
+                    'JPG in juiste formaat zetten
+
+                    If lnJPGWidth > lnJPGHeight Then
+                        lnRatio = lnJPGWidth / liThumbSize
+                        lnHeight = lnJPGHeight / lnRatio
+                        lngWidth = lnJPGWidth / lnRatio
+                    ElseIf lnJPGHeight > lnJPGWidth Then
+                        lnRatio = lnJPGHeight / liThumbSize
+                        lnHeight = lnJPGHeight / lnRatio
+                        lngWidth = lnJPGWidth / lnRatio
+                    End If
+
+                End If
+                Dim oBitmap As New Drawing.Bitmap(oThumbPic, lngWidth, lnHeight)
+                ' The file is always written as JPEG, whatever extension the name carries.
+                oBitmap.Save(lsFotonaamThumb, System.Drawing.Imaging.ImageFormat.Jpeg)
+                oThumbPic.Dispose()
+
+                oBitmap.Dispose()
+                oThumbPic = Nothing
+                oBitmap = Nothing
+            Catch ex As Exception
+
+            End Try
+        End If
+        ' Failures above are swallowed, so the only result the caller gets is whether the thumb
+        ' file exists now.
+        If System.IO.File.Exists(lsFotonaamThumb) Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Builds year, month and day as an 8-digit string, so stamps sort as text in date order. Month
+    ''' 3 and day 5 become "03" and "05".
+    ''' </summary>
+    Public Function ArchiveDate() As String
+        Dim lsTerug As String
+        Dim lsAdd As String
+        Dim ldDatum As Date = Now.Date
+
+        lsTerug = Year(ldDatum).ToString
+        If Len(lsTerug) = 1 Then lsTerug = "0" & lsTerug
+        If Len(lsTerug) = 2 Then lsTerug = "20" & lsTerug
+
+        lsAdd = Month(ldDatum).ToString
+
+        Do Until Len(lsAdd) >= 2
+            lsAdd = "0" & lsAdd
+        Loop
+        lsTerug = lsTerug & lsAdd
+
+        lsAdd = Day(ldDatum).ToString
+        Do Until Len(lsAdd) >= 2
+            lsAdd = "0" & lsAdd
+        Loop
+        lsTerug = lsTerug & lsAdd
+
+        Return lsTerug
+
+    End Function
+    '---------------------------------------------------------------------
+    ' Doel   : Test dat camera aanwezig is
+    '
+    '---------------------------------------------------------------------
+    Public Function IsCameraAvailable() As Boolean
+
+        ' Starts at -1 so that a failed device enumeration counts as no camera.
+        Dim liCameraCount As Integer = -1
+        Try
+            Dim VideoCaptureDevices As New AForge.Video.DirectShow.FilterInfoCollection(AForge.Video.DirectShow.FilterCategory.VideoInputDevice)
+
+            ' get number of available video capture devices
+            liCameraCount = VideoCaptureDevices.Count
+        Catch ex As Exception
+            ' error encountered
+        End Try
+        If liCameraCount > 0 Then
+            Return True
+        Else
+            Return False
+        End If
+
+    End Function
+
+    ''' <summary>
+    ''' Retries Open with no pause until it succeeds. After more than 5 seconds it returns without
+    ''' raising, so the connection may still be closed and callers must check its State.
+    ''' </summary>
+    Public Sub dbOpenConnection(lsSource As String, ByRef oConnection As System.Data.OleDb.OleDbConnection)
+        Dim lbSuccess As Boolean = False
+        Dim lbTimeout As Boolean = False
+        Dim lotijdstip As DateTime = DateTime.Now
+
+        Do Until lbSuccess
+
+            If lbTimeout = False And DateTime.Now.Subtract(lotijdstip).Seconds > 5 Then
+                lbTimeout = True
+                Exit Sub
+            End If
+            Try
+                oConnection.Open()
+                lbSuccess = True
+            Catch ex As Exception
+
+            End Try
+            If lbTimeout Then
+                For i As Integer = 1 To 10
+                    System.Threading.Thread.Sleep(500)
+                    System.Windows.Forms.Application.DoEvents()
+                Next
+            End If
+        Loop
+
+    End Sub
+    Public Sub dbSetConnectionAccess(lsDBSource As String, ByRef oConnection As System.Data.OleDb.OleDbConnection)
+        Dim lbSuccess As Boolean = False
+        ' Replaces any existing connection string and does not open the connection. The path is
+        ' appended unquoted.
+        oConnection.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & lsDBSource
+
+    End Sub
+    ''' <summary>
+    ''' Copies the status into the result record and returns it unchanged. A success clears any
+    ''' earlier message.
+    ''' </summary>
+    Public Function CheckAccess(lbStatus As Boolean, ByRef lsMessageReturn As ResultFunctionSubCall, lsMessageToSend As String) As Boolean
+
+        If Not lbStatus Then
+            lsMessageReturn.state = ResultFunctionSubCallState.NOTOK
+            lsMessageReturn.message = lsMessageToSend
+
+            Return False
+        Else
+            lsMessageReturn.state = ResultFunctionSubCallState.OK
+            lsMessageReturn.message = ""
+            Return True
+        End If
+
+    End Function
+    ''' <summary>
+    ''' liField is a 1-based field number passed as text. The record is rebuilt with a "|" after
+    ''' every field, and a trailing empty field is dropped. Example: "a|" with field 5 set to "x"
+    ''' grows to six slots and becomes "a||||x|".
+    ''' </summary>
+    Public Sub SetField(ByRef lsRecord As String, liField As String, lsValue As String)
+        Dim lsSource As String = lsRecord
+        Dim lsArray() As String
+        Dim lsResult As String
+
+        lsArray = Split(lsSource, "|")
+        If lsArray.Length < liField Then
+            ' ReDim to index liField leaves liField + 1 slots, so the target index liField - 1
+            ' always exists after growing.
+            ReDim Preserve lsArray(liField)
+        End If
+        Try
+            ' A field number of 0 or a non-numeric one throws here and is caught, so lsRecord is
+            ' left unchanged.
+            lsArray(CDbl(liField) - 1) = lsValue
+            lsResult = ""
+            For liTeller As Integer = 1 To lsArray.Length
+
+                If liTeller < lsArray.Length Or (liTeller = lsArray.Length And Not lsArray(liTeller - 1) = "") Then
+                    lsResult = lsResult & lsArray(liTeller - 1) & "|"
+                End If
+
+            Next
+            ' An empty result leaves the caller's record as it was.
+            If Not lsResult = "" Then
+                lsRecord = lsResult
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+    ''' <summary>
+    ''' Search order: a name containing "/" is returned as is, then local, then central. If the file
+    ''' is found in neither, the central path is still returned when that folder exists, otherwise
+    ''' the local path. Both folders must end with a separator, because names are appended directly.
+    ''' </summary>
+    Public Function CheckCfgMap(lsFile As String, DirConfig As String, DirConfigCentral As String) As String
+        If InStr(lsFile, "/") > 0 Then Return lsFile
+        'File lokaal aanwezig ?
+        If System.IO.File.Exists(DirConfig & lsFile) Then
+            Return DirConfig & lsFile
+        End If
+        'file op centrale directory ?
+        If System.IO.File.Exists(DirConfigCentral & lsFile) Then
+            Return DirConfigCentral & lsFile
+        End If
+        If System.IO.Directory.Exists(DirConfigCentral) Then
+            Return DirConfigCentral & lsFile
+        End If
+
+        Return DirConfig & lsFile
+
+    End Function
+
+    ''' <summary>
+    ''' Strips "|" and "#" from a TextBox or ComboBox. "|" is the field separator SetField splits
+    ''' on. Other control types are left untouched.
+    ''' </summary>
+    Public Sub CheckPipeAndHashInText(ByRef sender As Object)
+        Dim lbDone As Boolean = False
+        If IsNothing(sender) Then Exit Sub
+        Try
+            Dim lotxtB As System.Windows.Forms.TextBox = Nothing
+            ' A failed cast here leaves lbDone False, so the ComboBox attempt below runs instead.
+            lotxtB = DirectCast(sender, System.Windows.Forms.TextBox)
+            Dim lsText As String = lotxtB.Text
+            If lsText.IndexOf("|") > -1 Or lsText.IndexOf("#") > -1 Then
+                Try
+                    lsText = lsText.Replace("|", "")
+                    lsText = lsText.Replace("#", "")
+                    lotxtB.Text = lsText
+                    ' Setting Text moves the caret, so it is put back at the end to let typing
+                    ' continue.
+                    lotxtB.SelectionStart = lotxtB.Text.Length
+                Catch ex As Exception
+
+                End Try
+            End If
+            lbDone = True
+        Catch ex As Exception
+
+        End Try
+        If Not lbDone Then
+
+            Try
+                Dim lotxtC As System.Windows.Forms.ComboBox = Nothing
+                lotxtC = DirectCast(sender, System.Windows.Forms.ComboBox)
+                Dim lsText As String = lotxtC.Text
+                If lsText.IndexOf("|") > -1 Or lsText.IndexOf("#") > -1 Then
+                    Try
+                        lsText = lsText.Replace("|", "")
+                        lsText = lsText.Replace("#", "")
+                        lotxtC.Text = lsText
+                        lotxtC.SelectionStart = lotxtC.Text.Length
+                    Catch ex As Exception
+
+                    End Try
+                End If
+                lbDone = True
+            Catch ex As Exception
+
+            End Try
+
+        End If
+    End Sub
+    Private Sub ResetPendingCounters()
+        Group6OtherCount = 0
+        PendingCounter02 = 0
+        PendingCounter03 = 0
+        Group6MatchACount = 0
+        PendingCounter05 = 0
+        PendingCounter06 = 0
+        Group6MatchBCount = 0
+        PendingCounter08 = 0
+        PendingCounter09 = 0
+        Group6MatchCCount = 0
+        PendingCounter11 = 0
+        PendingCounter12 = 0
+        Group5OtherCount = 0
+        PendingCounter14 = 0
+        PendingCounter15 = 0
+        Group5MatchACount = 0
+        PendingCounter17 = 0
+        PendingCounter18 = 0
+        Group5MatchBCount = 0
+        PendingCounter20 = 0
+        PendingCounter21 = 0
+        Group5MatchCCount = 0
+        PendingCounter23 = 0
+        PendingCounter24 = 0
+        Group4OtherCount = 0
+        PendingCounter26 = 0
+        PendingCounter27 = 0
+        Group4MatchACount = 0
+        PendingCounter29 = 0
+        PendingCounter30 = 0
+        Group4MatchBCount = 0
+        PendingCounter32 = 0
+        PendingCounter33 = 0
+        Group4MatchCCount = 0
+        PendingCounter35 = 0
+        PendingCounter36 = 0
+        Group3OtherCount = 0
+        PendingCounter38 = 0
+        PendingCounter39 = 0
+        Group3MatchACount = 0
+        PendingCounter41 = 0
+        PendingCounter42 = 0
+        Group3MatchBCount = 0
+        PendingCounter44 = 0
+        PendingCounter45 = 0
+        Group3MatchCCount = 0
+        PendingCounter47 = 0
+        PendingCounter48 = 0
+        Group2OtherCount = 0
+        PendingCounter50 = 0
+        PendingCounter51 = 0
+        Group2MatchACount = 0
+        PendingCounter53 = 0
+        PendingCounter54 = 0
+        Group2MatchBCount = 0
+        PendingCounter56 = 0
+        PendingCounter57 = 0
+        Group2MatchCCount = 0
+        PendingCounter59 = 0
+        PendingCounter60 = 0
+        Group1OtherCount = 0
+        PendingCounter62 = 0
+        PendingCounter63 = 0
+        Group1MatchACount = 0
+        PendingCounter65 = 0
+        PendingCounter66 = 0
+        Group1MatchBCount = 0
+        PendingCounter68 = 0
+        PendingCounter69 = 0
+        Group1MatchCCount = 0
+        PendingCounter71 = 0
+        PendingCounter72 = 0
+        PendingCounter73 = 0
+        PendingCounter74 = 0
+        PendingCounter75 = 0
+        PendingCounter76 = 0
+        PendingCounter77 = 0
+        PendingCounter78 = 0
+    End Sub
+    ''' <summary>
+    ''' Or evaluates every operand. A counter holding a negative value does not count as pending.
+    ''' </summary>
+    Private Function HasPendingCounts() As Boolean
+        If Group6OtherCount > 0 Or
+            PendingCounter02 > 0 Or
+            PendingCounter03 > 0 Or
+            Group6MatchACount > 0 Or
+            PendingCounter05 > 0 Or
+            PendingCounter06 > 0 Or
+            Group6MatchBCount > 0 Or
+            PendingCounter08 > 0 Or
+            PendingCounter09 > 0 Or
+            Group6MatchCCount > 0 Or
+            PendingCounter11 > 0 Or
+            PendingCounter12 > 0 Or
+            Group5OtherCount > 0 Or
+            PendingCounter14 > 0 Or
+            PendingCounter15 > 0 Or
+            Group5MatchACount > 0 Or
+            PendingCounter17 > 0 Or
+            PendingCounter18 > 0 Or
+            Group5MatchBCount > 0 Or
+            PendingCounter20 > 0 Or
+            PendingCounter21 > 0 Or
+            Group5MatchCCount > 0 Or
+            PendingCounter23 > 0 Or
+            PendingCounter24 > 0 Or
+            Group4OtherCount > 0 Or
+            PendingCounter26 > 0 Or
+            PendingCounter27 > 0 Or
+            Group4MatchACount > 0 Or
+            PendingCounter29 > 0 Or
+            PendingCounter30 > 0 Or
+            Group4MatchBCount > 0 Or
+            PendingCounter32 > 0 Or
+            PendingCounter33 > 0 Or
+            Group4MatchCCount > 0 Or
+            PendingCounter35 > 0 Or
+            PendingCounter36 > 0 Or
+            Group3OtherCount > 0 Or
+            PendingCounter38 > 0 Or
+            PendingCounter39 > 0 Or
+            Group3MatchACount > 0 Or
+            PendingCounter41 > 0 Or
+            PendingCounter42 > 0 Or
+            Group3MatchBCount > 0 Or
+            PendingCounter44 > 0 Or
+            PendingCounter45 > 0 Or
+            Group3MatchCCount > 0 Or
+            PendingCounter47 > 0 Or
+            PendingCounter48 > 0 Or
+            Group2OtherCount > 0 Or
+            PendingCounter50 > 0 Or
+            PendingCounter51 > 0 Or
+            Group2MatchACount > 0 Or
+            PendingCounter53 > 0 Or
+            PendingCounter54 > 0 Or
+            Group2MatchBCount > 0 Or
+            PendingCounter56 > 0 Or
+            PendingCounter57 > 0 Or
+            Group2MatchCCount > 0 Or
+            PendingCounter59 > 0 Or
+            PendingCounter60 > 0 Or
+            Group1OtherCount > 0 Or
+            PendingCounter62 > 0 Or
+            PendingCounter63 > 0 Or
+            Group1MatchACount > 0 Or
+            PendingCounter65 > 0 Or
+            PendingCounter66 > 0 Or
+            Group1MatchBCount > 0 Or
+            PendingCounter68 > 0 Or
+            PendingCounter69 > 0 Or
+            Group1MatchCCount > 0 Or
+            PendingCounter71 > 0 Or
+            PendingCounter72 > 0 Or
+            PendingCounter73 > 0 Or
+            PendingCounter74 > 0 Or
+            PendingCounter75 > 0 Or
+            PendingCounter76 > 0 Or
+            PendingCounter77 > 0 Or
+            PendingCounter78 > 0 Or
+            PendingCounter79 > 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+End Class

@@ -1,0 +1,269 @@
+Imports BRABEVIO.LAVSReference
+Imports System.Net
+Imports System.ServiceModel
+Imports System.Security.Cryptography.X509Certificates
+Imports System.ServiceModel.Channels
+Imports System.Windows.Forms
+
+Partial Public Class BRABEVIO_Export
+
+#Region "Declaraties"
+
+    Private bolServiceGestart As Boolean
+    Private strLogfilePad As String
+    Private strReferentie As String
+    Private intReferenceID As Integer
+    Private strToelichting As String
+    Private objVoortgang As Object
+
+#End Region
+
+#Region "Private Sub/Function"
+    Private Function Servicebewerking(ByVal Bericht As String) As StructureRetourResultaat
+        Dim objResultaat As New StructureRetourResultaat
+
+        Dim SubjectNameType As X509FindType
+        Dim StoreLocation As StoreLocation
+        Dim StoreName As StoreName
+        Dim BeveiligingToepassen As Boolean
+
+        Dim objHTTPSBinding As BasicHttpBinding
+        Dim objHTTPSecurity As BasicHttpSecurity
+        Dim objOpdrachtActie As OpdrachtActieRequest
+        Dim objOpdrachtActieResponse As OpdrachtActieResponse
+        Dim objPortalService As LAVSReference.PortalServicePortClient
+        Dim objEndpointAddress As EndpointAddress
+
+        Dim strClientEndpoint As String
+        Dim strBerichtXML As String = ""
+        Dim ex As Exception
+
+        If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+        If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(20916) & Bericht, strLogfilePad)
+        '28-    Resultaat-procedure wissen
+        Call ResetReturnResult(objResultaat, objResultaat)
+
+        '26-    Controleer of de gebruiker de dll mag gebruiken
+        If bolServiceGestart = False Then
+
+            If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(20980), strLogfilePad)
+            If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+            objResultaat.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
+            objResultaat.BerichtInfo = ""
+            objResultaat.Bericht = ""
+        Else
+
+            '13-    Toets of het ClaimReferentieID is gevuld, zoniet dan geen communicatie
+            If strReferentie = "" Then
+                '36-    Maak Resultaatgegevens
+                objResultaat = NewResultaatgegevens(Helper.vertaling(21040), objResultaat, "")
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21086), strLogfilePad)
+                If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+            Else
+                '25-    Zet de bewerking-informatie in het memo
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21134) & strReferentie, strLogfilePad)
+
+                '7-    Maak berichtgegevens voor de actie
+                objOpdrachtActie = New OpdrachtActieRequest()
+                objOpdrachtActie.stuurgegevens = New LAVSReference.Stuurgegevens()
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21160), strLogfilePad)
+                'stuurgegevens vullen
+                Call Form_Stuurgegevens_invoer(objOpdrachtActie.stuurgegevens)
+                '31-    Maak de zaakgegevens
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21206), strLogfilePad)
+                objOpdrachtActie.zaak = New LAVSReference.zaakIdentifier()
+                objOpdrachtActie.zaak.id = strReferentie
+                '10    Bepaal de soort opdrachtactie
+                Select Case Bericht
+                    Case Helper.vertaling(21252)
+                        objOpdrachtActie.activiteit = activiteitType.AANNEMEN
+                    Case Helper.vertaling(21272)
+                        objOpdrachtActie.activiteit = activiteitType.VOORWAARDELIJK_AANNEMEN
+                    Case Helper.vertaling(21322)
+                        objOpdrachtActie.activiteit = activiteitType.AFWIJZEN
+                    Case Helper.vertaling(21342)
+                        objOpdrachtActie.activiteit = activiteitType.OPLEVEREN
+                End Select
+                If strToelichting <> "" Then
+                    objOpdrachtActie.toelichtingOpdrachtnemer = strToelichting
+                End If
+
+                BeveiligingToepassen = False
+                objEndpointAddress = BepaalEndpointAddress(BeveiligingToepassen)
+
+                objHTTPSecurity = New BasicHttpSecurity
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21364), strLogfilePad)
+                With objHTTPSecurity
+                    .Mode = BasicHttpSecurityMode.Transport
+                    .Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
+                    .Transport.ClientCredentialType = HttpClientCredentialType.Certificate
+                End With
+
+                objHTTPSBinding = New BasicHttpBinding()
+                With objHTTPSBinding
+                    .Name = Helper.vertaling(21420)
+                    .MessageEncoding = WSMessageEncoding.Mtom
+                    .TextEncoding = System.Text.Encoding.UTF8
+
+                    If BeveiligingToepassen = True Then
+                        .Security = objHTTPSecurity
+                    End If
+                End With
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21446), strLogfilePad)
+
+                objPortalService = New LAVSReference.PortalServicePortClient(objHTTPSBinding, objEndpointAddress)
+                '9-    Als beveiliging wordt toegepast dan het certificaat ophalen op basis van de certificeringsgegevens
+                If BeveiligingToepassen = True Then
+
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21480), strLogfilePad)
+                    Call Algemeen.ConvertCertificateStore(StoreLocation, StoreName, SubjectNameType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
+
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21538) & StoreLocation.ToString, strLogfilePad)
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21558) & StoreName.ToString, strLogfilePad)
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21574) & SubjectNameType.ToString, strLogfilePad)
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21594) & lsCertificateFindValue, strLogfilePad)
+
+                    Try
+                        objPortalService.ClientCredentials.ClientCertificate.SetCertificate(StoreLocation, StoreName, SubjectNameType, lsCertificateFindValue)
+
+                    Catch ex
+                        Cursor.Current = Cursors.Default
+                        Application.DoEvents()
+
+                        If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21608) & ex.Message, strLogfilePad)
+
+                        If Not IsNothing(objVoortgang) Then
+                            AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                            Threading.Thread.Sleep(50)
+                        End If
+
+                        objResultaat = NewResultaatgegevens(ex.Message & Helper.vertaling(21682) & StoreLocation.ToString & Helper.vertaling(21688) & StoreName.ToString & Helper.vertaling(21694) & SubjectNameType.ToString & Helper.vertaling(21700) & lsCertificateFindValue, objResultaat, "")
+                        Return objResultaat
+                    End Try
+
+                End If
+
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21706), strLogfilePad)
+                Call RemoteCertificateWijzig(Helper.vertaling(21748))
+                Call RemoteCertificaatValidatie(Nothing)
+                ServicePointManager.ServerCertificateValidationCallback = AddressOf ValideerRemoteCertificaat
+                If strLogfilePad <> "" Then
+                    Algemeen.LogInMemo(Helper.vertaling(21754) & RemoteCertificateWaarde(), strLogfilePad)
+                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(21798) & mlfRemoteCertificate().ToString, strLogfilePad)
+                End If
+
+                strClientEndpoint = Helper.vertaling(21834)
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21840), strLogfilePad)
+                objOpdrachtActieResponse = New LAVSReference.OpdrachtActieResponse
+
+                Cursor.Current = Cursors.WaitCursor
+                Application.DoEvents()
+
+                If Not IsNothing(objVoortgang) Then
+                    AddVoortgang(Algemeen.VoortgangTekst(69), objVoortgang)
+                    Threading.Thread.Sleep(50)
+                End If
+
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21900), strLogfilePad)
+                Try
+                    objOpdrachtActieResponse = objPortalService.opdrachtActie(objOpdrachtActie)
+
+                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(21978) & mlfRemoteCertificate().ToString, strLogfilePad)
+                    Cursor.Current = Cursors.Default
+                    Application.DoEvents()
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22014), strLogfilePad)
+
+                    If Not IsNothing(objVoortgang) Then
+                        AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                        Threading.Thread.Sleep(50)
+                    End If
+
+                    objResultaat.Resultaat = EnumResultaatBerichten.OK
+                    'alleen het referentieID kan uit de respons komen
+                    If objOpdrachtActieResponse.ItemsElementName.Count > 0 Then
+                        For i As Integer = 1 To objOpdrachtActieResponse.ItemsElementName.Count
+                            If objOpdrachtActieResponse.ItemsElementName(i - 1).ToString.ToLower = Helper.vertaling(22056) Then
+                                objResultaat.ReferenceIDBericht = objOpdrachtActieResponse.Items(i - 1).ToString
+                                Exit For
+                            End If
+                        Next
+                    End If
+
+                    If objResultaat.ReferenceIDBericht <> "" AndAlso Bericht <> Helper.vertaling(22082) Then
+                        intReferenceID = CInt(objResultaat.ReferenceIDBericht)
+
+                        If Not IsNothing(objVoortgang) Then
+                            AddVoortgang(Algemeen.VoortgangTekst(71), objVoortgang)
+                            Threading.Thread.Sleep(50)
+                        End If
+
+                        Dim tday As Integer = 0
+                        Do
+                            Dim objResultaatstatus As StructureRetourResultaat = StatusOpvraging()
+
+                            If objResultaatstatus.Resultaat = EnumResultaatBerichten.OK Then
+
+                                If Not IsNothing(objVoortgang) Then
+                                    AddVoortgang(Algemeen.VoortgangTekst(72), objVoortgang)
+                                    Threading.Thread.Sleep(50)
+                                End If
+
+                                objResultaat.StatusBericht = objResultaatstatus.StatusBericht
+
+                                If objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22104) Then
+                                    objResultaat.Resultaat = EnumResultaatBerichten.OK
+                                    Exit Do
+                                ElseIf objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22142) Then
+                                    objResultaat = NewResultaatgegevens(Helper.vertaling(22188), objResultaat, "")
+                                    objResultaat.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
+                                    Exit Do
+
+                                ElseIf objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22264) Or objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22286) Then
+                                    tday = tday + 1
+                                    If tday >= 6 Then
+                                        objResultaat = NewResultaatgegevens(Helper.vertaling(22308), objResultaat, "")
+                                        objResultaat.Resultaat = EnumResultaatBerichten.OKMaarStatusNogOpVerwerkenOfOntvangen
+                                        Exit Do
+                                    Else
+                                        Threading.Thread.Sleep(500)
+                                    End If
+                                End If
+                            End If
+                        Loop
+
+                    ElseIf Bericht <> Helper.vertaling(22382) Then
+                        'Geen referentieID ontvangen
+                        objResultaat = NewResultaatgegevens(Helper.vertaling(22404), objResultaat, "")
+                        objResultaat.Resultaat = EnumResultaatBerichten.OKMaarGeenReferenceIDOntvangen
+                    End If
+
+                Catch ex
+                    Cursor.Current = Cursors.Default
+                    Application.DoEvents()
+
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22458) & ex.Message, strLogfilePad)
+                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(22506) & mlfRemoteCertificate().ToString, strLogfilePad)
+
+                    If Not IsNothing(objVoortgang) Then
+                        AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                        Threading.Thread.Sleep(50)
+                    End If
+
+                    objResultaat = NewResultaatgegevens(ex.Message, objResultaat, "")
+                End Try
+
+                If RemoteCertificateWaarde() <> Helper.vertaling(22542) Then
+                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22548) & RemoteCertificateWaarde(), strLogfilePad)
+                End If
+                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22618) & Bericht, strLogfilePad)
+                If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+            End If
+        End If
+
+        Return objResultaat
+    End Function
+
+#End Region
+
+
+End Class

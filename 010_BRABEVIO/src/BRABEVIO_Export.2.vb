@@ -1,0 +1,159 @@
+Imports BRABEVIO.LAVSReference
+Imports Logging
+Imports System.ServiceModel
+Imports System.ServiceModel.Description
+
+Partial Public Class BRABEVIO_Export
+
+    Private lsLAVSOmgeving As String
+    Private lsLAVSUrl As String
+    Private lsLavsProductieUrl As String
+    Private lsLavsTestUrl As String
+    Private lsLavsOntwikkelingUrl As String
+
+    Private lsLAVSApplicatie As String
+    Private lsLogBestand As String
+    Private lsConnectieLogDirectory As String
+    Private lsBerichtLogDirectory As String
+
+    ''' <summary>
+    ''' Matches the signature of a TLS certificate validation callback. Any SslPolicyErrors flag,
+    ''' such as a name mismatch or an untrusted chain, rejects the connection. Only an error-free
+    ''' certificate is accepted.
+    ''' </summary>
+    Private Shared Function ValidateServerCertificate(ByVal sender As Object, ByVal certificate As  _
+       System.Security.Cryptography.X509Certificates.X509Certificate,  _
+       ByVal chain As System.Security.Cryptography.X509Certificates.X509Chain, ByVal sslPolicyErrors As  _
+       System.Net.Security.SslPolicyErrors) As Boolean
+        If (sslPolicyErrors = System.Net.Security.SslPolicyErrors.None) Then
+            LogCommunicatie("Certificate prima in orde")
+            Return True
+        Else
+            Console.WriteLine("Certificaat error: {0}", sslPolicyErrors)
+            LogCommunicatie("Certificaatfout aanwezig")
+            ' Recording the error is wrapped on its own, so a failure there cannot stop the
+            ' callback from returning False.
+            Try
+                setException(CStr(sslPolicyErrors))
+            Catch ex As Exception
+            End Try
+            Return False
+        End If
+    End Function
+
+    Public Sub WriteIniLAVS()
+        Dim ObjIniFile As RALVORIA.General.IniFile
+
+        Try
+            ObjIniFile = New RALVORIA.General.IniFile(lsConnectieLogDirectory & My.Resources.ksLAVSGegevensIniFile)
+        Catch Ex As Exception
+        End Try
+
+        Try
+            ' The type is reset from the resource value before it is saved, so any earlier value
+            ' in the field is replaced.
+            lsEntityConcernedIdType = My.Resources.ksLAVSEntityConcernedID_Type
+            ObjIniFile.Writestring(My.Resources.ksLAVSEntityConcernedID_Type, CStr(My.Resources.ksAlgemeen), lsEntityConcernedIdType)
+            ObjIniFile.Writestring(My.Resources.ksLAVSEntityConcernedID_Raw, CStr(My.Resources.ksAlgemeen), lsEntityConcernedIdRaw)
+            ObjIniFile.Writestring(My.Resources.ksLAVSEntitityConcernedSubID_Type, CStr(My.Resources.ksAlgemeen), lsEntitityConcernedSubIdType)
+            ObjIniFile.Writestring(My.Resources.ksLAVSEntitityConcernedSubID_Raw, CStr(My.Resources.ksAlgemeen), lsEntitityConcernedSubIdRaw)
+            ObjIniFile.Writestring(My.Resources.ksLAVSExportOrganisatie, CStr(My.Resources.ksAlgemeen), lsLAVSExportOrganisatie)
+            ObjIniFile.Writestring(My.Resources.ksGebruikVoorMaatregelen, CStr(My.Resources.ksAlgemeen), lsGebruikVoorMaatregelen)
+            ObjIniFile.Writestring(My.Resources.ksExporteerAnalyseResultatenVoorVM, CStr(My.Resources.ksAlgemeen), lsExporteerAnalyseResultatenVoorVM)
+
+            ObjIniFile.Writestring(My.Resources.ksCertificateStorelocation, CStr(My.Resources.ksAlgemeen), lsCertificateStorelocation)
+            ObjIniFile.Writestring(My.Resources.ksCertificateStoreName, CStr(My.Resources.ksAlgemeen), lsCertificateStoreName)
+            ObjIniFile.Writestring(My.Resources.ksCertificateFindTypeSubjectName, CStr(My.Resources.ksAlgemeen), lsCertificateFindTypeSubjectName)
+            ObjIniFile.Writestring(My.Resources.ksCertificateFindValue, CStr(My.Resources.ksAlgemeen), lsCertificateFindValue)
+            ObjIniFile.Writestring(My.Resources.ksTypeVerbindingMaken, CStr(My.Resources.ksAlgemeen), lsTypeVerbindingMaken)
+
+        Catch Ex As Exception
+        End Try
+
+        ' The user and contact person are stored in the same-named INI file under the message log
+        ' directory, separate from the identity and certificate settings above.
+        Try
+            ObjIniFile = New RALVORIA.General.IniFile(lsBerichtLogDirectory & My.Resources.ksLAVSGegevensIniFile)
+        Catch Ex As Exception
+        End Try
+
+        Try
+            ObjIniFile.Writestring(My.Resources.ksLAVSExportGebruiker, CStr(My.Resources.ksAlgemeen), lsLAVSExportGebruiker)
+            ObjIniFile.Writestring(My.Resources.ksLAVSMeldingContactpersoon, CStr(My.Resources.ksAlgemeen), lsLAVSMeldingContactpersoon)
+        Catch Ex As Exception
+        End Try
+
+        ' Reloads the settings after writing, so the fields reflect what is stored in the INI
+        ' files.
+        ReadIniLAVS()
+
+    End Sub
+
+    ''' <summary>
+    ''' Fills the message header with the sender identity as message code Sa04. The header is passed
+    ''' ByRef and its sender is always replaced by a new object.
+    ''' </summary>
+    Private Sub initSendBericht(ByRef lsBericht As LAVSReference.Stuurgegevens)
+
+        ' Logging happens only when a log file name is set.
+        If lsLogBestand <> "" Then
+            Logger.WriteLog(My.Resources.ksUserToWS, lsLogBestand)
+            Logger.WriteLog(My.Resources.ksOrgToWS & lsEntityConcernedId, lsLogBestand)
+            Logger.WriteLog(My.Resources.ksGebruikerToWS & lsLAVSExportGebruiker, lsLogBestand)
+            Logger.WriteLog(My.Resources.ksOrganisatieToWS & lsLAVSExportOrganisatie, lsLogBestand)
+            Logger.WriteLog(My.Resources.ksApplicatieToWS & lsLAVSApplicatie, lsLogBestand)
+        End If
+
+        With lsBericht
+            .berichtcode = Berichtcode.Sa04
+
+            .zender = New LAVSReference.Systeem
+            With .zender
+                .entityConcernedId = lsEntityConcernedId
+                ' An empty sub-id is not assigned, so the new sender's sub-id keeps its default.
+                If lsEntitityConcernedSubId <> "" Then
+                    .entitityConcernedSubId = lsEntitityConcernedSubId
+                End If
+                .gebruiker = lsLAVSExportGebruiker
+                .organisatie = lsLAVSExportOrganisatie
+                .applicatie = lsLAVSApplicatie
+            End With
+
+        End With
+
+        If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksWSVerzendt, lsLogBestand)
+
+    End Sub
+
+    ''' <summary>
+    ''' Picks the service URL from lsLAVSOmgeving. Any value other than production, test or
+    ''' development, including an empty one, falls back to lsLAVSUrl. lsInfoLog is only ever set to
+    ''' True, for test and for the fallback, so for production and development the caller's value is
+    ''' kept.
+    ''' </summary>
+    Private Function CreateEndpointAddress(ByRef lsInfoLog As Boolean) As System.ServiceModel.EndpointAddress
+
+        If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWS & lsLAVSOmgeving, lsLogBestand)
+
+        If lsLAVSOmgeving = My.Resources.ksProductie Then
+            CreateEndpointAddress = New EndpointAddress(lsLavsProductieUrl)
+
+            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsProductieUrl, lsLogBestand)
+        ElseIf lsLAVSOmgeving = My.Resources.ksTest Then
+            CreateEndpointAddress = New EndpointAddress(lsLavsTestUrl)
+            lsInfoLog = True
+
+            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsTestUrl, lsLogBestand)
+        ElseIf lsLAVSOmgeving = My.Resources.ksOntwikkeling Then
+            CreateEndpointAddress = New EndpointAddress(lsLavsOntwikkelingUrl)
+
+            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsOntwikkelingUrl, lsLogBestand)
+        Else
+            CreateEndpointAddress = New EndpointAddress(lsLAVSUrl)
+            lsInfoLog = True
+            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLAVSUrl, lsLogBestand)
+        End If
+
+    End Function
+
+End Class

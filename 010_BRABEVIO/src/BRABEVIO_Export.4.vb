@@ -1,0 +1,437 @@
+Imports System.IO
+Imports System.ServiceModel
+Imports System.Windows.Forms
+Imports RALVORIA.RALVORIA_General.General
+Imports BRABEVIO.LAVSReference
+Imports System.Net
+
+Partial Public Class BRABEVIO_Export
+
+#Region "Connector"
+
+    'Reference
+    ' - Service References
+    ' LAVSReference
+
+    'Local vars
+    Private lbToegestaan As Boolean
+    Private lsSoftwarenaam As String
+    Private lEntityConcernedId As String
+    Private lIDBericht As Integer
+
+    Private lbUseSilent As Boolean
+
+    Private lVoortgang As Object
+
+    '=======================================================
+    'Code
+    '=======================================================
+
+    Public Function ValidateBaseInformation() As StructureRetourResultaatValidatie
+
+        Const DEFAULT_RES As Integer = EnumResultaatValidatie.OK 'Default resultaat
+        Dim liResult As Integer = DEFAULT_RES
+        Dim lsResult As String = ""
+        Dim lsBericht As String = ""
+
+        Dim pRetour As StructureRetourResultaatValidatie
+
+        If Not lbToegestaan Then
+            pRetour.Resultaat = EnumResultaatValidatie.GebruikDLLNietToegestaan
+            pRetour.BerichtInfo = ""
+            pRetour.Bericht = ""
+            Return pRetour
+        End If
+
+        ' * GEMEENTECODE
+        'Geen Gemeentecode
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsEntityConcernedId = "") Then
+            liResult = EnumResultaatValidatie.GeenEnityConcernedID
+            lsResult = ""
+            Select Case lsEntityConcernedIdType
+                Case "NietOINGemeente", "SectoraleCodeGemeente"
+                    lsBericht = GetMelding(2) + " is niet juist opgegeven, " + GetMelding(1)
+                Case "OINGemeente"
+                    lsBericht = GetMelding(3) + " is niet juist opgegeven, " + GetMelding(1)
+                Case Else
+                    lsBericht = GetMelding(4) + " is niet juist opgegeven, " + GetMelding(1)
+            End Select
+        End If
+
+        Const strEntityConcernedIdDefaultValue As String = "ZITestOmgeving"
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsEntityConcernedId = strEntityConcernedIdDefaultValue) Then
+            liResult = EnumResultaatValidatie.EnityConcernedIDNietConformOIN
+            lsResult = ""
+            lsBericht = GetMelding(5) + " is nog niet correct ingevuld, " + GetMelding(1)
+        End If
+
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsEntitityConcernedSubId = "ZITestOmgeving") Then
+            liResult = EnumResultaatValidatie.EnityConcernedSubIDNietConformOIN
+            lsResult = ""
+            lsBericht = GetMelding(6) + " is nog niet correct ingevuld, " + GetMelding(1)
+        End If
+
+        'Geen Gebruikersnaam
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsLAVSExportGebruiker = "") Then
+            liResult = EnumResultaatValidatie.GeenGebruikersnaam
+            lsResult = ""
+            lsBericht = GetMelding(7) + " ontbreekt, " + GetMelding(1)
+        End If
+
+        'Geen Organisatienaam
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsLAVSExportOrganisatie = "") Then
+            liResult = EnumResultaatValidatie.GeenOrganisatienaam
+            lsResult = ""
+            lsBericht = GetMelding(8) + " ontbreekt, " + GetMelding(1)
+        End If
+
+        'Geen Softwarenaam
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsSoftwarenaam = "") Then
+            liResult = EnumResultaatValidatie.GeenSoftwarenaam
+            lsResult = ""
+            lsBericht = GetMelding(9) + " ontbreekt, " + GetMelding(1)
+        End If
+
+        'Alle validaties zijn gedaan => retourneer melding(en)
+        pRetour.Resultaat = liResult
+        pRetour.BerichtInfo = lsResult
+        pRetour.Bericht = lsBericht
+
+        'Toon de mededeling(en) indien niet in silentmode
+        If (Not lbUseSilent) And (Not (liResult = EnumResultaatValidatie.OK)) Then
+            MsgBox(lsBericht, MsgBoxStyle.Information, lsSoftwarenaam)
+        End If
+
+        Return pRetour
+
+    End Function
+
+    Public Sub ResetReturnResult(ByRef pVarIn As StructureRetourResultaat, ByVal pValuesIn As StructureRetourResultaat)
+
+        pVarIn.Resultaat = EnumResultaatBerichten.OK
+        pVarIn.Bericht = ""
+        pVarIn.BerichtInfo = ""
+        pVarIn.ReferenceIDBericht = ""
+        pVarIn.StatusBericht = ""
+        Try
+            If Not IsNothing(pValuesIn) Then
+                If Not IsNothing(pValuesIn.Resultaat) Then pVarIn.Resultaat = pValuesIn.Resultaat
+                If Not IsNothing(pValuesIn.Bericht) AndAlso Not pValuesIn.Bericht = "" Then pVarIn.Bericht = pValuesIn.Bericht
+                If Not IsNothing(pValuesIn.BerichtInfo) AndAlso Not pValuesIn.BerichtInfo = "" Then pVarIn.BerichtInfo = pValuesIn.BerichtInfo
+                If Not IsNothing(pValuesIn.ReferenceIDBericht) AndAlso Not pValuesIn.ReferenceIDBericht = "" Then pVarIn.ReferenceIDBericht = pValuesIn.ReferenceIDBericht
+                If Not IsNothing(pValuesIn.StatusBericht) AndAlso Not pValuesIn.StatusBericht = "" Then pVarIn.StatusBericht = pValuesIn.StatusBericht
+            End If
+        Catch ex As Exception
+            'doe niets...
+        End Try
+
+    End Sub
+
+    Public Function StatusOpvraging() As StructureRetourResultaat
+
+        Dim lsResult As String = ""
+
+        Dim pRetour As StructureRetourResultaat
+        ResetReturnResult(pRetour, pRetour)
+
+        If Not lbToegestaan Then
+            pRetour.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
+            pRetour.BerichtInfo = ""
+            pRetour.Bericht = ""
+            Return pRetour
+        End If
+
+        If lEntityConcernedId = "" Then
+            pRetour = RetourFoutmelding("Geen zaak-ID opgegeven", pRetour, "")
+            Return pRetour
+        End If
+
+        If lIDBericht <= 0 Then
+            pRetour = RetourFoutmelding("Geen berichtidentificatie opgegeven", pRetour, "")
+            Return pRetour
+        End If
+
+        Dim ServicePortaal As PortalServicePortClient
+
+        ' * Request
+        Dim request = New LAVSReference.StatusOpvragingRequest()
+
+        ' ***** Vul de verplichte (sub)velden van het request *****
+        'stuurgegevens
+        request.stuurgegevens = New LAVSReference.Stuurgegevens()
+        VulStuurgegevens(request.stuurgegevens)
+
+        'zaakIdentifier
+        request.zaak = New LAVSReference.zaakIdentifier()
+        request.zaak.id = lEntityConcernedId
+
+        request.berichtIdentificatie = lIDBericht
+
+        '* Testfase (False) of Procesfase (True)
+        Dim lbOmsluitenMetCertificaat As Boolean = False
+
+        Dim urlEndpoint As EndpointAddress = RetourEndpointAddress(lbOmsluitenMetCertificaat)
+
+        Dim basicSec As BasicHttpSecurity = New BasicHttpSecurity()
+        With basicSec
+            .Mode = BasicHttpSecurityMode.Transport
+            .Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
+            .Transport.ClientCredentialType = HttpClientCredentialType.Certificate
+        End With
+
+        Dim binding As BasicHttpBinding = New BasicHttpBinding()
+        With binding
+            .Name = "PortalServiceBinding"
+            .MessageEncoding = WSMessageEncoding.Mtom
+            .TextEncoding = System.Text.Encoding.UTF8
+            If lbOmsluitenMetCertificaat Then .Security = basicSec
+        End With
+
+        ' * Create a client
+        ServicePortaal = New PortalServicePortClient(binding, urlEndpoint)
+
+        ' * De certificaatverkeersstroom opdelen en laden in een certificaat
+
+        ' gebruik funtie certificate uit module
+        ' om een verwijzing van het certificaat in het request van het object te hebben
+
+        If lbOmsluitenMetCertificaat Then
+
+            Dim lX509FindType As Security.Cryptography.X509Certificates.X509FindType
+            Dim lstoreLocation As Security.Cryptography.X509Certificates.StoreLocation
+            Dim lstoreName As Security.Cryptography.X509Certificates.StoreName
+
+            Certificate(lstoreLocation, _
+                        lstoreName, _
+                        lX509FindType, _
+                        lsCertificateStorelocation, _
+                        lsCertificateStoreName, _
+                        lsCertificateFindTypeSubjectName)
+
+            ServicePortaal.ClientCredentials.ClientCertificate.SetCertificate(lstoreLocation, _
+                                                                              lstoreName, _
+                                                                              lX509FindType, _
+                                                                              lsCertificateFindValue)
+        End If
+
+
+        NullStringMaken("'null' voor een waarde opgegeven")
+
+        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificatie
+
+        Dim statusBericht As String = "Ophalen van Statusoverzicht"
+        Dim Responseensatus As New StatusOpvragingResponse
+
+        Cursor.Current = Cursors.WaitCursor
+        Application.DoEvents()
+
+        If Not IsNothing(lVoortgang) Then
+            AddVoortgang(GetMelding(69), lVoortgang)
+            System.Threading.Thread.Sleep(50)
+        End If
+
+        Try
+
+            ' BEGIN - Roep de functie aan
+            Responseensatus = ServicePortaal.statusOpvraging(request)
+            Cursor.Current = Cursors.Default
+            Application.DoEvents()
+            ' EINDE - Roep de functie aan
+
+            Try
+                pRetour.Resultaat = EnumResultaatBerichten.OK
+                pRetour.StatusBericht = Responseensatus.status.ToString
+            Catch ex As Exception
+
+            End Try
+
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            Application.DoEvents()
+            pRetour = RetourFoutmelding(ex.Message, pRetour, "")
+        End Try
+
+        Return pRetour
+
+    End Function
+
+    Public Function DownloadVelsaviaProject() As StructureRetourResultaat
+
+        Dim lsResult As String = ""
+
+        Dim pRetour As StructureRetourResultaat
+        ResetReturnResult(pRetour, pRetour)
+
+        If Not lbToegestaan Then
+            pRetour.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
+            pRetour.BerichtInfo = ""
+            pRetour.Bericht = ""
+            Return pRetour
+        End If
+
+
+        If lEntityConcernedId = "" Then
+            pRetour = RetourFoutmelding("Geen zaak-ID opgegeven", pRetour, "")
+            Return pRetour
+        End If
+
+        If lIDBericht <= 0 Then
+            pRetour = RetourFoutmelding("Geen berichtidentificatie opgegeven", pRetour, "")
+            Return pRetour
+        End If
+
+        Dim ServicePortaal As PortalServicePortClient
+
+        ' * Request
+        Dim request = New LAVSReference.DownloadAsbestprojectRequest()
+
+        ' ***** Vul de verplichte (sub)velden van het request *****
+        'stuurgegevens
+        request.stuurgegevens = New LAVSReference.Stuurgegevens()
+        VulStuurgegevens(request.stuurgegevens)
+
+        'zaakIdentifier
+        request.zaak = New LAVSReference.zaakIdentifier()
+        request.zaak.id = lEntityConcernedId
+
+        'projectIdentifier
+        request.project = New LAVSReference.projectIdentifier()
+        request.project.id = lEntityConcernedId
+
+        '* Testfase (False) of Procesfase (True)
+        Dim lbOmsluitenMetCertificaat As Boolean = False
+
+        Dim urlEndpoint As EndpointAddress = RetourEndpointAddress(lbOmsluitenMetCertificaat)
+
+        Dim basicSec As BasicHttpSecurity = New BasicHttpSecurity()
+        With basicSec
+            .Mode = BasicHttpSecurityMode.Transport
+            .Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
+            .Transport.ClientCredentialType = HttpClientCredentialType.Certificate
+        End With
+
+        Dim binding As BasicHttpBinding = New BasicHttpBinding()
+        With binding
+            .Name = "PortalServiceBinding"
+            .MessageEncoding = WSMessageEncoding.Mtom
+            .TextEncoding = System.Text.Encoding.UTF8
+            If lbOmsluitenMetCertificaat Then .Security = basicSec
+        End With
+
+        ' * Create a client
+        ServicePortaal = New PortalServicePortClient(binding, urlEndpoint)
+
+        ' * De certificaatverkeersstroom opdelen en laden in een certificaat
+
+        ' gebruik funtie certificate uit module
+        ' om een verwijzing van het certificaat in het request van het object te hebben
+
+        If lbOmsluitenMetCertificaat Then
+
+            Dim lX509FindType As Security.Cryptography.X509Certificates.X509FindType
+            Dim lstoreLocation As Security.Cryptography.X509Certificates.StoreLocation
+            Dim lstoreName As Security.Cryptography.X509Certificates.StoreName
+
+            Certificate(lstoreLocation, _
+                        lstoreName, _
+                        lX509FindType, _
+                        lsCertificateStorelocation, _
+                        lsCertificateStoreName, _
+                        lsCertificateFindTypeSubjectName)
+
+            ServicePortaal.ClientCredentials.ClientCertificate.SetCertificate(lstoreLocation, _
+                                                                              lstoreName, _
+                                                                              lX509FindType, _
+                                                                              lsCertificateFindValue)
+        End If
+
+
+        NullStringMaken("'null' voor een waarde opgegeven")
+
+        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificatie
+
+        Dim statusBericht As String = "ManutalAanpassenSync"
+        Dim Responseingenomen As New DownloadAsbestprojectResponse
+
+        Cursor.Current = Cursors.WaitCursor
+        Application.DoEvents()
+
+        If Not IsNothing(lVoortgang) Then
+            AddVoortgang(GetMelding(69), lVoortgang)
+            System.Threading.Thread.Sleep(50)
+        End If
+
+        Try
+
+            ' BEGIN - Roep de functie aan
+            Responseingenomen = ServicePortaal.downloadAsbestproject(request)
+            Cursor.Current = Cursors.Default
+            Application.DoEvents()
+            ' EINDE - Roep de functie aan
+
+            Dim lfileName As String = "VelsaviaProject"
+            Dim lsTemp As String = ""
+            Dim j As Int32 = 0
+
+            File.Delete(".\" + lfileName + "")
+
+            Try
+                File.WriteAllBytes(".\" + lfileName + lsTemp + "", Responseingenomen.asbestproject)
+
+                Dim base64String As String = Convert.ToBase64String(Responseingenomen.asbestproject)
+                If File.Exists(".\" + lfileName + lsTemp + "") Then
+
+                End If
+
+            Catch ex As Exception
+
+            Finally
+            End Try
+
+
+            Try
+
+                pRetour.Resultaat = EnumResultaatBerichten.OK
+
+            Catch ex As Exception
+
+            Finally
+            End Try
+
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            Application.DoEvents()
+            pRetour = RetourFoutmelding(ex.Message, pRetour, "")
+        End Try
+
+        Return pRetour
+
+    End Function
+
+    Public Function OpdrachtAannemen() As StructureRetourResultaat
+        If Not lbToegestaan Then
+            Exit Function
+        End If
+
+        Return VerwerkOpdracht("opdrachtAannemen")
+    End Function
+
+    Public Function OpdrachtAfwijzen() As StructureRetourResultaat
+        If Not lbToegestaan Then
+            Exit Function
+        End If
+
+        Return VerwerkOpdracht("opdrachtAfwijzen")
+    End Function
+
+    Public Function OpdrachtOpleveren() As StructureRetourResultaat
+        If Not lbToegestaan Then
+            Exit Function
+        End If
+
+        Return VerwerkOpdracht("opdrachtOpleveren")
+    End Function
+
+#End Region
+
+End Class

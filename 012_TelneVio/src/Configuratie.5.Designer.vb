@@ -1,0 +1,51 @@
+Partial Class Configuratie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtAutoBronnummersDigits As System.Windows.Forms.TextBox
+    Friend WithEvents txtAutoBronnummersVoorvoegsel As System.Windows.Forms.TextBox
+    Friend WithEvents txtMonsterInvoerAutoNrAchterv As System.Windows.Forms.TextBox
+    Friend WithEvents txtMonsterInvoerAutoNrDigits As System.Windows.Forms.TextBox
+    Friend WithEvents txtMonsterInvoerAutoNrVoorv As System.Windows.Forms.TextBox
+    Friend WithEvents lblAutoBronnummers3 As System.Windows.Forms.Label
+    Friend WithEvents lblAutoBronnummers2 As System.Windows.Forms.Label
+    Friend WithEvents lblAutoBronnummers1 As System.Windows.Forms.Label
+    Friend WithEvents chkMonsterInvoerAutoNrActief As System.Windows.Forms.CheckBox
+    Friend WithEvents lblMonsterInvoer5 As System.Windows.Forms.Label
+    Friend WithEvents lblMonsterInvoer4 As System.Windows.Forms.Label
+    Friend WithEvents lblMonsterInvoer3 As System.Windows.Forms.Label
+    Friend WithEvents lblMonsterInvoerHead2 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents cmbMonsterInvoerTypeMonster As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMonsterInvoer2 As System.Windows.Forms.Label
+    Friend WithEvents tabInspecteurs As System.Windows.Forms.TabPage
+    Friend WithEvents chlbInspecteurDefault As System.Windows.Forms.CheckedListBox
+    Friend WithEvents txtProjEmail As System.Windows.Forms.TextBox
+    Friend WithEvents txtProjTelefoon As System.Windows.Forms.TextBox
+    Friend WithEvents txtProjNaam As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmailAuteur As System.Windows.Forms.TextBox
+    Friend WithEvents TOESTELTXT As System.Windows.Forms.TextBox
+    Friend WithEvents AUTEURTXT As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents lblProjectleiderHead As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents tabNAW As System.Windows.Forms.TabPage
+    Friend WithEvents txtRALVORIABedrijfID As System.Windows.Forms.TextBox
+    Friend WithEvents BEDRIJFSNAAMTXT As System.Windows.Forms.TextBox
+    Friend WithEvents txtSCACode As System.Windows.Forms.TextBox
+    Friend WithEvents txtCertificaat As System.Windows.Forms.TextBox
+    Friend WithEvents txtWebsite As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmail As System.Windows.Forms.TextBox
+    Friend WithEvents FAXTXT As System.Windows.Forms.TextBox
+    Friend WithEvents PHONETXT As System.Windows.Forms.TextBox
+    Friend WithEvents PBPOSTCODETXT As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class Deskresearchbronnen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnOpslaan As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents cmbType As System.Windows.Forms.ComboBox
+    Friend WithEvents lblType As System.Windows.Forms.Label
+    Friend WithEvents lblTitel As System.Windows.Forms.Label
+    Friend WithEvents txtTitel As System.Windows.Forms.TextBox
+    Friend WithEvents lblDocument As System.Windows.Forms.Label
+    Friend WithEvents btnSelectDocument As System.Windows.Forms.Button
+    Friend WithEvents txtDocument As System.Windows.Forms.TextBox
+    Friend WithEvents lblConclusie As System.Windows.Forms.Label
+    Friend WithEvents txtConclusie As System.Windows.Forms.TextBox
+    Friend WithEvents lblOpnameDatum As System.Windows.Forms.Label
+    Friend WithEvents dtpDatum As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblInRapportage As System.Windows.Forms.Label
+    Friend WithEvents chkOpnemenRapport As System.Windows.Forms.CheckBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents treeOverzicht As System.Windows.Forms.TreeView
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tstrpClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tstrpMnAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents lblItemName As System.Windows.Forms.Label
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btnOpenDocument As System.Windows.Forms.Button
+    Friend WithEvents lblAanroepModus As System.Windows.Forms.Label
+    Friend WithEvents tabInventarisatie As System.Windows.Forms.TabControl
+    Friend WithEvents tabpageInventarisatieGegevens As System.Windows.Forms.TabPage
+    Friend WithEvents btnTakePicture As System.Windows.Forms.Button
+    Friend WithEvents lblTelefoonnummer As System.Windows.Forms.Label
+    Friend WithEvents txtTelefoonnummer As System.Windows.Forms.TextBox
+    Friend WithEvents lblFunctie As System.Windows.Forms.Label
+    Friend WithEvents txtFunctie As System.Windows.Forms.TextBox
+    Friend WithEvents lblHerkomstDocument As System.Windows.Forms.Label
+    Friend WithEvents txtHerkomstDocument As System.Windows.Forms.TextBox
+    Friend WithEvents lblEnriaID As System.Windows.Forms.Label
+    Friend WithEvents lblLocatieOpname As System.Windows.Forms.Label
+    Friend WithEvents txtLocatieOpname As System.Windows.Forms.TextBox
+    Friend WithEvents lstTypeShadow As System.Windows.Forms.ListBox
+    Friend WithEvents lblEnriaDocumentID As System.Windows.Forms.Label
+    Friend WithEvents lblNaamGeinterviewde As System.Windows.Forms.Label
+    Friend WithEvents txtNaamGeinterviewde As System.Windows.Forms.TextBox
+    Friend WithEvents pnlGevalideerd As System.Windows.Forms.Panel
+    Friend WithEvents optGevalideerdNee As System.Windows.Forms.RadioButton
+End Class

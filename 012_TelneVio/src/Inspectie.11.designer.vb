@@ -1,0 +1,49 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents BestandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents treeProject As System.Windows.Forms.TreeView
+    Friend WithEvents tabProjectgegevens As System.Windows.Forms.TabControl
+    Friend WithEvents tabpageProjectidentificatie As System.Windows.Forms.TabPage
+    Friend WithEvents tabpageNAWGegevens As System.Windows.Forms.TabPage
+    Friend WithEvents lblProjectNameCaption As System.Windows.Forms.Label
+    Friend WithEvents TabPagePlanning As System.Windows.Forms.TabPage
+    Friend WithEvents lblProjectnaam As System.Windows.Forms.Label
+    Friend WithEvents txtProjectnaam As System.Windows.Forms.TextBox
+    Friend WithEvents lblProjectAfbeelding As System.Windows.Forms.Label
+    Friend WithEvents btnProjectSelectFoto As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnOpslaan As System.Windows.Forms.Button
+    Friend WithEvents lblPlanningEindeVerwacht As System.Windows.Forms.Label
+    Friend WithEvents dtpPlanningEindeVerwacht As DateTimePicker
+    Friend WithEvents dtpPlanningAanvang As DateTimePicker
+    Friend WithEvents lblPlanningAanvang As System.Windows.Forms.Label
+    Friend WithEvents lblPlanningUitvoerenDoor As System.Windows.Forms.Label
+    Friend WithEvents tstrpMnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnPrintGegevens As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpSepRuimte As ToolStripSeparator
+    Friend WithEvents tstrpMnObjectCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnRuimtePasteObject As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpSepObject As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblOnderwerpOpmerking As System.Windows.Forms.Label
+    Friend WithEvents cmbOnderwerp As System.Windows.Forms.ComboBox
+    Friend WithEvents lblOnderwerp As System.Windows.Forms.Label
+    Friend WithEvents lblStraatnaam As System.Windows.Forms.Label
+    Friend WithEvents lblPostcodePlaats As System.Windows.Forms.Label
+    Friend WithEvents txtLocatiePlaats As System.Windows.Forms.TextBox
+    Friend WithEvents txtLocatiePostcode As System.Windows.Forms.TextBox
+    Friend WithEvents txtLocatieStreet As System.Windows.Forms.TextBox
+    Friend WithEvents lblOpdrachtgeverTelefoon As System.Windows.Forms.Label
+    Friend WithEvents txtOpdrachtgeverEmail As System.Windows.Forms.TextBox
+    Friend WithEvents txtOpdrachtgeverTelefoon As System.Windows.Forms.TextBox
+    Friend WithEvents lblOpdrachtgeverContactpersoon As System.Windows.Forms.Label
+    Friend WithEvents txtOpdrachtgeverContactpersoonTitel As System.Windows.Forms.TextBox
+    Friend WithEvents btnKISOpdrachgever As System.Windows.Forms.Button
+    Friend WithEvents btnKISEigenaar As System.Windows.Forms.Button
+    Friend WithEvents txtEigenaarPlaats As System.Windows.Forms.TextBox
+End Class

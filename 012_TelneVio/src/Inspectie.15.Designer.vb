@@ -1,0 +1,50 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtAanvullendeRubrieken As System.Windows.Forms.TextBox
+    Friend WithEvents lstAanvullendeRubrieken As System.Windows.Forms.ListBox
+    Friend WithEvents lblAanvullendeRubrieken1 As System.Windows.Forms.Label
+    Friend WithEvents lblAanvullenderubriekLast As System.Windows.Forms.Label
+    Friend WithEvents mnRuimteVerwijderen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnRuimteKopieren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRuimtenSorteren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnObjectplakken As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnProject As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRuimteToevoegen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMeldingsformulierAanmaken As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnCreateWordDocument As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblPlanningEindeVerwachtTijd As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents lstPlanningUitvoerenDoor As System.Windows.Forms.CheckedListBox
+    Friend WithEvents tstrpMnObjectDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnRuimteVerwijderen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnMeldingsformulier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnRuimteToevoegen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnRuimteKopieren As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpMnObjectToevoegen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabpageLocatiegegevens As System.Windows.Forms.TabPage
+    Friend WithEvents lblInGebruik As System.Windows.Forms.Label
+    Friend WithEvents lblLocatieTelefoon As System.Windows.Forms.Label
+    Friend WithEvents txtLocatieEmail As System.Windows.Forms.TextBox
+    Friend WithEvents txtLocatieTelefoon As System.Windows.Forms.TextBox
+    Friend WithEvents lblEigenaarKop As System.Windows.Forms.Label
+    Friend WithEvents lineEigenaarKop As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents lblLijnOpdrachtgever As System.Windows.Forms.Label
+    Friend WithEvents pnlInGebruik As System.Windows.Forms.Panel
+    Friend WithEvents optLocatieNietInGebruik As System.Windows.Forms.RadioButton
+    Friend WithEvents optLocatieInGebruik As System.Windows.Forms.RadioButton
+    Friend WithEvents chkBouwwerkWoningen As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBouwwerkUtiliteit As System.Windows.Forms.CheckBox
+    Friend WithEvents lblLocatieObject As System.Windows.Forms.Label
+    Friend WithEvents lblBouwwerk As System.Windows.Forms.Label
+    Friend WithEvents chkBouwwerkSchool As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBouwwerkKantoor As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBouwwerkFlats As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBouwwerkAgrarischeGeb As System.Windows.Forms.CheckBox
+    Friend WithEvents txtBouwwerkOverige As System.Windows.Forms.TextBox
+    Friend WithEvents chkBouwwerkOverige As System.Windows.Forms.CheckBox
+    Friend WithEvents txtLocatieCalamiteiten As System.Windows.Forms.TextBox
+    Friend WithEvents lblLocatieCalamiteiten As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblRuimteBarcode As System.Windows.Forms.Label
+    Friend WithEvents txtRuimteBarcode As System.Windows.Forms.TextBox
+    Friend WithEvents tstrpScanSearchBarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBronMonstersAddByScanningBarcodes As System.Windows.Forms.Button
+    Friend WithEvents tstrpShowBarcodesAndScan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstrpCreateWordDocument As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tabpageEindcontrole As System.Windows.Forms.TabPage
+    Friend WithEvents lblECTimeStart As System.Windows.Forms.Label
+    Friend WithEvents lblECDocumentsRemarks As System.Windows.Forms.Label
+    Friend WithEvents btnStandaardtekstenECDocumentsRemarks As System.Windows.Forms.Button
+    Friend WithEvents txtECDocumentsRemarks As System.Windows.Forms.TextBox
+    Friend WithEvents lblECDocumentsApproved As System.Windows.Forms.Label
+    Friend WithEvents pnlECDocumentsApproved As System.Windows.Forms.Panel
+    Friend WithEvents chkECDocumentsApprovedNOTOK As System.Windows.Forms.RadioButton
+    Friend WithEvents chkECDocumentsApprovedOK As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECRemediationExplanation As System.Windows.Forms.Label
+    Friend WithEvents lblECRemediationHandbookCode As System.Windows.Forms.Label
+    Friend WithEvents txtECRemediationHandbookCode As System.Windows.Forms.TextBox
+    Friend WithEvents cmbECTimeEnd As System.Windows.Forms.ComboBox
+    Friend WithEvents lblECTimeEnd As System.Windows.Forms.Label
+    Friend WithEvents lblECDateEnd As System.Windows.Forms.Label
+    Friend WithEvents dtpECDateEnd As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btnStandaardtekstenECRemediationExplanation As System.Windows.Forms.Button
+    Friend WithEvents txtECRemediationExplanation As System.Windows.Forms.TextBox
+    Friend WithEvents cmbECTimeStart As System.Windows.Forms.ComboBox
+    Friend WithEvents lblECDateStart As System.Windows.Forms.Label
+    Friend WithEvents dtpECDateStart As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblECSaneringsbedrijf As System.Windows.Forms.Label
+    Friend WithEvents tabpageBronEindcontrole As System.Windows.Forms.TabPage
+    Friend WithEvents lblBronECRemediationOK As System.Windows.Forms.Label
+    Friend WithEvents lblBronECVelsaviaLeftBehind As System.Windows.Forms.Label
+    Friend WithEvents pnlBronECRemediationOK As System.Windows.Forms.Panel
+    Friend WithEvents optBronECRemediationOKNo As System.Windows.Forms.RadioButton
+    Friend WithEvents optBronECRemediationOKYes As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlBronECVelsaviaLeftBehind As System.Windows.Forms.Panel
+    Friend WithEvents optBronECVelsaviaLeftBehindNo As System.Windows.Forms.RadioButton
+    Friend WithEvents optBronECVelsaviaLeftBehindYes As System.Windows.Forms.RadioButton
+    Friend WithEvents lblBronECRemediationExplanation As System.Windows.Forms.Label
+    Friend WithEvents btnStandaardtekstenBronECRemediationExplanation As System.Windows.Forms.Button
+    Friend WithEvents txtBronECRemediationExplanation As System.Windows.Forms.TextBox
+    Friend WithEvents lblBronECAllRemoved As System.Windows.Forms.Label
+    Friend WithEvents pnlBronECAllRemoved As System.Windows.Forms.Panel
+    Friend WithEvents optBronECAllRemovedNo As System.Windows.Forms.RadioButton
+    Friend WithEvents optBronECAllRemovedYes As System.Windows.Forms.RadioButton
+    Friend WithEvents lblRemediationConclusionEnd As System.Windows.Forms.Label
+    Friend WithEvents pnlRemediationConclusionEnd As System.Windows.Forms.Panel
+    Friend WithEvents optRemediationConclusionEndNOTOK As System.Windows.Forms.RadioButton
+End Class

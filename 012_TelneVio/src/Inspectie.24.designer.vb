@@ -1,0 +1,52 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabpageEindcontroleInrichting As System.Windows.Forms.TabPage
+    Friend WithEvents lblECStorageOfWaste As System.Windows.Forms.Label
+    Friend WithEvents pnlECStorageOfWaste As System.Windows.Forms.Panel
+    Friend WithEvents optECStorageOfWasteNotAvailable As System.Windows.Forms.RadioButton
+    Friend WithEvents optECStorageOfWasteNOTOK As System.Windows.Forms.RadioButton
+    Friend WithEvents optECStorageOfWasteOK As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECMarks As System.Windows.Forms.Label
+    Friend WithEvents lblECDecontaminationUnit As System.Windows.Forms.Label
+    Friend WithEvents pnlECMarks As System.Windows.Forms.Panel
+    Friend WithEvents optECMarksNotAvailable As System.Windows.Forms.RadioButton
+    Friend WithEvents optECMarksNOTOK As System.Windows.Forms.RadioButton
+    Friend WithEvents optECMarksOK As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlECDecontaminationUnit As System.Windows.Forms.Panel
+    Friend WithEvents optECDecontaminationUnitNotAvailable As System.Windows.Forms.RadioButton
+    Friend WithEvents optECDecontaminationUnitNOTOK As System.Windows.Forms.RadioButton
+    Friend WithEvents optECDecontaminationUnitOK As System.Windows.Forms.RadioButton
+    Friend WithEvents lblBronECAllRemovedOndergelegenDelen As System.Windows.Forms.Label
+    Friend WithEvents pnlBronECAllRemovedOndergelegenDelen As System.Windows.Forms.Panel
+    Friend WithEvents optBronECAllRemovedOndergelegenDelenNo As System.Windows.Forms.RadioButton
+    Friend WithEvents optBronECAllRemovedOndergelegenDelenYes As System.Windows.Forms.RadioButton
+    Friend WithEvents lblBronECAllRemovedAangelegenDelen As System.Windows.Forms.Label
+    Friend WithEvents pnlBronECAllRemovedAangelegenDelen As System.Windows.Forms.Panel
+    Friend WithEvents optBronECAllRemovedAangelegenDelenNo As System.Windows.Forms.RadioButton
+    Friend WithEvents optBronECAllRemovedAangelegenDelenYes As System.Windows.Forms.RadioButton
+    Friend WithEvents tabpageBronEindcontroleOpname As System.Windows.Forms.TabPage
+    Friend WithEvents lblECOpname2 As System.Windows.Forms.Label
+    Friend WithEvents pnlECOpname2 As System.Windows.Forms.Panel
+    Friend WithEvents txtECOpname2 As System.Windows.Forms.TextBox
+    Friend WithEvents optECOpnameNo2 As System.Windows.Forms.RadioButton
+    Friend WithEvents optECOpnameYes2 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECOpname1 As System.Windows.Forms.Label
+    Friend WithEvents pnlECOpname1 As System.Windows.Forms.Panel
+    Friend WithEvents txtECOpname1 As System.Windows.Forms.TextBox
+    Friend WithEvents optECOpnameNo1 As System.Windows.Forms.RadioButton
+    Friend WithEvents optECOpnameYes1 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECOpname7 As System.Windows.Forms.Label
+    Friend WithEvents pnlECOpname7 As System.Windows.Forms.Panel
+    Friend WithEvents txtECOpname7 As System.Windows.Forms.TextBox
+    Friend WithEvents optECOpnameNo7 As System.Windows.Forms.RadioButton
+    Friend WithEvents optECOpnameYes7 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECOpname6 As System.Windows.Forms.Label
+    Friend WithEvents lblECOpname5 As System.Windows.Forms.Label
+    Friend WithEvents pnlECOpname6 As System.Windows.Forms.Panel
+    Friend WithEvents txtECOpname6 As System.Windows.Forms.TextBox
+    Friend WithEvents optECOpnameNo6 As System.Windows.Forms.RadioButton
+    Friend WithEvents optECOpnameYes6 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECOpname4 As System.Windows.Forms.Label
+    Friend WithEvents pnlECOpname5 As System.Windows.Forms.Panel
+End Class

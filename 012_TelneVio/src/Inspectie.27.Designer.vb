@@ -1,0 +1,51 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtECBouwdeel3 As System.Windows.Forms.TextBox
+    Friend WithEvents cmbECBouwdeel3 As System.Windows.Forms.ComboBox
+    Friend WithEvents optECBouwdeelNo3 As System.Windows.Forms.RadioButton
+    Friend WithEvents optECBouwdeelYes3 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECBouwdeelRemark As System.Windows.Forms.Label
+    Friend WithEvents lblECRemediationAreaSizeSite2 As System.Windows.Forms.Label
+    Friend WithEvents txtECRemediationAreaSizeSite As System.Windows.Forms.TextBox
+    Friend WithEvents lblECRemediationAreaSizeSite As System.Windows.Forms.Label
+    Friend WithEvents cmbECRemediationSituation As System.Windows.Forms.ComboBox
+    Friend WithEvents lblECRemediationSituation As System.Windows.Forms.Label
+    Friend WithEvents lblECRemediationWeatherTemperature2 As System.Windows.Forms.Label
+    Friend WithEvents txtECRemediationWeatherTemperature As System.Windows.Forms.TextBox
+    Friend WithEvents lblECRemediationWeatherTemperature As System.Windows.Forms.Label
+    Friend WithEvents lstRemediationConlcusionNotInspected As System.Windows.Forms.ListBox
+    Friend WithEvents lblRemedationConclusionNotInspected As System.Windows.Forms.Label
+    Friend WithEvents lblECRemediationHandboekInOvereenstemming As System.Windows.Forms.Label
+    Friend WithEvents pnlECRemediationHandboekInOvereenstemming As System.Windows.Forms.Panel
+    Friend WithEvents optECRemediationHandboekInOvereenstemmingNee As System.Windows.Forms.RadioButton
+    Friend WithEvents optECRemediationHandboekInOvereenstemmingJa As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECRemediationSC530 As System.Windows.Forms.Label
+    Friend WithEvents pnlECRemediationSC530 As System.Windows.Forms.Panel
+    Friend WithEvents optECRemediationSC530No As System.Windows.Forms.RadioButton
+    Friend WithEvents optECRemediationSC530Yes As System.Windows.Forms.RadioButton
+    Friend WithEvents lblECRemediationDTAAanwezig As System.Windows.Forms.Label
+    Friend WithEvents pnlECRemediationDTAAanwezig As System.Windows.Forms.Panel
+    Friend WithEvents optECRemediationDTAAanwezigNee As System.Windows.Forms.RadioButton
+    Friend WithEvents optECRemediationDTAAanwezigJa As System.Windows.Forms.RadioButton
+    Friend WithEvents btnStandaardTekstenComplexDescription As System.Windows.Forms.Button
+    Friend WithEvents txtComplexDescription As System.Windows.Forms.TextBox
+    Friend WithEvents lblComplexDescription As System.Windows.Forms.Label
+    Friend WithEvents lblComplexAddressDescription As System.Windows.Forms.Label
+    Friend WithEvents txtComplexAddressDescription As System.Windows.Forms.TextBox
+    Friend WithEvents lblComplexName As System.Windows.Forms.Label
+    Friend WithEvents txtComplexName As System.Windows.Forms.TextBox
+    Friend WithEvents lstComplexAddressesShadow As System.Windows.Forms.ListBox
+    Friend WithEvents btnComplexAddressesEdit As System.Windows.Forms.Button
+    Friend WithEvents lstComplexAddresses As System.Windows.Forms.ListBox
+    Friend WithEvents lblComplexAddresses As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabComplex As System.Windows.Forms.TabControl
+    Friend WithEvents tabpageComplex As System.Windows.Forms.TabPage
+    Friend WithEvents tabpageComplexInventory As System.Windows.Forms.TabPage
+    Friend WithEvents dgvComplexInventory As System.Windows.Forms.DataGridView
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

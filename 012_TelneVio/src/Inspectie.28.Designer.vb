@@ -1,0 +1,52 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents lblWeetNiet As System.Windows.Forms.Label
+    Friend WithEvents Question As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents Answer As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents lblOnderzoekOpzet As System.Windows.Forms.Label
+    Friend WithEvents txtNumberAddition As System.Windows.Forms.TextBox
+    Friend WithEvents lblNumberAddition As System.Windows.Forms.Label
+    Friend WithEvents txtNumberLetter As System.Windows.Forms.TextBox
+    Friend WithEvents lblNumberLetter As System.Windows.Forms.Label
+    Friend WithEvents txtNumber As System.Windows.Forms.TextBox
+    Friend WithEvents lblNumber As System.Windows.Forms.Label
+    Friend WithEvents lblComplexPlace As System.Windows.Forms.Label
+    Friend WithEvents txtComplexPlace As System.Windows.Forms.TextBox
+    Friend WithEvents lblComplexZip As System.Windows.Forms.Label
+    Friend WithEvents txtComplexZip As System.Windows.Forms.TextBox
+    Friend WithEvents cmbTechVerantwoordelijke As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTechVerantwoordelijke As System.Windows.Forms.Label
+    Friend WithEvents btnStandaardTekstenDoelRapportToelichting As System.Windows.Forms.Button
+    Friend WithEvents txtDoelRapportToelichting As System.Windows.Forms.TextBox
+    Friend WithEvents lblDoelRapportToelichting As System.Windows.Forms.Label
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents cmbTechVerantwoordelijke1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTechVerantwoordelijke1 As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents btnStandaardTekstenVooronderzoekVoldoetToel As System.Windows.Forms.Button
+    Friend WithEvents txtVooronderzoekVoldoetToel As System.Windows.Forms.TextBox
+    Friend WithEvents lblVooronderzoekVoldoet As System.Windows.Forms.Label
+    Friend WithEvents lblVooronderzoekVoldoetToel As System.Windows.Forms.Label
+    Friend WithEvents pnlVooronderzoekVoldoet As System.Windows.Forms.Panel
+    Friend WithEvents optVooronderzoekVoldoetNee As System.Windows.Forms.RadioButton
+    Friend WithEvents optVooronderzoekVoldoetJa As System.Windows.Forms.RadioButton
+    Friend WithEvents btnStandaardTekstenArboMiddelenVoldoenToel As System.Windows.Forms.Button
+    Friend WithEvents txtArboMiddelenVoldoenToel As System.Windows.Forms.TextBox
+End Class

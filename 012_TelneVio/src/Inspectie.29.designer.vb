@@ -1,0 +1,50 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblArboMiddelenVoldoen As System.Windows.Forms.Label
+    Friend WithEvents lblArboMiddelenVoldoenToel As System.Windows.Forms.Label
+    Friend WithEvents pnlArboMiddelenVoldoen As System.Windows.Forms.Panel
+    Friend WithEvents optArboMiddelenVoldoenNee As System.Windows.Forms.RadioButton
+    Friend WithEvents optArboMiddelenVoldoenJa As System.Windows.Forms.RadioButton
+    Friend WithEvents btnStandaardTekstenWerkplanVoldoetToel As System.Windows.Forms.Button
+    Friend WithEvents txtWerkplanVoldoetToel As System.Windows.Forms.TextBox
+    Friend WithEvents lblWerkplanVoldoet As System.Windows.Forms.Label
+    Friend WithEvents lblWerkplanVoldoetToel As System.Windows.Forms.Label
+    Friend WithEvents pnlWerkplanVoldoet As System.Windows.Forms.Panel
+    Friend WithEvents optWerkplanVoldoetNee As System.Windows.Forms.RadioButton
+    Friend WithEvents optWerkplanVoldoetJa As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents tabpageBronPerAddress As System.Windows.Forms.TabPage
+    Friend WithEvents lblBronPerAdresBron2 As System.Windows.Forms.Label
+    Friend WithEvents lblBronPerAdresAdres2 As System.Windows.Forms.Label
+    Friend WithEvents lblBronPerAdresBron As System.Windows.Forms.Label
+    Friend WithEvents lblBronPerAdresAdres As System.Windows.Forms.Label
+    Friend WithEvents ctxComplexBronnen As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ctxmenuDeleteBronOfAddress As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblComplexCode1 As System.Windows.Forms.Label
+    Friend WithEvents lblRuimteCode As System.Windows.Forms.Label
+    Friend WithEvents txtRuimteCode As System.Windows.Forms.TextBox
+    Friend WithEvents lblBronCodeOverzicht As System.Windows.Forms.Label
+    Friend WithEvents txtBronCodeOverzicht As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents btnDeselctAll As System.Windows.Forms.Button
+    Friend WithEvents btnSelectAll As System.Windows.Forms.Button
+    Friend WithEvents lblTonenCategorie As System.Windows.Forms.Label
+    Friend WithEvents clbCategorieen As System.Windows.Forms.CheckedListBox
+    Friend WithEvents mnProjectConverteer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnProjectConverteerAdres As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnProjectConverteerComplex As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblInspectieTypeInventarisaties As System.Windows.Forms.Label
+    Friend WithEvents lblUitgevoerdeInventarisaties As System.Windows.Forms.Label
+    Friend WithEvents tstrpValideerInvoerConformShowHide As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ctxmenuCopyDataBron As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxNone As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents btnStandaardtekstenBronAfTeBakenenGebied As System.Windows.Forms.Button
+    Friend WithEvents txtBronAfTeBakenenGebied As System.Windows.Forms.TextBox
+    Friend WithEvents lblBronAfTeBakenenGebied As System.Windows.Forms.Label
+    Friend WithEvents lblBronHoeveelheidMethode As System.Windows.Forms.Label
+    Friend WithEvents cmbBronHoeveelheidMethode As System.Windows.Forms.ComboBox
+    Friend WithEvents btnTimewaxAddCalendarItem As System.Windows.Forms.Button
+    Friend WithEvents lblOpdrachtgeverKlantcode As System.Windows.Forms.Label
+    Friend WithEvents txtOpdrachtgeverKlantcode As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,49 @@
+Partial Class Inspectie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblTimewaxAddCalendarItem As System.Windows.Forms.Label
+    Friend WithEvents tabpageTekeningenProject As System.Windows.Forms.TabPage
+    Friend WithEvents lstTekeningenProjectShadow As System.Windows.Forms.ListBox
+    Friend WithEvents btnTekeningenProject As System.Windows.Forms.Button
+    Friend WithEvents lstTekeningenProject As System.Windows.Forms.ListBox
+    Friend WithEvents lblTekeningenProject As System.Windows.Forms.Label
+    Friend WithEvents mnMijlpalenExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabpageExportMilestones As System.Windows.Forms.TabPage
+    Friend WithEvents lstviewMileStones As System.Windows.Forms.ListView
+    Friend WithEvents lblMileStones As System.Windows.Forms.Label
+    Friend WithEvents lstMileStonesShadow As ListBox
+    Friend WithEvents btnStandaardtekstenRuimteVisueleWaarnemingen As System.Windows.Forms.Button
+    Friend WithEvents txtRuimteVisueleWaarnemingen As System.Windows.Forms.TextBox
+    Friend WithEvents lblRuimteVisueleWaarnemingen As System.Windows.Forms.Label
+    Friend WithEvents cmbOnderzoekOpzet As System.Windows.Forms.Label
+    Friend WithEvents txtComplexCode1 As System.Windows.Forms.TextBox
+    Friend WithEvents btnStandaardTekstenEerderUitgevoerdOnderzoekSamenvatting As System.Windows.Forms.Button
+    Friend WithEvents txtEerderUitgevoerdOnderzoekSamenvatting As System.Windows.Forms.TextBox
+    Friend WithEvents lblEerderUitgevoerdOnderzoekSamenvatting As System.Windows.Forms.Label
+    Friend WithEvents lblGebruikersAdres As System.Windows.Forms.Label
+    Friend WithEvents txtGebruikersAdres As System.Windows.Forms.TextBox
+    Friend WithEvents txtGebruikersPlaats As System.Windows.Forms.TextBox
+    Friend WithEvents txtGebruikersPostcode As System.Windows.Forms.TextBox
+    Friend WithEvents lblGebruikersPlaats As System.Windows.Forms.Label
+    Friend WithEvents lblTijdstipInspectie As System.Windows.Forms.Label
+    Friend WithEvents txtTijdstipInspectie As System.Windows.Forms.TextBox
+    Friend WithEvents pnlRuimteVisueleWaarnemingenPotRisico As System.Windows.Forms.Panel
+    Friend WithEvents optRuimteVisueleWaarnemingenPotRisicoJa As System.Windows.Forms.RadioButton
+    Friend WithEvents optRuimteVisueleWaarnemingenPotRisicoNee As System.Windows.Forms.RadioButton
+    Friend WithEvents lblRuimteVisueleWaarnemingenPotRisico As System.Windows.Forms.Label
+    Friend WithEvents pnlTimewaxAddReportDateTime As System.Windows.Forms.Panel
+    Friend WithEvents lblTimewaxAddReportDateTime As System.Windows.Forms.Label
+    Friend WithEvents btnTimewaxAddReportDateTime As System.Windows.Forms.Button
+    Friend WithEvents lblTimewaxAddReportDateTimeDoor As System.Windows.Forms.Label
+    Friend WithEvents lblTimewaxAddReportDateTimeDatum As System.Windows.Forms.Label
+    Friend WithEvents dtpTimewaxAddReportDateTimeDatum As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lstTimewaxAddReportDateTimeDoor As System.Windows.Forms.CheckedListBox
+    Friend WithEvents lblBeantwoordAlleVragenMetDefaultAntwoordSets As Label
+    Friend WithEvents cmbBeantwoordAlleVragenMetDefaultAntwoordSets As ComboBox
+    Friend WithEvents lblOpdrachtgeverLogoNaam As Label
+    Friend WithEvents lblEigenaarLogoNaam As Label
+    Friend WithEvents btnTekeningenProjectOpen As Button
+    Friend WithEvents btnTekeningenProjectOpenJHT As Button
+    Friend WithEvents btnTekeningenProjectGraphicsMarker As Button
+    Friend WithEvents tstrProjectTekeningenShowOnScreen As ToolStripButton
+End Class

@@ -1,0 +1,55 @@
+Public NotInheritable Class SplashEindcontrole
+
+#Region "Start"
+
+    Private Sub SplashScreen1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+
+        Label1.Text = TEKST(191) & " " & gsVersie
+
+        Try
+            Dim bmp As Bitmap
+            ' A missing or unreadable splash.jpg is ignored, and the designer background image
+            ' stays.
+            bmp = New Bitmap(gsDirConfig & "splash.jpg")
+            Me.BackgroundImageLayout = ImageLayout.Stretch
+            Me.BackgroundImage = bmp
+
+        Catch ex As Exception
+
+        End Try
+        ' DoEvents lets the form paint before the caller carries on.
+        Application.DoEvents()
+        Me.Focus()
+        Me.TopMost = True
+        Me.Visible = True
+    End Sub
+
+
+#End Region
+
+#Region "Tekst aanpassen in scherm"
+
+    Public Delegate Sub delStatusText(ByVal text As String)
+    Public Sub StatusText(ByVal text As String)
+
+        ' StatusText is callable from any thread. Invoke reruns it on the UI thread and waits, and
+        ' Update repaints at once while that thread is busy.
+        If ListBoxProgress.InvokeRequired Then
+            Dim i As New delStatusText(AddressOf StatusText)
+            Me.Invoke(i, New Object() {[text]})
+        Else
+            ListBoxProgress.Text = text
+            ListBoxProgress.Update()
+            ToDump("Splash Screen:" & text)
+        End If
+        ListBoxProgress.Visible = True
+    End Sub
+
+#End Region
+
+    Private Sub ListBoxProgress_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListBoxProgress.Click
+
+    End Sub
+
+End Class
