@@ -18,7 +18,7 @@ Partial Public Class RALVORIA_General_Functions
             lsPart = StringResources.GetString(5078) & lsPart
         Loop
         lsDate &= lsPart
-        lsPart = Day(ldDate).ToString
+        lsPart = DateAndTime.Day(ldDate).ToString
         Do While Len(lsPart) < 2
             lsPart = StringResources.GetString(5084) & lsPart
         Loop

@@ -28,6 +28,26 @@ Namespace Global.AnswerPrompt
             End Set
         End Property
 
+        Public Function GetQuestionLabel() As Label
+            Return lblQuestion
+        End Function
+
+        Public Function GetAnswerComboBox() As ComboBox
+            Return cmbAnswer
+        End Function
+
+        Public Sub SetRestrictKeys(ByVal value As Boolean)
+            RestrictKeys = value
+        End Sub
+
+        Public Sub SetAnswerText(ByVal value As String)
+            AnswerText = value
+        End Sub
+
+        Public Sub SetKeyboardCaption(ByVal value As String)
+            KeyboardCaption = value
+        End Sub
+
         Public Sub New()
             MyBase.New()
 

@@ -48,6 +48,33 @@ Friend Class PictureSelectionForm
         End Set
     End Property
 
+    Public Sub SetTitleText(ByVal value As String)
+        TitleText = value
+    End Sub
+
+    Public Sub SetViewMode(ByVal value As String)
+        ViewMode = value
+    End Sub
+
+    Public Sub SetSelectionColor(ByVal value As Color)
+        SelectionColor = value
+    End Sub
+
+    ''' <summary>
+    ''' The folder is where Load reads the translation table from.
+    ''' </summary>
+    Public Sub SetConfigurationFolder(ByVal value As String)
+        TranslationHeaderText = value
+    End Sub
+
+    Public Function GetFlowPanelPictures() As FlowLayoutPanel
+        Return flowpanelPictures
+    End Function
+
+    Public Function GetLblLastSelected() As Label
+        Return lblLastSelected
+    End Function
+
     Private Sub CloseOK_Click(ByVal sender As Object, ByVal e As EventArgs)
         Me.DialogResult = Windows.Forms.DialogResult.OK
         ' The dialog only closes after this handler returns, so FormClosing still sees this value.
