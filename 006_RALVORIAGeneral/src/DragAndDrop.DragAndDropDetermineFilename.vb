@@ -210,7 +210,7 @@ Partial Public Class RALVORIA_General_Functions
             End If
             lsName = lsName & StringResources.GetString(8688) & lsExtension
             Try
-                File.Copy(FileName, DirProjectActual & lsName, True)
+                CopyFileInFotoFormaat(FileName, DirProjectActual & lsName)
                 Return lsName
             Catch ex As Exception
             End Try

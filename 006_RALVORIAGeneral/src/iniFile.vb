@@ -66,6 +66,18 @@ Public Class iniFile
         Return sTemp
     End Function
 
+    ' Returns the specified string from the ini file without the 255-character cap of GetString.
+    Public Function GetStringFull(ByVal Section As String, ByVal Key As String, _
+        ByVal [Default] As String) As String
+
+        Dim nLength As Integer
+        Dim sRet As New StringBuilder(32767)
+
+        nLength = GetPrivateProfileString(Section, Key, [Default], sRet, sRet.Capacity, m_FileName)
+        If nLength > 0 Then Return Left(sRet.ToString, nLength)
+        Return ""
+    End Function
+
     ' Returns the specified integer from the ini file, or the Default integer if not found.
     Public Function GetInteger(ByVal Section As String, ByVal Key As String, _
         ByVal [Default] As Integer) As Integer
