@@ -18,6 +18,7 @@ Partial Public Class RALVORIA_General_Functions
         lfInput = New Global.RALVORIA.General.Inputbox
         lsAnswer = ""
         With lfInput
+            .fc = Me
             .Text = Title
             .GetQuestionLabel().Text = Prompt
             .ShowKeyboardDynamically = ShowKeyboardDynamically

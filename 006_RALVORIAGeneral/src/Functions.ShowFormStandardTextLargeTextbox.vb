@@ -39,6 +39,7 @@ Partial Public Class RALVORIA_General_Functions
 
         lfForm = New StandardTextForm
         With lfForm
+            .fc = Me
             .SetSoftwareName(SoftwareName)
             .ConfigurationFolder = ConfigurationFolder
             If Not IsNothing(Icon) Then

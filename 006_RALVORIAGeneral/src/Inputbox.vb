@@ -3,7 +3,7 @@
 ''' text kept; Cancel clears the text first.
 ''' </summary>
 Public Class Inputbox
-    Dim fc As RALVORIA_General_Functions
+    Friend fc As RALVORIA_General_Functions
     Public ShowKeyboardDynamically As String = "0"
     Public DirTabTipKeyboard As String = ""
 
@@ -16,8 +16,6 @@ Public Class Inputbox
     End Function
 
     Private Sub Inputbox_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Dim lbOK As Boolean
-        fc = New RALVORIA_General_Functions(StringResources.Translate(11824), lbOK)
         CenterToParent()
         txtAnswer.SelectionStart = txtAnswer.Text.Length
         txtAnswer.Focus()

@@ -6,7 +6,7 @@ Imports System.IO
 ''' differs from the text it was opened with.
 ''' </summary>
 Public Class StandardTextForm
-    Dim fc As RALVORIA_General_Functions
+    Friend fc As RALVORIA_General_Functions
     Dim msSoftwareName As String = ""
     Dim msShowKeyboardDynamically As String = "0"
     Dim msDirTabTipKeyboard As String = ""
@@ -43,8 +43,6 @@ Public Class StandardTextForm
     End Function
 
     Private Sub StandardTextForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Dim lbOK As Boolean
-        fc = New RALVORIA_General_Functions(StringResources.Translate(11824), lbOK)
         Me.Text = msSoftwareName
         msStartText = txtText.Text
         msResult = ""
