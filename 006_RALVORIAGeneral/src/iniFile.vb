@@ -1,5 +1,6 @@
 Option Explicit On
 
+Imports System.Runtime.InteropServices
 Imports System.Text
 ''' <summary>
 ''' Wrapper over the Win32 profile functions for one INI file. The ANSI entry points are used, so
@@ -9,16 +10,17 @@ Public Class iniFile
 
     Private m_FileName As String
 
-    ' API declarations for ini file.
-    Private Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal lpDefault As String, _
-        ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFilename As String) As Integer
+    ' API declarations for ini file. The strings are only read: LPStr keeps Mono from copying them back
+    ' after the call, which fails for Nothing and for text outside ASCII.
+    Private Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpDefault As String, _
+        ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFilename As String) As Integer
 
-    Private Declare Function WritePrivateProfileString Lib "kernel32.dll" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFilename As String) As Integer
+    Private Declare Function WritePrivateProfileString Lib "kernel32.dll" Alias "WritePrivateProfileStringA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFilename As String) As Integer
 
-    Private Declare Function GetPrivateProfileInt Lib "kernel32.dll" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lplFilename As String) As Integer
+    Private Declare Function GetPrivateProfileInt Lib "kernel32.dll" Alias "GetPrivateProfileIntA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, ByVal nDefault As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lplFilename As String) As Integer
 
     ''' <summary>
     ''' Second alias for WritePrivateProfileStringA that takes integers. Passing 0 for section, key
@@ -26,7 +28,7 @@ Public Class iniFile
     ''' disk.
     ''' </summary>
     Private Declare Function FlushPrivateProfileString Lib "kernel32.dll" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As Integer, _
-        ByVal lpKeyName As Integer, ByVal lpString As Integer, ByVal lplFilename As String) As Integer
+        ByVal lpKeyName As Integer, ByVal lpString As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lplFilename As String) As Integer
 
     ''' <summary>
     ''' The path is only stored here. A missing file makes reads return their default.
