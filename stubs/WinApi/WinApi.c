@@ -315,8 +315,10 @@ int GetDiskFreeSpaceExA(const char *directory, unsigned long long *available,
 
 /* ---- windows: user32 FindWindow, PostMessage. No Windows window exists here. ---- */
 
-void *FindWindow(const char *class_name, const char *window_name) { return NULL; }
-int PostMessage(void *window, unsigned int message, void *wparam, void *lparam) { return 0; }
+void *FindWindowA(const char *class_name, const char *window_name) { return NULL; }
+void *FindWindow(const char *class_name, const char *window_name) __attribute__((alias("FindWindowA")));
+int PostMessageA(void *window, unsigned int message, void *wparam, void *lparam) { return 0; }
+int PostMessage(void *window, unsigned int message, void *wparam, void *lparam) __attribute__((alias("PostMessageA")));
 
 /* ---- processes: kernel32 CreateProcessA, WaitForSingleObject, GetExitCodeProcess, CloseHandle,
    Sleep. The process handle is the child's pid. The caller declares PROCESS_INFORMATION as four
