@@ -48,7 +48,7 @@ Partial Public Class RALVORIA_ApeX_Functions
                                   New XAttribute("ProjectType", If(lsExtension = "ECB", TypeOfASBProject.Eindcontrole, TypeOfASBProject.Inventarisatie).ToString),
                                   New XAttribute("ProjectCode", Path.GetFileNameWithoutExtension(DataFile)),
                                   New XAttribute("Created", Format(Now, "yyyy-MM-ddTHH:mm:ss")))
-        If Not IsNothing(StatusInfo) Then
+        If Not IsNothing(StatusInfo) AndAlso (Not String.IsNullOrEmpty(StatusInfo.Status) OrElse Not String.IsNullOrEmpty(StatusInfo.StatusCode)) Then
             lRoot.Add(New XElement("Status", New XAttribute("Status", If(StatusInfo.Status, "")), New XAttribute("StatusCode", If(StatusInfo.StatusCode, ""))))
         End If
         For Each lsLine As String In lsLines
@@ -175,8 +175,9 @@ Partial Public Class RALVORIA_ApeX_Functions
     ''' <summary>
     ''' Turns the APEX orders in OrderFolder (*.xml) into projects: DirProject\code\code.ASB (ECB
     ''' for final checks), with the XML moved beside it as code_APEX.xml. OrderType
-    ''' "ASBESTINVENTARISATIONIMPORT" reads an import folder; otherwise OrderFolder is where the
-    ''' communication delivered the server's orders. An order whose project exists already stays.
+    ''' "ASBESTINVENTARISATIONIMPORT" reads every XML file of an import folder; otherwise
+    ''' OrderFolder is where the communication delivered the server's orders, the *_APEX.xml
+    ''' files. An order whose project exists already stays.
     ''' An order that is not complete (not valid) is listed in InProgress. Both lists are 1-based.
     ''' </summary>
     Public Function GetInspectionOrders(ByVal OrderType As String, ByVal ServerIP As String, ByVal Nickname As String, ByVal Port As Integer, ByVal DirConfigCentral As String, ByVal DirProject As String, ByVal OrderFolder As String, ByRef Projects() As String, ByRef InProgress() As String) As Communication_Result
@@ -191,7 +192,8 @@ Partial Public Class RALVORIA_ApeX_Functions
         End If
         Dim lsXsd As String = LatestXsd(DirConfigCentral)
         Dim lsExtension As String = If(mProjectType = TypeOfASBProject.Eindcontrole OrElse ConversionType = DataConversionType.FromXmlToDatas_EindControle, "ECB", "ASB")
-        For Each lsXml As String In Directory.GetFiles(OrderFolder).Where(Function(f) f.ToLower.EndsWith(".xml"))
+        Dim lsSuffix As String = If(OrderType.ToUpper.EndsWith("IMPORT"), ".xml", "_apex.xml")
+        For Each lsXml As String In Directory.GetFiles(OrderFolder).Where(Function(f) f.ToLower.EndsWith(lsSuffix))
             Dim lRoot As XElement = Nothing
             Dim lsMessage As String = ""
             Dim lsName As String = Path.GetFileNameWithoutExtension(lsXml)
