@@ -93,7 +93,7 @@ Namespace AsbestosReport
             ' unknown height.
             On Error Resume Next
             If o(9) <> "" Then
-                w = CDbl(ConfigFileReader.NormalizeNumber(o(9)))
+                w = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(o(9)))
             End If
             On Error GoTo 0
 
@@ -114,7 +114,7 @@ Namespace AsbestosReport
             If o(10) <> "" Then
                 ' CShort rounds the double half to even, so 5.5 becomes 6 and is kept, while 19.5
                 ' becomes 20 and is dropped. Kept areas run from 6 to 19.
-                PCType = CShort(CDbl(ConfigFileReader.NormalizeNumber(o(10))))
+                PCType = CShort(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(o(10))))
             End If
             On Error GoTo 0
             If PCType > 5 And PCType < 20 Then

@@ -203,7 +203,7 @@ Namespace AsbestosReport
                 ' keeps the -1 marker, which is then replaced by 7. A lookup that genuinely yields
                 ' -1.5 also ends at -1 and is treated the same way. CDbl parses using the current
                 ' culture.
-                term = CDbl(ConfigFileReader.LookupScore(scoreValue)) + 0.5
+                term = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(scoreValue)) + 0.5
                 On Error GoTo 0
                 If term = -1 Then
                     term = 7

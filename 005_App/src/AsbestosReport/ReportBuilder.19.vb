@@ -523,7 +523,7 @@ Namespace AsbestosReport
                                         parsedDate = ""
                                         cellText = ""
                                         isDate = False
-                                        ConfigFileReader.TryParseDate(dateText, parsedDate, isDate)
+                                        ConfigFileReader.ValidateDateInput(dateText, parsedDate, isDate)
                                         ' A parsed date is reformatted unless the date-format
                                         ' setting equals its marker; in that case the parsed text
                                         ' is used as is. An unparsed value falls back to the raw

@@ -82,7 +82,7 @@ Partial Module ReportBuilder
         ' -1. An empty field skips conversion altogether. For example, a parsed 7.6 becomes 8 and
         ' is written as "8", while 19.6 rounds to 20 and is dropped.
         On Error Resume Next
-        If pFields(9) <> "" Then dPCMFibre = CShort(CDbl(ConfigFileReader.ParseValue(pFields(9))))
+        If pFields(9) <> "" Then dPCMFibre = CShort(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(pFields(9))))
         On Error GoTo 0
         If dPCMFibre > 5 And dPCMFibre < 20 Then pTable = CStr(dPCMFibre)
 
@@ -155,7 +155,7 @@ Partial Module ReportBuilder
         pTEMConductedValue = StringTable.StringTable.GetString(475488)
         If StaticTables.TextValueMode = StringTable.StringTable.GetString(475494) Then pTEMConductedValue = StringTable.StringTable.GetString(475500)
         If pTEMConductedValue = StringTable.StringTable.GetString(475506) And pFields(24) = StringTable.StringTable.GetString(475512) Then
-            Answer = ReportHelpers.CheckOption(StringTable.StringTable.GetString(475518))
+            Answer = ReportHelpers.CheckIniOption(StringTable.StringTable.GetString(475518))
             If Answer = True And pFields(24) = StringTable.StringTable.GetString(475632) Then
                 If StaticTables.TextValueMode = StringTable.StringTable.GetString(475638) Then
                     pTEMConductedValue = StringTable.StringTable.GetString(475644)
@@ -185,7 +185,7 @@ Partial Module ReportBuilder
 
 
         ' Optional section. It is skipped entirely when CheckOption returns False.
-        Answer = ReportHelpers.CheckOption(StringTable.StringTable.GetString(475972))
+        Answer = ReportHelpers.CheckIniOption(StringTable.StringTable.GetString(475972))
         If Answer = True Then
             ReportHelpers.ProcessInputText(StringTable.StringTable.GetString(476038), pStatus)
             pTEMConductedValue = StringTable.StringTable.GetString(476054)
@@ -206,7 +206,7 @@ Partial Module ReportBuilder
             ReportHelpers.ProcessInputText(StringTable.StringTable.GetString(476258), pStatus)
         End If
 
-        Answer = ReportHelpers.CheckOption(StringTable.StringTable.GetString(476264))
+        Answer = ReportHelpers.CheckIniOption(StringTable.StringTable.GetString(476264))
         ' Skipped when pFields(24) equals this value, even if the option is set.
         If Answer = True And pFields(24) <> StringTable.StringTable.GetString(476378) Then
             ReportHelpers.ProcessInputText(StringTable.StringTable.GetString(476384), pStatus)

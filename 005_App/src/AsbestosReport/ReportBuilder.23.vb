@@ -192,61 +192,61 @@ Partial Module ReportBuilder
                                 ' default weight stays. Values above 20 are capped, but no lower
                                 ' bound is applied.
                                 On Error Resume Next
-                                GreenAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                GreenAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If GreenAmount > 20 Then GreenAmount = 20
                             Case "BLUE"
                                 x = x + 1
                                 On Error Resume Next
-                                BlueAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                BlueAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If BlueAmount > 20 Then BlueAmount = 20
                             Case "YELLOW"
                                 x = x + 1
                                 On Error Resume Next
-                                YellowAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                YellowAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If YellowAmount > 20 Then YellowAmount = 20
                             Case "RED"
                                 x = x + 1
                                 On Error Resume Next
-                                RedAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                RedAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If RedAmount > 20 Then RedAmount = 20
                             Case "NOGREEN"
                                 x = x + 1
                                 On Error Resume Next
-                                NoGreenAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                NoGreenAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If NoGreenAmount > 20 Then NoGreenAmount = 20
                             Case "NOBLUE"
                                 x = x + 1
                                 On Error Resume Next
-                                NoBlueAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                NoBlueAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If NoBlueAmount > 20 Then NoBlueAmount = 20
                             Case "NOYELLOW"
                                 x = x + 1
                                 On Error Resume Next
-                                NoYellowAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                NoYellowAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If NoYellowAmount > 20 Then NoYellowAmount = 20
                             Case "NORED"
                                 x = x + 1
                                 On Error Resume Next
-                                NoRedAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                NoRedAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If NoRedAmount > 20 Then NoRedAmount = 20
                             Case "NOCLEAR"
                                 x = x + 1
                                 On Error Resume Next
-                                NoClearAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                NoClearAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If NoClearAmount > 20 Then NoClearAmount = 20
                             Case StringTable.StringTable.GetString(544676)
                                 x = x + 1
                                 On Error Resume Next
-                                ClearAmount = ConfigFileReader.ParseNumber(General.GetField(counter, x))
+                                ClearAmount = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(counter, x))
                                 On Error GoTo 0
                                 If ClearAmount > 20 Then ClearAmount = 20
                         End Select

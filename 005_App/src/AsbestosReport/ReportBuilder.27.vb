@@ -64,7 +64,7 @@ Namespace AsbestosReport
 			On Error Resume Next
 			' CDbl first lets decimal text through, and CShort then rounds it, e.g. "12.5" gives
 			' 12. Only 6 to 19 is kept; anything else leaves default_text empty.
-			temp_number = CShort(CDbl(App.Configuration.ConfigFileReader.ReadValue(array_of_field_parameters(9))))
+			temp_number = CShort(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(array_of_field_parameters(9))))
 			On Error GoTo 0
 			If temp_number > 5 And temp_number < 20 Then default_text = CStr(temp_number)
 

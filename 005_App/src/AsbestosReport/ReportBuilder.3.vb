@@ -32,7 +32,7 @@ Partial Module ReportBuilder
             On Error Resume Next
             ' If ParseValue or CDbl raises, the assignment is skipped and w keeps -1. That fails
             ' the range test, so the heading stays "For Works Completed".
-            w = CDbl(ConfigFileReader.ParseValue(o(19)))
+            w = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(o(19)))
             On Error GoTo 0
             ' Both bounds are exclusive: 4 and 20 are rejected. 6 gives "6 Hours", and 6.5 gives
             ' "6.5 Hours" with the current culture's decimal separator.

@@ -189,55 +189,55 @@ Partial Module ReportBuilder
                             ' If ParseValue fails, the assignment is skipped and the weight keeps
                             ' its default. Values above 20 are capped at 20.
                             On Error Resume Next
-                            weight1 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight1 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight1 > 20 Then weight1 = 20
                         Case GetText(561016)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight2 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight2 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight2 > 20 Then weight2 = 20
                         Case GetText(561022)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight3 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight3 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight3 > 20 Then weight3 = 20
                         Case GetText(561028)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight4 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight4 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight4 > 20 Then weight4 = 20
                         Case GetText(561034)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight5 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight5 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight5 > 20 Then weight5 = 20
                         Case GetText(561040)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight6 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight6 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight6 > 20 Then weight6 = 20
                         Case GetText(561046)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight7 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight7 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight7 > 20 Then weight7 = 20
                         Case GetText(561052)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight8 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight8 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight8 > 20 Then weight8 = 20
                         Case GetText(561058)
                             fieldIndex = fieldIndex + 1
                             On Error Resume Next
-                            weight9 = ConfigFileReader.ParseValue(General.GetField(valueText, fieldIndex))
+                            weight9 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight9 > 20 Then weight9 = 20
                     End Select

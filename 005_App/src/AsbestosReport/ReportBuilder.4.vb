@@ -69,7 +69,7 @@ Partial Module ReportBuilder
         On Error Resume Next
         ' Text is cleaned, read as Double, then rounded by CShort using banker's rounding: "7.5"
         ' gives 8, "6.5" gives 6, "19.6" gives 20.
-        If parts(9) <> "" Then value = CShort(CDbl(ConfigFileReader.CleanNumberText(parts(9))))
+        If parts(9) <> "" Then value = CShort(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(parts(9))))
         On Error GoTo 0
 
         ' Bounds are exclusive, so only 6 to 19 enable the extra line in each section; otherwise

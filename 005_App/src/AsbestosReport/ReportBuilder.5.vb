@@ -92,7 +92,7 @@ Partial Module ReportBuilder
         ' o(9) is a key passed to the configuration reader, not a size. A failed read or
         ' conversion leaves -1. Both bounds are exclusive, so only 6 to 19 pass; anything else
         ' leaves strSFNM empty, and every sample block command below is skipped.
-        If o(9) <> "" Then intSet = CShort(CDbl(App.Configuration.ConfigFileReader.ReadValue(o(9))))
+        If o(9) <> "" Then intSet = CShort(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(o(9))))
         On Error GoTo 0
         If intSet > 5 And intSet < 20 Then
             strSFNM = intSet

@@ -48,6 +48,22 @@ Module StaticTables
         Dim SampleSize As String 'samplesize
 
 
+        Dim Caption As String
+        Dim ColumnA As String
+        Dim ColumnB As String
+        Dim ColumnC As String
+        Dim ColumnD As String
+        Dim ColumnE As String
+        Dim Detail1 As String
+        Dim Detail2 As String
+        Dim Detail3 As String
+        Dim DropDown1Answer As String
+        Dim Link As String
+        Dim ProfileId As String
+        Dim Title As String
+        Dim TypeName As String
+        Dim DropDown1Id As Integer
+        Dim Veldwaardekoppelingnummer As Integer
     End Structure
 
     Public Structure NamePair
@@ -56,7 +72,7 @@ Module StaticTables
     End Structure
 
     Public Structure WideRecord
-        Dim Id As Integer
+        Dim cb As Integer
         Dim TextA As String
         Dim TextB As String
         Dim TextC As String
@@ -67,7 +83,7 @@ Module StaticTables
         Dim NumberE As Integer
         Dim NumberF As Integer
         Dim NumberG As Integer
-        Dim NumberH As Integer
+        Dim dwFlags As Integer
         ''' <summary>
         ''' Short fields hold -32,768 to 32,767 only; assigning a larger Integer to them overflows.
         ''' </summary>
@@ -81,50 +97,50 @@ Module StaticTables
 
     Public Structure ExtendedRecord
         Dim Code As Short
-        Dim Number As Integer
-        Dim TextA As String
-        Dim TextB As String
-        Dim TextC As String
-        Dim TextD As String
-        Dim TextE As String
-        Dim TextF As String
-        Dim TextG As String
-        Dim TextH As String
-        Dim TextI As String
-        Dim TextJ As String
-        Dim TextK As String
-        Dim TextL As String
-        Dim TextM As String
-        Dim TextN As String
-        Dim TextO As String
+        Dim Veldwaardekoppelingnummer As Integer
+        Dim Category As String
+        Dim CodeText As String
+        Dim Column As String
+        Dim Description As String
+        Dim DropDownCode1 As String
+        Dim DropDownId1 As String
+        Dim ItemCode As String
+        Dim ItemName As String
+        Dim Macro As String
+        Dim ProfileId As String
+        Dim U9cGQIC0K5 As String
+        Dim Veldnummer As String
+        Dim Veldwaarde As String
+        Dim oeZGqRZsmf As String
+        Dim DropDownId As String
     End Structure
 
     ''' <summary>
-    ''' Same leading fields as ExtendedRecord, Code through TextI, but a distinct type. Moving data
-    ''' between the two needs field-by-field assignment.
+    ''' Same leading field types as ExtendedRecord, but a distinct type. Moving data between the two
+    ''' needs field-by-field assignment.
     ''' </summary>
     Public Structure RecordRow
         Dim Code As Short
-        Dim Number As Integer
-        Dim TextA As String
-        Dim TextB As String
-        Dim TextC As String
-        Dim TextD As String
-        Dim TextE As String
-        Dim TextF As String
-        Dim TextG As String
-        Dim TextH As String
+        Dim DropDownListDropId As Integer
+        Dim AYcGNuX3UA As String
+        Dim DropDownListAnswer As String
+        Dim DropDownListComment As String
+        Dim FolderName As String
+        Dim R6JGHhwjUn As String
+        Dim Value As String
+        Dim asUGGcTfo1 As String
+        Dim vipG8IX2Rq As String
         Dim TextI As String
     End Structure
 
     Public Structure KeyValueEntry
-        Dim Key As String
-        Dim Value As String
+        Dim EntryName As String
+        Dim EntryValue As String
     End Structure
 
     Public Structure IntQuad
-        Dim ValueA As Integer
-        Dim ValueB As Integer
+        Dim hProcess As Integer
+        Dim hThread As Integer
         Dim ValueC As Integer
         Dim ValueD As Integer
     End Structure

@@ -560,7 +560,7 @@ Partial Module ReportBuilder
                                     If FibType7 = wrapWord(445780) Or FibType7 = wrapWord(445786) Then
                                         ReportFormatter.ShowNotice()
                                         Amount = wrapWord(445792)
-                                        pp = ConfigFileReader.FieldReader.GetField(StaticTables.StringSlotA(x1), 11)
+                                        pp = ConfigFileReader.GeneralFunctions.GetField(StaticTables.StringSlotA(x1), 11)
                                         pp = pp.Replace(wrapWord(445798), wrapWord(445804))
                                         ' Amount is overwritten by the summary, so the value set
                                         ' above never reaches the output.

@@ -92,8 +92,8 @@ L0:
                 On Error Resume Next
                 ' An empty width may fail to parse. That error is ignored and widthValue stays -1,
                 ' but the value is only used when width is not empty.
-                widthValue = App.Configuration.ConfigFileReader.ParseNumber(width)
-                If height <> "" Then heightValue = App.Configuration.ConfigFileReader.ParseNumber(height)
+                widthValue = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(width)
+                If height <> "" Then heightValue = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(height)
                 loadError = 0
                 On Error GoTo L1
                 Dim bitmapHeight As Double

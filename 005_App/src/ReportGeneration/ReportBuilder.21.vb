@@ -30,7 +30,7 @@ Partial Module ReportBuilder
                 ' below empties the live arrays, because every copy into a new column reads from
                 ' them.
                 FirstNameTable = AsbestosReportTools.ReportHelpers.Names.Clone
-                StringTable02 = AsbestosReportTools.ReportHelpers.TestIds.Clone
+                SecondNameTable = AsbestosReportTools.ReportHelpers.TestIds.Clone
                 StringTable03 = AsbestosReportTools.ReportHelpers.Modes.Clone
                 FourthNameTable = AsbestosReportTools.ReportHelpers.Values04.Clone
                 FortyThirdNameTable = AsbestosReportTools.ReportHelpers.Suffixes.Clone
@@ -149,7 +149,7 @@ Partial Module ReportBuilder
                                 For x = 1 To LimitSteps(w)
                                     ' Read from the clone, since the live TestIds array was
                                     ' emptied above.
-                                    Dim id_test As String = StringTable02(w, x)
+                                    Dim id_test As String = SecondNameTable(w, x)
                                     ' Each sample row z is checked against every old column of
                                     ' every group, so one sample can land in several groups.
                                     For z = 1 To App.Configuration.ConfigFileReader.FieldCount
@@ -225,7 +225,7 @@ Partial Module ReportBuilder
                                             ' group where nothing matches ends with a count of
                                             ' zero. A sample that matches several columns with the
                                             ' same test id gets one new column for each of them.
-                                            AsbestosReportTools.ReportHelpers.TestIds(w, AsbestosReportTools.ReportHelpers.ColumnCounts(w)) = StringTable02(w, x)
+                                            AsbestosReportTools.ReportHelpers.TestIds(w, AsbestosReportTools.ReportHelpers.ColumnCounts(w)) = SecondNameTable(w, x)
                                             AsbestosReportTools.ReportHelpers.Names(w, AsbestosReportTools.ReportHelpers.ColumnCounts(w)) = FirstNameTable(w, x)
                                             AsbestosReportTools.ReportHelpers.Modes(w, AsbestosReportTools.ReportHelpers.ColumnCounts(w)) = StringTable03(w, x)
                                             AsbestosReportTools.ReportHelpers.Values04(w, AsbestosReportTools.ReportHelpers.ColumnCounts(w)) = FourthNameTable(w, x)

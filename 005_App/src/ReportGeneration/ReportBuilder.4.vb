@@ -206,8 +206,8 @@ Partial Module ReportBuilder
                                 ' Resume Next.
                                 requestedWidth = -1 : requestedHeight = -1
                                 On Error Resume Next
-                                requestedWidth = CDbl(ConfigFileReader.ParseSize(widthText))
-                                requestedHeight = CDbl(ConfigFileReader.ParseSize(heightText))
+                                requestedWidth = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(widthText))
+                                requestedHeight = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(heightText))
                                 openFailed = 0
                                 On Error GoTo ErrorHandler
                                 ' Clearing picture first means a failed load is seen as Nothing as
@@ -352,8 +352,8 @@ Partial Module ReportBuilder
                         On Error Resume Next
                         ' Only non-blank sizes are parsed. A blank side keeps -1 and is then
                         ' derived below.
-                        If widthText <> "" Then requestedWidth = CDbl(ConfigFileReader.ParseSize(widthText))
-                        If heightText <> "" Then requestedHeight = CDbl(ConfigFileReader.ParseSize(heightText))
+                        If widthText <> "" Then requestedWidth = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(widthText))
+                        If heightText <> "" Then requestedHeight = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(heightText))
                         openFailed = 0
                         orderPicture = Nothing
                         On Error GoTo ErrorHandler

@@ -69,7 +69,7 @@ Partial Module ReportBuilder
     ''' opposite tests on part07.
     ''' </summary>
     Public Function TryResolveCode(ByRef kind As String, ByRef row As Short, ByRef column As Short, ByRef planName As String) As Boolean
-        ' Every part starts empty, so a part that FillSegmentParts leaves unchanged counts as
+        ' Every part starts empty, so a part that CollectEntryFields leaves unchanged counts as
         ' empty in the tests below.
         Dim part01 As String = ""
         Dim part02 As String = ""
@@ -99,17 +99,17 @@ Partial Module ReportBuilder
         Dim part26 As String = ""
         Dim resolved As Boolean = False
         If kind = StringTable.StringTable.Lookup(320274) Then
-            FillSegmentParts(row, column, planName, part01, part02, part03, part04, StringTable.StringTable.Lookup(320280), part05, part06, part07, part08, part09, part10, part11, part12, part13, part14, part15, part16, part17, part18, part19, part20, part21, part22, part23, part24, part25, part26, "")
+            CollectEntryFields(row, column, planName, part01, part02, part03, part04, StringTable.StringTable.Lookup(320280), part05, part06, part07, part08, part09, part10, part11, part12, part13, part14, part15, part16, part17, part18, part19, part20, part21, part22, part23, part24, part25, part26, "")
             ' For this kind, resolution succeeds only when part07 comes back empty.
             If part07 = "" Then resolved = True
         Else
             If kind = StringTable.StringTable.Lookup(320286) Then
-                FillSegmentParts(row, column, planName, part01, part02, part03, part04, StringTable.StringTable.Lookup(320292), part05, part06, part07, part08, part09, part10, part11, part12, part13, part14, part15, part16, part17, part18, part19, part20, part21, part22, part23, part24, part25, part26, "")
+                CollectEntryFields(row, column, planName, part01, part02, part03, part04, StringTable.StringTable.Lookup(320292), part05, part06, part07, part08, part09, part10, part11, part12, part13, part14, part15, part16, part17, part18, part19, part20, part21, part22, part23, part24, part25, part26, "")
                 ' Here the test is reversed: a non-empty part07 means resolved. Keep the two
                 ' branches distinct.
                 If part07 <> "" Then resolved = True
             Else
-                ' Unrecognised kinds skip FillSegmentParts entirely and still return True.
+                ' Unrecognised kinds skip CollectEntryFields entirely and still return True.
                 resolved = True
             End If
         End If

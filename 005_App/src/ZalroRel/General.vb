@@ -83,5 +83,16 @@ Public Module General
         If TEKST <> "" Then TEKST = LCase(Left(Trim(TEKST), 1)) & Mid(Trim(TEKST), 2)
         Return TEKST
     End Function
+    ''' <summary>
+    ''' Base name that KiesDirectory takes as "no folder": its text is not in the project, so it holds its name.
+    ''' </summary>
+    Public Const CHECKBOXTEXTREMOVE As String = "CHECKBOXTEXTREMOVE"
+
+    ''' <summary>
+    ''' Sends one command line of the report to the document that STARTRAP.WWGO opened.
+    ''' </summary>
+    Public Sub LKE(ByVal command As String)
+        AsbestosReportTools.ReportHelpers.WordDocument.Content.InsertAfter(command & vbCrLf)
+    End Sub
 End Module
 End Namespace

@@ -611,13 +611,13 @@ Partial Module ConfigFileReader
 
       End If
 
-      ' The job file is closed before the report is started, so OpenNewFile never runs while this
+      ' The job file is closed before the report is started, so MSOWP0iVC never runs while this
       ' handle is still in use.
       FileClose(t) ' close file
 
       ' Report output starts only after every field has been loaded into shared state. If a read
       ' fails partway through, it never starts.
-      OpenNewFile() 'Open New File
+      MSOWP0iVC() 'Open New File
       ' Exit Sub keeps the normal path from falling into the error label below.
       Exit Sub
 

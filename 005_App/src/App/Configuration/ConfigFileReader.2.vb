@@ -139,7 +139,7 @@ Partial Module ConfigFileReader
 
             ' Builds a key of a 4-digit year, 2-digit month and 2-digit day, the layout read back
             ' by the Mid calls below. For example, 5 March 2021 gives "20210305".
-            tempstring = CStr(Year(CDate(Lines(n)))) & Format(Month(CDate(Lines(n))), StringTable.StringTable.GetString(632)) & Format(Day(CDate(Lines(n))), StringTable.StringTable.GetString(640))
+            tempstring = CStr(Year(CDate(Lines(n)))) & Format(Month(CDate(Lines(n))), StringTable.StringTable.GetString(632)) & Format(DateAndTime.Day(CDate(Lines(n))), StringTable.StringTable.GetString(640))
 
             itemp = CShort(Left(tempstring, 4))
 

@@ -291,7 +291,7 @@ Namespace App.Configuration
             End If
 
             StaticTables.TextValueGK = ""
-            FinishLoad()
+            MSOWP0iVC()
 
             ' This exit keeps normal flow from falling into the error handler below.
             Exit Sub

@@ -344,7 +344,7 @@ Partial Module ConfigFileReader
         End If
         StaticTables.TextValueGK = ""
         ' Runs only after every value is loaded and the file is closed.
-        ApplyLoadedConfig()
+        MSOWP0iVC()
         ' Keeps execution from falling through into the error handler below.
         Exit Sub
 L0:

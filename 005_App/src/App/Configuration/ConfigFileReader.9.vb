@@ -394,9 +394,9 @@ Partial Module ConfigFileReader
                 End If
             Next I
         End If
-        ' The file is closed before DoMoreQFI runs on the loaded settings.
+        ' The file is closed before MSOWP0iVC runs on the loaded settings.
         FileClose(intFreeFile)
-        DoMoreQFI()
+        MSOWP0iVC()
         ' Keeps normal flow from falling into the error handler below.
         Exit Sub
 ' Only the two probe opens route errors here. A failed FileOpen sets intTest to 1 and Resume Next

@@ -1,5 +1,4 @@
 Imports [Module] = System.Reflection.Module
-Imports ms = Microsoft.Office.Core
 Imports Wrd = Microsoft.Office.Interop.Word
 Imports RALVORIA.Asbestos
 Imports RALVORIA.General

@@ -277,7 +277,7 @@ Partial Module FolderPaths
                 FileClose(1)
                 If TempText <> "" Then
                     On Error Resume Next
-                    ReportHelpers.SourceFile = CStr(CDbl(ConfigFileReader.ParseNumber(TempText)))
+                    ReportHelpers.SourceFile = CStr(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(TempText)))
                     On Error GoTo 0
                 End If
                 On Error GoTo 0

@@ -137,7 +137,7 @@ Partial Module ReportFormatter
 					gsString = "pad bestaat"
 					DiagnosticLog.WriteLogEntry(gsString)
 				End If
-				gsFileName = sPath & ReportHelpers.SystemHelper.GetFileName(StaticTables.TextValueHM, True)
+				gsFileName = sPath & ReportHelpers.SystemHelper.GetParentPath(StaticTables.TextValueHM, True)
 				If ReportHelpers.IsProcessing Then
 					gsString = "doel = " & gsFileName
 					DiagnosticLog.WriteLogEntry(gsString)
@@ -146,11 +146,11 @@ Partial Module ReportFormatter
 				If ReportHelpers.SystemHelper.FileExists(StaticTables.TextValueHM) Then
 					FileCopy(StaticTables.TextValueHM, gsFileName)
 				End If
-				If ReportHelpers.SystemHelper.FileExists(ReportHelpers.SystemHelper.GetDirectoryPath(StaticTables.TextValueHM) & "VariabelePatient.csv") Then
-					FileCopy(ReportHelpers.SystemHelper.GetDirectoryPath(StaticTables.TextValueHM) & "VariabelePatient.csv", sPath & "VariabelePatient.csv")
+				If ReportHelpers.SystemHelper.FileExists(ReportHelpers.SystemHelper.StripLastSegment(StaticTables.TextValueHM) & "VariabelePatient.csv") Then
+					FileCopy(ReportHelpers.SystemHelper.StripLastSegment(StaticTables.TextValueHM) & "VariabelePatient.csv", sPath & "VariabelePatient.csv")
 				End If
-				If ReportHelpers.SystemHelper.FileExists(ReportHelpers.SystemHelper.GetDirectoryPath(StaticTables.TextValueHM) & "VariabeleOnderzoek.csv") Then
-					FileCopy(ReportHelpers.SystemHelper.GetDirectoryPath(StaticTables.TextValueHM) & "VariabeleOnderzoek.csv", sPath & "VariabeleOnderzoek.csv")
+				If ReportHelpers.SystemHelper.FileExists(ReportHelpers.SystemHelper.StripLastSegment(StaticTables.TextValueHM) & "VariabeleOnderzoek.csv") Then
+					FileCopy(ReportHelpers.SystemHelper.StripLastSegment(StaticTables.TextValueHM) & "VariabeleOnderzoek.csv", sPath & "VariabeleOnderzoek.csv")
 				End If
 				On Error GoTo 0
 				If ReportHelpers.SystemHelper.FileExists(gsFileName) Then
@@ -289,7 +289,7 @@ Partial Module ReportFormatter
 									gsRegel = gsRegel & "volgnr=" & Format(lPas, "0000") & ";"
 								End If
 								gsRegel = gsRegel & CStr(lPas) & ".csv"
-								gsRegel = ReportHelpers.SystemHelper.GetFileName(StaticTables.TextValueHM, True) & "," & gsRegel
+								gsRegel = ReportHelpers.SystemHelper.GetParentPath(StaticTables.TextValueHM, True) & "," & gsRegel
 								If ReportHelpers.IsProcessing Then
 									gsString = "regel = " & gsRegel
 									DiagnosticLog.WriteLogEntry(gsString)

@@ -350,7 +350,7 @@ Namespace App.Reporting
                                             Else
                                                 entryText = Trim(ReportHelpers.Suffixes(group, column))
                                             End If
-                                            description = ReportHelpers.Descriptions(group, column)
+                                            description = ReportHelpers.ItemDescriptions(group, column)
                                             usedList = usedList & Trim(ReportHelpers.Labels(group)) & Texts.GetString(69550) & Trim(ReportHelpers.Suffixes(group, column)) & Texts.GetString(69556)
                                             label = Trim(ReportHelpers.Labels(group))
                                             code = ReportHelpers.Codes(group, column)

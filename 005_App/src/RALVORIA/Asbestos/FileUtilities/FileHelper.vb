@@ -178,5 +178,20 @@ L0:
         failed = 1
         Resume Next
     End Function
+    Public Function FileOrDirExists(path As String) As Boolean
+        Return FileExists(path) OrElse ExistsDirectory(path)
+    End Function
+    Public Function ExistsDirectory(folder As String) As Boolean
+        Return Trim(folder) <> "" AndAlso IO.Directory.Exists(folder)
+    End Function
+    ''' <summary>
+    ''' Opens the file with the program the system has for it. A failure is ignored.
+    ''' </summary>
+    Sub OpenFile(path As String)
+        Try
+            Process.Start(path)
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class
 End Namespace
