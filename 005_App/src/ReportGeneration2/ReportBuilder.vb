@@ -557,8 +557,8 @@ Module ReportBuilder
                         minValue = -9999
                         maxValue = -9999
                         On Error Resume Next
-                        minValue = CDbl(App.Configuration.ConfigFileReader.ParseNumber(settings(12)))
-                        maxValue = CDbl(App.Configuration.ConfigFileReader.ParseNumber(settings(13)))
+                        minValue = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(settings(12)))
+                        maxValue = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(settings(13)))
                         On Error GoTo 0
                         If minValue > -1 And maxValue > -1 Then
                             If minValue < 30 And maxValue < 30 Then
@@ -1040,8 +1040,8 @@ Module ReportBuilder
                     minValue = -9999
                     maxValue = -9999
                     On Error Resume Next
-                    minValue = CDbl(App.Configuration.ConfigFileReader.ParseNumber(settings(11)))
-                    maxValue = CDbl(App.Configuration.ConfigFileReader.ParseNumber(settings(12)))
+                    minValue = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(settings(11)))
+                    maxValue = CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(settings(12)))
                     On Error GoTo 0
                     If minValue > -1 And maxValue > -1 Then
                         If minValue < 30 And maxValue < 30 Then
