@@ -8,7 +8,7 @@ Partial Module ConfigFileReader
 
    Public Sub ReadConfigFile()
 
-        Dim t As Object
+        Dim t As Integer
       Dim ForInt As Object
       Dim ForInt3 As Object
       Dim LoopCounter As Integer
@@ -237,8 +237,8 @@ Partial Module ConfigFileReader
       ' FileGet reads binary values that sit between text lines. The type of the target variable
       ' sets how many bytes are read, so changing a target's type changes where every later line
       ' starts.
-      FileGet(t, StaticTables.TextSlotsBU(1)) ' real property tenement
-      FileGet(t, LoopCounter) ' Building or Premises Address Details database record number
+      Input(t, StaticTables.TextSlotsBU(1)) ' real property tenement
+      Input(t, LoopCounter) ' Building or Premises Address Details database record number
       ' The record number packs two values. The first digit goes to ShortSlotJ and the remaining
       ' digits to ShortSlotV, so 37 gives 3 and 7, and 125 gives 1 and 25. Values below 10,
       ' negatives included, go whole into ShortSlotJ with ShortSlotV set to 0.
@@ -251,8 +251,8 @@ Partial Module ConfigFileReader
          StaticTables.ShortSlotV = 0
       End If
       StaticTables.TextValueDI = LineInput(t)
-      FileGet(t, StaticTables.ShortSlotK) ' number of body corporate lot numbers
-      FileGet(t, StaticTables.ShortSlotU) ' total number of property title details
+      Input(t, StaticTables.ShortSlotK) ' number of body corporate lot numbers
+      Input(t, StaticTables.ShortSlotU) ' total number of property title details
       If StaticTables.ShortSlotU > 0 Then
          ' The arrays use indexes 1 to count, so index 0 is never filled. If the count is zero or
          ' less, nothing is resized and the arrays keep their earlier contents.
@@ -273,7 +273,7 @@ Partial Module ConfigFileReader
       If LineIn = StaticTables.TextValueN Then
          ' The lot, premises-type, building, level and unit details are read only when the marker
          ' is present. Otherwise their counts and arrays keep whatever they held before.
-         FileGet(t, StaticTables.LotCount) ' number of real property lots
+         Input(t, StaticTables.LotCount) ' number of real property lots
          If StaticTables.LotCount > 0 Then
             ReDim StaticTables.TextSlotsDS(StaticTables.LotCount)
 
@@ -281,7 +281,7 @@ Partial Module ConfigFileReader
                StaticTables.TextSlotsDS(ForInt) = LineInput(t) 'real property lot
             Next
          End If
-         FileGet(t, StaticTables.ShortSlotAG) ' number of building or premises type
+         Input(t, StaticTables.ShortSlotAG) ' number of building or premises type
          If StaticTables.ShortSlotAG > 0 Then
             ReDim StaticTables.TextSlotsDT(StaticTables.ShortSlotAG)
 
@@ -289,9 +289,9 @@ Partial Module ConfigFileReader
                StaticTables.TextSlotsDT(ForInt) = LineInput(t) ' building or premises onsite location 
             Next
          End If
-         FileGet(t, StaticTables.ShortSlotAH) ' number of buildings within the cadastral boundary
+         Input(t, StaticTables.ShortSlotAH) ' number of buildings within the cadastral boundary
          StaticTables.TextValueHN = LineInput(t) 'Buildings within the cadastral boundary storage location
-         FileGet(t, StaticTables.ShortSlotAI) ' number of levels in the building
+         Input(t, StaticTables.ShortSlotAI) ' number of levels in the building
          ' Only the level count has a list of entries. The building and unit counts are each
          ' followed by a single storage-location line.
          If StaticTables.ShortSlotAI > 0 Then
@@ -300,7 +300,7 @@ Partial Module ConfigFileReader
                StaticTables.TextSlotsDU(ForInt) = LineInput(t) ' number of levels in the building storage location
             Next
          End If
-         FileGet(t, StaticTables.ShortSlotAJ) ' number of units in the building
+         Input(t, StaticTables.ShortSlotAJ) ' number of units in the building
          StaticTables.TextValueHO = LineInput(t) ' number of units in the building storage location
          StaticTables.TextValueGG = LineInput(t)
       Else
@@ -311,7 +311,7 @@ Partial Module ConfigFileReader
 
       StaticTables.TextValueGH = TextResources.StringTable.GetString(6590)
 
-      FileGet(t, StaticTables.ShortSlotAA) ' number of ancillary building 
+      Input(t, StaticTables.ShortSlotAA) ' number of ancillary building 
       ' Every ancillary building takes exactly seven lines, in this order.
       If StaticTables.ShortSlotAA > 0 Then
          ReDim StaticTables.TextSlotsDH(StaticTables.ShortSlotAA)
@@ -332,7 +332,7 @@ Partial Module ConfigFileReader
          Next
       End If
 
-      FileGet(t, StaticTables.ShortSlotAC) ' number of controlled hazardous materials register
+      Input(t, StaticTables.ShortSlotAC) ' number of controlled hazardous materials register
       If StaticTables.ShortSlotAC > 0 Then
          ReDim StaticTables.TextSlotsDO(StaticTables.ShortSlotAC)
          For ForInt = 1 To StaticTables.ShortSlotAC
@@ -340,7 +340,7 @@ Partial Module ConfigFileReader
          Next
       End If
 
-      FileGet(t, StaticTables.ShortSlotAD) ' number of ACM customer data
+      Input(t, StaticTables.ShortSlotAD) ' number of ACM customer data
       If StaticTables.ShortSlotAD > 0 Then
          ReDim StaticTables.TextSlotsDP(StaticTables.ShortSlotAD)
          For ForInt = 1 To StaticTables.ShortSlotAD
@@ -348,7 +348,7 @@ Partial Module ConfigFileReader
          Next
       End If
 
-      FileGet(t, StaticTables.ShortSlotAE) ' number of asbestos identified
+      Input(t, StaticTables.ShortSlotAE) ' number of asbestos identified
       If StaticTables.ShortSlotAE > 0 Then
          ReDim StaticTables.TextSlotsDQ(StaticTables.ShortSlotAE)
          For ForInt = 1 To StaticTables.ShortSlotAE
@@ -425,7 +425,7 @@ Partial Module ConfigFileReader
          LineIn = LineIn
       End If
 
-      FileGet(t, ReportHelpers.GroupCount)
+      Input(t, ReportHelpers.GroupCount)
       ' This is called only after GroupCount has been read from the file.
       ReportHelpers.ResizeStringArrays()
       ' ResizeGridArrays is called only when a group's count is larger than any count seen so far.
@@ -464,13 +464,13 @@ Partial Module ConfigFileReader
                If LineIn = StaticTables.TextValueN Then Exit While
                StaticTables.TextSlotsBT(ForInt2 + 1) = StaticTables.TextSlotsBT(ForInt2 + 1) & TextResources.StringTable.GetString(6706) + LineIn
             End While
-            FileGet(t, StaticTables.TextSlotsBU(ForInt2 + 1)) ' real property tenement
+            Input(t, StaticTables.TextSlotsBU(ForInt2 + 1)) ' real property tenement
             LineIn = LineInput(t)
             If LineIn = StaticTables.TextValueN Then
                ReportHelpers.GroupTextE(ForInt2) = LineInput(t)
                ReportHelpers.GroupTextF(ForInt2) = LineInput(t)
                ReportHelpers.GroupTextG(ForInt2) = LineInput(t)
-               FileGet(t, ReportHelpers.ColumnCounts(ForInt2)) 'number of lots affected
+               Input(t, ReportHelpers.ColumnCounts(ForInt2)) 'number of lots affected
             Else
                ' Without the marker, the line already read is used as the count itself, instead of
                ' a binary value.

@@ -14,7 +14,7 @@ Namespace App.Configuration
             Dim J As Object
             Dim K As Object
             Dim TempValue As Object
-            Dim FileWordReport As Object
+            Dim FileWordReport As Integer
             Dim OpenFailed As Object
             Dim ImageFile As Object
 
@@ -128,13 +128,13 @@ Namespace App.Configuration
                 StaticTables.TextSlotsBT(1) = StaticTables.TextSlotsBT(1) & StringTable.StringTable.GetString(3408) & TextLine
             Loop
 
-            FileGet(FileWordReport, StaticTables.TextSlotsBU(1))
+            Input(FileWordReport, StaticTables.TextSlotsBU(1))
             'UCStroke
-            FileGet(FileWordReport, StaticTables.ShortSlotJ)
+            Input(FileWordReport, StaticTables.ShortSlotJ)
             StaticTables.TextValueDI = LineInput(FileWordReport)
-            FileGet(FileWordReport, StaticTables.ShortSlotK)
+            Input(FileWordReport, StaticTables.ShortSlotK)
             'Number of Reviews
-            FileGet(FileWordReport, StaticTables.ShortSlotU)
+            Input(FileWordReport, StaticTables.ShortSlotU)
 
             ' A count of zero or less leaves the review arrays as they were. Otherwise ReDim
             ' without Preserve discards their old contents. Index 0 is unused, and each review
@@ -178,7 +178,7 @@ Namespace App.Configuration
             ReportHelpers.SettingText2 = LineInput(FileWordReport)
 
             TextLine = LineInput(FileWordReport)
-            FileGet(FileWordReport, ReportHelpers.GroupCount)
+            Input(FileWordReport, ReportHelpers.GroupCount)
             ' This must run after GroupCount is known and before any per-group array is filled.
             ReportHelpers.ResizeStringArrays()
             ' TempValue now holds the largest column count seen so far, no longer the image path.
@@ -206,8 +206,8 @@ Namespace App.Configuration
                         StaticTables.TextSlotsBT(i + 1) = StaticTables.TextSlotsBT(i + 1) & StringTable.StringTable.GetString(3510) & TextLine
                     Loop
 
-                    FileGet(FileWordReport, StaticTables.TextSlotsBU(i + 1))
-                    FileGet(FileWordReport, ReportHelpers.ColumnCounts(i))
+                    Input(FileWordReport, StaticTables.TextSlotsBU(i + 1))
+                    Input(FileWordReport, ReportHelpers.ColumnCounts(i))
                     ' Grid arrays are resized only when a group has more columns than any earlier
                     ' one. For example, counts 3, 5, 2 resize to 3, then 5, and not for 2.
                     If ReportHelpers.ColumnCounts(i) > TempValue Then

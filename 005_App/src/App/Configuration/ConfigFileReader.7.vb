@@ -17,7 +17,7 @@ Partial Module ConfigFileReader
         Dim N As Object
         Dim O As Object
         Dim X As Object
-        Dim FileNo As Object
+        Dim FileNo As Integer
         Dim ZE As Object
         Dim WQ As Object
         Dim ZT As Object

@@ -14,7 +14,7 @@ Partial Module ConfigFileReader
     Public Sub ImportFile()
 
         Dim sIniEntry As String
-        Dim intFileNo As Object
+        Dim intFileNo As Integer
         Dim k As Object
         Dim varNumberOfPages As Integer, varTemp As Object, strSearch As Object
         Dim freenum As Object
@@ -158,8 +158,8 @@ Partial Module ConfigFileReader
             StaticTables.TextSlotsBT(1) = StaticTables.TextSlotsBT(1) & vbNewLine & sIniEntry
         Loop
 
-        FileSystem.FileGet(intFileNo, StaticTables.TextSlotsBU(1))
-        FileSystem.FileGet(intFileNo, varNumberOfPages)
+        FileSystem.Input(intFileNo, StaticTables.TextSlotsBU(1))
+        FileSystem.Input(intFileNo, varNumberOfPages)
         ' Values of 10 and above are split into their first digit and the remaining digits, e.g.
         ' 23 gives 2 and 3, and 105 gives 1 and 5. Str puts a leading space before positive
         ' numbers, which Trim removes.
@@ -172,8 +172,8 @@ Partial Module ConfigFileReader
             StaticTables.ShortSlotV = 0
         End If
         StaticTables.TextValueDI = LineInput(intFileNo)
-        FileSystem.FileGet(intFileNo, StaticTables.ShortSlotK)
-        FileSystem.FileGet(intFileNo, StaticTables.ShortSlotU)
+        FileSystem.Input(intFileNo, StaticTables.ShortSlotK)
+        FileSystem.Input(intFileNo, StaticTables.ShortSlotU)
         If StaticTables.ShortSlotU > 0 Then
             ' ReDim without Preserve discards earlier contents. Entries are filled from index 1,
             ' and index 0 is left empty.
@@ -217,7 +217,7 @@ Partial Module ConfigFileReader
 
         ' The heading line is consumed before the group count.
         sIniEntry = LineInput(intFileNo)
-        FileSystem.FileGet(intFileNo, ReportHelpers.GroupCount) '#! sub files
+        FileSystem.Input(intFileNo, ReportHelpers.GroupCount) '#! sub files
         ' Called after GroupCount is read and before any per-group array is written.
         ReportHelpers.ResizeStringArrays()
         gg = 0
@@ -260,8 +260,8 @@ Partial Module ConfigFileReader
                     End If
                     StaticTables.TextSlotsBT(i + 1) = StaticTables.TextSlotsBT(i + 1) & vbNewLine & sIniEntry
                 Loop
-                FileSystem.FileGet(intFileNo, StaticTables.TextSlotsBU(i + 1))
-                FileSystem.FileGet(intFileNo, ReportHelpers.ColumnCounts(i))
+                FileSystem.Input(intFileNo, StaticTables.TextSlotsBU(i + 1))
+                FileSystem.Input(intFileNo, ReportHelpers.ColumnCounts(i))
                 ' gg is the largest column count seen so far, so the grid arrays are resized only
                 ' when a group needs more columns. For counts 3, 5, 2 they are resized at 3 and at
                 ' 5.

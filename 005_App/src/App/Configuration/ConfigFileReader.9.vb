@@ -12,7 +12,7 @@ Partial Module ConfigFileReader
     ''' If that line is missing, reading runs on into the next fields.
     ''' </summary>
     Public Sub ImportRecords()
-        Dim I As Object, J As Object, strAddress As Object, intFreeFile As Object, strTest As String, intTest As Object, intCheckFile As Object
+        Dim I As Object, J As Object, strAddress As Object, intFreeFile As Integer, strTest As String, intTest As Object, intCheckFile As Object
         Dim K As Object, vType As Object, vColumns As Object, intData As Integer, strSkip As String
         intFreeFile = FreeFile()
         FileOpen(intFreeFile, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
