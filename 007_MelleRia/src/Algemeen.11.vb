@@ -136,7 +136,7 @@ Partial Public Class Algemeen
         Loop
         lsTerug = lsTerug & lsAdd
 
-        lsAdd = Day(ldDatum).ToString
+        lsAdd = DateAndTime.Day(ldDatum).ToString
         Do Until Len(lsAdd) >= 2
             lsAdd = "0" & lsAdd
         Loop

@@ -250,7 +250,7 @@ Partial Public Class Algemeen
         Return blnReturn
     End Function
 
-    Private Function ImportDatabaseFile(ByVal strDatabaseFullPad As String, ByVal strLanguageFile() As String, ByVal strMyVersion As String, ByRef MyProgress As Voortgang) As String
+    Private Function ImportDatabaseFile(ByVal strDatabaseFullPad As String, ByVal strLanguageFile() As String, ByVal strMyVersion As String, ByRef MyProgress As RALVORIA.General.Voortgang) As String
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -347,7 +347,7 @@ Partial Public Class Algemeen
     ''' over from the backup into the new file, and CmrRmtgSs runs on the result. True is returned
     ''' only when both of the last two steps succeed.
     ''' </summary>
-    Private Function ReplaceDatabaseFile(ByVal strDatabaseFullFilePad As String, ByVal strMyVersion As String, ByRef MyProgress As Voortgang, ByVal strLanguageFile() As String) As Boolean
+    Private Function ReplaceDatabaseFile(ByVal strDatabaseFullFilePad As String, ByVal strMyVersion As String, ByRef MyProgress As RALVORIA.General.Voortgang, ByVal strLanguageFile() As String) As Boolean
 
         Dim strDoelBestand As String
         Dim strBackupBestand As String

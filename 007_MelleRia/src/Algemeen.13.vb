@@ -161,13 +161,13 @@ Partial Public Class Algemeen
     ''' <summary>
     ''' AnlMons is the name used for matching. Index is the key that analysis results refer to.
     ''' </summary>
-    Public Structure DefAnalysemonsters1
+    Public Structure DefAnalysemonstersBlootstelling
         Dim AnlMons As String
         Dim Index As Integer
         Dim BepalingsSoort As Integer
     End Structure
 
-    Private Structure DefAnalyseResultaten1
+    Private Structure DefAnalyseResultatenBlootstelling
         ''' <summary>
         ''' Holds the Index of the analysis monster that this result belongs to.
         ''' </summary>

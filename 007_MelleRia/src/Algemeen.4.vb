@@ -146,6 +146,7 @@ Partial Public Class Algemeen
         ldKritischeGrensDiskRuimte = 1
         lsBOnderzoekAdviesSetYesOptionAuto = Loader.ResourceLoader.DecryptString(5918)
         lsBonderzoekAdviesDisable0OptionSetting = Loader.ResourceLoader.DecryptString(5924)
+        ReadIniAlgemeenComputer()
 
         Dim lio As iniFile = Nothing
         Try

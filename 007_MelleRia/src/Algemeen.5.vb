@@ -37,6 +37,10 @@ Partial Public Class Algemeen
                     lsShowMeldingFormulierNaLAVSMelding = "Vragen"
                 End If
                 ini.WriteString("Algemeen", "lsShowMeldingFormulierNaLAVSMelding", lsShowMeldingFormulierNaLAVSMelding)
+                ini.WriteString("Algemeen", "CompanyName", CompanyName)
+                ini.WriteString("Algemeen", "CompanyGCSID", CompanyGCSID)
+                ini.WriteString("Algemeen", "PostcodeNLAPIKey", PostcodeNLAPIKey)
+                ini.WriteString("Algemeen", "PostcodeNLAPISecret", PostcodeNLAPISecret)
             End If
 
             ini.WriteString("Algemeen", "lsBlootstellingHechtgebondenMateriaal", lsBlootstellingHechtgebondenMateriaal)

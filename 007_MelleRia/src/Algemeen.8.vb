@@ -283,7 +283,7 @@ Partial Public Class Algemeen
                         End If
 
                         ' This runs before any count is written to the row.
-                        CalculatePendingCounts()
+                        CalculateExposureTotals()
                         ' Every third column from the first takes a group count, Group6 down to
                         ' Group1, each in the order Other, MatchA, MatchB, MatchC. The other
                         ' columns take the PendingCounter whose number is the column's position.
