@@ -33,9 +33,8 @@ Partial Public Class Algemeen
             ' This assumes a 4-character extension such as ".jpg": "a.jpg" becomes "a_Thumb.jpg".
             lsFotonaamThumb = lsFile.Substring(0, lsFile.Length - 4) & "_Thumb" & lsFile.Substring(lsFile.Length - 4)
         End If
-        ' Only a forward slash counts as a path here. Any name without one gets the project folder
-        ' prefixed.
-        If lsFile.IndexOf("/") = -1 Then
+        ' A name without a folder gets the project folder prefixed.
+        If lsFile.IndexOf("\") = -1 Then
             lsFotonaamThumb = lsDirProjectAktueel & lsFotonaamThumb
         End If
 
@@ -71,7 +70,7 @@ Partial Public Class Algemeen
 
             Try
                 Dim oThumbPic As System.Drawing.Image
-                oThumbPic = Drawing.Image.FromFile(lsFile)
+                oThumbPic = Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(lsFile)))
                 Dim lnRatio As Double = 1
                 Dim lnJPGWidth As Integer = oThumbPic.Width
                 Dim lnJPGHeight As Integer = oThumbPic.Height
@@ -97,7 +96,9 @@ Partial Public Class Algemeen
                 End If
                 Dim oBitmap As New Drawing.Bitmap(oThumbPic, lngWidth, lnHeight)
                 ' The file is always written as JPEG, whatever extension the name carries.
-                oBitmap.Save(lsFotonaamThumb, System.Drawing.Imaging.ImageFormat.Jpeg)
+                Using loThumbFile As New IO.FileStream(lsFotonaamThumb, IO.FileMode.Create)
+                    oBitmap.Save(loThumbFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
                 oThumbPic.Dispose()
 
                 oBitmap.Dispose()

@@ -168,6 +168,7 @@ ErrorFileOpen:
                 ' existing file. ReadTCPConfig finds it only when called with this file name.
                 FileStream = New System.IO.FileStream(DirConfigCentral & "TCPConfig.cfg", IO.FileMode.Create)
                 StreamWriter = New System.IO.StreamWriter(FileStream)
+                StreamWriter.NewLine = vbCrLf
                 StreamWriter.WriteLine(CStr(PPCPort))
                 StreamWriter.WriteLine(CStr(FTPPortDefault))
                 StreamWriter.WriteLine(ServerIP)
