@@ -1,0 +1,147 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports MelleRia
+Imports Xunit
+
+Namespace MelleRiaTests
+
+    ' Forms need a display: run under xvfb-run.
+    Public Class FormsTests
+        Implements IDisposable
+
+        Private ReadOnly msTemp As String = Path.Combine(Path.GetTempPath, "melleria_" & Guid.NewGuid.ToString("N"))
+
+        Public Sub New()
+            Directory.CreateDirectory(msTemp)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Directory.Delete(msTemp, True)
+        End Sub
+
+        ' A delimited order: fields 0-28, the number of results in 29, then per result ten fields
+        ' from 30 (description, code, value).
+        Private Function OrderFile() As String
+            Dim lsFields(52) As String
+            For i As Integer = 0 To 52
+                lsFields(i) = ""
+            Next
+            lsFields(0) = "Dr. Jansen"
+            lsFields(1) = "P. de Vries"
+            lsFields(4) = "0000-00-00"
+            lsFields(28) = "Synlab"
+            lsFields(29) = "2"
+            lsFields(30) = "Chrysotiel" : lsFields(31) = "A1" : lsFields(32) = "Aangetoond"
+            lsFields(40) = "Amosiet" : lsFields(41) = "A2" : lsFields(42) = "Niet aangetoond"
+            File.WriteAllText(Path.Combine(msTemp, "order.txt"), String.Join("|", lsFields))
+            Return msTemp & "\order.txt"
+        End Function
+
+        <Fact>
+        Public Sub InzienLabOpdrachtShowsAndSavesOrder()
+            Using loForm As New InzienLabOpdracht
+                loForm.BestandsnaamOpdrachtbestand = OrderFile()
+                loForm.Laboratorium = "Lab Noord"
+                loForm.Projnaam = "Hal 3"
+                loForm.DatumAanmaak = "LAB-17"
+                Assert.Equal("", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+                loForm.Show()
+                Application.DoEvents()
+
+                Dim lsShown As String = loForm.DocumentTextControl.Text
+                Assert.Contains("Laboratorium: Lab Noord", lsShown)
+                Assert.Contains("Projectnaam: Hal 3", lsShown)
+                Assert.Contains("Aanvragende arts:" & vbTab & "Dr. Jansen", lsShown)
+                Assert.Contains("Geboortedatum:" & vbTab & "Onbekend", lsShown)
+                ' For this laboratory each result value is marked " (*)".
+                Assert.Contains("A1" & vbTab & "Chrysotiel" & vbTab & "Aangetoond (*)", lsShown)
+                Assert.Contains("A2" & vbTab & "Amosiet" & vbTab & "Niet aangetoond (*)", lsShown)
+                Assert.Equal(3, loForm.DocumentTextControl.TableRows(200))
+
+                Dim lsSaved As String = File.ReadAllText(Path.Combine(msTemp, "Labo", "order.doc"))
+                Assert.Contains("Amosiet", lsSaved)
+                loForm.Close()
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub InzienLabOpdrachtReportsUnreadableOrders()
+            Using loForm As New InzienLabOpdracht
+                loForm.BestandsnaamOpdrachtbestand = msTemp & "\ontbreekt.txt"
+                Assert.Equal("Onmogelijk om het bestand te openen.", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+                File.WriteAllText(Path.Combine(msTemp, "order.xml"), "<ORDER/>")
+                loForm.BestandsnaamOpdrachtbestand = msTemp & "\order.xml"
+                loForm.XSDOpdrachtbestandToUse = ""
+                Assert.Equal("De opdracht kan niet gelezen worden.", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+            End Using
+            Assert.False(Directory.Exists(Path.Combine(msTemp, "Labo")))
+        End Sub
+
+        <Fact>
+        Public Sub AboutShowsTheTextsItIsGiven()
+            Using loForm As New About
+                loForm.Title = "TelneVio"
+                loForm.InformationHeader = "Over TelneVio"
+                loForm.Information2 = "Versie 1.0"
+                loForm.ButtonOK = "Sluiten"
+                loForm.Show()
+                Application.DoEvents()
+                Assert.Equal("Over TelneVio", loForm.Text)
+                Assert.Equal("TelneVio", loForm.TitleLabel.Text)
+                Assert.Equal("Versie 1.0", loForm.BodyLabel.Text)
+                loForm.OkButton.PerformClick()
+                Application.DoEvents()
+                Assert.False(loForm.Visible)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub LicentieInfoOpensOnlyWithActivation()
+            Using loForm As New LicentieInfo
+                loForm.SoftwareNaam = "TelneVio"
+                loForm.ProductVersion = "1.0"
+                loForm.SerialNumber = "S-42"
+                loForm.Show()
+                Application.DoEvents()
+                Assert.False(loForm.Visible)
+                Assert.Equal("isvolwaardeversie!", loForm.GetResult)
+            End Using
+            Using loForm As New LicentieInfo
+                loForm.Activation = "Licentie-activatie"
+                loForm.SoftwareNaam = "TelneVio"
+                loForm.ProductVersion = "1.0"
+                loForm.SerialNumber = "S-42"
+                loForm.FlagLicentieAanpassen = "!licentieaanpassen-info!"
+                loForm.Show()
+                Application.DoEvents()
+                Assert.True(loForm.Visible)
+                Assert.Equal("TelneVio 1.0", loForm.TitleLabel.Text)
+                Assert.Equal("S-42", loForm.Info0Label.Text)
+                loForm.OkButton.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("ok", loForm.GetResult)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub LicentieChangeNeedsActivationAndKeepsCryptoLicences()
+            Using loForm As New LicentieChange
+                loForm.Activation = "ACTIVATION_CODE_PLACEHOLDER"
+                loForm.Show()
+                Application.DoEvents()
+                Assert.Equal("NOACTIVATION", loForm.GetResult)
+            End Using
+            Using loForm As New LicentieChange
+                loForm.Activation = "Licentie-activatie"
+                loForm.UitTeVoerenActie = "Licentie Aanpassen 12345"
+                loForm.Show()
+                Application.DoEvents()
+                loForm.ChangeButton.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("licentie-type-nietondersteund", loForm.GetResult)
+            End Using
+        End Sub
+
+    End Class
+
+End Namespace
