@@ -64,6 +64,48 @@ Namespace MelleRiaTests
             End Using
         End Sub
 
+        ' An XML order and the offer catalogue, each with a schema written from the same tables.
+        Private Sub WriteXmlOrder(ByVal liResultaten As Integer)
+            Dim loOrder As New DataSet("ORDER")
+            loOrder.Tables.Add("ORDER_REF").Columns.AddRange({New DataColumn("AANVR_ARTS"), New DataColumn("PAT_NAAM_VOORNAAM"), New DataColumn("AARD_ONDERZOEK")})
+            loOrder.Tables.Add("ORDER_BRON_CDA").Columns.AddRange({New DataColumn("RES_UNIEKID"), New DataColumn("RES_CODE"), New DataColumn("RES_NAAM"), New DataColumn("RES_WAARDE")})
+            loOrder.Tables.Add("ORDER_LABO_CDA").Columns.AddRange({New DataColumn("RES_UNIEKID"), New DataColumn("LABOID")})
+            loOrder.Tables.Add("ORDER_TEGEN").Columns.AddRange({New DataColumn("LABOID"), New DataColumn("CODE")})
+            loOrder.Tables("ORDER_REF").Rows.Add("Dr. Jansen", "P. de Vries", "Asbest")
+            For i As Integer = 1 To liResultaten
+                loOrder.Tables("ORDER_BRON_CDA").Rows.Add("U" & i, "C" & i, "Monster " & i, "0,1")
+            Next
+            loOrder.Tables("ORDER_LABO_CDA").Rows.Add("U1", "L1")
+            loOrder.Tables("ORDER_TEGEN").Rows.Add("L1", "A1")
+            loOrder.Tables("ORDER_TEGEN").Rows.Add("L1", "B2")
+            loOrder.WriteXmlSchema(Path.Combine(msTemp, "order.xsd"))
+            loOrder.WriteXml(Path.Combine(msTemp, "order.xml"))
+            Dim loAanbod As New DataSet("AANBOD")
+            loAanbod.Tables.Add("ANALYSE").Columns.AddRange({New DataColumn("CODE"), New DataColumn("OMSCHRIJVING")})
+            loAanbod.Tables("ANALYSE").Rows.Add("a1", "Glucose")
+            loAanbod.WriteXmlSchema(Path.Combine(msTemp, "aanbod.xsd"))
+            loAanbod.WriteXml(Path.Combine(msTemp, "aanbod.xml"))
+        End Sub
+
+        <Fact>
+        Public Sub InzienLabOpdrachtShowsXmlOrderWithCatalogueTexts()
+            WriteXmlOrder(12)
+            Using loForm As New InzienLabOpdracht
+                loForm.BestandsnaamOpdrachtbestand = msTemp & "\order.xml"
+                loForm.XSDOpdrachtbestandToUse = msTemp & "\order.xsd"
+                loForm.Aanbodbestand = "aanbod.xml"
+                loForm.AanbodbestandXSD = msTemp & "\aanbod.xsd"
+                Assert.Equal("", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+                Dim lsShown As String = loForm.DocumentTextControl.Text
+                Assert.Contains("Patient:" & vbTab & "P. de Vries", lsShown)
+                Assert.Contains("Onderzoek: U12", lsShown)
+                ' Codes linked to the result are shown through the catalogue where it has them.
+                Assert.Contains(vbTab & "Glucose, B2" & vbLf, lsShown)
+                Assert.True(loForm.DocumentTextControl.CurrentPages > 1)
+                Assert.True(File.Exists(Path.Combine(msTemp, "Labo", "order.doc")))
+            End Using
+        End Sub
+
         <Fact>
         Public Sub InzienLabOpdrachtReportsUnreadableOrders()
             Using loForm As New InzienLabOpdracht
