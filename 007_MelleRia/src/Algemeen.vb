@@ -364,8 +364,8 @@ Partial Public Class Algemeen
 
         lsProjectCode = ""
         If lsType.IndexOf("(") > -1 Then
-            lsProjectCode = lsType.Substring(lsType.IndexOf("(") + 1)
-            lsType = lsType.Substring(0, lsType.IndexOf(")"))
+            lsProjectCode = lsType.Substring(lsType.IndexOf("(") + 1).Replace(")", "")
+            lsType = lsType.Substring(0, lsType.IndexOf("("))
         End If
 
 

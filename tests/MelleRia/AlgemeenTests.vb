@@ -142,6 +142,21 @@ Namespace MelleRiaTests
         End Sub
 
         <Fact>
+        Public Sub TypeMonsterCodesAndTextsConvert()
+            Dim loAlgemeen = NewAlgemeen()
+            loAlgemeen.lsBlootstellingHechtgebondenMateriaal = "Materiaal"
+            loAlgemeen.lsBlootstellingHechtgebondenLucht = "Lucht"
+            loAlgemeen.lsBlootstellingHechtgebondenKleef = "Kleef"
+            loAlgemeen.lsBlootstellingMethodeBepalen = "Methode"
+            Assert.Equal("Lucht", loAlgemeen.TypeMonsterCodeToTekst("B"))
+            Assert.Equal("Methode [P1]", loAlgemeen.TypeMonsterCodeToTekst("M(P1)"))
+            Assert.Equal("ONBEKEND", loAlgemeen.TypeMonsterCodeToTekst("X"))
+            Assert.Equal("H", loAlgemeen.TypeMonsterTekstToCode("KLEEF"))
+            Assert.Equal("ONBEKEND", loAlgemeen.TypeMonsterTekstToCode("Methode [P1]"))
+            Assert.Equal("", NewAlgemeen("J").TypeMonsterCodeToTekst("B"))
+        End Sub
+
+        <Fact>
         Public Sub CreateThumbOfPictureScalesIntoThumbnailsFolder()
             Dim lsProject As String = Folder("project").TrimEnd("/"c) & "\"
             Using loBitmap As New Bitmap(800, 400)
