@@ -37,6 +37,10 @@ Partial Public Class Algemeen
                     lsShowMeldingFormulierNaLAVSMelding = "Vragen"
                 End If
                 ini.WriteString("Algemeen", "lsShowMeldingFormulierNaLAVSMelding", lsShowMeldingFormulierNaLAVSMelding)
+                ini.WriteString("Algemeen", "CompanyName", CompanyName)
+                ini.WriteString("Algemeen", "CompanyGCSID", CompanyGCSID)
+                ini.WriteString("Algemeen", "PostcodeNLAPIKey", PostcodeNLAPIKey)
+                ini.WriteString("Algemeen", "PostcodeNLAPISecret", PostcodeNLAPISecret)
             End If
 
             ini.WriteString("Algemeen", "lsBlootstellingHechtgebondenMateriaal", lsBlootstellingHechtgebondenMateriaal)
@@ -164,6 +168,7 @@ ErrorFileOpen:
                 ' existing file. ReadTCPConfig finds it only when called with this file name.
                 FileStream = New System.IO.FileStream(DirConfigCentral & "TCPConfig.cfg", IO.FileMode.Create)
                 StreamWriter = New System.IO.StreamWriter(FileStream)
+                StreamWriter.NewLine = vbCrLf
                 StreamWriter.WriteLine(CStr(PPCPort))
                 StreamWriter.WriteLine(CStr(FTPPortDefault))
                 StreamWriter.WriteLine(ServerIP)
