@@ -180,28 +180,28 @@ Public Class CryptoLicensingClass
             If ierr = 0 Then          ' niet springen naar eind.
                 '
                 A = StrDup(784, vbNullChar)
-                MidStmtStr(A, 1, 1, ChrW(1))
-                MidStmtStr(A, 8, 1, vbNullChar)
+                Mid(A, 1, 1) = ChrW(1)
+                Mid(A, 8, 1) = vbNullChar
                 If i = 1 Then
-                    MidStmtStr(A, 17, 1, Chr(i))
+                    Mid(A, 17, 1) = Chr(i)
                 ElseIf i = -1 Then
                     ' Position 17 holds the drive number as the letter minus "@", so C gives 67 -
                     ' 64 = 3.
-                    MidStmtStr(A, 17, 1, Chr(Asc(UCase(Left(CurDir(), 1))) - Asc("@")))
+                    Mid(A, 17, 1) = Chr(Asc(UCase(Left(CurDir(), 1))) - Asc("@"))
                 Else
-                    MidStmtStr(A, 17, 1, Chr(Asc(UCase(Left(CurDir(), 1))) - Asc("@")))
+                    Mid(A, 17, 1) = Chr(Asc(UCase(Left(CurDir(), 1))) - Asc("@"))
                 End If
                 ' LicentieNaamLengte must equal the name length so the NUL lands right after it.
                 ' Only the first 9 characters are read back as the .cry file name.
-                MidStmtStr(A, 19, liLicenseNameLength + 1, lsLicenseName & vbNullChar)
-                MidStmtStr(A, 33, 1, ChrW(1))
-                MidStmtStr(A, 34, 1, vbNullChar)
-                MidStmtStr(A, 39, 1, ChrW(2))  'Execution
-                MidStmtStr(A, 41, 1, ChrW(1))
-                MidStmtStr(A, 48, 1, vbNullChar)
-                MidStmtStr(A, 102, 1, vbNullChar)
-                MidStmtStr(A, 113, 1, ChrW(6))
-                MidStmtStr(A, 114, 6, "ARABAS")         '<= ORG.bbi
+                Mid(A, 19, liLicenseNameLength + 1) = lsLicenseName & vbNullChar
+                Mid(A, 33, 1) = ChrW(1)
+                Mid(A, 34, 1) = vbNullChar
+                Mid(A, 39, 1) = ChrW(2)  'Execution
+                Mid(A, 41, 1) = ChrW(1)
+                Mid(A, 48, 1) = vbNullChar
+                Mid(A, 102, 1) = vbNullChar
+                Mid(A, 113, 1) = ChrW(6)
+                Mid(A, 114, 6) = "ARABAS"         '<= ORG.bbi
 
                 '             -------------------------------------------------------------------------
                 VERPROT32CALL_Cryptolicensing(A, ProperPath(l), lsAppLicense)
@@ -328,10 +328,10 @@ BBIVOO24: ' EDP EXPIRED OF TAMPERED
         ie = 3
         cb = 0
         B = StrDup(ib, vbNullChar)
-        MidStmtStr(B, ic, 1, ChrW(1))
-        MidStmtStr(B, ie, 1, vbNullChar)
-        MidStmtStr(B, 8, 1, ChrW(1))
-        MidStmtStr(B, cb + 19, liLicenseNameLength + 1, lsLicenseName & vbNullChar)
+        Mid(B, ic, 1) = ChrW(1)
+        Mid(B, ie, 1) = vbNullChar
+        Mid(B, 8, 1) = ChrW(1)
+        Mid(B, cb + 19, liLicenseNameLength + 1) = lsLicenseName & vbNullChar
         '            ---------------------------------------------------------------------------
         VERNLW32CALL_Cryptolicensing(B, ProperPath(l), lsAppLicense)
         '            ---------------------------------------------------------------------------
@@ -346,7 +346,7 @@ BBIVOO24: ' EDP EXPIRED OF TAMPERED
 
                 ' Restore execution!
                 'Executions reduceren
-                MidStmtStr(A, 39, 1, ChrW(1))
+                Mid(A, 39, 1) = ChrW(1)
                 If gbMakeDataDump Then
                     ToDump("Restore executions")
                 End If
@@ -363,7 +363,7 @@ BBIVOO24: ' EDP EXPIRED OF TAMPERED
             If Asc(Mid(B, 7, 1)) = 0 Then
             Else
                 'Executions reduceren
-                MidStmtStr(A, 39, 1, ChrW(1))
+                Mid(A, 39, 1) = ChrW(1)
                 '---
                 VERPROT32CALL_Cryptolicensing(A, ProperPath(l), lsAppLicense)
                 BBICryptolicensingSub = "ERROR_MAXGEBRUIKERS"
@@ -503,7 +503,7 @@ BBISSS2:
             End If
 
             If ierr = 1 Then
-                MidStmtStr(A, 2, 1, vbNullChar)
+                Mid(A, 2, 1) = vbNullChar
                 If gbMakeDataDump Then
                     ToDump("VERPROT32CALL_Cryptolicensing Exit B")
                 End If
@@ -511,7 +511,7 @@ BBISSS2:
             Else
                 ' 255 is provisional here. Later failures overwrite it, and the final 255 is
                 ' written only after all steps.
-                MidStmtStr(A, 2, 1, Chr(255))
+                Mid(A, 2, 1) = Chr(255)
                 lsResult = ""
 
                 ' The first nonblank line is the license code. A file with only blank lines ends
@@ -533,7 +533,7 @@ BBISSS2:
                 End If
 
                 If IsNothing(lsResult) OrElse lsResult.Trim = "" Then
-                    MidStmtStr(A, 2, 1, ChrW(7))
+                    Mid(A, 2, 1) = ChrW(7)
                     '<Wrong User Name>
                     If gbMakeDataDump Then
                         ToDump("VERPROT32CALL_Cryptolicensing Exit NO CRYPTOLICENSE CODE from file")
@@ -610,7 +610,7 @@ BBISSS2:
             '-----------------------------------------------------------------------
             ' Register missing
             If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H4) = &H4 Then
-                MidStmtStr(A, 2, 1, vbNullChar)
+                Mid(A, 2, 1) = vbNullChar
                 If gbMakeDataDump Then
                     ToDump("VERPROT32CALL_Cryptolicensing Exit C")
                 End If
@@ -620,7 +620,7 @@ BBISSS2:
             '-----------------------------------------------------------------------
             ' Not found
             If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H8) = &H8 Then
-                MidStmtStr(A, 2, 1, ChrW(5))
+                Mid(A, 2, 1) = ChrW(5)
                 '<NOT FOUND>
                 If gbMakeDataDump Then
                     ToDump("VERPROT32CALL_Cryptolicensing Exit E")
@@ -631,7 +631,7 @@ BBISSS2:
             '-----------------------------------------------------------------------
             ' Not in domain for network license
             If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H40000) <> 0 Then
-                MidStmtStr(A, 2, 1, ChrW(2))
+                Mid(A, 2, 1) = ChrW(2)
                 If gbMakeDataDump Then
                     ToDump("VERPROT32CALL_Cryptolicensing Exit F")
                 End If
@@ -642,7 +642,7 @@ BBISSS2:
             ' Machine does not match
             If gbOntwikkelomgeving = False Then
                 If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H20000) <> 0 Then
-                    MidStmtStr(A, 2, 1, ChrW(3))
+                    Mid(A, 2, 1) = ChrW(3)
                     If gbMakeDataDump Then
                         ToDump("VERPROT32CALL_Cryptolicensing Exit G")
                     End If
@@ -653,7 +653,7 @@ BBISSS2:
             '-----------------------------------------------------------------------
             ' Max network machines
             If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H100000) <> 0 Then
-                MidStmtStr(A, 2, 1, ChrW(4))
+                Mid(A, 2, 1) = ChrW(4)
                 If gbMakeDataDump Then
                     ToDump("VERPROT32CALL_Cryptolicensing Exit H")
                 End If
@@ -703,7 +703,7 @@ BBISSS2:
         End If
 
         If itel > 1 Or iactivations > 0 Then
-            MidStmtStr(A, 2, 1, ChrW(1))
+            Mid(A, 2, 1) = ChrW(1)
             If gbMakeDataDump Then
                 ToDump("VERPROT32CALL_Cryptolicensing Exit D")
             End If
@@ -723,13 +723,13 @@ BBISSS2:
                 ToDump("Waarde Chr(0)")
             End If
 
-            MidStmtStr(A, 3, 1, ChrW(1))
-            MidStmtStr(A, 49, 10, Left(Trim(Left(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID), 10)) & "          ", 10))
+            Mid(A, 3, 1) = ChrW(1)
+            Mid(A, 49, 10) = Left(Trim(Left(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID), 10)) & "          ", 10)
             If Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) > 10 Then
-                MidStmtStr(A, 65, 1, Chr(Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10))
-                MidStmtStr(A, 66, Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10, Mid(CryptoLicensingControlForm.AxCryptoLicense1.ID, 11, Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10))
+                Mid(A, 65, 1) = Chr(Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10)
+                Mid(A, 66, Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10) = Mid(CryptoLicensingControlForm.AxCryptoLicense1.ID, 11, Len(Trim(CryptoLicensingControlForm.AxCryptoLicense1.ID)) - 10)
             Else
-                MidStmtStr(A, 65, 1, vbNullChar)
+                Mid(A, 65, 1) = vbNullChar
             End If
 
         ElseIf Mid(A, 48, 1) = ChrW(1) Then
@@ -737,19 +737,19 @@ BBISSS2:
                 ToDump("Waarde Chr(1)")
             End If
 
-            MidStmtStr(A, 3, 1, vbNullChar)
+            Mid(A, 3, 1) = vbNullChar
         ElseIf Mid(A, 48, 1) = ChrW(2) Then
             If gbMakeDataDump Then
                 ToDump("Waarde Chr(2)")
             End If
 
-            MidStmtStr(A, 3, 1, vbNullChar)
+            Mid(A, 3, 1) = vbNullChar
         ElseIf Mid(A, 48, 1) = ChrW(3) Then
             If gbMakeDataDump Then
                 ToDump("Waarde Chr(3)")
             End If
 
-            MidStmtStr(A, 3, 1, vbNullChar)
+            Mid(A, 3, 1) = vbNullChar
         End If      '<= VALID SCHOOL SERIAL #
         '-------------------------------------------------------------------------
         If gbMakeDataDump Then
@@ -766,18 +766,18 @@ BBISSS2:
                 ToDump("HasUserData=" & Left(CryptoLicensingControlForm.AxCryptoLicense1.UserData & "               ", 15))
             End If
 
-            MidStmtStr(A, 145, 1, ChrW(15)) '<= LEMTH,15
-            MidStmtStr(A, 146, 15, Left(CryptoLicensingControlForm.AxCryptoLicense1.UserData & "               ", 15))
+            Mid(A, 145, 1) = ChrW(15) '<= LEMTH,15
+            Mid(A, 146, 15) = Left(CryptoLicensingControlForm.AxCryptoLicense1.UserData & "               ", 15)
             ' Position 12 is cleared in both branches.
-            MidStmtStr(A, 12, 1, vbNullChar)          '<= BBI found and renewed!
+            Mid(A, 12, 1) = vbNullChar          '<= BBI found and renewed!
         Else
             If gbMakeDataDump Then
                 ToDump("HasUserData=FALSE")
             End If
 
-            MidStmtStr(A, 145, 1, vbNullChar)
+            Mid(A, 145, 1) = vbNullChar
             'set to default.
-            MidStmtStr(A, 12, 1, vbNullChar)          '<= BBI found and renewed!
+            Mid(A, 12, 1) = vbNullChar          '<= BBI found and renewed!
         End If      '<= VALID (SCHOOL) USER STRING FOUND
         '-------------------------------------------------------------------------
         '-------------------------------------------------------------------------
@@ -798,7 +798,7 @@ BBIVOO22:
                     ToDump("IsEvaluationTampered=True")
                 End If
 
-                MidStmtStr(A, 108, 1, ChrW(2))
+                Mid(A, 108, 1) = ChrW(2)
                 CryptoLicensingControlForm.AxCryptoLicense1.StorageMode = LogicNPLicensing.LicenseStorageMode.lsmFile
                 CryptoLicensingControlForm.AxCryptoLicense1.FileStoragePath = lsCryFile
                 CryptoLicensingControlForm.AxCryptoLicense1.Remove()
@@ -809,23 +809,23 @@ BBIVOO22:
                     ToDump("IsEvaluationExpired=True")
                 End If
 
-                MidStmtStr(A, 108, 1, ChrW(1))
+                Mid(A, 108, 1) = ChrW(1)
             Else
                 If gbMakeDataDump Then
                     ToDump("IsEvaluationTampered=FALSE en IsEvaluationExpired=FALSE")
                 End If
 
-                MidStmtStr(A, 108, 1, vbNullChar)
+                Mid(A, 108, 1) = vbNullChar
             End If
-            MidStmtStr(A, 107, 1, ChrW(1))      ' LDP max usage days uitlezen
+            Mid(A, 107, 1) = ChrW(1)      ' LDP max usage days uitlezen
             ' Remaining usage days are split the same way, low byte at 103 and high byte at 104.
             ' For example, 300 gives 44 and 1.
             iactivations = CInt(CSng(CryptoLicensingControlForm.AxCryptoLicense1.RemainingUsageDays))
             ' ONTLEED HET GETAL 'iactivations' IN TWEE HELFTEN A EN B !!!
             iresult = iactivations \ 256
             ierr = iactivations - iresult * 256
-            MidStmtStr(A, 103, 1, Chr(ierr))     ' Integer eind datum
-            MidStmtStr(A, 104, 1, Chr(iresult))
+            Mid(A, 103, 1) = Chr(ierr)     ' Integer eind datum
+            Mid(A, 104, 1) = Chr(iresult)
 
             If gbMakeDataDump Then
                 ToDump("Remaining days for LDP: " & Chr(ierr).ToString & "   " & Chr(iresult).ToString)
@@ -836,7 +836,7 @@ BBIVOO22:
                 ToDump("HasMaxUsageDays=False")
             End If
 
-            MidStmtStr(A, 107, 1, vbNullChar)
+            Mid(A, 107, 1) = vbNullChar
         End If
         '-------------------------------------------------------------------------
         '-------------------------------------------------------------------------
@@ -850,19 +850,19 @@ BBIVOO22:
                 ToDump("HasMaxExecutions=TRUE")
             End If
 
-            MidStmtStr(A, 7, 1, ChrW(1))
+            Mid(A, 7, 1) = ChrW(1)
             If CryptoLicensingControlForm.AxCryptoLicense1.RemainingExecutions = 0 Then        ' LEP STATUS . . .
                 If gbMakeDataDump Then
                     ToDump("Status 1")
                 End If
 
-                MidStmtStr(A, 37, 1, ChrW(1))
+                Mid(A, 37, 1) = ChrW(1)
             Else
                 If gbMakeDataDump Then
                     ToDump("Status Overige")
                 End If
 
-                MidStmtStr(A, 37, 1, vbNullChar)
+                Mid(A, 37, 1) = vbNullChar
             End If
 
             ' Remaining executions are stored low byte first, at 35 then 36. For example, 300
@@ -871,14 +871,14 @@ BBIVOO22:
 
             iresult = iactivations \ 256
             ierr = iactivations - iresult * 256
-            MidStmtStr(A, 35, 1, Chr(ierr))   'Integer 
-            MidStmtStr(A, 36, 1, Chr(iresult))
+            Mid(A, 35, 1) = Chr(ierr)   'Integer 
+            Mid(A, 36, 1) = Chr(iresult)
         Else
             If gbMakeDataDump Then
                 ToDump("HasMaxExecutions=FALSE")
             End If
 
-            MidStmtStr(A, 7, 1, vbNullChar)
+            Mid(A, 7, 1) = vbNullChar
         End If
         '-------------------------------------------------------------------------
         '-------------------------------------------------------------------------
@@ -899,7 +899,7 @@ BBIVOO21:
                     ToDump("Status 1")
                 End If
 
-                MidStmtStr(A, 38, 1, ChrW(2))
+                Mid(A, 38, 1) = ChrW(2)
 
                 CryptoLicensingControlForm.AxCryptoLicense1.StorageMode = LogicNPLicensing.LicenseStorageMode.lsmFile
                 CryptoLicensingControlForm.AxCryptoLicense1.FileStoragePath = lsCryFile
@@ -911,20 +911,20 @@ BBIVOO21:
                     ToDump("Status 2")
                 End If
 
-                MidStmtStr(A, 38, 1, ChrW(1))
+                Mid(A, 38, 1) = ChrW(1)
             Else
                 If gbMakeDataDump Then
                     ToDump("Status Overige")
                 End If
 
-                MidStmtStr(A, 38, 1, vbNullChar)
+                Mid(A, 38, 1) = vbNullChar
             End If
 
             If gbMakeDataDump Then
                 ToDump("Trace A")
             End If
 
-            MidStmtStr(A, 40, 1, ChrW(1))           ' EDP FLAG
+            Mid(A, 40, 1) = ChrW(1)           ' EDP FLAG
 
             If gbMakeDataDump Then
                 ToDump("Trace B")
@@ -943,10 +943,10 @@ BBIVOO21:
             iactivations = CInt(CSng(Mid(datestring, 7, 4)))   'Year eind datum
             iresult = iactivations \ 256
             ierr = iactivations - iresult * 256
-            MidStmtStr(A, 43, 1, Chr(iresult))     ' Integer eind datum
-            MidStmtStr(A, 44, 1, Chr(ierr))
-            MidStmtStr(A, 45, 1, Chr(CSng(Mid(datestring, 1, 2))))
-            MidStmtStr(A, 46, 1, Chr(CSng(Mid(datestring, 4, 2))))
+            Mid(A, 43, 1) = Chr(iresult)     ' Integer eind datum
+            Mid(A, 44, 1) = Chr(ierr)
+            Mid(A, 45, 1) = Chr(CSng(Mid(datestring, 1, 2)))
+            Mid(A, 46, 1) = Chr(CSng(Mid(datestring, 4, 2)))
 
             If gbMakeDataDump Then
                 ToDump("Trace C")
@@ -956,7 +956,7 @@ BBIVOO21:
                 ToDump("HasDateExpires=FALSE")
             End If
 
-            MidStmtStr(A, 40, 1, vbNullChar)              ' EDP flag
+            Mid(A, 40, 1) = vbNullChar              ' EDP flag
         End If
 
         If gbMakeDataDump Then
@@ -965,7 +965,7 @@ BBIVOO21:
 
 
         ' Written only after every check and copy above has finished.
-        MidStmtStr(A, 2, 1, Chr(255))
+        Mid(A, 2, 1) = Chr(255)
 
         If gbMakeDataDump Then
             ToDump("VERPROT32CALL_Cryptolicensing Exit Correct!")
@@ -1034,7 +1034,7 @@ BBIERR:              'ER IS EEN FOUTLEZING OMTRENT DE SCHOOLNAAM VASTGESTELD
             If gbMakeDataDump Then
                 ToDump("VERNLW32CALL_Cryptolicensing Exit A No URL")
             End If
-            MidStmtStr(B, 2, 1, ChrW(2))
+            Mid(B, 2, 1) = ChrW(2)
             Exit Sub
         End If
 
@@ -1042,7 +1042,7 @@ BBIERR:              'ER IS EEN FOUTLEZING OMTRENT DE SCHOOLNAAM VASTGESTELD
             If gbMakeDataDump Then
                 ToDump("VERNLW32CALL_Cryptolicensing Exit A NoFloating")
             End If
-            MidStmtStr(B, 2, 1, Chr(255))
+            Mid(B, 2, 1) = Chr(255)
             Exit Sub
         End If
 
@@ -1066,7 +1066,7 @@ BBIERR:              'ER IS EEN FOUTLEZING OMTRENT DE SCHOOLNAAM VASTGESTELD
             If gbMakeDataDump Then
                 ToDump("VERNLW32CALL_Cryptolicensing Exit C")
             End If
-            MidStmtStr(B, 2, 1, Chr(255))
+            Mid(B, 2, 1) = Chr(255)
             Exit Sub
         End If
 
@@ -1083,7 +1083,7 @@ BBIERR:              'ER IS EEN FOUTLEZING OMTRENT DE SCHOOLNAAM VASTGESTELD
             ToDump("MaxActivations=" & maxActivations.ToString)
         End If
 
-        MidStmtStr(B, 5, 1, Chr(maxActivations))           ' Zet eerst max activations     '<= BBI datum
+        Mid(B, 5, 1) = Chr(maxActivations)           ' Zet eerst max activations     '<= BBI datum
         lsLicenseMaxActivations = maxActivations.ToString
         '------------------------------------------------------------------------------------------
         If gbMakeDataDump Then
@@ -1100,25 +1100,25 @@ BBIERR:              'ER IS EEN FOUTLEZING OMTRENT DE SCHOOLNAAM VASTGESTELD
             If gbMakeDataDump Then
                 ToDump("VERNLW32CALL_Cryptolicensing Exit D")
             End If
-            MidStmtStr(B, 2, 1, ChrW(3))           '<= BBI record
+            Mid(B, 2, 1) = ChrW(3)           '<= BBI record
             Exit Sub
         Else
             ' Position 6 is cleared first, so it stays NUL if the Chr call below fails under
             ' Resume Next.
-            MidStmtStr(B, 6, 1, vbNullChar)
+            Mid(B, 6, 1) = vbNullChar
             On Error Resume Next
-            MidStmtStr(B, 6, 1, Chr(currentActivationCount))      ' WEL VASTLEGGEN (UNIQUE)
+            Mid(B, 6, 1) = Chr(currentActivationCount)      ' WEL VASTLEGGEN (UNIQUE)
             If gbMakeDataDump Then
                 ToDump("currentActivationCount=" & Chr(currentActivationCount).ToString)
             End If
             On Error GoTo 0
             If (CryptoLicensingControlForm.AxCryptoLicense1.Status And &H40) = &H40 Then
-                MidStmtStr(B, 7, 1, ChrW(1))
+                Mid(B, 7, 1) = ChrW(1)
             Else
-                MidStmtStr(B, 7, 1, vbNullChar)
+                Mid(B, 7, 1) = vbNullChar
             End If
 
-            MidStmtStr(B, 2, 1, Chr(255))
+            Mid(B, 2, 1) = Chr(255)
             If gbMakeDataDump Then
                 ToDump("VERNLW32CALL_Cryptolicensing Exit Correct!")
             End If

@@ -422,4 +422,67 @@ Partial Module Database
 
     End Sub
 
+    ''' <summary>
+    ''' The value a new project gets for a field: DefaultValue in the field's section of
+    ''' ShowHide.ini. Without SetDefaults the given default is returned.
+    ''' </summary>
+    Public Function SetDefaultValue(ByVal lsSection As String, ByVal lsDefault As String, ByVal SetDefaults As Boolean) As String
+        If Not SetDefaults OrElse IsNothing(IniFileShowHide) Then Return lsDefault
+        Return IniFileShowHide.GetString(lsSection, "DefaultValue", lsDefault)
+    End Function
+
+    ''' <summary>
+    ''' Onderwerp holds the code of its choice: "1" to "4", or "9" for anders.
+    ''' </summary>
+    Public Function SetDefaultValueOnderwerp(ByVal lsSection As String, ByVal lsDefault As String, ByVal SetDefaults As Boolean) As String
+        Dim lsValue As String = SetDefaultValue(lsSection, lsDefault, SetDefaults)
+        Select Case lsValue
+            Case "1", "2", "3", "4", "9"
+                Return lsValue
+        End Select
+        Return lsDefault
+    End Function
+
+    ''' <summary>
+    ''' Bouwwerk holds a "0" or "1" for each kind of building, in the order of its checkboxes.
+    ''' </summary>
+    Public Function SetDefaultValueBouwwerk(ByVal lsSection As String, ByVal lsDefault As String, ByVal SetDefaults As Boolean) As String
+        Dim lsValue As String = SetDefaultValue(lsSection, lsDefault, SetDefaults)
+        For Each lcChar As Char In lsValue
+            If lcChar <> "0"c And lcChar <> "1"c Then Return lsDefault
+        Next
+        Return lsValue
+    End Function
+
+    ''' <summary>
+    ''' Adds the standard notes of NotitieAfsprakenDefault.ini (central before local, as the
+    ''' configuration keeps them) to the notes of a new project.
+    ''' </summary>
+    Public Sub SetNotitieAfsprakenDefault()
+        Dim lsFile As String = gsDirConfigCentraal & "NotitieAfsprakenDefault.ini"
+        If Not System.IO.File.Exists(lsFile) Then lsFile = gsDirConfig & "NotitieAfsprakenDefault.ini"
+        If Not System.IO.File.Exists(lsFile) Then Exit Sub
+
+        Dim oIniFile As New iniFile(lsFile)
+        Dim k As Integer = 1
+        Dim lsTitel As String = oIniFile.GetString("Item1", "Titel", "")
+        While lsTitel <> ""
+            Dim lsDocument As String = oIniFile.GetString("Item" & k.ToString, "Document", "")
+            ' "[config]" stands for the config folder that holds the document.
+            If lsDocument.ToLower.StartsWith("[config]") Then
+                lsDocument = lsDocument.Substring(8)
+                If System.IO.File.Exists(gsDirConfigCentraal & lsDocument) Then
+                    lsDocument = gsDirConfigCentraal & lsDocument
+                Else
+                    lsDocument = gsDirConfig & lsDocument
+                End If
+            End If
+            giNrNotitiesAfspraken += 1
+            ReDim Preserve gsNotitiesAfspraken(giNrNotitiesAfspraken)
+            gsNotitiesAfspraken(giNrNotitiesAfspraken) = gsRALVORIAAlgemeen.Maak12Record(lsTitel, Now.ToString, lsDocument, oIniFile.GetString("Item" & k.ToString, "Opmerking", ""), Now.ToString)
+            k += 1
+            lsTitel = oIniFile.GetString("Item" & k.ToString, "Titel", "")
+        End While
+    End Sub
+
 End Module

@@ -257,5 +257,48 @@ Partial Module Opstarten
         On Error GoTo 0
     End Sub
 
+    Public Sub HideSplash()
+        CloseSplashScreens()
+    End Sub
+
+    Public Sub AddVoortgang(ByVal lsTekst As String, ByRef lvVoortgang As Voortgang)
+        If IsNothing(lvVoortgang) Then Exit Sub
+        lvVoortgang.lblVoortgang.Text = lsTekst
+        lvVoortgang.lblVoortgang.Refresh()
+        Application.DoEvents()
+        ToDump("AddVoortgang= " & lsTekst)
+    End Sub
+
+    ''' <summary>
+    ''' With the LAVS export on, warns when the PKI certificate that the LAVS configuration names
+    ''' is not in its certificate store or has expired.
+    ''' </summary>
+    Public Sub CheckPKICertificate()
+        If gsLAVSExportFlag <> "1" Then Exit Sub
+        Try
+            Dim loExport As New BRABEVIO.BRABEVIO_Export
+            loExport.Activation = "YOUR_LAVS_LICENSE_KEY"
+            loExport.SoftwareName = gsSoftwareNaam
+            loExport.DirConfigCentraal = gsDirConfigCentraal
+            loExport.DirConfig = gsDirConfig
+            loExport.ReadIniLAVS()
+            If String.IsNullOrEmpty(loExport.lsCertificateFindValue) Then Exit Sub
+
+            Dim loStore As New System.Security.Cryptography.X509Certificates.X509Store(
+                CType([Enum].Parse(GetType(System.Security.Cryptography.X509Certificates.StoreName), loExport.lsCertificateStoreName), System.Security.Cryptography.X509Certificates.StoreName),
+                CType([Enum].Parse(GetType(System.Security.Cryptography.X509Certificates.StoreLocation), loExport.lsCertificateStorelocation), System.Security.Cryptography.X509Certificates.StoreLocation))
+            loStore.Open(System.Security.Cryptography.X509Certificates.OpenFlags.ReadOnly)
+            Dim loFound = loStore.Certificates.Find(CType([Enum].Parse(GetType(System.Security.Cryptography.X509Certificates.X509FindType), loExport.lsCertificateFindTypeSubjectName), System.Security.Cryptography.X509Certificates.X509FindType), loExport.lsCertificateFindValue, False)
+            loStore.Close()
+            If loFound.Count = 0 Then
+                MsgBox("Het PKI-certificaat voor de LAVS-koppeling is niet gevonden: " & loExport.lsCertificateFindValue, MsgBoxStyle.Exclamation, gsSoftwareNaam)
+            ElseIf loFound(0).NotAfter < Now Then
+                MsgBox("Het PKI-certificaat voor de LAVS-koppeling is verlopen op " & loFound(0).NotAfter.ToString, MsgBoxStyle.Exclamation, gsSoftwareNaam)
+            End If
+        Catch ex As Exception
+            ToDump("CheckPKICertificate: " & ex.Message)
+        End Try
+    End Sub
+
 
 End Module

@@ -40,8 +40,6 @@ Partial Module Opstarten
     ' directory from which properties and other files should be loaded (i.e. config)
 
 
-    ' FTP TIMEOUT in seconds for the AutoUpdate Check
-    Public Const FTPTIMEOUT As Int32 = 60
 
     ' =========================================
     ' SOME GLOBAL VARIABLES
@@ -66,22 +64,9 @@ Partial Module Opstarten
     ' =========================================
     ' COPY PROTECTION HALO
     ' INTERFACE
-    Public Declare Sub VERPROT32CALL Lib "SCPW32.DLL" (ByVal lpString As String)
 
-    ''' <summary>
-    ''' Like VERPROT32CALL, the DLL fills the passed string in place and the results are read back
-    ''' from that same string after the call.
-    ''' </summary>
-    Public Declare Sub VERNLW32CALL Lib "NLWDLL32.DLL" (ByVal lpString As String)
 
-    Public Declare Function SHGetFolderPath Lib "shfolder.dll" Alias "SHGetFolderPathA" (ByVal hwndOwner As Long, ByVal nFolder As Long, ByVal hToken As Long, ByVal dwFlags As Long, ByVal pszPath As String) As Long
 
-    ''' <summary>
-    ''' BBI calls this overload, since it passes a StringBuilder that receives the folder path.
-    ''' </summary>
-    <DllImport("shell32.dll")>
-    Public Function SHGetFolderPath(ByVal hwndOwner As IntPtr, ByVal nFolder As Integer, ByVal hToken As IntPtr, ByVal dwFlags As Integer, ByVal pszPath As System.Text.StringBuilder) As Integer
-    End Function
 
     '------
     ' There are cases we want to indicate we have LICENSES dumped
@@ -737,6 +722,90 @@ L1:
         gfrmLicentieInfo = Nothing
         ' END ON_CRASH_VIOLATION SECTION
 
+    End Sub
+
+    '******************************************************************************
+    '* BBICryptolicensing
+    '*
+    '*      The license check through CryptoLicensing, when BBI found no license.
+    '*      lsPoging is the attempt ("1" or "2"). Without a message the caller gets
+    '*      lbLicentieCheckOK = False; with a message the application ends.
+    '******************************************************************************
+    '
+    Public Sub BBICryptolicensing(ByVal lbShowMessage As Boolean, ByRef lbLicentieCheckOK As Boolean, ByVal lsPoging As String)
+        Dim lsResult As String
+        Dim lsUser As String
+
+        ToDump("")
+        ToDump("START CRYPTOLICENSING CHECK " & lsPoging)
+        lbLicentieCheckOK = True
+        gsFlagLicentieAanpassen = "0"
+
+        If gsVistaSafeLicensePath = "" Then
+            Dim sb As New System.Text.StringBuilder(300)
+            SHGetFolderPath(Nothing, 35, Nothing, SHGFP_TYPE_CURRENT, sb)
+            gsVistaSafeLicensePath = ProperPath(sb.ToString()) & "SCLicense"
+        End If
+
+        Dim oLicense As New CryptoLicensingClass
+        With oLicense
+            .Activation = "ACTIVATION_KEY_PLACEHOLDER"
+            .SoftwareNaam = gsSoftwareNaam
+            .ValidatieSleutel = "VALIDATION_KEY_PLACEHOLDER"
+            .ValidatieSleutelFloatingLicense = "VALIDATION_KEY_FLOATING_PLACEHOLDER"
+            .LicentieNaam = "asbestof"
+            .LicentieNaamLengte = Len("asbestof")
+            .VistaSafeLicensePath = ProperPath(gsVistaSafeLicensePath)
+            .LicenceServiceURLPath = gsDirProgram
+            .LicenseServiceSettingsFilePath = ProperPath(gsVistaSafeLicensePath) & "CLLicense\asbestof.xml"
+            .LicenseServiceQueryCode = "QUERY_CODE_PLACEHOLDER"
+        End With
+        lsResult = oLicense.BBICryptolicensingSub(gsSerienumLicentie, gsCopyProtectionUser, Nothing)
+        gsCryptoLicenceMachinecode = oLicense.CryptoLicenceMachinecode
+        gsLicenseMaxActivations = oLicense.GetMaxActivations
+        ToDump("Resultaat Cryptolicensing=" & lsResult)
+
+        If lsResult = "OK" Then
+            ' The user field carries the same flags as BBI's, followed by the later modules.
+            lsUser = gsCopyProtectionUser & StrDup(15, " ")
+            If gsCopyProtectionUser <> "" Then
+                gsProjectNieuwEigenDatabase = lsUser.Substring(0, 1)
+                gsStandaardBronnenModus = lsUser.Substring(1, 1)
+                gsDetectAanmeldingFlag = lsUser.Substring(2, 1)
+                gsLAVSExportFlag = lsUser.Substring(3, 1)
+                gsFlagMarker = lsUser.Substring(4, 1)
+                gsFlagAPEX = lsUser.Substring(5, 1)
+                gsFlagTimewax = lsUser.Substring(6, 1)
+                gsFlagMileStones = lsUser.Substring(7, 1)
+                gsFlagNEN2991 = lsUser.Substring(8, 1)
+                gsFlagPostcodeNLAPI = lsUser.Substring(9, 1)
+                gsFlagMarkerPlus = lsUser.Substring(10, 1)
+                gsFlagQRDownload = lsUser.Substring(11, 1)
+                gsFlagRisicobeoordelingBRL = lsUser.Substring(12, 1)
+                gsFlagImportVanBestaandProject = lsUser.Substring(13, 1)
+                gsFlagFibrecount = lsUser.Substring(14, 1)
+            End If
+            Exit Sub
+        End If
+
+        lbLicentieCheckOK = False
+        If lbShowMessage = False Then Exit Sub
+
+        CloseSplashScreens()
+        If lsResult.StartsWith("ERROR1|") Then
+            MessageBox.Show(TEKST(3026) & " " & lsResult.Substring(7) & "). " & TEKST(61) & System.Environment.NewLine & System.Environment.NewLine & TEKST(191) & " " & gsVersie, gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        ElseIf lsResult = "ERROR2" Then
+            MessageBox.Show(TEKST(62) & System.Environment.NewLine & TEKST(191) & " " & gsVersie, gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        ElseIf lsResult = "ERROR_LDP_DATUMFOUT" Or lsResult = "ERROR_EDP_DATUM" Then
+            MessageBox.Show(TEKST(64) & System.Environment.NewLine & TEKST(191) & " " & gsVersie, gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        ElseIf lsResult.StartsWith("ERROR_NETLIMITFOUT|") Then
+            MessageBox.Show(TEKST(65) & " " & lsResult.Substring(19) & System.Environment.NewLine & TEKST(191) & " " & gsVersie, gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        ElseIf lsResult = "ERROR_MAXGEBRUIKERS" Then
+            MessageBox.Show(TEKST(66), gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Else
+            MessageBox.Show(TEKST(63) & System.Environment.NewLine & TEKST(191) & " " & gsVersie, gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+        End
     End Sub
 
 End Module

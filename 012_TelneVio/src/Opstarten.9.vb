@@ -419,7 +419,7 @@ Geen_Bestand:
             lsResult2 = "0" & lsResult2
         End While
         lsResult = lsResult & lsResult2
-        lsResult2 = Day(ldDate).ToString
+        lsResult2 = Microsoft.VisualBasic.Day(ldDate).ToString
         While Len(lsResult2) < 2
             lsResult2 = "0" & lsResult2
         End While

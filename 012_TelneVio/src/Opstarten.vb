@@ -145,6 +145,9 @@ Partial Module Opstarten
     Public gbMakeDataDump As Boolean = False
     Public gsSerienumLicentie As String = ""
     Public gsCopyProtectionUser As String = ""
+    ' The answer of a sub-dialog (KisModify: OK or ANNULEREN; KisForm: WIJZIG).
+    Public gsWizardAnswerSub As String = ""
+    Public gsSyrilinFlag As String = "0"
     Public gbConfigFromStart As Boolean = False
     Public gsShowVerzendenEnOntvangen As String = ""
     Public gsDirUitwisselmapFotos As String = ""
@@ -488,6 +491,49 @@ Partial Module Opstarten
     Public gsItemsAandacht() As String
     Public giNrItemsAandachtNiet As Integer
     Public gsItemsAandachtNiet() As String
+
+    Public Structure TypeItem
+        Public Omschrijving As String
+        Public Type As String
+    End Structure
+    Public Structure Standaardbronnen
+        Public Categorie As String
+        Public Omschrijving As String
+        Public Data As String
+        Public Herkomst As String
+    End Structure
+    'een eigen formulier (EigenFormulier_*.INI), ingelezen door ReadOwnForms
+    Public Structure StandaardFormulier
+        Public Volgnummer As Integer
+        Public Naam As String
+        Public NaamLang As String
+        Public NaamFile As String
+        Public NEN2991 As String
+        Public UniekeCode As String
+        Public Categorien As String
+        Public OpmaakVraag As Integer
+        Public OpmaakAanwezig As Integer
+        Public OpmaakLocatie As Integer
+        Public OpmaakAntwoord As Integer
+        Public OpmaakNaderOnderzoek As Integer
+        Public Info1 As Integer
+        Public Info2 As Integer
+        Public Info3 As Integer
+        Public ToonButtonDirectInvullenDefaultAntwoorden As String
+        Public LabelVraag As String
+        Public lblAanwezig As String
+        Public lblVoorkomenIn As String
+        Public lblAntwoord As String
+        Public lblAanvullendOnderzoek As String
+        Public LabelInfo1 As String
+        Public LabelInfo2 As String
+        Public LabelInfo3 As String
+        Public NrDefaultSets As Integer
+        Public DefaultSets() As String
+        Public DefaultSetsVraagOmVervangenAlIngevulde() As String
+        Public nrData As Integer
+        Public Data() As String
+    End Structure
 
     Public lsTypeDeskresearchItems() As TypeItem
     Public liNrTypeDeskresearchItems As Integer

@@ -60,7 +60,7 @@ Partial Module ShowHide
         ' Computed after the font block so the row below the date picker follows the resized
         ' picker in both modes.
         liControlTop = lvForm.dtpDatum.Top + lvForm.dtpDatum.Height + 7
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronLocatieOpname", "1", liControlTop, lvForm.lblLocatieOpname, lvForm.txtLocatieOpname, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronLocatieOpname", "1", liControlTop, lvForm.lblLocatieOpname, lvForm.txtLocatieOpname, Nothing, Nothing, Nothing, Nothing)
         lvForm.chkOpnemenRapport.Top = liControlTop - 8
         lvForm.lblInRapportage.Top = liControlTop
         ' With the alternative font the row gap follows the label height plus 5; otherwise it is a
@@ -70,9 +70,9 @@ Partial Module ShowHide
         Else
             liControlTop = liControlTop + 35
         End If
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronJaar", "0", liControlTop, lvForm.lblJaar, lvForm.txtJaar, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronJaar", "0", liControlTop, lvForm.lblJaar, lvForm.txtJaar, Nothing, Nothing, Nothing, Nothing)
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronDocument", "1", liControlTop, lvForm.lblDocument, lvForm.txtDocument, lvForm.btnTakePicture, lvForm.btnOpenDocument, lvForm.btnSelectDocument, lvForm.btnEditRALVORIAMarker, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronDocument", "1", liControlTop, lvForm.lblDocument, lvForm.txtDocument, lvForm.btnTakePicture, lvForm.btnOpenDocument, lvForm.btnSelectDocument, lvForm.btnEditRALVORIAMarker)
         ' The document buttons follow the text box's final position, 10 px above it; the marker
         ' button sits 10 px above those.
         lvForm.btnTakePicture.Top = lvForm.txtDocument.Top - 10
@@ -86,23 +86,23 @@ Partial Module ShowHide
         lvForm.btnSelectDocument.Visible = False
         lvForm.btnEditRALVORIAMarker.Visible = False
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronHerkomstDocument", "1", liControlTop, lvForm.lblHerkomstDocument, lvForm.txtHerkomstDocument, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronGevalideerd", "1", liControlTop, lvForm.lblGevalideerd, lvForm.pnlGevalideerd, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronHerkomstDocument", "1", liControlTop, lvForm.lblHerkomstDocument, lvForm.txtHerkomstDocument, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronGevalideerd", "1", liControlTop, lvForm.lblGevalideerd, lvForm.pnlGevalideerd, Nothing, Nothing, Nothing, Nothing)
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronNaamGeinterviewde", "1", liControlTop, lvForm.lblNaamGeinterviewde, lvForm.txtNaamGeinterviewde, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronTelefoonGeinterviewde", "1", liControlTop, lvForm.lblTelefoonnummer, lvForm.txtTelefoonnummer, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronFunctieGeinterviewde", "1", liControlTop, lvForm.lblFunctie, lvForm.txtFunctie, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronNaamGeinterviewde", "1", liControlTop, lvForm.lblNaamGeinterviewde, lvForm.txtNaamGeinterviewde, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronTelefoonGeinterviewde", "1", liControlTop, lvForm.lblTelefoonnummer, lvForm.txtTelefoonnummer, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronFunctieGeinterviewde", "1", liControlTop, lvForm.lblFunctie, lvForm.txtFunctie, Nothing, Nothing, Nothing, Nothing)
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronBeschrijving", "1", liControlTop, lvForm.lblConclusie, lvForm.txtConclusie, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBronBeschrijving", "1", liControlTop, lvForm.lblConclusie, lvForm.txtConclusie, Nothing, Nothing, Nothing, Nothing)
         ' Any height of 100 or less is raised to 200; a larger height is kept.
         If lvForm.txtConclusie.Height <= 100 Then lvForm.txtConclusie.Height = 200
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisVerbouwingsjaar", "1", liControlTop, lvForm.lblbgverbouwingsjaar, lvForm.txtbgVerbouwingsJaar, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisMogelijkeVelsavia", "1", liControlTop, lvForm.lblbgMogelijkeVelsavia, lvForm.txtbgMogelijkeVelsavia, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisPlannen", "1", liControlTop, lvForm.lblbgPlannen, lvForm.txtbgPlannen, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisEerdereInventarisatie", "1", liControlTop, lvForm.lblbgEerdereInventarisatie, lvForm.txtbgEerdereInventarisatie, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisEerdereSanering", "1", liControlTop, lvForm.lblbgEerdereSanering, lvForm.txtbgEerdereSanering, Nothing, Nothing, Nothing, Nothing, Nothing)
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisGeenInfo", "1", liControlTop, lvForm.lblbgGeenInfo, lvForm.chkbbgGeenInfo, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisVerbouwingsjaar", "1", liControlTop, lvForm.lblbgverbouwingsjaar, lvForm.txtbgVerbouwingsJaar, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisMogelijkeVelsavia", "1", liControlTop, lvForm.lblbgMogelijkeVelsavia, lvForm.txtbgMogelijkeVelsavia, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisPlannen", "1", liControlTop, lvForm.lblbgPlannen, lvForm.txtbgPlannen, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisEerdereInventarisatie", "1", liControlTop, lvForm.lblbgEerdereInventarisatie, lvForm.txtbgEerdereInventarisatie, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisEerdereSanering", "1", liControlTop, lvForm.lblbgEerdereSanering, lvForm.txtbgEerdereSanering, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "DeskresearchBouwgeschiedenisGeenInfo", "1", liControlTop, lvForm.lblbgGeenInfo, lvForm.chkbbgGeenInfo, Nothing, Nothing, Nothing, Nothing)
 
 
     End Sub
@@ -172,35 +172,35 @@ Partial Module ShowHide
                 lvForm.lblTypeMonster.Visible = False
                 lvForm.cmbTypeMonster.Visible = False
             Else
-                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterToevoegenAantalAanmaken", "1", liTopStep, lvForm.lblAantalAanmaken, lvForm.updownAantalAanmaken, Nothing, Nothing, Nothing, Nothing, Nothing)
+                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterToevoegenAantalAanmaken", "1", liTopStep, lvForm.lblAantalAanmaken, lvForm.updownAantalAanmaken, Nothing, Nothing, Nothing, Nothing)
                 liTopStep = liTopStep + liStep
 
-                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblTypeMonster, lvForm.cmbTypeMonster, Nothing, Nothing, Nothing, Nothing, Nothing)
+                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblTypeMonster, lvForm.cmbTypeMonster, Nothing, Nothing, Nothing, Nothing)
                 liTopStep = liTopStep + liStep
             End If
         Else
-            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterToevoegenAantalAanmaken", "1", liTopStep, lvForm.lblAantalAanmaken, lvForm.updownAantalAanmaken, Nothing, Nothing, Nothing, Nothing, Nothing)
+            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterToevoegenAantalAanmaken", "1", liTopStep, lvForm.lblAantalAanmaken, lvForm.updownAantalAanmaken, Nothing, Nothing, Nothing, Nothing)
             liTopStep = liTopStep + liStep
 
-            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblTypeMonster, lvForm.cmbTypeMonster, Nothing, Nothing, Nothing, Nothing, Nothing)
+            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblTypeMonster, lvForm.cmbTypeMonster, Nothing, Nothing, Nothing, Nothing)
             liTopStep = liTopStep + liStep
         End If
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblNaamMonsterEdit, lvForm.txtNaamMonster, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblNaamMonsterEdit, lvForm.txtNaamMonster, Nothing, Nothing, Nothing, Nothing)
         lvForm.txtFocusVeld.Top = lvForm.txtNaamMonster.Top + 1
         liTopStep = liTopStep + liStep
 
         ' Same condition as above: the reference field is left out of the air-measurement layout
         ' and its row is skipped.
         If Not (gsProjectNEN2991 = "1" AndAlso frmInspectie.txtBronNaam.Text.ToLower = TEKST(4035).ToLower) Then
-            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblReferentieVM, lvForm.cmbReferentieVM, Nothing, Nothing, Nothing, Nothing, Nothing)
+            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "XX", "YY1", liTopStep, lvForm.lblReferentieVM, lvForm.cmbReferentieVM, Nothing, Nothing, Nothing, Nothing)
             liTopStep = liTopStep + liStep
         End If
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoPlaatsomschrijving", "0", liTopStep, lvForm.lblPlaats, lvForm.cmbPlaats, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoPlaatsomschrijving", "0", liTopStep, lvForm.lblPlaats, lvForm.cmbPlaats, Nothing, Nothing, Nothing, Nothing)
         liTopStep = liTopStep + liStep
 
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoMateriaal", "YY1", liTopStep, lvForm.lblMateriaal, lvForm.cmbMateriaal, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoMateriaal", "YY1", liTopStep, lvForm.lblMateriaal, lvForm.cmbMateriaal, Nothing, Nothing, Nothing, Nothing)
         liTopStep = liTopStep + liStep
 
         ' Pump, instrument, filter, start/end time with flow rate, and sampled volume are stacked
@@ -208,13 +208,13 @@ Partial Module ShowHide
         If gsProjectNEN2991 = "1" Then
             If frmInspectie.txtBronNaam.Text.ToLower = TEKST(4035).ToLower Then
 
-                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoPompnummer", "0", liTopStep, lvForm.lblPompnummer, lvForm.cmbPompnummer, Nothing, Nothing, Nothing, Nothing, Nothing)
+                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoPompnummer", "0", liTopStep, lvForm.lblPompnummer, lvForm.cmbPompnummer, Nothing, Nothing, Nothing, Nothing)
                 liTopStep = liTopStep + liStep
 
-                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoInstrument", "0", liTopStep, lvForm.lblInstrument, lvForm.cmbInstrument, Nothing, Nothing, Nothing, Nothing, Nothing)
+                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoInstrument", "0", liTopStep, lvForm.lblInstrument, lvForm.cmbInstrument, Nothing, Nothing, Nothing, Nothing)
                 liTopStep = liTopStep + liStep
 
-                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoFilter", "0", liTopStep, lvForm.lblFiltertype, lvForm.cmbFiltertype, Nothing, Nothing, Nothing, Nothing, Nothing)
+                gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "MonsterInfoFilter", "0", liTopStep, lvForm.lblFiltertype, lvForm.cmbFiltertype, Nothing, Nothing, Nothing, Nothing)
 
                 Dim liYPos As Integer
                 liYPos = liTopStep
@@ -253,7 +253,7 @@ Partial Module ShowHide
 
         ' Barcode always comes last, so it lands below the volume row when the air-measurement
         ' fields are shown.
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoBarcode", "YY1", liTopStep, lvForm.lblBarcode, lvForm.txtBarcode, Nothing, Nothing, Nothing, Nothing, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoBarcode", "YY1", liTopStep, lvForm.lblBarcode, lvForm.txtBarcode, Nothing, Nothing, Nothing, Nothing)
 
     End Sub
 

@@ -165,7 +165,7 @@ Partial Module ShowHide
             ' Any change this call makes to liTop is thrown away. The photo row is placed by hand,
             ' starting from the position it had before the call.
             Dim liTemp As Integer = liTop
-            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoFoto", "YY1", liTop, .lblAfbeelding)
+            gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "ExtraMonsterInfoFoto", "YY1", liTop, .lblAfbeelding, Nothing)
             liTop = liTemp
             .lblAfbeelding.Top = liTop
 
@@ -326,7 +326,7 @@ Partial Module ShowHide
 
         ' This call is made with no control, and liTop is restored right after it. So it does not
         ' shift where the photo row goes.
-        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "UitsluitingBeperkingFotoAfbeelding", "0", liTop, Nothing)
+        gsRALVORIAAlgemeen.SetControlsAlgemeen("Show", "UitsluitingBeperkingFotoAfbeelding", "0", liTop, Nothing, Nothing)
         liTop = liTempTop
 
         ' This uses a default of "0", so the photo controls stay hidden unless the setting turns

@@ -258,7 +258,7 @@ Partial Module ShowHide
     ''' fill it in, after optionally switching tab, selecting the tree node and focusing the
     ''' control.
     ''' </summary>
-    Public Function ValidateControlsAlgemeenExt(lsTekst As String, lsSection As String, lsDefZichtbaarheid As String, lsLabel As Object, ByRef lsTextbox As Object, Optional ByRef lsTabPageUpper As TabControl = Nothing, Optional ByRef lsTabPage As TabPage = Nothing, Optional ByRef lsTreeviewID As String = vbNullString, Optional lstreeProject As System.Windows.Forms.TreeView = Nothing) As Boolean
+    Public Function ValidateControlsAlgemeenExt(lsTekst As String, lsSection As String, lsDefZichtbaarheid As String, lsLabel As Object, Optional ByRef lsTextbox As Object = Nothing, Optional ByRef lsTabPageUpper As TabControl = Nothing, Optional ByRef lsTabPage As TabPage = Nothing, Optional ByRef lsTreeviewID As String = vbNullString, Optional lstreeProject As System.Windows.Forms.TreeView = Nothing) As Boolean
 
         Dim llAntwoord As Boolean = True
         Dim lsVerplichtwerkvoorbereiding As String

@@ -24,6 +24,18 @@ Partial Module ShowHide
     Public gbSetAlternativeFontInventarisatie As Boolean = False
 
     ''' <summary>
+    ''' Makes the fonts of the inventory from the sizes above and switches them on.
+    ''' </summary>
+    Public Sub SetFontVoorFontSizeControls()
+        gfFontInventarisatie = New System.Drawing.Font("Microsoft Sans Serif", CSng(gsFontInventarisatie), FontStyle.Regular)
+        gfFontInventarisatieTreeview = New System.Drawing.Font("Microsoft Sans Serif", CSng(gsFontInventarisatieTreeview), FontStyle.Regular)
+        gfFontInventarisatieGrid = New System.Drawing.Font("Arial", CSng(gsFontInventarisatieGrid), FontStyle.Regular)
+        gfFontInventarisatieMenu = New System.Drawing.Font("Segoe UI", CSng(gsFontInventarisatieMenu), FontStyle.Regular)
+        gfFontInventarisatieCheckboxesOptions = New System.Drawing.Font("Microsoft Sans Serif", CSng(gsFontInventarisatieCheckboxesOptions), FontStyle.Regular)
+        gbSetAlternativeFontInventarisatie = True
+    End Sub
+
+    ''' <summary>
     ''' Each entry first gets its setting from SetMenuCommon, with a default from
     ''' gsShowHideMenusDefault; the checks after each call only hide that entry, never show it
     ''' again.
