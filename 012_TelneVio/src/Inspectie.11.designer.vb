@@ -10,7 +10,7 @@ Partial Class Inspectie
     Friend WithEvents tabProjectgegevens As System.Windows.Forms.TabControl
     Friend WithEvents tabpageProjectidentificatie As System.Windows.Forms.TabPage
     Friend WithEvents tabpageNAWGegevens As System.Windows.Forms.TabPage
-    Friend WithEvents lblProjectNameCaption As System.Windows.Forms.Label
+    Friend WithEvents lblProjectName As System.Windows.Forms.Label
     Friend WithEvents TabPagePlanning As System.Windows.Forms.TabPage
     Friend WithEvents lblProjectnaam As System.Windows.Forms.Label
     Friend WithEvents txtProjectnaam As System.Windows.Forms.TextBox

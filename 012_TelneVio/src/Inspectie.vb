@@ -6,7 +6,6 @@ Imports System.Delegate
 Imports System.Windows.Forms.AxHost
 Imports System.Drawing.Drawing2D
 Imports AForge.Video.DirectShow
-Imports Interop
 Imports MySql.Data.MySqlClient
 Imports IxdeRa
 Imports RALVORIA.Asbestos
