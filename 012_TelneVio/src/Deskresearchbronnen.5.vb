@@ -64,4 +64,9 @@ Partial Public Class Deskresearchbronnen
         tstrProjectTekeningenShowOnScreenDR.Enabled = frmInspectie.tstrProjectTekeningenShowOnScreen.Enabled
     End Sub
 
+
+    ''' <summary>The tab that SetControlsChange is given.</summary>
+    Private Enum FormTabsheets As Short
+        Deskresearchbronnen = 1
+    End Enum
 End Class

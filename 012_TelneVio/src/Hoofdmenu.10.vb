@@ -17,7 +17,7 @@ Imports System.Net.Mime
 Partial Public Class Hoofdmenu
     Inherits System.Windows.Forms.Form
 
-    Public Sub mnProjectOphalenApexSub(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub mnProjectOphalenApexSub(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnProjectOphalenAPEX.Click, mnProjectImporterenAPEX.Click
 
         Dim liTimeOutAccept As Integer = 10
         Dim lsaProjects(), lsaInProgress() As String

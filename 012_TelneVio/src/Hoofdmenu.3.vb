@@ -1,7 +1,9 @@
+Imports System.IO
+
 Partial Public Class Hoofdmenu
     Inherits System.Windows.Forms.Form
 
-    Private Sub grdvInventarisaties_Click(sender As Object, e As EventArgs) Handles grdvProjects.Click
+    Private Sub grdvInventarisaties_Click(sender As Object, e As EventArgs) Handles grdvProjects.Click, grdvProjects.SelectionChanged
         ' Any error in this handler is skipped, and execution carries on with the next statement.
         On Error Resume Next
         ' Disables single-project actions when several rows are selected, or when the one selected
@@ -44,4 +46,390 @@ Partial Public Class Hoofdmenu
 
     End Sub
 
+
+    ''' <summary>
+    ''' Fills both project lists, sets the menus of the tab shown and, for a project named at the
+    ''' start (mode "1" open, mode "2" new), goes on with it once the window is shown.
+    ''' </summary>
+    Private Sub Hoofdmenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvProjects, "0", "")
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvInventarisatiesArchief, "1", "")
+        tabSelectieProjecten_SelectedIndexChanged(sender, e)
+        grdvInventarisaties_Click(sender, e)
+    End Sub
+
+    Private Sub Hoofdmenu_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HideSplash()
+        If gsyriLinrMode = "1" Then btnOpenen_Click(sender, e)
+        If gsyriLinrMode = "2" Then btnNieuw_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the selected project (or the one named at the start) in the inspection form.
+    ''' </summary>
+    Private Sub btnOpenen_Click(sender As Object, e As EventArgs) Handles btnOpenen.Click, mnProjectOpenen.Click, tstrpMnProjectOpenen.Click
+        SearchWindowCheckAndClose()
+        If gbrapportagesFromCloud Then
+            LoadASBFromDB(frmInspectie)
+            Exit Sub
+        End If
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If gsyriLinrMode = "1" Then
+            lsDir = ProperPath(gsyriLinrAsbName.Substring(0, gsyriLinrAsbName.LastIndexOf("\")))
+            lsFile = gsyriLinrAsbName.Substring(gsyriLinrAsbName.LastIndexOf("\") + 1)
+            lsNaam = lsFile.Substring(0, lsFile.Length - 4)
+            gsyriLinrMode = ""
+        ElseIf Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, grdvProjects, "OPEN", lsArchief) Then
+            Exit Sub
+        End If
+        Me.Enabled = False
+        Application.DoEvents()
+        Dim liStatus As Short
+        Call EmptyGlobalVariables(False)
+        Call READASBASC(liStatus, lsDir & lsFile, True)
+        If liStatus = 0 Then
+            gsProjnaam = lsNaam
+            gsDirProjectAktueel = lsDir
+            gsDirArchiefLocatieAktueel = lsArchief
+            gsASBFilenaam = lsDir & lsFile
+            If FillInspectieForm() Then
+                ChangeRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "0", "")
+                LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, grdvProjects, "0", "")
+            End If
+        Else
+            LockAsbFile("UNLOCK", lsDir & lsFile)
+        End If
+        Me.Enabled = True
+        Call grdvInventarisaties_Click(sender, e)
+    End Sub
+
+    Private Function ActieveGrid() As DataGridView
+        If tabSelectieProjecten.SelectedTab.Name = tabpageProjectenArchief.Name Then Return grdvInventarisatiesArchief
+        Return grdvProjects
+    End Function
+
+    ''' <summary>
+    ''' The archive grid's counterpart of grdvInventarisaties_Click: one-project actions only for
+    ''' a single selected row.
+    ''' </summary>
+    Private Sub grdvInventarisatiesArchief_SelectionChanged(sender As Object, e As EventArgs) Handles grdvInventarisatiesArchief.SelectionChanged, grdvInventarisatiesArchief.Click
+        Dim lbEen As Boolean = grdvInventarisatiesArchief.SelectedRows.Count <= 1
+        tstrpMnProjectKopieren.Enabled = lbEen
+        mnProjectKopieren.Enabled = lbEen
+        mnProjectOpenProjectfolder.Enabled = lbEen
+        mnProjectToonDetails.Enabled = lbEen
+    End Sub
+
+    ''' <summary>
+    ''' Copies the selected project, active or archived, under a new code asked in the new-project
+    ''' dialog (copy mode); with "copy photos" the other files of its folder go along.
+    ''' </summary>
+    Private Sub mnProjectKopieren_Click(sender As Object, e As EventArgs) Handles mnProjectKopieren.Click, tstrpMnProjectKopieren.Click
+        Dim lvGrid As DataGridView = ActieveGrid()
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, lvGrid, "COPY", lsArchief) Then Exit Sub
+        If Not File.Exists(lsDir & lsFile) AndAlso lsArchief <> "" Then lsDir = ProperPath(lsArchief)
+        SearchWindowCheckAndClose()
+        Dim lsNieuw As String = "", lsNieuwDir As String = ""
+        Dim lbFotos As Boolean
+        Using lvForm As New InputbNewProject
+            With lvForm
+                .lblCallingMode.Text = "COPYPROJECT"
+                .Text = TEKST(111)
+                .txtNaamproject.Text = ""
+                .txtLocatieOpslag.Text = gsDirProject
+                .lblOpslaglocatiePad.Text = ProperPath(gsDirProject)
+                .lblOpslaglocatiePadAchtervoegsel.Text = ""
+                .txtArchieflocatie.Text = ProperPath(gsDirProject)
+                .lblArchieflocatiePad.Text = ProperPath(gsDirProject)
+                .lblArchieflocatiePadAchtervoegsel.Text = ""
+                .optTypeInventoryAdress.Checked = True
+                .chkCopyPhotos.Checked = True
+                Do
+                    If .ShowDialog() <> DialogResult.OK Then Exit Sub
+                    lsNieuw = .txtNaamproject.Text.Trim
+                    lsNieuwDir = ProperPath(.txtLocatieOpslag.Text)
+                    If lsNieuw <> "" Then
+                        If Not Directory.Exists(lsNieuwDir) Then Directory.CreateDirectory(lsNieuwDir)
+                        If CheckNewProjectName(lsNieuw, lsNieuwDir, True) Then Exit Do
+                    End If
+                Loop
+                lbFotos = .chkCopyPhotos.Checked
+            End With
+        End Using
+        Dim lsNieuwFile As String = lsNieuw & "." & gsASBExtension
+        File.Copy(lsDir & lsFile, lsNieuwDir & lsNieuwFile)
+        If lbFotos Then
+            For Each lsBestand As String In Directory.GetFiles(lsDir)
+                Dim lsNaamBestand As String = Path.GetFileName(lsBestand)
+                If Not lsNaamBestand.Equals(lsFile, StringComparison.OrdinalIgnoreCase) AndAlso Not File.Exists(lsNieuwDir & lsNaamBestand) Then File.Copy(lsBestand, lsNieuwDir & lsNaamBestand)
+            Next
+        End If
+        Dim liStatus As Short
+        Call EmptyGlobalVariables(False)
+        Call READASBASC(liStatus, lsNieuwDir & lsNieuwFile, False)
+        gsProjnaam = lsNieuw
+        gsDirProjectAktueel = lsNieuwDir
+        gsDirArchiefLocatieAktueel = ""
+        gsASBFilenaam = lsNieuwDir & lsNieuwFile
+        SchrijfASB(gsASBFilenaam, "OPSLAANDOORGAAN", "")
+        AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase)
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, grdvProjects, "0", "")
+        Call grdvInventarisaties_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Active tab: the selected projects go to the archive ("archiveren/verwijderen").
+    ''' Archive tab: they are deleted for good, list entry and files.
+    ''' </summary>
+    Private Sub mnProjectVerwijderen_Click(sender As Object, e As EventArgs) Handles mnProjectVerwijderen.Click, tstrpMnProjectVerwijderen.Click
+        Dim lvGrid As DataGridView = ActieveGrid()
+        If lvGrid Is grdvProjects Then
+            mnProjectArchiveren_Click(sender, e)
+            Exit Sub
+        End If
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, lvGrid, "DELETEARCHIVE", lsArchief) Then Exit Sub
+        If MsgBox(TEKST(214) & " '" & lsNaam & "' " & TEKST(2222), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
+        Dim lsMsg As String = ""
+        For Each lvRow As DataGridViewRow In lvGrid.SelectedRows
+            If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, lvRow.Index, lvGrid, "DELETEARCHIVE", lsArchief) Then Exit For
+            gsProjnaam = lsNaam
+            DeleteRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "1")
+            If Directory.Exists(lsDir) Then DefinitiefVerwijderenVerwijderdeProjectenSub(lsDir, lsNaam, lsMsg)
+            If lsArchief <> "" AndAlso Directory.Exists(lsArchief) Then DefinitiefVerwijderenVerwijderdeProjectenSub(lsArchief, lsNaam, lsMsg)
+        Next
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvInventarisatiesArchief, "1", "")
+        If lsMsg <> "" Then MsgBox(lsMsg, MsgBoxStyle.Information, gsSoftwareNaam)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the selected projects in the archive; the mirror of mnProjectDeArchiveren.
+    ''' </summary>
+    Private Sub mnProjectArchiveren_Click(sender As Object, e As EventArgs) Handles mnProjectArchiveren.Click, tstrpProjectArchiveren.Click
+        If gbrapportagesFromCloud Then
+            ArchiveProject(grdvProjects, "1")
+            Exit Sub
+        End If
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, grdvProjects, "DELETE", lsArchief) Then Exit Sub
+        If grdvProjects.SelectedRows.Count > 1 Then
+            If MsgBox(TEKST(4215), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
+        ElseIf MsgBox(TEKST(214) & " '" & lsNaam & "' " & TEKST(215), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then
+            Exit Sub
+        End If
+        For Each lvRow As DataGridViewRow In grdvProjects.SelectedRows
+            If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, lvRow.Index, grdvProjects, "DELETE", lsArchief) Then Exit For
+            gsProjnaam = lsNaam
+            ChangeRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "1", "ARCHIVE")
+        Next
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvProjects, "0", "")
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, grdvInventarisatiesArchief, "1", "")
+        Call grdvInventarisaties_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Makes the notification form of the selected project; a note it asks for is saved with the
+    ''' project.
+    ''' </summary>
+    Private Sub mnMeldingsformulierAanmaken_Click(sender As Object, e As EventArgs) Handles mnMeldingsformulierAanmaken.Click, tstrpMnMeldingsformulier.Click
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, grdvProjects, "OPEN", lsArchief) Then Exit Sub
+        Dim liStatus As Short
+        Call EmptyGlobalVariables(False)
+        Call READASBASC(liStatus, lsDir & lsFile, True)
+        If liStatus = 0 Then
+            gsProjnaam = lsNaam
+            gsDirProjectAktueel = lsDir
+            gsASBFilenaam = lsDir & lsFile
+            Dim lsAddNotitie As String = "0", lsNotitie As String = ""
+            MaakMeldingsformulier("MAIN", lsAddNotitie, lsNotitie)
+            If lsAddNotitie = "1" Then
+                giNrNotitiesAfspraken += 1
+                ReDim Preserve gsNotitiesAfspraken(giNrNotitiesAfspraken)
+                gsNotitiesAfspraken(giNrNotitiesAfspraken) = lsNotitie
+                SchrijfASB(gsASBFilenaam, "OPSLAANDOORGAAN", "")
+            End If
+        End If
+        LockAsbFile("UNLOCK", lsDir & lsFile)
+    End Sub
+
+    Private Sub mnProjectOpenProjectfolder_Click(sender As Object, e As EventArgs) Handles mnProjectOpenProjectfolder.Click
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, ActieveGrid(), "DELETE", lsArchief) Then Exit Sub
+        If Not Directory.Exists(lsDir) AndAlso lsArchief <> "" Then lsDir = lsArchief
+        Try
+            Process.Start(lsDir)
+        Catch ex As Exception
+            MsgBox(TEKST(209) & " " & lsDir, MsgBoxStyle.Information, gsSoftwareNaam)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the list columns of the selected project.
+    ''' </summary>
+    Private Sub mnProjectToonDetails_Click(sender As Object, e As EventArgs) Handles mnProjectToonDetails.Click
+        Dim lvGrid As DataGridView = ActieveGrid()
+        If IsNothing(lvGrid.CurrentRow) Then
+            MsgBox(TEKST(208), MsgBoxStyle.Information, gsSoftwareNaam)
+            Exit Sub
+        End If
+        Dim lsDetails As String = ""
+        For Each lvCell As DataGridViewCell In lvGrid.CurrentRow.Cells
+            lsDetails &= lvGrid.Columns(lvCell.ColumnIndex).HeaderText & ": " & If(lvCell.Value, "").ToString & vbCrLf
+        Next
+        MsgBox(lsDetails, MsgBoxStyle.Information, gsSoftwareNaam)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the folder of the selected project to a folder chosen in FolderBrowserDialog1.
+    ''' </summary>
+    Private Sub mnProjectmapVerplaatsen_Click(sender As Object, e As EventArgs) Handles mnProjectmapVerplaatsen.Click
+        Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
+        If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, grdvProjects, "OPEN", lsArchief) Then Exit Sub
+        FolderBrowserDialog1.SelectedPath = lsDir
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim lsNieuwDir As String = ProperPath(FolderBrowserDialog1.SelectedPath)
+        If lsNieuwDir.ToLower = lsDir.ToLower Then Exit Sub
+        Try
+            If Not Directory.Exists(lsNieuwDir) Then Directory.CreateDirectory(lsNieuwDir)
+            For Each lsBestand As String In Directory.GetFiles(lsDir)
+                File.Move(lsBestand, lsNieuwDir & Path.GetFileName(lsBestand))
+            Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, gsSoftwareNaam)
+            Exit Sub
+        End Try
+        Dim liStatus As Short
+        Call EmptyGlobalVariables(False)
+        Call READASBASC(liStatus, lsNieuwDir & lsFile, False)
+        gsProjnaam = lsNaam
+        gsDirProjectAktueel = lsNieuwDir
+        ChangeRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "0", "")
+        LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, grdvProjects, "0", "")
+    End Sub
+
+    Private Sub LicentieToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LicentieToolStripMenuItem.Click
+        frmLicInfo.ShowDialog()
+    End Sub
+
+    Private Sub InformatieToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InformatieToolStripMenuItem.Click
+        frmAbout.ShowDialog()
+    End Sub
+
+    Private Sub mnLAVSConfiguratie_Click(sender As Object, e As EventArgs) Handles mnLAVSConfiguratie.Click
+        Using lvForm As New BRABEVIO.LAVSExportConfiguratie
+            lvForm.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Lists the lab orders of "Niet verzonden opdrachten" (O_project_order_lab.OINF) to send
+    ''' again or delete.
+    ''' </summary>
+    Private Sub mnLabopdrachtenOverzichtNietVerzonden_Click(sender As Object, e As EventArgs) Handles mnLabopdrachtenOverzichtNietVerzonden.Click, tstrpLabopdrachtenOverzichtNietVerzonden.Click
+        Dim lsMap As String = gsDirConfigCentraal & "Niet verzonden opdrachten\"
+        Using lvForm As New OverzichtNietVerzondenOpdrachten
+            If Directory.Exists(lsMap) Then
+                For Each lvFile As FileInfo In New DirectoryInfo(lsMap).GetFiles("O_*.OINF")
+                    Dim lsVelden As String = Path.GetFileNameWithoutExtension(lvFile.Name).Replace("_", "|")
+                    Dim lsProject As String = GetField(lsVelden, 2)
+                    Dim lsProjectmap As String = "", lsLocatie As String = ""
+                    For Each lvRow As DataGridViewRow In grdvProjects.Rows
+                        If CStr(lvRow.Cells("ProjectCode").Value).ToLower = lsProject.ToLower Then
+                            lsProjectmap = ProperPath(CStr(lvRow.Cells("AsbFileLocation").Value))
+                            lsLocatie = CStr(lvRow.Cells("Locatie").Value)
+                        End If
+                    Next
+                    lvForm.dgvNietVerzondenOpdrachten.Rows.Add(lvFile.LastWriteTime.ToString, lsProject, lsLocatie, GetField(lsVelden, 4), "", TEKST(2372), TEKST(2353), lvFile.Name, lsProjectmap)
+                Next
+            End If
+            lvForm.dgvNietVerzondenOpdrachten.Visible = lvForm.dgvNietVerzondenOpdrachten.Rows.Count > 0
+            If lvForm.dgvNietVerzondenOpdrachten.Rows.Count = 0 Then lvForm.lblQuestion.Text = TEKST(2312)
+            lvForm.ShowDialog()
+        End Using
+        SetButtonMenuNogNietVerzondenOpdrachten()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the unsent lab orders button while "Niet verzonden opdrachten" holds any.
+    ''' </summary>
+    Public Sub SetButtonMenuNogNietVerzondenOpdrachten()
+        Dim lsMap As String = gsDirConfigCentraal & "Niet verzonden opdrachten\"
+        Dim lbNietVerzonden As Boolean = Directory.Exists(lsMap) AndAlso Directory.GetFiles(lsMap, "*.OINF").Length > 0
+        tstrpLabopdrachtenOverzichtNietVerzonden.Visible = lbNietVerzonden
+        mnLabopdrachtenOverzichtNietVerzonden.Enabled = lbNietVerzonden
+    End Sub
+
+    ''' <summary>
+    ''' Project files in the project folder that the project list no longer holds (deleted
+    ''' projects): the chosen ones are removed for good.
+    ''' </summary>
+    Private Sub mnFileDefinitiefVerwijderenVerwijderdeProjecten_Click(sender As Object, e As EventArgs) Handles mnFileDefinitiefVerwijderenVerwijderdeProjecten.Click
+        Dim lvBekend As New List(Of String)
+        For Each lvGrid As DataGridView In {grdvProjects, grdvInventarisatiesArchief}
+            For Each lvRow As DataGridViewRow In lvGrid.Rows
+                lvBekend.Add(CStr(lvRow.Cells("ProjectCode").Value).ToLower)
+            Next
+        Next
+        Using lvForm As New KeuzelijstDefinitiefVerwijderenData
+            For Each lsBestand As String In Directory.GetFiles(ProperPath(gsDirProject), "*." & gsASBExtension, SearchOption.AllDirectories)
+                Dim lsCode As String = Path.GetFileNameWithoutExtension(lsBestand)
+                If Not lvBekend.Contains(lsCode.ToLower) Then
+                    lvForm.lstKeuzelijst.Items.Add(lsCode)
+                    lvForm.lstShadow.Items.Add(ProperPath(Path.GetDirectoryName(lsBestand)))
+                End If
+            Next
+            If lvForm.ShowDialog() <> DialogResult.OK Then Exit Sub
+            Dim lsMsg As String = ""
+            For Each liIndex As Integer In lvForm.lstKeuzelijst.SelectedIndices
+                DefinitiefVerwijderenVerwijderdeProjectenSub(lvForm.lstShadow.Items(liIndex), lvForm.lstKeuzelijst.Items(liIndex), lsMsg)
+            Next
+            If lsMsg <> "" Then MsgBox(lsMsg, MsgBoxStyle.Information, gsSoftwareNaam)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new project from an e-mail order: the order form, then the project made from it.
+    ''' </summary>
+    Private Sub mnProjectNieuwUitEmail_Click(sender As Object, e As EventArgs) Handles mnProjectNieuwUitEmail.Click
+        SearchWindowCheckAndClose()
+        Dim lvForm As New frmNieuwProjectFromPDF
+        If lvForm.ShowDialog() = DialogResult.OK Then NieuwProjectUitPDF.CreateProjectfromPDF(lvForm, True)
+        lvForm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The search window: the first row of the shown list that holds the typed text is selected.
+    ''' </summary>
+    Private Sub tstrpSearchrecord_Click(sender As Object, e As EventArgs) Handles tstrpSearchrecord.Click
+        SearchWindowCheckAndClose()
+        Dim lvGrid As DataGridView = ActieveGrid()
+        Dim txtZoek As New TextBox With {.Dock = DockStyle.Fill}
+        mvSearchWindow = New Form With {.Text = tstrpSearchrecord.ToolTipText, .Owner = Me, .Width = 300, .Height = 70, .FormBorderStyle = FormBorderStyle.FixedToolWindow, .StartPosition = FormStartPosition.CenterParent}
+        mvSearchWindow.Controls.Add(txtZoek)
+        AddHandler txtZoek.TextChanged, Sub()
+                                            If txtZoek.Text = "" Then Exit Sub
+                                            For Each lvRow As DataGridViewRow In lvGrid.Rows
+                                                For Each lvCell As DataGridViewCell In lvRow.Cells
+                                                    If If(lvCell.Value, "").ToString.IndexOf(txtZoek.Text, StringComparison.OrdinalIgnoreCase) >= 0 Then
+                                                        lvGrid.ClearSelection()
+                                                        lvGrid.CurrentCell = lvRow.Cells(lvCell.ColumnIndex)
+                                                        lvRow.Selected = True
+                                                        Exit Sub
+                                                    End If
+                                                Next
+                                            Next
+                                        End Sub
+        mvSearchWindow.Show()
+    End Sub
+
+    Private mvSearchWindow As Form
+
+    Public Sub SearchWindowCheckAndClose()
+        If Not IsNothing(mvSearchWindow) Then
+            mvSearchWindow.Close()
+            mvSearchWindow = Nothing
+        End If
+    End Sub
 End Class

@@ -96,7 +96,7 @@ Partial Public Class Hoofdmenu
             ' Validation runs with gsValidateHard at "1". It is set back to "0" only when
             ' validation passes.
             gsRALVORIAAlgemeen.gsValidateHard = "1"
-            If Not ValidateControlsInvoerShowHide() Then
+            If Not ValidateControlsInvoerShowHide(frmInspectie) Then
                 LockAsbFile("UNLOCK", lsDirProject & lsProjectnaam)
                 GoTo EndProgress
             End If
@@ -331,7 +331,7 @@ Partial Public Class Hoofdmenu
 
                 Else
                     SchrijfASB(lsDirProject & lsProjectnaam,
-                    "OPSLAANDOORGAAN")
+                    "OPSLAANDOORGAAN", "")
                 End If
 
                 ' The APEX file is updated with the new location before it is copied further down,

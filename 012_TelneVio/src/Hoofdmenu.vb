@@ -5,7 +5,6 @@ Imports RALVORIA.VelsaviaProjectenDB
 Imports RALVORIA.General
 Imports System.Threading.Thread
 Imports System.Runtime.InteropServices
-Imports System.Collections.IEnumerable
 Imports IxdeRa
 Imports IxdeRa.CommunicatieModule
 Imports RALVORIA.Asbestos

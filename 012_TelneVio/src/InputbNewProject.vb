@@ -742,4 +742,45 @@ Public Class InputbNewProject
     Private Sub InputbNewProject_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
     End Sub
+
+    ''' <summary>
+    ''' Characters that can't stand in a project code, which is also a file and folder name.
+    ''' </summary>
+    Private Function CheckInvoerProjectNummer(ByVal lcKey As Char) As Boolean
+        Return InStr("\/:*?""<>|", lcKey) = 0
+    End Function
+
+    ''' <summary>
+    ''' Draws the next automatic project code from ConfigAutoNummering.ini [Projectcode]:
+    ''' Voorloper, NrDigits and Achtervoegsel (for plan N VoorloperN etc., else the general ones;
+    ''' %JAAR% and the other folder codes filled in). The counter is Nummer, or NummerN per plan
+    ''' when UniqueNumberAutoNumbering is "1". "CHANGEPROJECTNUMBER" keeps the held number and
+    ''' only rebuilds the code for the plan. Returns "" when automatic numbering is off.
+    ''' </summary>
+    Private Function MaakAutoAanProjectnummer(ByVal lsModus As String, ByVal liPlan As Integer, ByRef liNummer As Integer, ByRef liNummerOud As Integer, ByRef lsTeller As String) As String
+        Dim lIni As New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+        If lIni.GetString("Projectcode", "Active", "0") <> "1" Then Return ""
+        Dim lsPlan As String = If(liPlan > 0, liPlan.ToString, "")
+        If lsModus <> "CHANGEPROJECTNUMBER" OrElse liNummer < 0 Then
+            lsTeller = "Nummer"
+            If lIni.GetString("Projectcode", "UniqueNumberAutoNumbering", "0") = "1" Then lsTeller &= lsPlan
+            liNummerOud = CInt(Val(lIni.GetString("Projectcode", lsTeller, "0")))
+            liNummer = liNummerOud + 1
+            lIni.WriteString("Projectcode", lsTeller, liNummer.ToString)
+        End If
+        Dim lsVoorloper As String = lIni.GetString("Projectcode", "Voorloper" & lsPlan, lIni.GetString("Projectcode", "Voorloper", ""))
+        Dim liDigits As Integer = CInt(Val(lIni.GetString("Projectcode", "NrDigits" & lsPlan, lIni.GetString("Projectcode", "NrDigits", "0"))))
+        Dim lsAchtervoegsel As String = lIni.GetString("Projectcode", "Achtervoegsel" & lsPlan, lIni.GetString("Projectcode", "Achtervoegsel", ""))
+        Return gsRALVORIAAsbestos.ReplaceSpecialCodesInFolderNames(lsVoorloper, "") & liNummer.ToString.PadLeft(liDigits, "0"c) & gsRALVORIAAsbestos.ReplaceSpecialCodesInFolderNames(lsAchtervoegsel, "")
+    End Function
+
+    ''' <summary>
+    ''' Gives a drawn but unused number back: its counter returns to the old value when no later
+    ''' number was drawn from it. "CHANGEPROJECTNUMBER" keeps the number held.
+    ''' </summary>
+    Private Sub ResetAutoProjectnummer(ByVal lsModus As String, ByVal lsPlan As String, ByVal lsNummer As String, ByVal lsNummerOud As String, ByVal lsTeller As String)
+        If lsModus = "CHANGEPROJECTNUMBER" OrElse lsNummer = "" OrElse lsTeller = "" Then Exit Sub
+        Dim lIni As New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+        If lIni.GetString("Projectcode", lsTeller, "") = lsNummer Then lIni.WriteString("Projectcode", lsTeller, lsNummerOud)
+    End Sub
 End Class

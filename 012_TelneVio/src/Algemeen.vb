@@ -1,0 +1,71 @@
+Imports RALVORIA.General
+
+''' <summary>
+''' Defaults that the configuration and the new-project forms share: the standard notes and
+''' appointments of a new project and the default auto-numbering file.
+''' </summary>
+Module Algemeen
+
+    ''' <summary>
+    ''' Fills the notes and appointments of a new project with the standard ones of
+    ''' NotitieAfsprakenDefault.ini ([ItemN] Titel, Document, Opmerking; central before local).
+    ''' </summary>
+    Public Sub SetNotitieAfsprakenDefault()
+        giNrNotitiesAfspraken = 0
+        ReDim gsNotitiesAfspraken(0)
+        Dim lsFile As String = gsDirConfigCentraal & "NotitieAfsprakenDefault.ini"
+        If Not System.IO.File.Exists(lsFile) Then lsFile = gsDirConfig & "NotitieAfsprakenDefault.ini"
+        If Not System.IO.File.Exists(lsFile) Then Exit Sub
+        Dim lIni As New iniFile(lsFile)
+        Dim k As Integer = 1
+        Do While lIni.GetString("Item" & k.ToString, "Titel", "") <> ""
+            AddNotitieAfspraak(lIni.GetString("Item" & k.ToString, "Titel", ""), lIni.GetString("Item" & k.ToString, "Document", ""), lIni.GetString("Item" & k.ToString, "Opmerking", ""))
+            k += 1
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Adds the standard notes and appointments of client lsKlantnummer
+    ''' (NotitieAfsprakenBedrijven.dat, lines "klantnummer|titel|document|opmerkingen|").
+    ''' </summary>
+    Public Sub SetNotitieAfsprakenBedrijf(ByVal lsKlantnummer As String)
+        Dim lsFile As String = gsDirConfig & "NotitieAfsprakenBedrijven.dat"
+        If Not System.IO.File.Exists(lsFile) Then lsFile = gsDirConfigCentraal & "NotitieAfsprakenBedrijven.dat"
+        If Not System.IO.File.Exists(lsFile) OrElse String.IsNullOrEmpty(lsKlantnummer) Then Exit Sub
+        For Each lsLine As String In System.IO.File.ReadAllLines(lsFile)
+            If lsLine <> "" AndAlso GetField(lsLine, 1) = lsKlantnummer Then AddNotitieAfspraak(GetField(lsLine, 2), GetField(lsLine, 3), GetField(lsLine, 4))
+        Next
+    End Sub
+
+    Private Sub AddNotitieAfspraak(ByVal lsTitel As String, ByVal lsDocument As String, ByVal lsOpmerking As String)
+        ' "[config]" stands for the config folder the document was chosen in.
+        If lsDocument.ToLower.StartsWith("[config]") Then
+            lsDocument = lsDocument.Substring(8)
+            lsDocument = If(System.IO.File.Exists(gsDirConfig & lsDocument), gsDirConfig, gsDirConfigCentraal) & lsDocument
+        End If
+        giNrNotitiesAfspraken += 1
+        ReDim Preserve gsNotitiesAfspraken(giNrNotitiesAfspraken)
+        gsNotitiesAfspraken(giNrNotitiesAfspraken) = gsRALVORIAAlgemeen.Maak12Record(lsTitel, Now.ToString, lsDocument, lsOpmerking, Now.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' Writes ConfigAutoNummering.ini with the values its readers take when a key is missing:
+    ''' sample and source numbering on without prefix, suffix or digits, project codes off.
+    ''' </summary>
+    Public Sub MaakIniFileDefaultAutoMonsternummeringBronnummering(ByRef oIniFile As iniFile)
+        oIniFile.WriteString("General", "Actief", "1")
+        For liIndex As Integer = 1 To 5
+            oIniFile.WriteString("OpmaakType" & liIndex.ToString, "Voorloper", "")
+            oIniFile.WriteString("OpmaakType" & liIndex.ToString, "NrDigits", "0")
+            oIniFile.WriteString("OpmaakType" & liIndex.ToString, "Achtervoegsel", "")
+        Next
+        oIniFile.WriteString("Bronnummers", "Actief", "1")
+        oIniFile.WriteString("Bronnummers", "KopieBronNieuweWaarde", "0")
+        oIniFile.WriteString("Bronnummers", "KopieBronViaRuimteNieuweWaarde", "0")
+        oIniFile.WriteString("Bronnummers", "Voorloper", "")
+        oIniFile.WriteString("Bronnummers", "Achtervoegsel", "")
+        oIniFile.WriteString("Bronnummers", "NrDigits", "0")
+        oIniFile.WriteString("Projectcode", "Active", "0")
+    End Sub
+
+End Module
