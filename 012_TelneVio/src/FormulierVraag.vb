@@ -45,7 +45,7 @@ Public Class FormulierVraag
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 

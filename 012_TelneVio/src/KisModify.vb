@@ -390,7 +390,7 @@ Public Class KisModify
 
     End Sub
 
-    Private Sub lblLogoGeselecteerdItem_Click(sender As Object, e As EventArgs)
+    Private Sub lblLogoGeselecteerdItem_Click(sender As Object, e As EventArgs) Handles lblLogoGeselecteerdItem.Click
 
     End Sub
 

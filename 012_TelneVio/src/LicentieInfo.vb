@@ -233,7 +233,7 @@ Partial Public Class LicentieInfo
         frmChange.Dispose()
         frmChange = Nothing
     End Sub
-    Private Sub lblInfo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblInfo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblInfo1.Click
 
     End Sub
     Private Sub lblInfo1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lblInfo1.KeyPress
