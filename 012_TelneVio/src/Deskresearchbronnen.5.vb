@@ -69,4 +69,54 @@ Partial Public Class Deskresearchbronnen
     Private Enum FormTabsheets As Short
         Deskresearchbronnen = 1
     End Enum
+
+    ''' <summary>
+    ''' A camera photo for the document: it is saved in the project folder and named in
+    ''' txtDocument.
+    ''' </summary>
+    Private Sub btnTakePicture_Click(sender As Object, e As EventArgs) Handles btnTakePicture.Click
+        Dim lsFoto As String = ""
+        Call FotosOnFlowpanel.MakeFotoAll(DirectCast(sender, Button), "", "", lsFoto, Me, Nothing)
+        If lsFoto <> "" Then txtDocument.Text = lsFoto
+    End Sub
+
+    ''' <summary>
+    ''' Standard texts (*.EIV, *.ESA files beside the central config folder) for the earlier
+    ''' inventory and removal fields, edited in InvoerGroot.
+    ''' </summary>
+    Private Sub btnStandaardTekstenEerdere_Click(sender As Object, e As EventArgs) Handles btnStandaardTekstenEerdereInventarisatie.Click, btnStandaardTekstenEerdereSanering.Click
+        Dim ltextbox As TextBox = txtbgEerdereInventarisatie
+        Dim lsTitel As String = lblbgEerdereInventarisatie.Text.TrimEnd(":"c)
+        Dim lsFiletype As String = "*.EIV"
+        If DirectCast(sender, Button).Name = btnStandaardTekstenEerdereSanering.Name Then
+            ltextbox = txtbgEerdereSanering
+            lsTitel = lblbgEerdereSanering.Text.TrimEnd(":"c)
+            lsFiletype = "*.ESA"
+        End If
+        Dim lInvoerGroot As New InvoerGroot
+        With lInvoerGroot
+            .Text = TEKST(2917) & ": '" & lsTitel & "'"
+            .Icon = frmHoofdmenu.Icon
+            General_2017.SetSplitterInvoerGroot(lInvoerGroot)
+            .filStandaardTeksten.Items.Clear()
+            For Each lvFile As IO.FileInfo In New IO.DirectoryInfo(IO.Path.GetDirectoryName(gsDirConfigCentraal)).GetFiles(lsFiletype, IO.SearchOption.TopDirectoryOnly)
+                .filStandaardTeksten.Items.Add(lvFile.Name)
+            Next
+            .lblStandaardTeksten.Enabled = .filStandaardTeksten.Items.Count > 0
+            .filStandaardTeksten.Enabled = .filStandaardTeksten.Items.Count > 0
+            .txtGroot.Text = ltextbox.Text
+            .txtGroot.SelectionStart = 0
+            .txtGroot.SelectionLength = 0
+            .ShowDialog()
+            If .cmdOK.Enabled = False Then ltextbox.Text = Trim(.txtGroot.Text)
+            General_2017.SaveSplitterInvoerGroot(lInvoerGroot)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The validated choice and the type are changes of the item, like its text fields.
+    ''' </summary>
+    Private Sub Gewijzigd_Changed(sender As Object, e As EventArgs) Handles optGevalideerdJa.CheckedChanged, optGevalideerdNee.CheckedChanged, cmbType.SelectedIndexChanged, cmbType.TextChanged
+        SetControlsChange(True, 1)
+    End Sub
 End Class
