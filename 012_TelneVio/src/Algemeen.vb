@@ -68,4 +68,23 @@ Module Algemeen
         oIniFile.WriteString("Projectcode", "Active", "0")
     End Sub
 
+    ''' <summary>
+    ''' The next free automatic source number (ConfigAutoNummering.ini [Bronnummers] Voorloper,
+    ''' NrDigits, Achtervoegsel), counted from the project's start number past the numbers in
+    ''' lsAlGehad ("|nr|nr|"). "-1" when automatic source numbers are off.
+    ''' </summary>
+    Public Function BronnummerMaakAutoAan(ByVal lsAlGehad As String) As String
+        Dim lIni As New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+        If lIni.GetString("Bronnummers", "Actief", "1") <> "1" Then Return "-1"
+        Dim lsVoorloper As String = lIni.GetString("Bronnummers", "Voorloper", "")
+        Dim liDigits As Integer = CInt(Val(lIni.GetString("Bronnummers", "NrDigits", "0")))
+        Dim lsAchtervoegsel As String = lIni.GetString("Bronnummers", "Achtervoegsel", "")
+        Dim liNummer As Integer = Math.Max(1, CInt(Val(gsProjectBronnummerTellerStart)))
+        Do
+            Dim lsNummer As String = lsVoorloper & liNummer.ToString.PadLeft(liDigits, "0"c) & lsAchtervoegsel
+            If InStr(LCase(lsAlGehad), "|" & LCase(lsNummer) & "|") = 0 Then Return lsNummer
+            liNummer += 1
+        Loop
+    End Function
+
 End Module

@@ -60,7 +60,7 @@ Partial Public Class Hoofdmenu
 
     Private Sub Hoofdmenu_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         HideSplash()
-        If gsyriLinrMode = "1" Then btnOpenen_Click(sender, e)
+        If gsyriLinrMode = "1" Then OpenSelectedProject()
         If gsyriLinrMode = "2" Then btnNieuw_Click(sender, e)
     End Sub
 
@@ -68,6 +68,10 @@ Partial Public Class Hoofdmenu
     ''' Opens the selected project (or the one named at the start) in the inspection form.
     ''' </summary>
     Private Sub btnOpenen_Click(sender As Object, e As EventArgs) Handles btnOpenen.Click, mnProjectOpenen.Click, tstrpMnProjectOpenen.Click
+        OpenSelectedProject()
+    End Sub
+
+    Public Sub OpenSelectedProject()
         SearchWindowCheckAndClose()
         If gbrapportagesFromCloud Then
             LoadASBFromDB(frmInspectie)
@@ -100,7 +104,7 @@ Partial Public Class Hoofdmenu
             LockAsbFile("UNLOCK", lsDir & lsFile)
         End If
         Me.Enabled = True
-        Call grdvInventarisaties_Click(sender, e)
+        Call grdvInventarisaties_Click(Me, EventArgs.Empty)
     End Sub
 
     Private Function ActieveGrid() As DataGridView

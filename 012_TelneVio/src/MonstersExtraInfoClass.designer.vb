@@ -34,6 +34,10 @@ Partial Class MonstersExtraInfoClass
         Me.optHechtgebondenOnbekend = New System.Windows.Forms.RadioButton()
         Me.txtOpmerkingen = New System.Windows.Forms.TextBox()
         Me.lblOpmerkingen = New System.Windows.Forms.Label()
+        Me.lblEnriaRuimteVoorEenMonster = New System.Windows.Forms.Label()
+        Me.txtEnriaRuimteVoorEenMonster = New System.Windows.Forms.TextBox()
+        Me.lblEnriaLocatieInDeRuimte = New System.Windows.Forms.Label()
+        Me.txtEnriaLocatieInDeRuimte = New System.Windows.Forms.TextBox()
         Me.lblBemonsterdVolume = New System.Windows.Forms.Label()
         Me.txtSyrilinLocatieInDeRuimte = New System.Windows.Forms.TextBox()
         Me.lblSyrilinLocatieInDeRuimte = New System.Windows.Forms.Label()
@@ -201,6 +205,41 @@ Partial Class MonstersExtraInfoClass
         Me.txtOpmerkingen.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtOpmerkingen.Size = New System.Drawing.Size(174, 70)
         Me.txtOpmerkingen.TabIndex = 31
+        '
+        '
+        'lblEnriaRuimteVoorEenMonster
+        '
+        Me.lblEnriaRuimteVoorEenMonster.Font = New System.Drawing.Font("Microsoft Sans Serif", 13.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblEnriaRuimteVoorEenMonster.Location = New System.Drawing.Point(8, 560)
+        Me.lblEnriaRuimteVoorEenMonster.Name = "lblEnriaRuimteVoorEenMonster"
+        Me.lblEnriaRuimteVoorEenMonster.Size = New System.Drawing.Size(215, 44)
+        Me.lblEnriaRuimteVoorEenMonster.Text = "Ruimte voor een monster:"
+        Me.lblEnriaRuimteVoorEenMonster.Visible = False
+        '
+        'txtEnriaRuimteVoorEenMonster
+        '
+        Me.txtEnriaRuimteVoorEenMonster.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEnriaRuimteVoorEenMonster.Location = New System.Drawing.Point(228, 556)
+        Me.txtEnriaRuimteVoorEenMonster.Name = "txtEnriaRuimteVoorEenMonster"
+        Me.txtEnriaRuimteVoorEenMonster.Size = New System.Drawing.Size(174, 30)
+        Me.txtEnriaRuimteVoorEenMonster.Visible = False
+        '
+        'lblEnriaLocatieInDeRuimte
+        '
+        Me.lblEnriaLocatieInDeRuimte.Font = New System.Drawing.Font("Microsoft Sans Serif", 13.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblEnriaLocatieInDeRuimte.Location = New System.Drawing.Point(8, 560)
+        Me.lblEnriaLocatieInDeRuimte.Name = "lblEnriaLocatieInDeRuimte"
+        Me.lblEnriaLocatieInDeRuimte.Size = New System.Drawing.Size(215, 44)
+        Me.lblEnriaLocatieInDeRuimte.Text = "Locatie in de ruimte:"
+        Me.lblEnriaLocatieInDeRuimte.Visible = False
+        '
+        'txtEnriaLocatieInDeRuimte
+        '
+        Me.txtEnriaLocatieInDeRuimte.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtEnriaLocatieInDeRuimte.Location = New System.Drawing.Point(228, 556)
+        Me.txtEnriaLocatieInDeRuimte.Name = "txtEnriaLocatieInDeRuimte"
+        Me.txtEnriaLocatieInDeRuimte.Size = New System.Drawing.Size(174, 30)
+        Me.txtEnriaLocatieInDeRuimte.Visible = False
         '
         'lblOpmerkingen
         '
@@ -424,6 +463,10 @@ Partial Class MonstersExtraInfoClass
         Me.SplitContainer1.Panel2.Controls.Add(Me.txtOpmerkingen)
         Me.SplitContainer1.Panel2.Controls.Add(Me.txtSyrilinLocatieInDeRuimte)
         Me.SplitContainer1.Panel2.Controls.Add(Me.lblOpmerkingen)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.lblEnriaRuimteVoorEenMonster)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.txtEnriaRuimteVoorEenMonster)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.lblEnriaLocatieInDeRuimte)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.txtEnriaLocatieInDeRuimte)
         Me.SplitContainer1.Panel2.Controls.Add(Me.txtSyrilinRuimteVoorEenMonster)
         Me.SplitContainer1.Panel2.Controls.Add(Me.lblSyrilinLocatieInDeRuimte)
         Me.SplitContainer1.Panel2.Controls.Add(Me.lblHechtgebonden)
@@ -756,6 +799,10 @@ Partial Class MonstersExtraInfoClass
     Friend WithEvents optHechtgebondenOnbekend As System.Windows.Forms.RadioButton
     Friend WithEvents txtOpmerkingen As System.Windows.Forms.TextBox
     Friend WithEvents lblOpmerkingen As System.Windows.Forms.Label
+    Friend WithEvents lblEnriaRuimteVoorEenMonster As System.Windows.Forms.Label
+    Friend WithEvents txtEnriaRuimteVoorEenMonster As System.Windows.Forms.TextBox
+    Friend WithEvents lblEnriaLocatieInDeRuimte As System.Windows.Forms.Label
+    Friend WithEvents txtEnriaLocatieInDeRuimte As System.Windows.Forms.TextBox
     Friend WithEvents lblBemonsterdVolume As System.Windows.Forms.Label
     Friend WithEvents txtSyrilinLocatieInDeRuimte As System.Windows.Forms.TextBox
     Friend WithEvents lblSyrilinLocatieInDeRuimte As System.Windows.Forms.Label
