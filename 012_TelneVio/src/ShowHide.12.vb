@@ -233,4 +233,144 @@ Partial Module ShowHide
 
 
 
+    ''' <summary>
+    ''' Shows or hides the fields of the inspection form, with their label (lbl and the same name),
+    ''' by the Show setting of the field's section in ShowHide.ini, with the defaults that the
+    ''' validation uses; a default starting with "YY" is always shown. "ONLYBRON" does only the
+    ''' source fields.
+    ''' </summary>
+    Public Sub SetControls(ByVal lsModus As String)
+        If IsNothing(frmInspectie) OrElse IsNothing(IniFileShowHide) Then Exit Sub
+        Dim laVelden(,) As String = {
+            {"ComplexComplexCode", "1", "txtComplexCode1"},
+            {"ComplexPostcode", "1", "txtComplexZip"},
+            {"ComplexDescription", "1", "txtComplexDescription"},
+            {"Projectnaam", "YY1", "txtProjectnaam"},
+            {"Gemeentenaam", "0", "txtGemeente"},
+            {"TechnischVerantwoordelijke", "1", "cmbTechVerantwoordelijke"},
+            {"Complexcode", "0", "txtComplexcode"},
+            {"DoelRapport", "0", "lstDoelRapport"},
+            {"DoelRapportToelichting", "1", "txtDoelRapportToelichting"},
+            {"Reikwijdte", "0", "lstOmvang"},
+            {"ReikwijdteNamelijk", "0", "txtOmvangNamelijk"},
+            {"ReikwijdteToelichting", "0", "txtOmvangToelichting"},
+            {"OpdrachtOmschrijving", gsShowHideControlsProjectgegevensDefault(1), "txtOpdrachtomschrijving"},
+            {"Ordernummer", "0", "txtOrdernummer"},
+            {"Aanleiding", gsShowHideControlsProjectgegevensDefault(2), "cmbAanleiding"},
+            {"Onderwerp", gsShowHideControlsProjectgegevensDefault(3), "cmbOnderwerp"},
+            {"OnderwerpOpmerking", gsShowHideControlsProjectgegevensDefault(4), "txtOnderwerpOpmerking"},
+            {"OpmerkingAlgemeen", gsShowHideControlsProjectgegevensDefault(5), "txtOpmerkingAlgemeen"},
+            {"EindcontroleAankomst", "1", "cmbECTimeStart"},
+            {"EindcontroleEinde", "1", "cmbECTimeEnd"},
+            {"Saneringsbedrijf", "1", "txtECSaneringsbedrijf"},
+            {"Saneringsbedrijf", "1", "txtECSaneringsbedrijfAdres"},
+            {"Saneringsbedrijf", "1", "txtECSaneringsbedrijfPlaats"},
+            {"Saneringsbedrijf", "1", "txtECSaneringsbedrijfContactpersoon"},
+            {"SaneringHandboekCode", "1", "txtECRemediationHandbookCode"},
+            {"SaneringHandboekToelichting", "1", "txtECRemediationHandbookRemarks"},
+            {"SaneringToelichting", "1", "txtECRemediationExplanation"},
+            {"DocumentenSaneringToelichting", "1", "txtECDocumentsRemarks"},
+            {"SaneringRisicoKlasse", "1", "txtECRemediationRiskClass"},
+            {"SaneringWeersomstandigheden", "1", "cmbECRemediationWeather"},
+            {"SaneringOppervlakteInspectiegebied", "1", "txtECRemediationAreaSizeSite"},
+            {"SaneringSituatie", "1", "cmbECRemediationSituation"},
+            {"SaneringWeersomstandighedenTemperatuur", "1", "txtECRemediationWeatherTemperature"},
+            {"LAVSProjectcode", "1", "txtLAVSProjectnummer"},
+            {"LAVSOpdrachtnummer", "1", "txtLAVSZaaknummerProject"},
+            {"LAVSActiveringscode", "1", "txtLAVSActiveringscode"},
+            {"OpdrachtgeverAdres", "1", "txtOpdrachtgeverAdres"},
+            {"OpdrachtgeverPostcodePlaats", "1", "txtOpdrachtgeverPostcode"},
+            {"OpdrachtgeverPostcodePlaats", "1", "txtOpdrachtgeverPlaats"},
+            {"OpdrachtgeverContactpersoon", "1", "txtOpdrachtgeverContactpersoonAchternaam"},
+            {"OpdrachtgeverKlantcode", "0", "txtOpdrachtgeverKlantcode"},
+            {"OpdrachtgeverTelefoon", "1", "txtOpdrachtgeverTelefoon"},
+            {"OpdrachtgeverEmail", "1", "txtOpdrachtgeverEmail"},
+            {"EigenaarNaam", "YY1", "txtEigenaarNaam"},
+            {"EigenaarAdres", "1", "txtEigenaarAdres"},
+            {"EigenaarPostcodePlaats", "1", "txtEigenaarPostcode"},
+            {"EigenaarPostcodePlaats", "1", "txtEigenaarPlaats"},
+            {"EigenaarTelefoon", "1", "txtEigenaarTelefoon"},
+            {"EigenaarEmail", "1", "txtEigenaarEmail"},
+            {"MeldingsformulierObject", "1", "txtLocatieObject"},
+            {"MeldingsformulierOverige", "1", "txtLocatieOverig"},
+            {"MeldingsformulierToegangsvoorwaarden", "1", "txtLocatieToegangsvoorwaarden"},
+            {"MeldingsformulierCalamiteiten", "1", "txtLocatieCalamiteiten"},
+            {"PlanningAanvang", "1", "cmbPlanningAanvangTijdstip"},
+            {"PlanningEinde", "1", "cmbPlanningEindeVerwachtTijdstip"},
+            {"PlanningUitvoerenDoor", "1", "lstPlanningUitvoerenDoor"},
+            {"PlanningRapporterenDoor", "1", "lstTimewaxAddReportDateTimeDoor"},
+            {"InventarisatieGegevensTijdstipInspectie", "1", "txtTijdstipInspectie"},
+            {"ConformWerkplan", gsShowHideControlsDeskresearchDefault(3), "txtWerkplanVoldoetToel"},
+            {"VeiligheidsmiddelenVoldoet", gsShowHideControlsDeskresearchDefault(4), "txtArboMiddelenVoldoenToel"},
+            {"AfrondenBeperkingen", gsShowHideControlsAfrondenDefault(1), "txtBeperkingen"},
+            {"AfrondenAfwijkingenEnOnregelmatigheden", gsShowHideControlsAfrondenDefault(2), "txtAfwOnregelm"},
+            {"AfrondenMotivatieOnvolledigOnderzoek", gsShowHideControlsAfrondenDefault(3), "txtMotOnvol"},
+            {"Veiligheidsmaatregelen", gsShowHideControlsAfrondenDefault(8), "txtSafetyPrecautionsRemarks"},
+            {"SaneringEindconclusie", gsShowHideControlsAfrondenDefault(9), "txtRemediationConclusionEndRemarks"},
+            {"SaneringNietGeinspecteerdeDelen", gsShowHideControlsAfrondenDefault(10), "lstRemediationConlcusionNotInspected"},
+            {"OmgevingsOmstandigheden", "1", "txtMogelijkAanwezigeToepassingen"},
+            {"ActiviteitOpLocatie", "1", "txtLocatieOmschrijving"},
+            {"Gebruikssituatie", "1", "txtProjectFunctie"},
+            {"Bouwjaar", "0", "txtBouwjaar"},
+            {"Bouwlagen", "0", "txtBouwlagen"},
+            {"ProjectTechnischeRuimte", "0", "cmbProjectTechnischeRuimte"},
+            {"ProjectKelder", "0", "cmbProjectKelder"},
+            {"ProjectZolder", "0", "cmbProjectZolder"},
+            {"ProjectTypeobject", "0", "cmbProjectTypeobject"},
+            {"Bouwgeschiedenis", "1", "txtBouwgeschiedenis"},
+            {"ToekomstigGebruik", "0", "txtToekomstigGebruik"},
+            {"SamenvattingVooronderzoek", gsShowHideControlsDeskresearchDefault(1), "txtSamenvattingVooronderzoek"},
+            {"VooronderzoekVoldoet", gsShowHideControlsDeskresearchDefault(2), "txtVooronderzoekVoldoetToel"},
+            {"KadastraleGegevens", "0", "txtKadastraleGegevens"},
+            {"OppervlakteLocatie", "0", "txtOppervlakteLocatie"},
+            {"OppervlakteBebouwd", "0", "txtOppervlakteBebouwd"},
+            {"GebruikersLocatie", "0", "txtGebruikers"},
+            {"GebruikersLocatieAdres", "1", "txtGebruikersAdres"},
+            {"GebruikersLocatieAdres", "1", "txtGebruikersPlaats"},
+            {"EerderUitgevoerdOnderzoekSamenvatting", "1", "txtEerderUitgevoerdOnderzoekSamenvatting"},
+            {"TelefoonEmailLocatie", "1", "txtLocatieTelefoon"},
+            {"TelefoonEmailLocatie", "1", "txtLocatieEmail"},
+            {"AfrondenAlleRuimtesBezocht", gsShowHideControlsAfrondenDefault(11), "pnlAlleRuimtesBezocht"},
+            {"BronOmschrijving", "1", "txtBronOmschrijving"},
+            {"BronBarcode", "0", "txtBronBarcode"},
+            {"BronFunctie", "0", "cmbBronFunctie"},
+            {"BronBouwjaar", "1", "txtBronBouwjaar"},
+            {"BronVerdieping", "0", "cmbBronVerdieping"},
+            {"BronUitvoerendInspecteur", "-99999", "chlbBronUitvoerendInspecteur"},
+            {"BronHoofdgroep", "1", "cmbBronHoofdgroep"},
+            {"BronAspekt", "1", "cmbBronAspekt"},
+            {"BronOpmerkingen", "1", "txtBronOpmerkingen"},
+            {"BronHoeveelheidMateriaal", "1", "txtBronHoevNumHoeveelheid"},
+            {"BronHoeveelheidMateriaal", "1", "cmbBronHoevNumEenheid"},
+            {"BronHoeveelheidMateriaal", "1", "txtBronHoeveelheidMateriaal"},
+            {"BronBereikbaarheid", "1", "cmbBronBereikbaarheid"},
+            {"BronBevestiging", "1", "cmbBronBevestiging"},
+            {"BronTypeVelsavia", "YY1", "cmbBronTypeVelsavia"},
+            {"BronSoortVelsavia", "YY1", "cmbBronSoortVelsavia"},
+            {"BronOppervlakteStructuur", "YY1", "cmbBronOppervlakteStructuur"},
+            {"BronConditieOppervlakte", "YY1", "cmbBronConditieOppervlakte"},
+            {"BronSaneringToelichting", "1", "txtBronECRemediationExplanation"},
+            {"BronVerwijdermethode", "YY1", "cmbBronVerwijdermethode"},
+            {"BronVerwijdermethode2", "YY1", "cmbBronVerwijdermethode2"},
+            {"AanpakVervolgOnderzoek", "0", "cmbAanpakVervolg"},
+            {"BronSaneringsurgentie", "0", "cmbBronSaneringsurgentie"},
+            {"BronSaneringsurgentieToelichting", "0", "txtBronSaneringsurgentieToelichting"},
+            {"BronVoorstelAfTeBakenenGebied", "0", "txtBronAfTeBakenenGebied"},
+            {"BronPotentieelRisicovol", "0", "lstPotentieelRisicovolMaatregelen"},
+            {"MonsterRedenNietBemonsterd", "0", "txtMonsterRedenNietBemonsterd"}}
+        For i As Integer = 0 To laVelden.GetUpperBound(0)
+            If lsModus = "ONLYBRON" AndAlso Not laVelden(i, 0).StartsWith("Bron") Then Continue For
+            Dim lbShow As Boolean = laVelden(i, 1).StartsWith("YY") OrElse IniFileShowHide.GetString(laVelden(i, 0), "Show", laVelden(i, 1)) = "1"
+            For Each loControl As Control In frmInspectie.Controls.Find(laVelden(i, 2), True)
+                loControl.Visible = lbShow
+            Next
+            For Each loControl As Control In frmInspectie.Controls.Find("lbl" & laVelden(i, 2).Substring(3), True)
+                loControl.Visible = lbShow
+            Next
+        Next
+        If Not gbModusVoorbereiding And gbSetAlternativeFontInventarisatie Then
+            frmInspectie.treeProject.Font = gfFontInventarisatieTreeview
+        End If
+    End Sub
+
 End Module
