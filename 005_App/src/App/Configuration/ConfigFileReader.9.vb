@@ -12,7 +12,7 @@ Partial Module ConfigFileReader
     ''' If that line is missing, reading runs on into the next fields.
     ''' </summary>
     Public Sub ImportRecords()
-        Dim I As Object, J As Object, strAddress As Object, intFreeFile As Object, strTest As String, intTest As Object, intCheckFile As Object
+        Dim I As Object, J As Object, strAddress As Object, intFreeFile As Integer, strTest As String, intTest As Object, intCheckFile As Object
         Dim K As Object, vType As Object, vColumns As Object, intData As Integer, strSkip As String
         intFreeFile = FreeFile()
         FileOpen(intFreeFile, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
@@ -394,9 +394,9 @@ Partial Module ConfigFileReader
                 End If
             Next I
         End If
-        ' The file is closed before DoMoreQFI runs on the loaded settings.
+        ' The file is closed before MSOWP0iVC runs on the loaded settings.
         FileClose(intFreeFile)
-        DoMoreQFI()
+        MSOWP0iVC()
         ' Keeps normal flow from falling into the error handler below.
         Exit Sub
 ' Only the two probe opens route errors here. A failed FileOpen sets intTest to 1 and Resume Next
