@@ -1,28 +1,10 @@
 Imports RALVORIA.General
 
 ''' <summary>
-''' Defaults that the configuration and the new-project forms share: the standard notes and
-''' appointments of a new project and the default auto-numbering file.
+''' What the configuration, new-project and inspection forms share: a client's standard notes
+''' and appointments, the default auto-numbering file and automatic source numbers.
 ''' </summary>
 Module Algemeen
-
-    ''' <summary>
-    ''' Fills the notes and appointments of a new project with the standard ones of
-    ''' NotitieAfsprakenDefault.ini ([ItemN] Titel, Document, Opmerking; central before local).
-    ''' </summary>
-    Public Sub SetNotitieAfsprakenDefault()
-        giNrNotitiesAfspraken = 0
-        ReDim gsNotitiesAfspraken(0)
-        Dim lsFile As String = gsDirConfigCentraal & "NotitieAfsprakenDefault.ini"
-        If Not System.IO.File.Exists(lsFile) Then lsFile = gsDirConfig & "NotitieAfsprakenDefault.ini"
-        If Not System.IO.File.Exists(lsFile) Then Exit Sub
-        Dim lIni As New iniFile(lsFile)
-        Dim k As Integer = 1
-        Do While lIni.GetString("Item" & k.ToString, "Titel", "") <> ""
-            AddNotitieAfspraak(lIni.GetString("Item" & k.ToString, "Titel", ""), lIni.GetString("Item" & k.ToString, "Document", ""), lIni.GetString("Item" & k.ToString, "Opmerking", ""))
-            k += 1
-        Loop
-    End Sub
 
     ''' <summary>
     ''' Adds the standard notes and appointments of client lsKlantnummer

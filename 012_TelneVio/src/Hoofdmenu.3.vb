@@ -355,15 +355,6 @@ Partial Public Class Hoofdmenu
         SetButtonMenuNogNietVerzondenOpdrachten()
     End Sub
 
-    ''' <summary>
-    ''' Shows the unsent lab orders button while "Niet verzonden opdrachten" holds any.
-    ''' </summary>
-    Public Sub SetButtonMenuNogNietVerzondenOpdrachten()
-        Dim lsMap As String = gsDirConfigCentraal & "Niet verzonden opdrachten\"
-        Dim lbNietVerzonden As Boolean = Directory.Exists(lsMap) AndAlso Directory.GetFiles(lsMap, "*.OINF").Length > 0
-        tstrpLabopdrachtenOverzichtNietVerzonden.Visible = lbNietVerzonden
-        mnLabopdrachtenOverzichtNietVerzonden.Enabled = lbNietVerzonden
-    End Sub
 
     ''' <summary>
     ''' Project files in the project folder that the project list no longer holds (deleted
