@@ -427,4 +427,58 @@ Partial Public Class Hoofdmenu
             mvSearchWindow = Nothing
         End If
     End Sub
+
+    ''' <summary>
+    ''' The program's counterpart of mnKlaarzettenConfig: the program files (the .exe, .dll and
+    ''' .config files of the program folder, less [UitsluitenProgrammabestand] and plus
+    ''' [ExtraProgrammabestand] BestandN of UitwisselenConfiguratieProgrammaUpdates.ini) go as
+    ''' PROGRAM.ZIP to the communication folder of the chosen inspector, or of every one.
+    ''' </summary>
+    Private Sub mnKlaarzettenProgram_Click(sender As Object, e As EventArgs) Handles mnKlaarzettenProgramAlle.Click, mnKlaarzettenProgram1.Click, mnKlaarzettenProgram2.Click, mnKlaarzettenProgram3.Click, mnKlaarzettenProgram4.Click, mnKlaarzettenProgram5.Click, mnKlaarzettenProgram6.Click, mnKlaarzettenProgram7.Click, mnKlaarzettenProgram8.Click, mnKlaarzettenProgram9.Click, mnKlaarzettenProgram10.Click,
+            mnKlaarzettenProgram11.Click, mnKlaarzettenProgram12.Click, mnKlaarzettenProgram13.Click, mnKlaarzettenProgram14.Click, mnKlaarzettenProgram15.Click, mnKlaarzettenProgram16.Click, mnKlaarzettenProgram17.Click, mnKlaarzettenProgram18.Click, mnKlaarzettenProgram19.Click, mnKlaarzettenProgram20.Click,
+            mnKlaarzettenProgram21.Click, mnKlaarzettenProgram22.Click, mnKlaarzettenProgram23.Click, mnKlaarzettenProgram24.Click, mnKlaarzettenProgram25.Click, mnKlaarzettenProgram26.Click, mnKlaarzettenProgram27.Click, mnKlaarzettenProgram28.Click, mnKlaarzettenProgram29.Click, mnKlaarzettenProgram30.Click,
+            mnKlaarzettenProgram31.Click, mnKlaarzettenProgram32.Click, mnKlaarzettenProgram33.Click, mnKlaarzettenProgram34.Click, mnKlaarzettenProgram35.Click
+        Dim lvIni As New iniFile(gsDirConfigCentraal & "UitwisselenConfiguratieProgrammaUpdates.ini")
+        Dim lsProgramma As String = ProperPath(Application.StartupPath)
+        Dim lvBestanden As New List(Of String)
+        For Each lsBestand As String In Directory.GetFiles(lsProgramma)
+            If {".exe", ".dll", ".config"}.Contains(Path.GetExtension(lsBestand).ToLower) Then lvBestanden.Add(lsBestand)
+        Next
+        Dim k As Integer = 1
+        Do While lvIni.GetString("ExtraProgrammabestand", "Bestand" & k.ToString, "") <> ""
+            Dim lsExtra As String = lsProgramma & lvIni.GetString("ExtraProgrammabestand", "Bestand" & k.ToString, "")
+            If File.Exists(lsExtra) AndAlso Not lvBestanden.Contains(lsExtra) Then lvBestanden.Add(lsExtra)
+            k += 1
+        Loop
+        k = 1
+        Do While lvIni.GetString("UitsluitenProgrammabestand", "Bestand" & k.ToString, "") <> ""
+            Dim lsUit As String = lvIni.GetString("UitsluitenProgrammabestand", "Bestand" & k.ToString, "").ToLower
+            lvBestanden.RemoveAll(Function(b) Path.GetFileName(b).ToLower = lsUit)
+            k += 1
+        Loop
+        Dim lsZip As String = Path.GetTempPath() & "PROGRAM_" & Format(Now, "yyyyMMddHHmmss") & ".ZIP"
+        Dim liResult As Integer
+        Using lvTransfer As New WizardCommuniceren
+            lvTransfer.Zip(lsZip, lvBestanden.ToArray, liResult)
+        End Using
+        If liResult = 1 OrElse lvBestanden.Count = 0 Then
+            MsgBox(TEKST(3005), MsgBoxStyle.Information, gsSoftwareNaam)
+            Exit Sub
+        End If
+        Dim lbAlle As Boolean = sender Is mnKlaarzettenProgramAlle
+        Dim lsFouten As String = ""
+        For Each lvItem As ToolStripItem In mnProgrammaKlaarzettenVoorVerzending.DropDownItems
+            If lvItem Is mnKlaarzettenProgramAlle OrElse Not TypeOf lvItem Is ToolStripMenuItem OrElse lvItem.Text.ToLower = "###hidden" Then Continue For
+            If Not lbAlle AndAlso lvItem IsNot sender Then Continue For
+            Dim lsMap As String = gsDirRALVORIAServerInspectors & lvItem.Text & If(gsFlagEindcontrole, "\VelsaviaEindcontrole\", "\VelsaviaCE\")
+            Try
+                Directory.CreateDirectory(lsMap)
+                File.Copy(lsZip, lsMap & "PROGRAM.ZIP", True)
+            Catch ex As Exception
+                lsFouten &= vbCrLf & "   >  " & lvItem.Text & " " & ex.Message
+            End Try
+        Next
+        File.Delete(lsZip)
+        If lsFouten <> "" Then MsgBox(TEKST(3012) & lsFouten, MsgBoxStyle.Information, gsSoftwareNaam)
+    End Sub
 End Class
