@@ -58,7 +58,7 @@ Partial Public Class Hoofdmenu
     Private WithEvents mnProjectVerwijderen As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnConfigConfiguratie As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnFileClose As System.Windows.Forms.ToolStripMenuItem
-    Private WithEvents mnMelding As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMelding As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnMeldingsformulierAanmaken As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnProjectArchiveren As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnProjectDeArchiveren As System.Windows.Forms.ToolStripMenuItem
@@ -119,7 +119,7 @@ Partial Public Class Hoofdmenu
     Private WithEvents mnFileDefinitiefVerwijderenVerwijderdeProjecten As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnFileSeparator1 As System.Windows.Forms.ToolStripSeparator
 
-    Private WithEvents mnProjectOphalenAPEX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnProjectOphalenAPEX As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnApex2ASBForTest As System.Windows.Forms.Button
     Friend WithEvents tstrpEmailNotSent As System.Windows.Forms.ToolStripButton
     Friend WithEvents mnProjectImporterenAPEX As System.Windows.Forms.ToolStripMenuItem
