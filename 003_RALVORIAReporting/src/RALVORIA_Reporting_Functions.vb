@@ -38,6 +38,8 @@ Partial Public Class RALVORIA_Reporting_Functions
     Enum CreateReportASBFile_Mode
         ASB
         ECB
+        Inventarisatie = ASB
+        Eindcontrole = ECB
     End Enum
 
 End Class
