@@ -9,7 +9,7 @@ Friend Module NativeMethods
     ''' <summary>
     ''' CreateProcessA passes strings as ANSI; handles it returns must be released with CloseHandle.
     ''' </summary>
-    Public Declare Function CreateProcess Lib "kernel32" Alias "CreateProcessA" (ByVal lpApplicationName As String, ByVal lpCommandLine As String, ByVal lpProcessAttributes As Integer, ByVal lpThreadAttributes As Integer, ByVal bInheritHandles As Integer, ByVal dwCreationFlags As Integer, ByVal lpEnvironment As Integer, ByVal lpCurrentDirectory As String, ByRef lpStartupInfo As WideRecord, ByRef lpProcessInformation As IntQuad) As Integer
+    Public Declare Function CreateProcess Lib "kernel32" Alias "CreateProcessA" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpApplicationName As String, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpCommandLine As String, ByVal lpProcessAttributes As Integer, ByVal lpThreadAttributes As Integer, ByVal bInheritHandles As Integer, ByVal dwCreationFlags As Integer, ByVal lpEnvironment As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpCurrentDirectory As String, ByRef lpStartupInfo As WideRecord, ByRef lpProcessInformation As IntQuad) As Integer
     Public Declare Function CloseHandle Lib "kernel32" Alias "CloseHandle" (ByVal hObject As Integer) As Integer
     ''' <summary>
     ''' An exit code of 259 (STILL_ACTIVE) means the process has not ended.
