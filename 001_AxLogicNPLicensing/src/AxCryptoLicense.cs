@@ -12,7 +12,7 @@ namespace AxLogicNPLicensing {
     /// held in ocx, and a failing call on that interface surfaces as a COM exception.
     /// </summary>
     [DesignTimeVisible(true), DefaultEvent("CumulativeRunTimeExceeded"), AxHost.Clsid("{41530758-ccb7-41f9-9352-3402b08eb70d}")]
-    public class AxCryptoLicense : AxHost {
+    public class AxCryptoLicense : Control, ISupportInitialize {
         
         /// <summary>
         /// Stays null until AttachInterfaces manages to cast the created control, and stays null if
@@ -50,11 +50,23 @@ namespace AxLogicNPLicensing {
         private _DCryptoLicenseEvents_LoadCustomInfoEventHandler loadCustomInfo;
 
         /// <summary>
-        /// No work happens here beyond giving AxHost the class id. The COM class must be registered
-        /// on the machine for the control to be created, and ocx is bound later in AttachInterfaces
-        /// once the control exists.
+        /// No ActiveX control is created here (no COM): ocx is bound at once in AttachInterfaces to
+        /// the licensing stand-in of Interop.LogicNPLicensing.
         /// </summary>
-        public AxCryptoLicense() : base("41530758-ccb7-41f9-9352-3402b08eb70d") {
+        public AxCryptoLicense() {
+            this.AttachInterfaces();
+        }
+
+        /// <summary>
+        /// The designer hands in the saved control state; it is kept as given.
+        /// </summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public AxHost.State OcxState { get; set; }
+
+        void ISupportInitialize.BeginInit() {
+        }
+
+        void ISupportInitialize.EndInit() {
         }
         
         /// <summary>
@@ -2027,7 +2039,7 @@ namespace AxLogicNPLicensing {
         /// must exist before the cookie is built, because the cookie connects it.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
-        protected override void CreateSink() {
+        protected virtual void CreateSink() {
             try {
                 // The multicaster is built with this wrapper so that it can call the internal
                 // Raise methods.
@@ -2046,7 +2058,7 @@ namespace AxLogicNPLicensing {
         /// arriving.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
-        protected override void DetachSink() {
+        protected virtual void DetachSink() {
             try {
                 // When CreateSink failed, cookie is null and this throws; the catch hides that.
                 // cookie is not reset afterwards.
@@ -2057,14 +2069,14 @@ namespace AxLogicNPLicensing {
         }
         
         /// <summary>
-        /// AxHost calls this once the COM object exists, and GetOcx returns that object. A failed
+        /// The constructor calls this; the stand-in takes the place of the COM object. A failed
         /// cast is swallowed, ocx stays null, and every property and method then throws
         /// InvalidActiveXStateException.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
-        protected override void AttachInterfaces() {
+        protected virtual void AttachInterfaces() {
             try {
-                this.ocx = ((LogicNPLicensing._DCryptoLicense)(this.GetOcx()));
+                this.ocx = ((LogicNPLicensing._DCryptoLicense)(new LogicNPLicensing.CryptoLicense()));
             }
             catch (Exception) {
             }

@@ -5,6 +5,17 @@ using System.Runtime.InteropServices;
 
 namespace AxLogicNPLicensing
 {
+    public delegate void _DCryptoLicenseEvents_GetLocalMachineCodeEventHandler(object sender, _DCryptoLicenseEvents_GetLocalMachineCodeEvent e);
+    public delegate void _DCryptoLicenseEvents_IsMachineCodeValidEventHandler(object sender, _DCryptoLicenseEvents_IsMachineCodeValidEvent e);
+    public delegate void _DCryptoLicenseEvents_FloatingHeartBeatEventHandler(object sender, _DCryptoLicenseEvents_FloatingHeartBeatEvent e);
+    public delegate void _DCryptoLicenseEvents_IsDeactivationRecordPresentEventHandler(object sender, _DCryptoLicenseEvents_IsDeactivationRecordPresentEvent e);
+    public delegate void _DCryptoLicenseEvents_CreateDeactivationRecordEventHandler(object sender, _DCryptoLicenseEvents_CreateDeactivationRecordEvent e);
+    public delegate void _DCryptoLicenseEvents_DeleteDeactivationRecordEventHandler(object sender, _DCryptoLicenseEvents_DeleteDeactivationRecordEvent e);
+    public delegate void _DCryptoLicenseEvents_SaveEvaluationInfoEventHandler(object sender, _DCryptoLicenseEvents_SaveEvaluationInfoEvent e);
+    public delegate void _DCryptoLicenseEvents_LoadEvaluationInfoEventHandler(object sender, _DCryptoLicenseEvents_LoadEvaluationInfoEvent e);
+    public delegate void _DCryptoLicenseEvents_SaveCustomInfoEventHandler(object sender, _DCryptoLicenseEvents_SaveCustomInfoEvent e);
+    public delegate void _DCryptoLicenseEvents_LoadCustomInfoEventHandler(object sender, _DCryptoLicenseEvents_LoadCustomInfoEvent e);
+
     /// <summary>
     /// Event objects here expose public fields rather than read-only properties because handlers
     /// answer the licensing control by overwriting them.
@@ -162,21 +173,21 @@ namespace AxLogicNPLicensing
         public virtual void CumulativeRunTimeExceeded()
         {
             EventArgs e = new EventArgs();
-            parent.RaiseOnCumulativeRunTimeExceeded(parent, e);
+            parent.RaiseCumulativeRunTimeExceeded(parent, e);
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
         public virtual void RunTimeExceeded()
         {
             EventArgs e = new EventArgs();
-            parent.RaiseOnRunTimeExceeded(parent, e);
+            parent.RaiseRunTimeExceeded(parent, e);
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
         public virtual void GetLocalMachineCode(ref object machineCode)
         {
             _DCryptoLicenseEvents_GetLocalMachineCodeEvent e = new _DCryptoLicenseEvents_GetLocalMachineCodeEvent(machineCode);
-            parent.RaiseOnGetLocalMachineCode(parent, e);
+            parent.RaiseGetLocalMachineCode(parent, e);
             // Copying the field back after raising the event is what lets a handler replace the
             // machine code; the COM caller only sees the value through the ref parameter, so
             // dropping this line silently discards any handler's change.
@@ -187,7 +198,7 @@ namespace AxLogicNPLicensing
         public virtual void IsMachineCodeValid(ref MachineCodeValidationResult isValid)
         {
             _DCryptoLicenseEvents_IsMachineCodeValidEvent e = new _DCryptoLicenseEvents_IsMachineCodeValidEvent(isValid);
-            parent.RaiseOnIsMachineCodeValid(parent, e);
+            parent.RaiseIsMachineCodeValid(parent, e);
             // The validation result a handler writes into the event is returned here; the incoming
             // value stays in place when no handler changes it.
             isValid = e.isValid;
@@ -199,21 +210,21 @@ namespace AxLogicNPLicensing
             // The heartbeat is report-only: nothing is copied back, so a handler's changes to the
             // event fields have no effect on the caller.
             _DCryptoLicenseEvents_FloatingHeartBeatEvent e = new _DCryptoLicenseEvents_FloatingHeartBeatEvent(result, exceptionOccurred);
-            parent.RaiseOnFloatingHeartBeat(parent, e);
+            parent.RaiseFloatingHeartBeat(parent, e);
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
         public virtual void LeaseExpired()
         {
             EventArgs e = new EventArgs();
-            parent.RaiseOnLeaseExpired(parent, e);
+            parent.RaiseLeaseExpired(parent, e);
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
         public virtual void IsDeactivationRecordPresent(string recordID, ref DefaultableBoolean eventResult)
         {
             _DCryptoLicenseEvents_IsDeactivationRecordPresentEvent e = new _DCryptoLicenseEvents_IsDeactivationRecordPresentEvent(recordID, eventResult);
-            parent.RaiseOnIsDeactivationRecordPresent(parent, e);
+            parent.RaiseIsDeactivationRecordPresent(parent, e);
             // The handler's answer reaches the licensing control only through this copy back into
             // the ref argument; if no handler changes it, the value passed in is returned as it
             // was.
@@ -224,7 +235,7 @@ namespace AxLogicNPLicensing
         public virtual void CreateDeactivationRecord(string recordID, ref DefaultableBoolean eventResult)
         {
             _DCryptoLicenseEvents_CreateDeactivationRecordEvent e = new _DCryptoLicenseEvents_CreateDeactivationRecordEvent(recordID, eventResult);
-            parent.RaiseOnCreateDeactivationRecord(parent, e);
+            parent.RaiseCreateDeactivationRecord(parent, e);
             eventResult = e.eventResult;
         }
 
@@ -232,7 +243,7 @@ namespace AxLogicNPLicensing
         public virtual void DeleteDeactivationRecord(string recordID, ref DefaultableBoolean eventResult)
         {
             _DCryptoLicenseEvents_DeleteDeactivationRecordEvent e = new _DCryptoLicenseEvents_DeleteDeactivationRecordEvent(recordID, eventResult);
-            parent.RaiseOnDeleteDeactivationRecord(parent, e);
+            parent.RaiseDeleteDeactivationRecord(parent, e);
             eventResult = e.eventResult;
         }
 
@@ -240,7 +251,7 @@ namespace AxLogicNPLicensing
         public virtual void SaveEvaluationInfo(object evalData, ref bool handled)
         {
             _DCryptoLicenseEvents_SaveEvaluationInfoEvent e = new _DCryptoLicenseEvents_SaveEvaluationInfoEvent(evalData, handled);
-            parent.RaiseOnSaveEvaluationInfo(parent, e);
+            parent.RaiseSaveEvaluationInfo(parent, e);
             // Handlers mark the save as done by setting handled on the event object; without this
             // copy the caller would never learn a handler stored the evaluation data.
             handled = e.handled;
@@ -250,7 +261,7 @@ namespace AxLogicNPLicensing
         public virtual void LoadEvaluationInfo(ref object evalData)
         {
             _DCryptoLicenseEvents_LoadEvaluationInfoEvent e = new _DCryptoLicenseEvents_LoadEvaluationInfoEvent(evalData);
-            parent.RaiseOnLoadEvaluationInfo(parent, e);
+            parent.RaiseLoadEvaluationInfo(parent, e);
             // A handler supplies previously stored evaluation data by replacing evalData on the
             // event; this line hands that replacement back to the COM caller.
             evalData = e.evalData;
@@ -262,7 +273,7 @@ namespace AxLogicNPLicensing
             // Same round trip as SaveEvaluationInfo: only handled flows back, customInfoData is
             // input only.
             _DCryptoLicenseEvents_SaveCustomInfoEvent e = new _DCryptoLicenseEvents_SaveCustomInfoEvent(customInfoData, handled);
-            parent.RaiseOnSaveCustomInfo(parent, e);
+            parent.RaiseSaveCustomInfo(parent, e);
             handled = e.handled;
         }
 
@@ -270,7 +281,7 @@ namespace AxLogicNPLicensing
         public virtual void LoadCustomInfo(ref object customInfoData)
         {
             _DCryptoLicenseEvents_LoadCustomInfoEvent e = new _DCryptoLicenseEvents_LoadCustomInfoEvent(customInfoData);
-            parent.RaiseOnLoadCustomInfo(parent, e);
+            parent.RaiseLoadCustomInfo(parent, e);
             // A handler's replacement of customInfoData is returned to the COM caller through the
             // ref argument.
             customInfoData = e.customInfoData;

@@ -44,8 +44,9 @@ namespace LicenseEventSinks {
         /// after construction, or after the last remove, reconnects through Init. A null handler is
         /// still advised, but no remove can match it.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_CumulativeRunTimeExceededEventHandler CumulativeRunTimeExceeded {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_CumulativeRunTimeExceeded(LogicNPLicensing._DCryptoLicenseEvents_CumulativeRunTimeExceededEventHandler handler) {
+        add {
             // Add and remove for every event share this lock, so the list and the connection point
             // always change together.
             lock (((object)(this))) {
@@ -60,7 +61,7 @@ namespace LicenseEventSinks {
                 // Unadvise accepts only this cookie, so it must stay with the helper until
                 // removal.
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_CumulativeRunTimeExceededDelegate = handler;
+                sinkHelper.m_CumulativeRunTimeExceededDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -72,7 +73,7 @@ namespace LicenseEventSinks {
         /// needs two removes. A null handler, or one never added, leaves everything unchanged.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_CumulativeRunTimeExceeded(LogicNPLicensing._DCryptoLicenseEvents_CumulativeRunTimeExceededEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 // Null here means nothing is subscribed, either before the first add or after the
                 // last remove.
@@ -87,7 +88,7 @@ namespace LicenseEventSinks {
                             // Helpers created for other events leave this delegate null and are
                             // skipped.
                             if (
-                            helper.m_CumulativeRunTimeExceededDelegate != null && helper.m_CumulativeRunTimeExceededDelegate.Equals(handler)) {
+                            helper.m_CumulativeRunTimeExceededDelegate != null && helper.m_CumulativeRunTimeExceededDelegate.Equals(value)) {
                                 // The helper leaves the list before Unadvise. The break follows at
                                 // once, so the shifted indexes are never read again.
                                 this.sinkHelpers.RemoveAt(index);
@@ -113,13 +114,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// RunTimeExceeded slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_RunTimeExceededEventHandler RunTimeExceeded {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_RunTimeExceeded(LogicNPLicensing._DCryptoLicenseEvents_RunTimeExceededEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -128,7 +131,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_RunTimeExceededDelegate = handler;
+                sinkHelper.m_RunTimeExceededDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -139,7 +142,7 @@ namespace LicenseEventSinks {
         /// the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_RunTimeExceeded(LogicNPLicensing._DCryptoLicenseEvents_RunTimeExceededEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -148,7 +151,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_RunTimeExceededDelegate != null && helper.m_RunTimeExceededDelegate.Equals(handler)) {
+                            helper.m_RunTimeExceededDelegate != null && helper.m_RunTimeExceededDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -165,13 +168,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// GetLocalMachineCode slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_GetLocalMachineCodeEventHandler GetLocalMachineCode {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_GetLocalMachineCode(LogicNPLicensing._DCryptoLicenseEvents_GetLocalMachineCodeEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -180,7 +185,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_GetLocalMachineCodeDelegate = handler;
+                sinkHelper.m_GetLocalMachineCodeDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -190,7 +195,7 @@ namespace LicenseEventSinks {
         /// the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_GetLocalMachineCode(LogicNPLicensing._DCryptoLicenseEvents_GetLocalMachineCodeEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -199,7 +204,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_GetLocalMachineCodeDelegate != null && helper.m_GetLocalMachineCodeDelegate.Equals(handler)) {
+                            helper.m_GetLocalMachineCodeDelegate != null && helper.m_GetLocalMachineCodeDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -216,13 +221,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// IsMachineCodeValid slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_IsMachineCodeValidEventHandler IsMachineCodeValid {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_IsMachineCodeValid(LogicNPLicensing._DCryptoLicenseEvents_IsMachineCodeValidEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -231,7 +238,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_IsMachineCodeValidDelegate = handler;
+                sinkHelper.m_IsMachineCodeValidDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -241,7 +248,7 @@ namespace LicenseEventSinks {
         /// the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_IsMachineCodeValid(LogicNPLicensing._DCryptoLicenseEvents_IsMachineCodeValidEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -250,7 +257,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_IsMachineCodeValidDelegate != null && helper.m_IsMachineCodeValidDelegate.Equals(handler)) {
+                            helper.m_IsMachineCodeValidDelegate != null && helper.m_IsMachineCodeValidDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -267,13 +274,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// FloatingHeartBeat slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_FloatingHeartBeatEventHandler FloatingHeartBeat {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_FloatingHeartBeat(LogicNPLicensing._DCryptoLicenseEvents_FloatingHeartBeatEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -282,7 +291,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_FloatingHeartBeatDelegate = handler;
+                sinkHelper.m_FloatingHeartBeatDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -292,7 +301,7 @@ namespace LicenseEventSinks {
         /// first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_FloatingHeartBeat(LogicNPLicensing._DCryptoLicenseEvents_FloatingHeartBeatEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -301,7 +310,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_FloatingHeartBeatDelegate != null && helper.m_FloatingHeartBeatDelegate.Equals(handler)) {
+                            helper.m_FloatingHeartBeatDelegate != null && helper.m_FloatingHeartBeatDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -318,13 +327,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// LeaseExpired slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_LeaseExpiredEventHandler LeaseExpired {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_LeaseExpired(LogicNPLicensing._DCryptoLicenseEvents_LeaseExpiredEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -333,7 +344,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_LeaseExpiredDelegate = handler;
+                sinkHelper.m_LeaseExpiredDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -343,7 +354,7 @@ namespace LicenseEventSinks {
         /// first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_LeaseExpired(LogicNPLicensing._DCryptoLicenseEvents_LeaseExpiredEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -352,7 +363,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_LeaseExpiredDelegate != null && helper.m_LeaseExpiredDelegate.Equals(handler)) {
+                            helper.m_LeaseExpiredDelegate != null && helper.m_LeaseExpiredDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -369,13 +380,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// IsDeactivationRecordPresent slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_IsDeactivationRecordPresentEventHandler IsDeactivationRecordPresent {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_IsDeactivationRecordPresent(LogicNPLicensing._DCryptoLicenseEvents_IsDeactivationRecordPresentEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -384,7 +397,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_IsDeactivationRecordPresentDelegate = handler;
+                sinkHelper.m_IsDeactivationRecordPresentDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -394,7 +407,7 @@ namespace LicenseEventSinks {
         /// removes the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_IsDeactivationRecordPresent(LogicNPLicensing._DCryptoLicenseEvents_IsDeactivationRecordPresentEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -403,7 +416,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_IsDeactivationRecordPresentDelegate != null && helper.m_IsDeactivationRecordPresentDelegate.Equals(handler)) {
+                            helper.m_IsDeactivationRecordPresentDelegate != null && helper.m_IsDeactivationRecordPresentDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -420,13 +433,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// CreateDeactivationRecord slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_CreateDeactivationRecordEventHandler CreateDeactivationRecord {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_CreateDeactivationRecord(LogicNPLicensing._DCryptoLicenseEvents_CreateDeactivationRecordEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -435,7 +450,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_CreateDeactivationRecordDelegate = handler;
+                sinkHelper.m_CreateDeactivationRecordDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -445,7 +460,7 @@ namespace LicenseEventSinks {
         /// removes the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_CreateDeactivationRecord(LogicNPLicensing._DCryptoLicenseEvents_CreateDeactivationRecordEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -454,7 +469,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_CreateDeactivationRecordDelegate != null && helper.m_CreateDeactivationRecordDelegate.Equals(handler)) {
+                            helper.m_CreateDeactivationRecordDelegate != null && helper.m_CreateDeactivationRecordDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -471,13 +486,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// DeleteDeactivationRecord slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_DeleteDeactivationRecordEventHandler DeleteDeactivationRecord {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_DeleteDeactivationRecord(LogicNPLicensing._DCryptoLicenseEvents_DeleteDeactivationRecordEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -486,7 +503,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_DeleteDeactivationRecordDelegate = handler;
+                sinkHelper.m_DeleteDeactivationRecordDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -496,7 +513,7 @@ namespace LicenseEventSinks {
         /// removes the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_DeleteDeactivationRecord(LogicNPLicensing._DCryptoLicenseEvents_DeleteDeactivationRecordEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -505,7 +522,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_DeleteDeactivationRecordDelegate != null && helper.m_DeleteDeactivationRecordDelegate.Equals(handler)) {
+                            helper.m_DeleteDeactivationRecordDelegate != null && helper.m_DeleteDeactivationRecordDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -522,13 +539,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// SaveEvaluationInfo slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_SaveEvaluationInfoEventHandler SaveEvaluationInfo {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_SaveEvaluationInfo(LogicNPLicensing._DCryptoLicenseEvents_SaveEvaluationInfoEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -537,7 +556,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_SaveEvaluationInfoDelegate = handler;
+                sinkHelper.m_SaveEvaluationInfoDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -547,7 +566,7 @@ namespace LicenseEventSinks {
         /// the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_SaveEvaluationInfo(LogicNPLicensing._DCryptoLicenseEvents_SaveEvaluationInfoEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -556,7 +575,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_SaveEvaluationInfoDelegate != null && helper.m_SaveEvaluationInfoDelegate.Equals(handler)) {
+                            helper.m_SaveEvaluationInfoDelegate != null && helper.m_SaveEvaluationInfoDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -573,13 +592,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// LoadEvaluationInfo slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_LoadEvaluationInfoEventHandler LoadEvaluationInfo {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_LoadEvaluationInfo(LogicNPLicensing._DCryptoLicenseEvents_LoadEvaluationInfoEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -588,7 +609,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_LoadEvaluationInfoDelegate = handler;
+                sinkHelper.m_LoadEvaluationInfoDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -598,7 +619,7 @@ namespace LicenseEventSinks {
         /// the first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_LoadEvaluationInfo(LogicNPLicensing._DCryptoLicenseEvents_LoadEvaluationInfoEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -607,7 +628,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_LoadEvaluationInfoDelegate != null && helper.m_LoadEvaluationInfoDelegate.Equals(handler)) {
+                            helper.m_LoadEvaluationInfoDelegate != null && helper.m_LoadEvaluationInfoDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -624,13 +645,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// SaveCustomInfo slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_SaveCustomInfoEventHandler SaveCustomInfo {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_SaveCustomInfo(LogicNPLicensing._DCryptoLicenseEvents_SaveCustomInfoEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -639,7 +662,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_SaveCustomInfoDelegate = handler;
+                sinkHelper.m_SaveCustomInfoDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -649,7 +672,7 @@ namespace LicenseEventSinks {
         /// first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_SaveCustomInfo(LogicNPLicensing._DCryptoLicenseEvents_SaveCustomInfoEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if(this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -658,7 +681,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_SaveCustomInfoDelegate != null && helper.m_SaveCustomInfoDelegate.Equals(handler)) {
+                            helper.m_SaveCustomInfoDelegate != null && helper.m_SaveCustomInfoDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -675,13 +698,15 @@ namespace LicenseEventSinks {
                 }
             }
         }
+        }
         
         /// <summary>
         /// Same pattern as add_CumulativeRunTimeExceeded, with the handler stored in the
         /// LoadCustomInfo slot of its own helper.
         /// </summary>
+        public event LogicNPLicensing._DCryptoLicenseEvents_LoadCustomInfoEventHandler LoadCustomInfo {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void add_LoadCustomInfo(LogicNPLicensing._DCryptoLicenseEvents_LoadCustomInfoEventHandler handler) {
+        add {
             lock (((object)(this))) {
                 if (this.connectionPoint == null) {
                     this.Init();
@@ -690,7 +715,7 @@ namespace LicenseEventSinks {
                 int cookie = 0;
                 this.connectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_LoadCustomInfoDelegate = handler;
+                sinkHelper.m_LoadCustomInfoDelegate = value;
                 this.sinkHelpers.Add(sinkHelper);
             }
         }
@@ -700,7 +725,7 @@ namespace LicenseEventSinks {
         /// first one. The last removal across all events releases the connection point.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
-        public void remove_LoadCustomInfo(LogicNPLicensing._DCryptoLicenseEvents_LoadCustomInfoEventHandler handler) {
+        remove {
             lock(((object)(this))) {
                 if (this.sinkHelpers != null) {
                     int count = this.sinkHelpers.Count;
@@ -709,7 +734,7 @@ namespace LicenseEventSinks {
                         do {
                             LogicNPLicensing._DCryptoLicenseEvents_SinkHelper helper = (LogicNPLicensing._DCryptoLicenseEvents_SinkHelper)this.sinkHelpers[index];
                             if (
-                            helper.m_LoadCustomInfoDelegate != null && helper.m_LoadCustomInfoDelegate.Equals(handler)) {
+                            helper.m_LoadCustomInfoDelegate != null && helper.m_LoadCustomInfoDelegate.Equals(value)) {
                                 this.sinkHelpers.RemoveAt(index);
                                 this.connectionPoint.Unadvise(helper.m_dwCookie);
                                 if (count <= 1)
@@ -725,6 +750,7 @@ namespace LicenseEventSinks {
                     }
                 }
             }
+        }
         }
         
         /// <summary>
