@@ -14,5 +14,12 @@ Friend NotInheritable Class SplashScreen
     End Sub
 
     Public Delegate Sub SetTextCallback(ByVal text As String)
+
+    Public Function DescriptionLabel() As Label
+        Return ProductDescriptionLabel
+    End Function
+    Public Function BadgePicture() As PictureBox
+        Return BottomLeftPicture
+    End Function
 End Class
 End Namespace

@@ -8,5 +8,9 @@ Partial Class LicenseForm
         InitializeComponent()
     End Sub
 
+    Public Function GetLicenseControl() As AxLogicNPLicensing.AxCryptoLicense
+        Return AxCryptoLicense1
+    End Function
+
 End Class
 End Namespace

@@ -7,6 +7,28 @@ Friend NotInheritable Class SplashForm
 
     End Sub
 
+    Public Function GetProductGroupLabel() As Label
+        Return lblProductgroup
+    End Function
+    Public Function GetProductNameLabel() As Label
+        Return lblProductname
+    End Function
+    Public Function GetDescriptionLabel() As Label
+        Return lblProductDescription
+    End Function
+    Public Function GetProgramVersionLabel() As Label
+        Return lblProgramVersion
+    End Function
+    Public Function GetTopIconPictureBox() As PictureBox
+        Return picIconTop
+    End Function
+    Public Function GetBadgePictureBox() As PictureBox
+        Return picBottomLeft
+    End Function
+    Public Function GetProgressLabel() As Label
+        Return ListBoxProgress
+    End Function
+
     Delegate Sub StatusUpdateHandler(text As String)
     Public Sub UpdateProgress(text As String)
         If Me.ListBoxProgress.InvokeRequired Then

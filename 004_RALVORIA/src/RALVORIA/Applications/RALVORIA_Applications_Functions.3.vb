@@ -500,7 +500,7 @@ Namespace RALVORIA.Applications
                 For ir = 0 To N2
                     Dim tIDDatabaseConnectionExtraData As String = DataConnections(ir).IDDatabaseConnectionExtraData
                     If tIDDatabaseConnectionExtraData <> "" Then
-                        For irr = 1 To tDataTable4.Rows.Count
+                        For irr As Integer = 1 To tDataTable4.Rows.Count
                             r = Nothing
                             Try
                                 r = tDataTable4.Rows(irr - 1)

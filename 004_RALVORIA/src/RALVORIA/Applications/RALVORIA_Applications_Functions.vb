@@ -8,7 +8,10 @@ Partial Public Class RALVORIA_Applications_Functions
     ''' Edge length in pixels for thumbnails, set to 200 by the constructor.
     ''' </summary>
     Public liThumbSize As Integer
-    Public Overridable WriteOnly Property LogFile As String
+    Public Overridable Property LogFile As String
+        Get
+            Return AppState.LogFilePath
+        End Get
         Set(ByVal LogFileValue As String)
             ' Writes a first line before storing the path, so only a path that could be opened for
             ' appending is kept and handed to the data field reader.
@@ -69,7 +72,7 @@ Partial Public Class RALVORIA_Applications_Functions
     ''' Returns False only when not activated. Any failure while building the form is swallowed and
     ''' still returns True.
     ''' </summary>
-    Public Overridable Function SplashScreenShow(ByVal ConfigFolder As String, ByVal ProductGroup As String, ByVal ProductName As String, ByVal ProductDescription As String, ByVal ProgramVersion As String, ByVal Image As Bitmap) As Boolean
+    Public Overridable Function SplashScreenShow(ByVal ConfigFolder As String, ByVal ProductGroup As String, ByVal ProductName As String, ByVal ProductDescription As String, ByVal ProgramVersion As String, ByVal Image As Bitmap, Optional ByVal ScreenIndex As Integer = -1) As Boolean
         If AppState.IsActivated = False Then Return False
         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenStarted")
         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenProductGroup: " & ProductGroup)
@@ -152,10 +155,12 @@ Partial Public Class RALVORIA_Applications_Functions
                     Catch
                     End Try
                 End If
-                ' Centres on the full primary screen bounds, including any taskbar area. For
-                ' example, (1920 - 500) / 2 gives Left = 710.
+                ' Centres on the full bounds of the screen ScreenIndex names in Screen.AllScreens,
+                ' else of the primary screen, including any taskbar area. For example,
+                ' (1920 - 500) / 2 gives Left = 710.
                 Dim ScreenPosition As Rectangle = Screen.PrimaryScreen.Bounds
-                .Location = New Point(CInt((ScreenPosition.Width - .Width) / 2), CInt((ScreenPosition.Height - .Height) / 2))
+                If ScreenIndex >= 0 AndAlso ScreenIndex < Screen.AllScreens.Length Then ScreenPosition = Screen.AllScreens(ScreenIndex).Bounds
+                .Location = New Point(ScreenPosition.Left + CInt((ScreenPosition.Width - .Width) / 2), ScreenPosition.Top + CInt((ScreenPosition.Height - .Height) / 2))
                 ' Lets pending window messages run before the form is focused and shown.
                 Application.DoEvents()
                 .Focus()
