@@ -153,6 +153,24 @@ Namespace Applications
         End Sub
 
         <Fact>
+        Public Sub ConnectDatabaseFillsTheQueryThroughTheOleDbStandIn()
+            Dim lFunctions = Activated()
+            Dim lsDatabase As String = Path.Combine(msTemp, "Projecten.accdb")
+            Dim lSqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & lsDatabase & """ ""CREATE TABLE Projecten (Code TEXT, Naam TEXT); INSERT INTO Projecten VALUES ('P1', 'Dorpsweg'), ('P2', 'Kerkstraat');""") With {.UseShellExecute = False})
+            lSqlite.WaitForExit()
+            ' The connection is this library's OleDb class, the stand-in compiled into it.
+            Dim lConnection As Object = Activator.CreateInstance(GetType(RALVORIA_Applications_Functions).Assembly.GetType("System.Data.OleDb.OleDbConnection"))
+            lFunctions.DbSetConnection(RALVORIA_Applications_Functions.DataConnectionTypeOfConnection.Access2007, lsDatabase, "", "", "", lConnection)
+            Dim lDataSet As DataSet = Nothing
+            Dim lAdapter As Object = Nothing
+            Dim lResult = lFunctions.ConnectDatabase("SELECT Code, Naam FROM Projecten ORDER BY Code", lDataSet, lAdapter, lConnection, "")
+            Assert.Equal(RALVORIA_Applications_Functions.ConnectDatabase_ResultCode.OK, lResult)
+            Assert.Equal(2, lDataSet.Tables(0).Rows.Count)
+            Assert.Equal("Kerkstraat", lDataSet.Tables(0).Rows(1)("Naam"))
+            Assert.Equal(ConnectionState.Closed, lConnection.State)
+        End Sub
+
+        <Fact>
         Public Sub CameraCheckFindsNone()
             Assert.False(Activated().IsCameraAvailable())
         End Sub
