@@ -2035,8 +2035,9 @@ namespace AxLogicNPLicensing {
         }
         
         /// <summary>
-        /// AxHost calls this to connect the control's events to the multicaster. The multicaster
-        /// must exist before the cookie is built, because the cookie connects it.
+        /// Connects the control's events to the multicaster through a COM connection point. Not
+        /// called here: there is no COM, and the licensing stand-in raises no events. The
+        /// multicaster must exist before the cookie is built, because the cookie connects it.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
         protected virtual void CreateSink() {
@@ -2054,8 +2055,8 @@ namespace AxLogicNPLicensing {
         }
         
         /// <summary>
-        /// AxHost calls this to disconnect the sink. Once it has run, the control's events stop
-        /// arriving.
+        /// Disconnects the sink that CreateSink connected (not called here, like CreateSink). Once
+        /// it has run, the control's events stop arriving.
         /// </summary>
         [MethodImpl(MethodImplOptions.NoInlining)]
         protected virtual void DetachSink() {
