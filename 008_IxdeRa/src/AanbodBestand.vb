@@ -117,7 +117,7 @@ Public Class Aanbodbestand
         Dim lsRemoteBestand As String = ""
         Dim lsRemoteBestandShort As String = ""
         Dim lsLastTarget As String
-        Dim lobjVoortgang As New Voortgang
+        Dim lobjVoortgang As New MelleRia.Voortgang
         Dim lsHandshake As String = ""
         Dim lbDataVerwerking As Boolean
         Dim lobjSessionOpenned As WinSCP.Session

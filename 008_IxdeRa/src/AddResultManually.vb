@@ -27,7 +27,7 @@ Public Class AddResultManually
 
         Dim CIBIM As Boolean
         Try
-            TranslationHelper.gvar_RALVORIA_General_Function = New RALVORIA.General.RALVORIA_General_Functions("<SHARED_DLL_KEY>", CIBIM)
+            TranslationHelper.RALVORIATranslationFunctions = New RALVORIA.General.RALVORIA_General_Functions("<SHARED_DLL_KEY>", CIBIM)
         Catch ex As Exception
             ResultActivation = False
         End Try

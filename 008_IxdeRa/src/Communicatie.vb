@@ -6,6 +6,9 @@ Imports WinSCP
 
 Public Class Communicatie
 
+    ' The transfer type that goes through a WinSCP (SFTP) session; any other uses FtpWebRequest.
+    Private Const cFTP As String = "winscp"
+
 #Region "FTP"
 
     ''' <summary>

@@ -70,7 +70,7 @@ Public Class frmConfiguratieLaboratorium
         End If
 
         Try
-            TranslationHelper.GeneralFunctions = New RALVORIA_General_Functions("BedrijfID", lbResult)
+            TranslationHelper.RALVORIATranslationFunctions = New RALVORIA_General_Functions("BedrijfID", lbResult)
         Catch ex As Exception
             ResultActivation = False
         End Try
@@ -78,7 +78,7 @@ Public Class frmConfiguratieLaboratorium
         ' The log file is switched only when the given path already exists; an empty or missing
         ' path keeps the current one.
         If psLogFile <> "" AndAlso System.IO.File.Exists(psLogFile) Then
-            TranslationHelper.GeneralFunctions.LogFile = psLogFile
+            TranslationHelper.RALVORIATranslationFunctions.LogFile = psLogFile
         End If
 
 
@@ -552,7 +552,7 @@ Public Class frmConfiguratieLaboratorium
         If AanbodbestandTextBox.Text.Trim = "" And (Exists(TranslationHelper.ReportPath & "\debiteuren.xml") Or _
                     Exists(TranslationHelper.ReportPath & "\debiteuren.xml")) Then
 
-            If MsgBox(TranslationHelper.GeneralFunctions.SetText(6, TranslationHelper._translationTable(6), TranslationHelper.ResourceLabel), MsgBoxStyle.Question + MsgBoxStyle.YesNo, _SoftwareNaam) = MsgBoxResult.No Then
+            If MsgBox(TranslationHelper.RALVORIATranslationFunctions.SetText(6, TranslationHelper._translationTable(6), TranslationHelper.ResourceLabel), MsgBoxStyle.Question + MsgBoxStyle.YesNo, _SoftwareNaam) = MsgBoxResult.No Then
                 Exit Sub
             End If
 

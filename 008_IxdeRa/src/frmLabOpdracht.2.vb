@@ -56,7 +56,7 @@ Partial Public Class frmLabOpdracht
         ' If this constructor throws, activation is reported as failed, but the rest of the setup
         ' still runs.
         Try
-            TranslationHelper.GeneralFunctions = New RALVORIA.General.RALVORIA_General_Functions("ZKLFGUROtiot9ts9457894jghgoshtk", resultOk)
+            TranslationHelper.RALVORIATranslationFunctions = New RALVORIA.General.RALVORIA_General_Functions("ZKLFGUROtiot9ts9457894jghgoshtk", resultOk)
         Catch ex As Exception
             ResultActivation = False
         End Try

@@ -1,32 +1,6 @@
 Partial Class frmLabOpdracht
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _contactEmailLabel As System.Windows.Forms.Label
-    Friend WithEvents _contactFunctionBox As System.Windows.Forms.TextBox
-    Friend WithEvents _contactFunctionLabel As System.Windows.Forms.Label
-    Friend WithEvents _urgencyShadowList As System.Windows.Forms.ListBox
-    Friend WithEvents _extraInfoPanel As System.Windows.Forms.Panel
-    Friend WithEvents _extraInfoLabel As System.Windows.Forms.Label
-    Friend WithEvents _packageCompositionLabel As System.Windows.Forms.Label
-    Friend WithEvents _packagesShadowList As System.Windows.Forms.ListBox
-    Friend WithEvents _packageCompositionList As System.Windows.Forms.ListBox
-    Friend WithEvents _extraInfo2Label As System.Windows.Forms.Label
-    Friend WithEvents _extraInfo1Label As System.Windows.Forms.Label
-    Friend WithEvents _nextButton As System.Windows.Forms.Button
-    Friend WithEvents _requiredLabel1 As System.Windows.Forms.Label
-    Friend WithEvents _label1 As System.Windows.Forms.Label
-    Friend WithEvents _label2 As System.Windows.Forms.Label
-    Friend WithEvents _label3 As System.Windows.Forms.Label
-    Friend WithEvents _monstersShadowList As System.Windows.Forms.ListBox
-    Friend WithEvents _createButton As System.Windows.Forms.Button
-    Friend WithEvents _monsterCodeColumn As System.Windows.Forms.DataGridViewComboBoxColumn
-    Friend WithEvents _spaceMonsterColumn As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents _sourceObjectColumn As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents _typeColumn As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents _analysisPackageColumn As System.Windows.Forms.DataGridViewComboBoxColumn
-    Friend WithEvents _remarkColumn As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents _deleteRowColumn As System.Windows.Forms.DataGridViewButtonColumn
-
     Public ReadOnly Property GetResult() As OpdrachtResult
         Get
             Return _result
@@ -187,7 +161,7 @@ Partial Class frmLabOpdracht
 
     WriteOnly Property FontInventarisatie As Font
         Set(value As Font)
-            _FontDataGrid = value
+            _fieldFont = value
         End Set
     End Property
     WriteOnly Property FontInventarisatieMenu As Font

@@ -499,7 +499,7 @@ Partial Public Class frmLabOpdracht
         lsMonstersRuw = lsMonstersRuw.Replace("','", "','")
         lsMonsters = AppHelpers.CleanValue(lsMonsters)
 
-        lsXMLFile = "Laboratoriumcommunicatie-173" & lsProjectCode & "#" & lsIDOpdracht & "#" & GetDetailLabel().Text & "#5-Opdracht\.xml"
+        lsXMLFile = "Laboratoriumcommunicatie-173" & lsProjectCode & "#" & lsIDOpdracht & "#" & GetDetailLabel().Text & "#5-Opdracht.xml"
 
         If System.IO.File.Exists(_remark & lsXMLFile) Then
             System.IO.File.Delete(_remark & lsXMLFile)

@@ -99,23 +99,23 @@ Partial Class frmLabOpdracht
         Me.comboColumn.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
         Me.comboColumn.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.comboColumn.HeaderText = "Eenheid"
-        Me.comboColumn.Name = "clnEenheid"
+        Me.comboColumn.Name = "ParCodeMarketingOorsprong"
         Me.comboColumn.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.comboColumn.Sorted = True
         Me.comboColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
         Me.comboColumn.Width = 79
         'nameColumn
         Me.nameColumn.HeaderText = "CodeVolgens"
-        Me.nameColumn.Name = "clnCodeVolgens"
+        Me.nameColumn.Name = "ParameterOmschrijving"
         Me.nameColumn.ReadOnly = True
         'codeColumn
         Me.codeColumn.HeaderText = "Formaat"
-        Me.codeColumn.Name = "clnFormaat"
+        Me.codeColumn.Name = "IdentCode"
         Me.codeColumn.ReadOnly = True
         Me.codeColumn.Width = 79
         'descriptionColumn
         Me.descriptionColumn.HeaderText = "Methode"
-        Me.descriptionColumn.Name = "clnMethode"
+        Me.descriptionColumn.Name = "ConfidenceLevel"
         Me.descriptionColumn.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.descriptionColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.descriptionColumn.Width = 79
@@ -123,15 +123,15 @@ Partial Class frmLabOpdracht
         Me.typeColumn.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
         Me.typeColumn.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.typeColumn.HeaderText = "Status"
-        Me.typeColumn.Name = "clnStatus"
+        Me.typeColumn.Name = "ParReference"
         Me.typeColumn.Width = 78
         'valueColumn
         Me.valueColumn.HeaderText = "Gemeente"
-        Me.valueColumn.Name = "clnGemeente"
+        Me.valueColumn.Name = "KostPrijs"
         Me.valueColumn.Width = 79
         'deleteColumn
         Me.deleteColumn.HeaderText = ""
-        Me.deleteColumn.Name = "clnReden"
+        Me.deleteColumn.Name = "BestelLijnOpen"
         Me.deleteColumn.Text = "Reden..."
         Me.deleteColumn.UseColumnTextForButtonValue = True
         'titleLabel2
@@ -633,4 +633,63 @@ Partial Class frmLabOpdracht
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents resultsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents comboColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents nameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents codeColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents descriptionColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents typeColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents valueColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents deleteColumn As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents titleLabel2 As System.Windows.Forms.Label
+    Friend WithEvents searchTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents statusLabel2 As System.Windows.Forms.Label
+    Friend WithEvents nameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents mainTabs As System.Windows.Forms.TabControl
+    Friend WithEvents firstTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents hintLabel As System.Windows.Forms.Label
+    Friend WithEvents saveButton As System.Windows.Forms.Button
+    Friend WithEvents contentSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents monsterList As System.Windows.Forms.ListBox
+    Friend WithEvents categoryLabel As System.Windows.Forms.Label
+    Friend WithEvents valueLabel As System.Windows.Forms.Label
+    Friend WithEvents valueTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents dateLabel As System.Windows.Forms.Label
+    Friend WithEvents datePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents noteLabel As System.Windows.Forms.Label
+    Friend WithEvents noteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents unitLabel As System.Windows.Forms.Label
+    Friend WithEvents unitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents resultLabel As System.Windows.Forms.Label
+    Friend WithEvents listLabel As System.Windows.Forms.Label
+    Friend WithEvents categoryComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents detailLabel As System.Windows.Forms.Label
+    Friend WithEvents titleLabel As System.Windows.Forms.Label
+    Friend WithEvents footerLabel2 As System.Windows.Forms.Label
+    Friend WithEvents resultTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents errorLabel As System.Windows.Forms.Label
+    Friend WithEvents errorTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents codeLabel As System.Windows.Forms.Label
+    Friend WithEvents inputTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents headerLabel2 As System.Windows.Forms.Label
+    Friend WithEvents errorLabel2 As System.Windows.Forms.Label
+    Friend WithEvents headerLabel As System.Windows.Forms.Label
+    Friend WithEvents secondTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents closeButton As System.Windows.Forms.Button
+    Friend WithEvents optionList As System.Windows.Forms.ListBox
+    Friend WithEvents numberList As System.Windows.Forms.ListBox
+    Friend WithEvents contentPanel As System.Windows.Forms.Panel
+    Friend WithEvents summaryLabel As System.Windows.Forms.Label
+    Friend WithEvents totalLabel As System.Windows.Forms.Label
+    Friend WithEvents statusLabel As System.Windows.Forms.Label
+    Friend WithEvents descriptionLabel As System.Windows.Forms.Label
+    Friend WithEvents inspectorList As System.Windows.Forms.ListBox
+    Friend WithEvents mainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents saveMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents helpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents saveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents helpButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents footerLabel As System.Windows.Forms.Label
 End Class
