@@ -10,7 +10,7 @@ Partial Module Database
     '' Function - SchrijfASB
     '' Doel: Schrijven van het Asbestproject
     '' -------------------------------------------------------------------------------------------
-    Public Function SchrijfASB(ByVal lsFilenaam As String, ByVal lsModus As String, ByRef lsErrorRetour As String) As Boolean
+    Public Function SchrijfASB(ByVal lsFilenaam As String, ByVal lsModus As String, Optional ByRef lsErrorRetour As String = "") As Boolean
 
         ' Writes the whole project to lsFilenaam. lsModus "OPSLAANDOORGAAN" marks an interim save:
         ' no rotating backup, no pseudo numbers and no APEX export, but a history copy every

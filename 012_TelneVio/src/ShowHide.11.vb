@@ -141,7 +141,7 @@ Partial Module ShowHide
     ''' Checks run in tab order and stop at the first failure, so the user fixes one item per
     ''' attempt.
     ''' </summary>
-    Public Function ValidateControlsInvoerShowHide(ByRef lvForm As Inspectie) As Boolean
+    Public Function ValidateControlsInvoerShowHide(Optional ByRef lvForm As Inspectie = Nothing) As Boolean
         gsValidateControlsAlgemaanStatus = "0"
 
         'Algemene Controls

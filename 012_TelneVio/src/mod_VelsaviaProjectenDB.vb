@@ -1365,7 +1365,8 @@ Module mod_VelsaviaProjectenDB
 
         gsOpdrachtgeverNaam = cl.Name
         gsOpdrachtgeverAdres = cl.Address
-        gsOpdrachtgeverPostcode = cl.Town
+        gsOpdrachtgeverPostcode = cl.ZIPCode
+        gsOpdrachtgeverPlaats = cl.Town
         gsOpdrachtgeverTelefoon = cl.Phone
         gsOpdrachtgeverEmail = cl.Email
         gsOpdrachtgeverContVoorl = cl.ContactPerson_Initials
@@ -1656,6 +1657,416 @@ Module mod_VelsaviaProjectenDB
     ''' <summary>
     ''' Booleans are stored in the records as "1" or "0".
     ''' </summary>
+    ''' <summary>
+    ''' The project as it stands in the globals, as the structure that the project database saves:
+    ''' the inverse of FillGlobalVariables. sRecords gets the record lines of the location and
+    ''' sources matrix (3 and 5), iRecordnr their number.
+    ''' </summary>
+    Public Function FillASBstructures(sender As Inspectie, ByRef iRecordnr As Integer, ByRef sRecords() As String, lsModus As String, lsFilenaam As String, lvVoortgangScherm As Object) As RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_TOTAL
+        Dim p As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_TOTAL
+        p.lsProject.ProjectCode = gsProjnaam
+        p.lsProject.ShortDescription = PROJOMSCH
+
+        Dim l As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Inventory
+        l.GUID = gsProjectGUID
+        l.Report = gsLAVSEindrapport
+        If giInvestigationPlanSelected >= 0 AndAlso Not IsNothing(gsInvestigationPlan) AndAlso giInvestigationPlanSelected < gsInvestigationPlan.Length Then
+            l.TypeOfInventoryUniqueID = gsInvestigationPlan(giInvestigationPlanSelected).UniqueID
+        End If
+        l.ExtraFieldsComplexAddresses = gsExtraVeldenPerAdres
+        l.TechnicalResponsible = gsTechnischVerantwoordelijke
+        l.WorkPlanInAccordance = gsConformWerkplan = "1"
+        l.WorkPlanInAccordanceDescription = gsConformWerkplanToelichting
+        l.PersonalSafetyEquipmentAvailable = gsArbeidsmiddelenVoldoet = "1"
+        l.PersonalSafetyEquipmentAvailableDescription = gsArbeidsmiddelenVoldoetToelichting
+        l.CompleteIncomplete = AprInfo.gsInventarisatieVolledig
+        l.RiskAssessment = AprInfo.gsRisicoBeoordeling
+        l.ResearchScale = gsReikwijdteOmvangInspectie
+        l.ResearchScaleSummary = AprInfo.gsOmvangOnderzoekKort
+        l.ResearchScaleDescription = gsReikwijdteOnderzoekToelichting
+        l.ResearchScaleNamely = gsReikwijdteOnderzoekNamelijk
+        Select Case gsOnderwerpInspectie
+            Case "1" : l.SubjectOfInventory = "Object"
+            Case "2" : l.SubjectOfInventory = "Bouwwerk"
+            Case "3" : l.SubjectOfInventory = "Bouwkundige eenheid"
+            Case "4" : l.SubjectOfInventory = "Deel van een bouwkundige eenheid"
+            Case "9" : l.SubjectOfInventory = "Anders nl: " & gsOnderwerpInspectieAnders
+            Case Else : l.SubjectOfInventory = ""
+        End Select
+        l.RemarksSubjectOfInventory = gsOnderwerpInspectieOpmerking
+        l.PurposeOfReport = gsDoelRapport
+        l.PurposeOfReportDescription = gsGeschiktheidOnderzoekToelichting
+        l.ReasonForInventory = gsAanleidingInventarisatie
+        l.ProjectPhase = gsProjectFase
+        l.reportScriptType = AprInfo.ReportScriptType
+        l.ReportReference = AprInfo.gsRapportReferentieNummer
+        l.ReportStatus = AprInfo.gsRapportStatus
+        l.ReportVersionNumber = AprInfo.gsRapportVersienummer
+        l.ReportExpirationDate = AprInfo.gsVervalDatumRapport
+        l.ReportDate = AprInfo.gsRepdate
+        l.StartDateProject = AprInfo.STARTDATE
+        l.InspectorsGeneral = INSPECTEUR
+        l.InspectionDateGeneral = DATUMINS
+        l.InspectionTimeGeneral = gsInspectieTijdstip
+        l.SecondReader = AprInfo.gsTweedeLezer
+        l.ProjectSpecificRestrictions = gsProjectSpecifiekeBeperkingen
+        l.DiscrepanciesAndIrregularities = gsAfwijkingen
+        l.MotivationIncompleteInventory = gsOnvolledigOnderzoek
+        l.ConclusionSummary = AprInfo.gsConclusionSummary
+        l.AdditionalConclusion = CStr(CONCLOC(1) & "")
+        l.AdviceTypeBInventory = AprInfo.gsBOnderzoekAdvies = "1"
+        l.ExplanationAdviceTypeBInventory = AprInfo.gsToelBOnderzoek
+        l.AdviceType0Inventory = gs0OnderzoekAdvies = "1"
+        l.ExplanationAdviceType0Inventory = gs0Onderzoek
+        l.DestructiveWorkDone = gsDestructiefWerkUitgevoerd = "1"
+        l.DestructiveWorkRemarks = gsDestructiefWerkUitgevoerdToelichting
+        l.AdditionalResearchOption = AprInfo.gsAanvullendOnderzoekOptie = "1"
+        l.AdditionalResearch = AprInfo.gsAanvullendOnderzoek
+        l.AdditionalAirResearchOption = AprInfo.gsAanvullendLuchtonderzoekOptie = "1"
+        l.AdditionalAirResearch = AprInfo.gsAanvullendLuchtonderzoek
+        l.DangerousSituationsOption = AprInfo.gsGevaarlijkeSituatiesOptie = "1"
+        l.DangerousSituations = AprInfo.gsGevaarlijkeSituaties
+        l.AdviceShortTerms = AprInfo.gsAdviesKorteTermijn
+        l.AdviceLongTerms = AprInfo.gsAdviesLangereTermijn
+        l.GeneralRemarks = OPMPROJ
+        l.AuthorisationDate = AprInfo.gsAutorisatie
+        l.NotificationCIObject = gsLocatieObject
+        l.NotificationCIOther = gsLocatieOverig
+        l.NotificationCIConditionsOfAccess = gsLocatieToegangsvoorwaarden
+        l.NotificationCICalamities = gsLocatieCalamiteiten
+        l.PlanningStartDate = gsPlanningStart
+        l.PlanningStartTime = gsPlanningStartTijd
+        l.PlanningEndDate = gsPlanningEindeVerwacht
+        l.PlanningEndTime = gsPlanningEindeVerwachtTijd
+        l.PlanningInspectors = gsPlanningUitvoerenDoor
+        l.PlanningCalamiteit = gsPlanningCalamiteit
+        l.DestructiveWorkAllowed = gsOpdrachtDestructiefWerkenToegestaan = "1"
+        l.ToplaagInspectie = gsToplaagInspectie = "1"
+        l.SafetyPrecautions = gsSafetyPrecautions = "1"
+        l.SafetyPrecautionsRemarks = gsSafetyPrecautionsRemarks
+        l.RemediationConclusionEnd = gsRemediationConclusionEnd = "1"
+        l.RemediationConclusionEndRemarks = gsRemediationConclusionEndRemarks
+        l.SMARTBijlageMode = AprInfo.giSMARTBijlageMode
+        l.SMARTBijlageNrEmptyPages = Val(AprInfo.gsSMARTBijlageNrEmptyPages & "")
+        l.AnalyseresultatenBijlageMode = AprInfo.giAnalyseresultatenBijlageMode
+        l.AnalyseresultatenBijlageNrEmptyPages = AprInfo.gsAnalyseresultatenBijlageNrEmptyPages
+        Dim lDocs As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.AdditionalFilesInfo)
+        If Not IsNothing(AprInfo.AdditinalDocInfo) Then
+            For Each d In AprInfo.AdditinalDocInfo
+                If Not String.IsNullOrEmpty(d.Filename) Then lDocs.Add(d)
+            Next
+        End If
+        For i As Integer = 1 To giNrTekeningenProject
+            Dim d As New RALVORIA_VelsaviaProjectenDB_Functions.AdditionalFilesInfo
+            d.Concerns = "PROJECTDRAWINGS"
+            d.Description = GetField(gsTekeningenProject(i), 2)
+            d.Filename = GetField(gsTekeningenProject(i), 3)
+            d.Code = GetField(gsTekeningenProject(i), 4)
+            d.DescriptionLong = GetField(gsTekeningenProject(i), 5)
+            lDocs.Add(d)
+        Next
+        l.DocumentsInfo = lDocs.ToArray
+        p.lstAPRDataInventory = New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Inventory) From {l}
+
+        p.lsAPRDataDeskresearch.Summary = gsVooronderzoekSamenvatting
+        p.lsAPRDataDeskresearch.IsComplete = gsVooronderzoekVoldoet = "1"
+        p.lsAPRDataDeskresearch.IsCompleteDescription = gsVooronderzoekVoldoetToelichting
+        ' Interviews are the desk research types 1 to 5.
+        Dim lSources As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_DeskResearchSources)
+        Dim lInterviews As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Interviews)
+        For i As Integer = 1 To giNrDeskresearchRecords
+            Dim r As String = gsDeskresearchRecords(i)
+            If GetField(r, 2) = "" Then Continue For
+            Select Case GetField(r, 8)
+                Case "1", "2", "3", "4", "5"
+                    Dim iv As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Interviews
+                    iv.Title = GetField(r, 2) : iv.DateOfRecording = GetField(r, 3) : iv.TypeOfDeskresearch = GetField(r, 4)
+                    iv.ShowInReport = GetField(r, 6) = "1" : iv.ConclusionRemarks = GetField(r, 7) : iv.TypeOfDeskresearchIndex = GetField(r, 8)
+                    iv.RecordingPlace = GetField(r, 11) : iv.Validated = GetField(r, 17) = "1" : iv.Year = GetField(r, 18)
+                    lInterviews.Add(iv)
+                Case Else
+                    Dim ds As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_DeskResearchSources
+                    ds.Title = GetField(r, 2) : ds.DateOfRecording = GetField(r, 3) : ds.TypeOfDeskresearch = GetField(r, 4)
+                    ds.Document = GetField(r, 5) : ds.ShowInReport = GetField(r, 6) = "1" : ds.ConclusionRemarks = GetField(r, 7)
+                    ds.TypeOfDeskresearchIndex = GetField(r, 8) : ds.RecordingPlace = GetField(r, 11) : ds.SourceOfData = GetField(r, 14)
+                    ds.Validated = GetField(r, 17) = "1" : ds.Year = GetField(r, 18)
+                    lSources.Add(ds)
+            End Select
+        Next
+        p.lsAPRDataDeskResearchSources = lSources.ToArray
+        p.lsAPRDataInterviews = lInterviews.ToArray
+
+        With p.lsAPRDataLAVS
+            .CaseNumber = gsLAVSZaaknummer : .DateOfAcceptance = gsLAVSDatumAcceptatie : .DateOfNotificationCI = gsLAVSDatumMelding
+            .DateOfExport = gsLAVSDatumExport : .DateOfEndDelivery = gsLAVSDatumoplevering : .Status = gsLAVSStatusExport
+            .Report = gsLAVSEindrapport : .ProjectCode = gsLAVSProjectcode : .ActivationCode = gsLAVSActiveringscode
+            .ExportToComplexModule = gsLAVSOpnemenInComplex
+            Dim lMessages As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LAVSMessages)
+            For i As Integer = 1 To giNr41Records
+                Dim m As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LAVSMessages
+                m.Action = GetField(gs41Records(i), 2) : m.Result = GetField(gs41Records(i), 3) : m.ResultOfMessage = GetField(gs41Records(i), 4)
+                m.Status = GetField(gs41Records(i), 5) : m.IDOfMessage = GetField(gs41Records(i), 6) : m.DateSent = GetField(gs41Records(i), 7)
+                m.IDOfNotification = GetField(gs41Records(i), 8) : m.ActionDescription = GetField(gs41Records(i), 9)
+                If m.Action <> "" Then lMessages.Add(m)
+            Next
+            .LAVSMessages = lMessages.ToArray
+        End With
+
+        Dim lAnswers As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_AnswerExtraQuestions)
+        For i As Integer = 1 To giNr16Records
+            Dim a As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_AnswerExtraQuestions
+            a.NameOfVariable = GetField(gs16Records(i), 2) : a.Answer = GetField(gs16Records(i), 3) : a.AdditionalResearch = GetField(gs16Records(i), 4)
+            a.TypeOfQuestion = GetField(gs16Records(i), 5) : a.Question = GetField(gs16Records(i), 6) : a.Available = GetField(gs16Records(i), 7)
+            a.DescriptionOfLocation = GetField(gs16Records(i), 8)
+            lAnswers.Add(a)
+        Next
+        p.lsAPRDataAnswerExtraQuestions = lAnswers.ToArray
+
+        With p.lsAPRDataOwner
+            .Name = gsEigenaarNaam : .Address = gsEigenaarAdres : .ZIPCode = gsEigenaarPostcode
+            .Town = gsEigenaarPlaats : .Phone = gsEigenaarTelefoon : .Email = gsEigenaarEmail
+        End With
+        With p.lsAPRDataClient
+            .Name = gsOpdrachtgeverNaam : .Address = gsOpdrachtgeverAdres : .ZIPCode = gsOpdrachtgeverPostcode
+            .Town = gsOpdrachtgeverPlaats : .Phone = gsOpdrachtgeverTelefoon : .Email = gsOpdrachtgeverEmail
+            .ContactPerson_Initials = gsOpdrachtgeverContVoorl : .ContactPerson_SirMadam = gsOpdrachtgeverContTitel
+            .ContactPerson_Lastname = gsOpdrachtgeverContNaam : .ClientNumber = gsOpdrachtgeverKlantcode
+        End With
+        With p.lsAPRDataLocationUsage
+            .LocationMunicipality = gsGemeente : .Complexcode = gsComplexcode : .Surface = gsOppervlak
+            .SurfaceBuilt = gsOppervlakBebouwd : .YearOfConstruction = gsBouwjaar : .FunctionLocation = gsProjectFunctie
+            .TechnicalRoom = gsProjectTechnischeRuimte : .Cellar = gsProjectKelder : .TypeOfObject = gsProjectTypeObject
+            .Ceiling = gsProjectZolder : .numberOfFloors = gsProjectAantalBouwlagen : .CadastralData = gsKadastraleGegevens
+            .DescriptionLocation = gsLocatieOmschrijving : .PossiblyPresentAsbestosSources = gsMogelijkAanwezigeToepassingen
+            .BuildingHistory = gsBouwgeschiedenis : .LocationInUse = gsLocatieInGebruik : .LocationPhone = gsLocatieTelefoon
+            .LocationEmail = gsLocatieEmail
+            ' Seven flags of the kind of building, then the text of "overige".
+            .BuildingType = (gsBouwwerk & "").PadRight(7, "0"c).Substring(0, 7) & gsBouwwerkOverige
+            .PreviousInventorySummary = gsEerderUitgevoerdOnderzoekSamenvatting
+            .FutureUse = gsToekomstigGebruik : .LocationUser = gsGebruikersVanOnderzochteObject
+        End With
+        p.lsAPRDataOrder.OrderDescription = gsOpdrachtOmschrijving
+        p.lsAPRDataOrder.OrderNumber = gsOrdernummer
+
+        Dim lPrevious As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_PreviousInventory)
+        For i As Integer = 1 To giNrEerderUitgevoerdOnderzoek
+            Dim r As String = gsEerderUitgevoerdOnderzoek(i)
+            Dim e As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_PreviousInventory
+            e.ReportTitle = GetField(r, 9) : e.ReportNumber = GetField(r, 6) : e.PerformedBy = GetField(r, 2) : e.SCACode = GetField(r, 3)
+            e.DIA = GetField(r, 4) : e.DIACode = GetField(r, 5) : e.ReleaseDate = GetField(r, 7) : e.Explanation = GetField(r, 8)
+            e.Type = GetField(r, 13) : e.ShowInReport = GetField(r, 10) = "1" : e.UpdateOfExistingReport = GetField(r, 11) = "1"
+            If e.ReportTitle <> "" Then lPrevious.Add(e)
+        Next
+        p.lsAPRDataPrevInventarisations = lPrevious.ToArray
+
+        ' Field 3 of a general 13 record: 0 exclusion, 1 limitation, 3 suspected material.
+        Dim lExcl As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LimitationExclusion)
+        Dim lLimit As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LimitationExclusion)
+        Dim lSusp As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LimitationExclusion)
+        For i As Integer = 1 To giNrUitslBepZBE
+            Dim r As String = gsUitslBepZBE(i)
+            If GetField(r, 2) <> "ALGEMEEN" OrElse GetField(r, 4) = "" Then Continue For
+            Dim u As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_LimitationExclusion
+            u.Title = GetField(r, 4) : u.Description = GetField(r, 5) : u.Material = GetField(r, 6)
+            u.AdditionalResearch = GetField(r, 7) : u.UniqueIndex = GetField(r, 9)
+            Select Case GetField(r, 3)
+                Case "0" : lExcl.Add(u)
+                Case "1" : lLimit.Add(u)
+                Case "3" : lSusp.Add(u)
+            End Select
+        Next
+        p.lsAPRDataExclusions = lExcl.ToArray
+        p.lsAPRDataLimitations = lLimit.ToArray
+        p.lsAPRDataSuspectedMaterials = lSusp.ToArray
+
+        Dim lNotes As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_NotesAndAppointments)
+        For i As Integer = 1 To giNrNotitiesAfspraken
+            Dim r As String = gsNotitiesAfspraken(i)
+            Dim n As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_NotesAndAppointments
+            n.ID = GetField(r, 1) : n.Title = GetField(r, 2) : n.DateAdded = GetField(r, 3)
+            n.Document = GetField(r, 4) : n.Remark = GetField(r, 5) : n.DateSaved = GetField(r, 6)
+            If n.Title <> "" Then lNotes.Add(n)
+        Next
+        p.lsAPRDataNotesAndAppointments = lNotes.ToArray
+
+        Dim lPhotos As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.AdditionalFilesInfo)
+        For Each lsRecordNr As String In {"19", "10"}
+            Dim lsRecords() As String = If(lsRecordNr = "19", gs19Records, gs10Records)
+            Dim liNr As Integer = If(lsRecordNr = "19", giNr19Records, giNr10Records)
+            For i As Integer = 1 To liNr
+                Dim f As New RALVORIA_VelsaviaProjectenDB_Functions.AdditionalFilesInfo
+                f.OrgRecordNr = lsRecordNr
+                f.Code = GetField(lsRecords(i), 2) : f.Filename = GetField(lsRecords(i), 3) : f.Description = GetField(lsRecords(i), 4)
+                f.ProjectPhoto = GetField(lsRecords(i), 5) = "1" : f.ShowInReport = GetField(lsRecords(i), 6) = "1"
+                f.RUBR10 = GetField(lsRecords(i), 10)
+                lPhotos.Add(f)
+            Next
+        Next
+        p.lsAPRDataPhotoInfo = lPhotos.ToArray
+
+        Dim lOrders As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_AnalysisOrders)
+        For i As Integer = 1 To giNr17Records
+            Dim r As String = gs17Records(i)
+            Dim o As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_AnalysisOrders
+            o.DateOrder = GetField(r, 2) : o.Status = GetField(r, 3) : o.IDOrder = GetField(r, 4) : o.ClientCode = GetField(r, 5)
+            o.SamplesInOrder = GetField(r, 6) : o.IDSamplesInOrder = GetField(r, 7) : o.FileName = GetField(r, 8)
+            o.Laboratory = GetField(r, 10) : o.Sent = GetField(r, 11) : o.SamplesInOrderRaw = GetField(r, 12)
+            If o.DateOrder <> "" Then lOrders.Add(o)
+        Next
+        p.lsAPRDataAnalysisOrders = lOrders.ToArray
+
+        With p.lsAPRDataComplex
+            .IsComplex = If(gbComplex, "1", "0")
+            .ComplexName = GetField(gs4Records, 2) : .ComplexAddress = GetField(gs4Records, 3) : .ComplexDescription = GetField(gs4Records, 4)
+            .ComplexPlace = GetField(gs4Records, 5) : .ComplexZipcode = GetField(gs4Records, 6) : .ComplexCode = GetField(gs4Records, 7)
+        End With
+        Dim lSubComplex As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubComplex)
+        For i As Integer = 1 To giNr6Records
+            Dim c As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubComplex
+            c.ID = i.ToString : c.Index = GetField(gs6Records(i), 2) : c.Name = GetField(gs6Records(i), 3)
+            lSubComplex.Add(c)
+        Next
+        p.lsAPRDataSubComplex = lSubComplex.ToArray
+
+        ' Element 0 is not read back; a complex has one element per address, a single project one.
+        Dim lLocations As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Location) From {New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Location}
+        If gbComplex Then
+            For i As Integer = 1 To giNr3Records
+                Dim r As String = gs3Records(i)
+                Dim t As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Location
+                t.LocationAddress = GetField(r, 3) : t.LocationNumber = GetField(r, 4) : t.LocationNumberLetter = GetField(r, 5)
+                t.LocationNumberAddition = GetField(r, 6) : t.LocationZIPCode = GetField(r, 7) : t.LocationTown = GetField(r, 8)
+                t.DescriptionComplexPart = GetField(r, 9) : t.LocationExplanation = GetField(r, 10) : t.LocationCodeShort = GetField(r, 11)
+                t.IDSubComplex2 = CInt(Val(GetField(r, 12))) : t.LocationID = GetField(r, 13)
+                lLocations.Add(t)
+            Next
+        End If
+        If lLocations.Count < 2 Then
+            Dim t As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Location
+            t.LocationAddress = gsLocationStreet : t.LocationNumber = gsLocationNumber : t.LocationNumberLetter = gsLocationNumberLetter
+            t.LocationNumberAddition = gsLocationNumberAddition : t.LocationZIPCode = POSTCODE : t.LocationTown = WOONPLAATS
+            lLocations.Add(t)
+        End If
+        Dim t1 As RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Location = lLocations(1)
+        t1.LocationUserAddress = gsGebruikersVanOnderzochteObjectAdres
+        t1.LocationUserAddressZipcode = gsGebruikersVanOnderzochteObjectPostcode
+        t1.LocationUserAdressPlace = gsGebruikersVanOnderzochteObjectPlaats
+        lLocations(1) = t1
+        p.lsAPRDataLocation = lLocations.ToArray
+
+        ' The rooms (KEYFLD 1) with the sources (KEYFLD 2) that follow each, and their samples
+        ' (14 records whose field 2 is the source's object index).
+        Dim lRooms As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubLocation)
+        Dim lRoomSources As List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source) = Nothing
+        For i As Integer = 1 To NFLDS
+            Dim r As String = FLDS(i)
+            If KEYFLD(i) = "1" Then
+                If Not IsNothing(lRoomSources) Then
+                    Dim last = lRooms(lRooms.Count - 1) : last.Sources = lRoomSources.ToArray : lRooms(lRooms.Count - 1) = last
+                End If
+                Dim sr As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubLocation
+                sr.Name = GetField(r, 1) : sr.Description = GetField(r, 2) : sr.IDOrg = GetField(r, 5) : sr.SurfaceArea = GetField(r, 6)
+                sr.NumberOfRooms = GetField(r, 9) : sr.Remarks = GetField(r, 22) : sr.Floor = GetField(r, 24)
+                sr.Barcode = GetField(r, 28) : sr.ShortCode = GetField(r, 29)
+                lRooms.Add(sr)
+                lRoomSources = New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source)
+            ElseIf KEYFLD(i) = "2" AndAlso Not IsNothing(lRoomSources) Then
+                Dim s As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source
+                s.Name = GetField(r, 1) : s.Description = GetField(r, 2) : s.MainGroup = GetField(r, 3) : s.Aspect = GetField(r, 4)
+                s.TypeOfAttaching = GetField(r, 12) : s.TypeOfAsbestos = GetField(r, 15) : s.KindOfAsbestos = GetField(r, 16)
+                s.SurfaceStructure = GetField(r, 17) : s.SurfaceCondition = GetField(r, 18) : s.TypeOfRemediation = GetField(r, 19)
+                s.QuantityNumber = GetField(r, 24) : s.QuantityValue = GetField(r, 25) : s.QuantityDimension = GetField(r, 26)
+                s.RiskClass = GetField(r, 28) : s.IDOrg = GetField(r, 37) : s.SourceNumber = GetField(r, 40)
+                s.YearOfConstruction = GetField(r, 50) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
+                Dim lSamples As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample)
+                For j As Integer = 1 To giNr14Records
+                    If s.IDOrg <> "" AndAlso GetField(gs14Records(j), 2) = s.IDOrg Then lSamples.Add(SampleUitRecord(gs14Records(j)))
+                Next
+                s.Samples = lSamples.ToArray
+                lRoomSources.Add(s)
+            End If
+        Next
+        If Not IsNothing(lRoomSources) Then
+            Dim last = lRooms(lRooms.Count - 1) : last.Sources = lRoomSources.ToArray : lRooms(lRooms.Count - 1) = last
+        End If
+        p.lsAPRDataSubLocation = lRooms.ToArray
+        p.SourceTemplates = New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source() {}
+
+        Dim lMatrixSources As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source)
+        For i As Integer = 1 To giNr5Records
+            lMatrixSources.Add(BronUitMatrixRecord(gs5Records(i)))
+        Next
+        p.SourcesMatrix = lMatrixSources.ToArray
+
+        Dim lMatrix As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Matrix)
+        iRecordnr = 0
+        For Each lsType As String In {"3", "5"}
+            Dim lsRecords() As String = If(lsType = "3", gs3Records, gs5Records)
+            Dim liNr As Integer = If(lsType = "3", giNr3Records, giNr5Records)
+            For i As Integer = 1 To liNr
+                Dim m As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Matrix
+                m.Type = lsType : m.Line = lsRecords(i)
+                lMatrix.Add(m)
+                iRecordnr += 1
+                ReDim Preserve sRecords(iRecordnr)
+                sRecords(iRecordnr) = lsRecords(i)
+            Next
+        Next
+        p.lsMatrix = lMatrix.ToArray
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' A sample from its 14 record, the inverse of FillSamplesVariables.
+    ''' </summary>
+    Private Function SampleUitRecord(r As String) As RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample
+        Dim s As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample
+        s.Type = GetField(r, 3)
+        s.SampleCode = GetField(r, 4)
+        ' A type 5 sample keeps its type text in field 10 and its code up to the first space.
+        If s.Type = "5" Then
+            s.Type = "5 " & GetField(r, 10)
+            s.SampleCode = GetField(r, 4) & " "
+        End If
+        s.Code2 = GetField(r, 2) : s.DescriptionMaterial = GetField(r, 7) : s.Remarks = GetField(r, 8) : s.DegreeOfAdherence = GetField(r, 9)
+        s.DateSample = GetField(r, 13) : s.Time = GetField(r, 14) : s.PackingMaterial = GetField(r, 15) : s.BarcodePacking = GetField(r, 15)
+        s.ActiveMetering = GetField(r, 17) = "1" : s.Code19 = GetField(r, 19) : s.Code20 = GetField(r, 20) : s.Code21 = GetField(r, 21)
+        s.DateTimeStampEnd = GetField(r, 23) : s.FlowStart = GetField(r, 29) : s.FlowEnd = GetField(r, 30)
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' A source of the sources matrix from its 5 record, the inverse of FillSourcesMatrixVariables.
+    ''' </summary>
+    Private Function BronUitMatrixRecord(r As String) As RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source
+        Dim s As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source
+        s.LocationID = GetField(r, 2) : s.IDOrg = GetField(r, 3) : s.MainGroup = GetField(r, 4) : s.Aspect = GetField(r, 5)
+        s.NameInspector = GetField(r, 6) : s.InspectionDate = GetField(r, 7) : s.Inspectable = GetField(r, 9) : s.ReasonNotInspectable = GetField(r, 10)
+        s.ContainingAsbestos = GetField(r, 12) <> "2" : s.Reachability = GetField(r, 13) : s.TypeOfAttaching = GetField(r, 14)
+        s.TypeOfAsbestos = GetField(r, 16) : s.KindOfAsbestos = GetField(r, 17) : s.SurfaceStructure = GetField(r, 18) : s.SurfaceCondition = GetField(r, 19)
+        s.TypeOfRemediation = GetField(r, 20) : s.DegreeOfAdherence = GetField(r, 25) : s.QuantityValue = GetField(r, 26)
+        s.QuantityDimension = GetField(r, 27) : s.QuantityNumber = GetField(r, 28)
+        s.RiskClass = If(GetField(r, 29) = "2A", "4", GetField(r, 29))
+        s.RiskClassFooterText = GetField(r, 30) = "1" : s.RemediationUrgency = GetField(r, 32) : s.RemediationUrgencyRemark = GetField(r, 33)
+        s.AdditionalInventoryTypeB = GetField(r, 35) = "1" : s.AdditionalInventoryTypeA = GetField(r, 36) = "1"
+        s.RUBR38 = GetField(r, 38) : s.RUBR41 = GetField(r, 41) : s.WorkedDestructive = GetField(r, 45) = "1" : s.WorkedDestructiveRemarks = GetField(r, 46)
+        s.ContinuationApproach = GetField(r, 47) : s.FunctionOfSource = GetField(r, 48) : s.ConcernsTechnicalInstallation = GetField(r, 49) = "1"
+        s.YearOfConstruction = GetField(r, 50) : s.RUBR51 = GetField(r, 51) : s.RUBR52 = GetField(r, 52) : s.RUBR53 = GetField(r, 53)
+        Select Case GetField(r, 54)
+            Case "1" : s.InsideOutsideRemediation = "Inside"
+            Case "2" : s.InsideOutsideRemediation = "Outside"
+        End Select
+        s.Intechnium = GetField(r, 55) = "1" : s.ReasonNoSampling = GetField(r, 56) : s.RiskAssessment = GetField(r, 57) = "1"
+        s.ProposalApproach = GetField(r, 58) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
+        s.RUBR64 = GetField(r, 64) : s.RUBR65 = GetField(r, 65) : s.RUBR66 = GetField(r, 66) : s.RUBR68 = GetField(r, 68)
+        s.RUBR69 = GetField(r, 69) : s.RUBR70 = GetField(r, 70)
+        s.ShortCode = GetField(r, 71) : s.ProposalDemarcationArea = GetField(r, 71)
+        s.QuantityMethodOfDetermining = GetField(r, 72) : s.StatusInComplex = GetField(r, 73) : s.RiskClassRemark = GetField(r, 74)
+        s.WaardeGebruiktVoorBRLRisicobeoordeling = GetField(r, 75) : s.RUBR75 = GetField(r, 75) : s.RUBR76 = GetField(r, 76)
+        s.Samples = New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample() {}
+        Return s
+    End Function
+
     Private Function Boolean2String(input As Boolean) As String
         If input = True Then
             Return "1"
