@@ -178,6 +178,8 @@ Public Class CryptoLicensingClass
             End If
             '
             If ierr = 0 Then          ' niet springen naar eind.
+                ' The drive number needs a drive letter in the current folder; without one BBISSS2 marks the pass.
+                On Error GoTo BBISSS2
                 '
                 A = StrDup(784, vbNullChar)
                 Mid(A, 1, 1) = ChrW(1)

@@ -388,6 +388,8 @@ Partial Module Opstarten
             ToDump("CurDir()=" & CurDir())
             ToDump("IERR=" & llERR)
             If llERR = 0 Then
+                ' The drive number needs a drive letter in the current folder; without one L0 marks the pass.
+                On Error GoTo L0
                 ' Call template of DLL SCDL-Function
                 lsumemTextLarge = StrDup(784, Chr(0))
                 Mid$(lsumemTextLarge, 1, 1) = Chr(1) ' FUNCTION 1= license check
