@@ -1988,7 +1988,7 @@ L0:
     ''' As FillFotosProject, for lines of the current room: -1 rebuilds everything, and any other
     ''' value adds the thumbnail of that one line.
     ''' </summary>
-    Public Sub FillFotosRuimte(ByVal liShow As Integer)
+    Public Sub FillFotosRuimte(Optional ByVal liShow As Integer = -1)
         If liShow = -1 Then
             giNrobjThumbRuimte = 0
             ReDim objThumbRuimte(giNrobjThumbRuimte)

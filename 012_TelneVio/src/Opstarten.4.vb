@@ -218,7 +218,7 @@ Partial Module Opstarten
         Dim first As String = raw.Replace(Chr(13) & Chr(10), "##")
         Return first.Replace(Chr(13), "##")
     End Function
-    Function GetField(ByVal lsTemp As String, ByVal liField As String) As String
+    Function GetField(ByVal lsTemp As String, Optional ByVal liField As String = "1") As String
         Dim splitResult() As String ' used to store the results of the splitting process.
 
         ' Fields are numbered from 1; a field beyond the end or a non-numeric number gives "",
