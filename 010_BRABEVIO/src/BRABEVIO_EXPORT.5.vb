@@ -38,41 +38,41 @@ Partial Public Class BRABEVIO_Export
         Dim strBerichtXML As String = ""
         Dim ex As Exception
 
-        If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
-        If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(20916) & Bericht, strLogfilePad)
+        If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
+        If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(20916) & Bericht, lsDatadumpfile)
         '28-    Resultaat-procedure wissen
         Call ResetReturnResult(objResultaat, objResultaat)
 
         '26-    Controleer of de gebruiker de dll mag gebruiken
-        If bolServiceGestart = False Then
+        If Activatie = False Then
 
-            If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(20980), strLogfilePad)
-            If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+            If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(20980), lsDatadumpfile)
+            If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
             objResultaat.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             objResultaat.BerichtInfo = ""
             objResultaat.Bericht = ""
         Else
 
             '13-    Toets of het ClaimReferentieID is gevuld, zoniet dan geen communicatie
-            If strReferentie = "" Then
+            If lsZaaknummerOpdracht = "" Then
                 '36-    Maak Resultaatgegevens
-                objResultaat = NewResultaatgegevens(Helper.vertaling(21040), objResultaat, "")
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21086), strLogfilePad)
-                If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+                objResultaat = SetExternFault(Helper.vertaling(21040), objResultaat, "")
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21086), lsDatadumpfile)
+                If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
             Else
                 '25-    Zet de bewerking-informatie in het memo
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21134) & strReferentie, strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21134) & lsZaaknummerOpdracht, lsDatadumpfile)
 
                 '7-    Maak berichtgegevens voor de actie
                 objOpdrachtActie = New OpdrachtActieRequest()
                 objOpdrachtActie.stuurgegevens = New LAVSReference.Stuurgegevens()
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21160), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21160), lsDatadumpfile)
                 'stuurgegevens vullen
-                Call Form_Stuurgegevens_invoer(objOpdrachtActie.stuurgegevens)
+                Call initSendBericht(objOpdrachtActie.stuurgegevens)
                 '31-    Maak de zaakgegevens
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21206), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21206), lsDatadumpfile)
                 objOpdrachtActie.zaak = New LAVSReference.zaakIdentifier()
-                objOpdrachtActie.zaak.id = strReferentie
+                objOpdrachtActie.zaak.id = lsZaaknummerOpdracht
                 '10    Bepaal de soort opdrachtactie
                 Select Case Bericht
                     Case Helper.vertaling(21252)
@@ -84,15 +84,15 @@ Partial Public Class BRABEVIO_Export
                     Case Helper.vertaling(21342)
                         objOpdrachtActie.activiteit = activiteitType.OPLEVEREN
                 End Select
-                If strToelichting <> "" Then
-                    objOpdrachtActie.toelichtingOpdrachtnemer = strToelichting
+                If lsToelichtingAcceptatie <> "" Then
+                    objOpdrachtActie.toelichtingOpdrachtnemer = lsToelichtingAcceptatie
                 End If
 
                 BeveiligingToepassen = False
-                objEndpointAddress = BepaalEndpointAddress(BeveiligingToepassen)
+                objEndpointAddress = CreateEndpointAddress(BeveiligingToepassen)
 
                 objHTTPSecurity = New BasicHttpSecurity
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21364), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21364), lsDatadumpfile)
                 With objHTTPSecurity
                     .Mode = BasicHttpSecurityMode.Transport
                     .Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
@@ -109,19 +109,19 @@ Partial Public Class BRABEVIO_Export
                         .Security = objHTTPSecurity
                     End If
                 End With
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21446), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21446), lsDatadumpfile)
 
                 objPortalService = New LAVSReference.PortalServicePortClient(objHTTPSBinding, objEndpointAddress)
                 '9-    Als beveiliging wordt toegepast dan het certificaat ophalen op basis van de certificeringsgegevens
                 If BeveiligingToepassen = True Then
 
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21480), strLogfilePad)
-                    Call Algemeen.ConvertCertificateStore(StoreLocation, StoreName, SubjectNameType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21480), lsDatadumpfile)
+                    Call ConvertCertificateStore(StoreLocation, StoreName, SubjectNameType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
 
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21538) & StoreLocation.ToString, strLogfilePad)
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21558) & StoreName.ToString, strLogfilePad)
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21574) & SubjectNameType.ToString, strLogfilePad)
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21594) & lsCertificateFindValue, strLogfilePad)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21538) & StoreLocation.ToString, lsDatadumpfile)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21558) & StoreName.ToString, lsDatadumpfile)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21574) & SubjectNameType.ToString, lsDatadumpfile)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21594) & lsCertificateFindValue, lsDatadumpfile)
 
                     Try
                         objPortalService.ClientCredentials.ClientCertificate.SetCertificate(StoreLocation, StoreName, SubjectNameType, lsCertificateFindValue)
@@ -130,51 +130,51 @@ Partial Public Class BRABEVIO_Export
                         Cursor.Current = Cursors.Default
                         Application.DoEvents()
 
-                        If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21608) & ex.Message, strLogfilePad)
+                        If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21608) & ex.Message, lsDatadumpfile)
 
-                        If Not IsNothing(objVoortgang) Then
-                            AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                        If Not IsNothing(meldingvoor) Then
+                            AddVoortgang(GetTaalTekst(70), meldingvoor)
                             Threading.Thread.Sleep(50)
                         End If
 
-                        objResultaat = NewResultaatgegevens(ex.Message & Helper.vertaling(21682) & StoreLocation.ToString & Helper.vertaling(21688) & StoreName.ToString & Helper.vertaling(21694) & SubjectNameType.ToString & Helper.vertaling(21700) & lsCertificateFindValue, objResultaat, "")
+                        objResultaat = SetExternFault(ex.Message & Helper.vertaling(21682) & StoreLocation.ToString & Helper.vertaling(21688) & StoreName.ToString & Helper.vertaling(21694) & SubjectNameType.ToString & Helper.vertaling(21700) & lsCertificateFindValue, objResultaat, "")
                         Return objResultaat
                     End Try
 
                 End If
 
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21706), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21706), lsDatadumpfile)
                 Call RemoteCertificateWijzig(Helper.vertaling(21748))
                 Call RemoteCertificaatValidatie(Nothing)
-                ServicePointManager.ServerCertificateValidationCallback = AddressOf ValideerRemoteCertificaat
-                If strLogfilePad <> "" Then
-                    Algemeen.LogInMemo(Helper.vertaling(21754) & RemoteCertificateWaarde(), strLogfilePad)
-                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(21798) & mlfRemoteCertificate().ToString, strLogfilePad)
+                ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificate
+                If lsDatadumpfile <> "" Then
+                    LogToevoegen(Helper.vertaling(21754) & RemoteCertificateWaarde(), lsDatadumpfile)
+                    If lsDatadumpfile <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then LogToevoegen(Helper.vertaling(21798) & mlfRemoteCertificate().ToString, lsDatadumpfile)
                 End If
 
                 strClientEndpoint = Helper.vertaling(21834)
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21840), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21840), lsDatadumpfile)
                 objOpdrachtActieResponse = New LAVSReference.OpdrachtActieResponse
 
                 Cursor.Current = Cursors.WaitCursor
                 Application.DoEvents()
 
-                If Not IsNothing(objVoortgang) Then
-                    AddVoortgang(Algemeen.VoortgangTekst(69), objVoortgang)
+                If Not IsNothing(meldingvoor) Then
+                    AddVoortgang(GetTaalTekst(69), meldingvoor)
                     Threading.Thread.Sleep(50)
                 End If
 
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(21900), strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21900), lsDatadumpfile)
                 Try
                     objOpdrachtActieResponse = objPortalService.opdrachtActie(objOpdrachtActie)
 
-                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(21978) & mlfRemoteCertificate().ToString, strLogfilePad)
+                    If lsDatadumpfile <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then LogToevoegen(Helper.vertaling(21978) & mlfRemoteCertificate().ToString, lsDatadumpfile)
                     Cursor.Current = Cursors.Default
                     Application.DoEvents()
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22014), strLogfilePad)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(22014), lsDatadumpfile)
 
-                    If Not IsNothing(objVoortgang) Then
-                        AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                    If Not IsNothing(meldingvoor) Then
+                        AddVoortgang(GetTaalTekst(70), meldingvoor)
                         Threading.Thread.Sleep(50)
                     End If
 
@@ -190,10 +190,10 @@ Partial Public Class BRABEVIO_Export
                     End If
 
                     If objResultaat.ReferenceIDBericht <> "" AndAlso Bericht <> Helper.vertaling(22082) Then
-                        intReferenceID = CInt(objResultaat.ReferenceIDBericht)
+                        liReferenceIDBericht = CInt(objResultaat.ReferenceIDBericht)
 
-                        If Not IsNothing(objVoortgang) Then
-                            AddVoortgang(Algemeen.VoortgangTekst(71), objVoortgang)
+                        If Not IsNothing(meldingvoor) Then
+                            AddVoortgang(GetTaalTekst(71), meldingvoor)
                             Threading.Thread.Sleep(50)
                         End If
 
@@ -203,8 +203,8 @@ Partial Public Class BRABEVIO_Export
 
                             If objResultaatstatus.Resultaat = EnumResultaatBerichten.OK Then
 
-                                If Not IsNothing(objVoortgang) Then
-                                    AddVoortgang(Algemeen.VoortgangTekst(72), objVoortgang)
+                                If Not IsNothing(meldingvoor) Then
+                                    AddVoortgang(GetTaalTekst(72), meldingvoor)
                                     Threading.Thread.Sleep(50)
                                 End If
 
@@ -214,14 +214,14 @@ Partial Public Class BRABEVIO_Export
                                     objResultaat.Resultaat = EnumResultaatBerichten.OK
                                     Exit Do
                                 ElseIf objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22142) Then
-                                    objResultaat = NewResultaatgegevens(Helper.vertaling(22188), objResultaat, "")
+                                    objResultaat = SetExternFault(Helper.vertaling(22188), objResultaat, "")
                                     objResultaat.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                                     Exit Do
 
                                 ElseIf objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22264) Or objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22286) Then
                                     tday = tday + 1
                                     If tday >= 6 Then
-                                        objResultaat = NewResultaatgegevens(Helper.vertaling(22308), objResultaat, "")
+                                        objResultaat = SetExternFault(Helper.vertaling(22308), objResultaat, "")
                                         objResultaat.Resultaat = EnumResultaatBerichten.OKMaarStatusNogOpVerwerkenOfOntvangen
                                         Exit Do
                                     Else
@@ -233,7 +233,7 @@ Partial Public Class BRABEVIO_Export
 
                     ElseIf Bericht <> Helper.vertaling(22382) Then
                         'Geen referentieID ontvangen
-                        objResultaat = NewResultaatgegevens(Helper.vertaling(22404), objResultaat, "")
+                        objResultaat = SetExternFault(Helper.vertaling(22404), objResultaat, "")
                         objResultaat.Resultaat = EnumResultaatBerichten.OKMaarGeenReferenceIDOntvangen
                     End If
 
@@ -241,22 +241,22 @@ Partial Public Class BRABEVIO_Export
                     Cursor.Current = Cursors.Default
                     Application.DoEvents()
 
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22458) & ex.Message, strLogfilePad)
-                    If strLogfilePad <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then Algemeen.LogInMemo(Helper.vertaling(22506) & mlfRemoteCertificate().ToString, strLogfilePad)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(22458) & ex.Message, lsDatadumpfile)
+                    If lsDatadumpfile <> "" AndAlso Not IsNothing(mlfRemoteCertificate()) Then LogToevoegen(Helper.vertaling(22506) & mlfRemoteCertificate().ToString, lsDatadumpfile)
 
-                    If Not IsNothing(objVoortgang) Then
-                        AddVoortgang(Algemeen.VoortgangTekst(70), objVoortgang)
+                    If Not IsNothing(meldingvoor) Then
+                        AddVoortgang(GetTaalTekst(70), meldingvoor)
                         Threading.Thread.Sleep(50)
                     End If
 
-                    objResultaat = NewResultaatgegevens(ex.Message, objResultaat, "")
+                    objResultaat = SetExternFault(ex.Message, objResultaat, "")
                 End Try
 
                 If RemoteCertificateWaarde() <> Helper.vertaling(22542) Then
-                    If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22548) & RemoteCertificateWaarde(), strLogfilePad)
+                    If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(22548) & RemoteCertificateWaarde(), lsDatadumpfile)
                 End If
-                If strLogfilePad <> "" Then Algemeen.LogInMemo(Helper.vertaling(22618) & Bericht, strLogfilePad)
-                If strLogfilePad <> "" Then Algemeen.LogInMemo("", strLogfilePad)
+                If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(22618) & Bericht, lsDatadumpfile)
+                If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
             End If
         End If
 

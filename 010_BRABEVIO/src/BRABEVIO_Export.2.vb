@@ -21,16 +21,16 @@ Partial Public Class BRABEVIO_Export
     ''' such as a name mismatch or an untrusted chain, rejects the connection. Only an error-free
     ''' certificate is accepted.
     ''' </summary>
-    Private Shared Function ValidateServerCertificate(ByVal sender As Object, ByVal certificate As  _
+    Private Function ValidateServerCertificate(ByVal sender As Object, ByVal certificate As  _
        System.Security.Cryptography.X509Certificates.X509Certificate,  _
        ByVal chain As System.Security.Cryptography.X509Certificates.X509Chain, ByVal sslPolicyErrors As  _
        System.Net.Security.SslPolicyErrors) As Boolean
         If (sslPolicyErrors = System.Net.Security.SslPolicyErrors.None) Then
-            LogCommunicatie("Certificate prima in orde")
+            LogToevoegen("Certificate prima in orde", lsDatadumpfile)
             Return True
         Else
             Console.WriteLine("Certificaat error: {0}", sslPolicyErrors)
-            LogCommunicatie("Certificaatfout aanwezig")
+            LogToevoegen("Certificaatfout aanwezig", lsDatadumpfile)
             ' Recording the error is wrapped on its own, so a failure there cannot stop the
             ' callback from returning False.
             Try
@@ -45,7 +45,7 @@ Partial Public Class BRABEVIO_Export
         Dim ObjIniFile As RALVORIA.General.IniFile
 
         Try
-            ObjIniFile = New RALVORIA.General.IniFile(lsConnectieLogDirectory & My.Resources.ksLAVSGegevensIniFile)
+            ObjIniFile = New RALVORIA.General.IniFile(lsIniFileCentraal & My.Resources.ksLAVSGegevensIniFile)
         Catch Ex As Exception
         End Try
 
@@ -73,7 +73,7 @@ Partial Public Class BRABEVIO_Export
         ' The user and contact person are stored in the same-named INI file under the message log
         ' directory, separate from the identity and certificate settings above.
         Try
-            ObjIniFile = New RALVORIA.General.IniFile(lsBerichtLogDirectory & My.Resources.ksLAVSGegevensIniFile)
+            ObjIniFile = New RALVORIA.General.IniFile(lsIniFile & My.Resources.ksLAVSGegevensIniFile)
         Catch Ex As Exception
         End Try
 
@@ -96,12 +96,12 @@ Partial Public Class BRABEVIO_Export
     Private Sub initSendBericht(ByRef lsBericht As LAVSReference.Stuurgegevens)
 
         ' Logging happens only when a log file name is set.
-        If lsLogBestand <> "" Then
-            Logger.WriteLog(My.Resources.ksUserToWS, lsLogBestand)
-            Logger.WriteLog(My.Resources.ksOrgToWS & lsEntityConcernedId, lsLogBestand)
-            Logger.WriteLog(My.Resources.ksGebruikerToWS & lsLAVSExportGebruiker, lsLogBestand)
-            Logger.WriteLog(My.Resources.ksOrganisatieToWS & lsLAVSExportOrganisatie, lsLogBestand)
-            Logger.WriteLog(My.Resources.ksApplicatieToWS & lsLAVSApplicatie, lsLogBestand)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen(My.Resources.ksUserToWS, lsDatadumpfile)
+            LogToevoegen(My.Resources.ksOrgToWS & lsEntityConcernedId, lsDatadumpfile)
+            LogToevoegen(My.Resources.ksGebruikerToWS & lsLAVSExportGebruiker, lsDatadumpfile)
+            LogToevoegen(My.Resources.ksOrganisatieToWS & lsLAVSExportOrganisatie, lsDatadumpfile)
+            LogToevoegen(My.Resources.ksApplicatieToWS & lsSoftwareName, lsDatadumpfile)
         End If
 
         With lsBericht
@@ -116,12 +116,12 @@ Partial Public Class BRABEVIO_Export
                 End If
                 .gebruiker = lsLAVSExportGebruiker
                 .organisatie = lsLAVSExportOrganisatie
-                .applicatie = lsLAVSApplicatie
+                .applicatie = lsSoftwareName
             End With
 
         End With
 
-        If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksWSVerzendt, lsLogBestand)
+        If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksWSVerzendt, lsDatadumpfile)
 
     End Sub
 
@@ -133,25 +133,25 @@ Partial Public Class BRABEVIO_Export
     ''' </summary>
     Private Function CreateEndpointAddress(ByRef lsInfoLog As Boolean) As System.ServiceModel.EndpointAddress
 
-        If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWS & lsLAVSOmgeving, lsLogBestand)
+        If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksLAVSWS & lsLAVSOmgeving, lsDatadumpfile)
 
         If lsLAVSOmgeving = My.Resources.ksProductie Then
             CreateEndpointAddress = New EndpointAddress(lsLavsProductieUrl)
 
-            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsProductieUrl, lsLogBestand)
+            If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksLAVSWSAddress & lsLavsProductieUrl, lsDatadumpfile)
         ElseIf lsLAVSOmgeving = My.Resources.ksTest Then
             CreateEndpointAddress = New EndpointAddress(lsLavsTestUrl)
             lsInfoLog = True
 
-            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsTestUrl, lsLogBestand)
+            If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksLAVSWSAddress & lsLavsTestUrl, lsDatadumpfile)
         ElseIf lsLAVSOmgeving = My.Resources.ksOntwikkeling Then
             CreateEndpointAddress = New EndpointAddress(lsLavsOntwikkelingUrl)
 
-            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLavsOntwikkelingUrl, lsLogBestand)
+            If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksLAVSWSAddress & lsLavsOntwikkelingUrl, lsDatadumpfile)
         Else
             CreateEndpointAddress = New EndpointAddress(lsLAVSUrl)
             lsInfoLog = True
-            If lsLogBestand <> "" Then Logger.WriteLog(My.Resources.ksLAVSWSAddress & lsLAVSUrl, lsLogBestand)
+            If lsDatadumpfile <> "" Then LogToevoegen(My.Resources.ksLAVSWSAddress & lsLAVSUrl, lsDatadumpfile)
         End If
 
     End Function

@@ -47,16 +47,16 @@ Partial Public Class BRABEVIO_Export
 
         Dim oReturnResultaat As StructureRetourResultaat
 
-        If msDebugFile <> "" Then
-            logMessage("Uitvoeren Functie SetExternFault", msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Uitvoeren Functie SetExternFault", lsDatadumpfile)
         End If
 
         ResetReturnResult(oReturnResultaat, oResultaat)
 
         'Vertaling bericht in RALVORIA LAVS fout
         If GetCertificaatFout() = EnumResultaat.FoutiefeCertificaten.ToString() Then
-            If msDebugFile <> "" Then
-                logMessage("Interpretatie LAVS Bericht: " & EnumResultaat.FoutiefeCertificaten.ToString, msDebugFile)
+            If lsDatadumpfile <> "" Then
+                LogToevoegen("Interpretatie LAVS Bericht: " & EnumResultaat.FoutiefeCertificaten.ToString, lsDatadumpfile)
             End If
             oProxyResultaat = EnumResultaatBerichten.CertificaatOnjuist
             sBoodschapInfo = ""
@@ -68,8 +68,8 @@ Partial Public Class BRABEVIO_Export
         End If
 
         'Bericht vertalen naar gebruiker uitleg obv proxyresultaat
-        If msDebugFile <> "" Then
-            logMessage("Vertaling LAVS bericht in gebruiker 2: " & sBoodschap, msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Vertaling LAVS bericht in gebruiker 2: " & sBoodschap, lsDatadumpfile)
         End If
 
         If sBoodschap.ToLower.StartsWith(BRABEVIO_Export.ConstFoutOnbekendeActieStatus.ToLower) = True Then
@@ -291,14 +291,14 @@ Partial Public Class BRABEVIO_Export
 
         End If
 
-        If msDebugFile <> "" Then
-            logMessage("Interpretatie LAVS Bericht, bericht is: " & oProxyResultaat.ToString, msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Interpretatie LAVS Bericht, bericht is: " & oProxyResultaat.ToString, lsDatadumpfile)
         End If
-        If msDebugFile <> "" Then
-            logMessage("Interpretatie LAVS Bericht, bericht-info is: " & sBoodschapInfo, msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Interpretatie LAVS Bericht, bericht-info is: " & sBoodschapInfo, lsDatadumpfile)
         End If
-        If msDebugFile <> "" Then
-            logMessage("Gebruikersbericht: " & sBerichtAanGebruiker, msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Gebruikersbericht: " & sBerichtAanGebruiker, lsDatadumpfile)
         End If
         oReturnResultaat.Resultaat = oProxyResultaat
         oReturnResultaat.BerichtInfo = sBoodschapInfo
@@ -306,7 +306,7 @@ Partial Public Class BRABEVIO_Export
 
         ' The message box is shown only outside debug mode, for a non-OK result with a non-empty
         ' message. Branches that leave the message empty never show a box.
-        If mbDebug = False And _
+        If geentoonmelding = False And _
             oProxyResultaat <> EnumResultaatBerichten.OK And _
             sBerichtAanGebruiker <> "" Then
             If Not IsNothing(_oControlerForm) Then
@@ -318,7 +318,7 @@ Partial Public Class BRABEVIO_Export
                 End Try
             End If
 
-            MsgBox(sBerichtAanGebruiker, MsgBoxStyle.Information, msApplicationTitle)
+            MsgBox(sBerichtAanGebruiker, MsgBoxStyle.Information, lsSoftwareName)
 
             If Not IsNothing(_oControlerForm) Then
                 Try
@@ -334,8 +334,8 @@ Partial Public Class BRABEVIO_Export
 
         End If
 
-        If msDebugFile <> "" Then
-            logMessage("Einde Functie SetExternFault", msDebugFile)
+        If lsDatadumpfile <> "" Then
+            LogToevoegen("Einde Functie SetExternFault", lsDatadumpfile)
         End If
 
 

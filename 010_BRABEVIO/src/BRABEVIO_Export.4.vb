@@ -36,7 +36,7 @@ Partial Public Class BRABEVIO_Export
 
         Dim pRetour As StructureRetourResultaatValidatie
 
-        If Not lbToegestaan Then
+        If Not Activatie Then
             pRetour.Resultaat = EnumResultaatValidatie.GebruikDLLNietToegestaan
             pRetour.BerichtInfo = ""
             pRetour.Bericht = ""
@@ -50,11 +50,11 @@ Partial Public Class BRABEVIO_Export
             lsResult = ""
             Select Case lsEntityConcernedIdType
                 Case "NietOINGemeente", "SectoraleCodeGemeente"
-                    lsBericht = GetMelding(2) + " is niet juist opgegeven, " + GetMelding(1)
+                    lsBericht = GetTaalTekst(2) + " is niet juist opgegeven, " + GetTaalTekst(1)
                 Case "OINGemeente"
-                    lsBericht = GetMelding(3) + " is niet juist opgegeven, " + GetMelding(1)
+                    lsBericht = GetTaalTekst(3) + " is niet juist opgegeven, " + GetTaalTekst(1)
                 Case Else
-                    lsBericht = GetMelding(4) + " is niet juist opgegeven, " + GetMelding(1)
+                    lsBericht = GetTaalTekst(4) + " is niet juist opgegeven, " + GetTaalTekst(1)
             End Select
         End If
 
@@ -62,34 +62,34 @@ Partial Public Class BRABEVIO_Export
         If (liResult = EnumResultaatValidatie.OK) AndAlso (lsEntityConcernedId = strEntityConcernedIdDefaultValue) Then
             liResult = EnumResultaatValidatie.EnityConcernedIDNietConformOIN
             lsResult = ""
-            lsBericht = GetMelding(5) + " is nog niet correct ingevuld, " + GetMelding(1)
+            lsBericht = GetTaalTekst(5) + " is nog niet correct ingevuld, " + GetTaalTekst(1)
         End If
 
         If (liResult = EnumResultaatValidatie.OK) AndAlso (lsEntitityConcernedSubId = "ZITestOmgeving") Then
             liResult = EnumResultaatValidatie.EnityConcernedSubIDNietConformOIN
             lsResult = ""
-            lsBericht = GetMelding(6) + " is nog niet correct ingevuld, " + GetMelding(1)
+            lsBericht = GetTaalTekst(6) + " is nog niet correct ingevuld, " + GetTaalTekst(1)
         End If
 
         'Geen Gebruikersnaam
         If (liResult = EnumResultaatValidatie.OK) AndAlso (lsLAVSExportGebruiker = "") Then
             liResult = EnumResultaatValidatie.GeenGebruikersnaam
             lsResult = ""
-            lsBericht = GetMelding(7) + " ontbreekt, " + GetMelding(1)
+            lsBericht = GetTaalTekst(7) + " ontbreekt, " + GetTaalTekst(1)
         End If
 
         'Geen Organisatienaam
         If (liResult = EnumResultaatValidatie.OK) AndAlso (lsLAVSExportOrganisatie = "") Then
             liResult = EnumResultaatValidatie.GeenOrganisatienaam
             lsResult = ""
-            lsBericht = GetMelding(8) + " ontbreekt, " + GetMelding(1)
+            lsBericht = GetTaalTekst(8) + " ontbreekt, " + GetTaalTekst(1)
         End If
 
         'Geen Softwarenaam
-        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsSoftwarenaam = "") Then
+        If (liResult = EnumResultaatValidatie.OK) AndAlso (lsSoftwareName = "") Then
             liResult = EnumResultaatValidatie.GeenSoftwarenaam
             lsResult = ""
-            lsBericht = GetMelding(9) + " ontbreekt, " + GetMelding(1)
+            lsBericht = GetTaalTekst(9) + " ontbreekt, " + GetTaalTekst(1)
         End If
 
         'Alle validaties zijn gedaan => retourneer melding(en)
@@ -98,8 +98,8 @@ Partial Public Class BRABEVIO_Export
         pRetour.Bericht = lsBericht
 
         'Toon de mededeling(en) indien niet in silentmode
-        If (Not lbUseSilent) And (Not (liResult = EnumResultaatValidatie.OK)) Then
-            MsgBox(lsBericht, MsgBoxStyle.Information, lsSoftwarenaam)
+        If (Not geentoonmelding) And (Not (liResult = EnumResultaatValidatie.OK)) Then
+            MsgBox(lsBericht, MsgBoxStyle.Information, lsSoftwareName)
         End If
 
         Return pRetour
@@ -134,20 +134,20 @@ Partial Public Class BRABEVIO_Export
         Dim pRetour As StructureRetourResultaat
         ResetReturnResult(pRetour, pRetour)
 
-        If Not lbToegestaan Then
+        If Not Activatie Then
             pRetour.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             pRetour.BerichtInfo = ""
             pRetour.Bericht = ""
             Return pRetour
         End If
 
-        If lEntityConcernedId = "" Then
-            pRetour = RetourFoutmelding("Geen zaak-ID opgegeven", pRetour, "")
+        If lsZaaknummerOpdracht = "" Then
+            pRetour = SetExternFault("Geen zaak-ID opgegeven", pRetour, "")
             Return pRetour
         End If
 
-        If lIDBericht <= 0 Then
-            pRetour = RetourFoutmelding("Geen berichtidentificatie opgegeven", pRetour, "")
+        If liReferenceIDBericht <= 0 Then
+            pRetour = SetExternFault("Geen berichtidentificatie opgegeven", pRetour, "")
             Return pRetour
         End If
 
@@ -159,18 +159,18 @@ Partial Public Class BRABEVIO_Export
         ' ***** Vul de verplichte (sub)velden van het request *****
         'stuurgegevens
         request.stuurgegevens = New LAVSReference.Stuurgegevens()
-        VulStuurgegevens(request.stuurgegevens)
+        initSendBericht(request.stuurgegevens)
 
         'zaakIdentifier
         request.zaak = New LAVSReference.zaakIdentifier()
-        request.zaak.id = lEntityConcernedId
+        request.zaak.id = lsZaaknummerOpdracht
 
-        request.berichtIdentificatie = lIDBericht
+        request.berichtIdentificatie = liReferenceIDBericht
 
         '* Testfase (False) of Procesfase (True)
         Dim lbOmsluitenMetCertificaat As Boolean = False
 
-        Dim urlEndpoint As EndpointAddress = RetourEndpointAddress(lbOmsluitenMetCertificaat)
+        Dim urlEndpoint As EndpointAddress = CreateEndpointAddress(lbOmsluitenMetCertificaat)
 
         Dim basicSec As BasicHttpSecurity = New BasicHttpSecurity()
         With basicSec
@@ -197,11 +197,11 @@ Partial Public Class BRABEVIO_Export
 
         If lbOmsluitenMetCertificaat Then
 
-            Dim lX509FindType As Security.Cryptography.X509Certificates.X509FindType
-            Dim lstoreLocation As Security.Cryptography.X509Certificates.StoreLocation
-            Dim lstoreName As Security.Cryptography.X509Certificates.StoreName
+            Dim lX509FindType As System.Security.Cryptography.X509Certificates.X509FindType
+            Dim lstoreLocation As System.Security.Cryptography.X509Certificates.StoreLocation
+            Dim lstoreName As System.Security.Cryptography.X509Certificates.StoreName
 
-            Certificate(lstoreLocation, _
+            ConvertCertificateStore(lstoreLocation, _
                         lstoreName, _
                         lX509FindType, _
                         lsCertificateStorelocation, _
@@ -215,9 +215,9 @@ Partial Public Class BRABEVIO_Export
         End If
 
 
-        NullStringMaken("'null' voor een waarde opgegeven")
+        SetServicePointManager("'null' voor een waarde opgegeven")
 
-        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificatie
+        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificate
 
         Dim statusBericht As String = "Ophalen van Statusoverzicht"
         Dim Responseensatus As New StatusOpvragingResponse
@@ -225,8 +225,8 @@ Partial Public Class BRABEVIO_Export
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
 
-        If Not IsNothing(lVoortgang) Then
-            AddVoortgang(GetMelding(69), lVoortgang)
+        If Not IsNothing(meldingvoor) Then
+            AddVoortgang(GetTaalTekst(69), meldingvoor)
             System.Threading.Thread.Sleep(50)
         End If
 
@@ -248,21 +248,21 @@ Partial Public Class BRABEVIO_Export
         Catch ex As Exception
             Cursor.Current = Cursors.Default
             Application.DoEvents()
-            pRetour = RetourFoutmelding(ex.Message, pRetour, "")
+            pRetour = SetExternFault(ex.Message, pRetour, "")
         End Try
 
         Return pRetour
 
     End Function
 
-    Public Function DownloadVelsaviaProject() As StructureRetourResultaat
+    Public Function DownloadVelsaviaProject(ByRef ResultFolder As String, ByVal DownloadFolder As String) As StructureRetourResultaat
 
         Dim lsResult As String = ""
 
         Dim pRetour As StructureRetourResultaat
         ResetReturnResult(pRetour, pRetour)
 
-        If Not lbToegestaan Then
+        If Not Activatie Then
             pRetour.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             pRetour.BerichtInfo = ""
             pRetour.Bericht = ""
@@ -270,13 +270,8 @@ Partial Public Class BRABEVIO_Export
         End If
 
 
-        If lEntityConcernedId = "" Then
-            pRetour = RetourFoutmelding("Geen zaak-ID opgegeven", pRetour, "")
-            Return pRetour
-        End If
-
-        If lIDBericht <= 0 Then
-            pRetour = RetourFoutmelding("Geen berichtidentificatie opgegeven", pRetour, "")
+        If lsZaaknummerOpdracht = "" Then
+            pRetour = SetExternFault("Geen zaak-ID opgegeven", pRetour, "")
             Return pRetour
         End If
 
@@ -288,20 +283,20 @@ Partial Public Class BRABEVIO_Export
         ' ***** Vul de verplichte (sub)velden van het request *****
         'stuurgegevens
         request.stuurgegevens = New LAVSReference.Stuurgegevens()
-        VulStuurgegevens(request.stuurgegevens)
+        initSendBericht(request.stuurgegevens)
 
         'zaakIdentifier
         request.zaak = New LAVSReference.zaakIdentifier()
-        request.zaak.id = lEntityConcernedId
+        request.zaak.id = lsZaaknummerOpdracht
 
         'projectIdentifier
         request.project = New LAVSReference.projectIdentifier()
-        request.project.id = lEntityConcernedId
+        request.project.id = lsZaaknummerOpdracht
 
         '* Testfase (False) of Procesfase (True)
         Dim lbOmsluitenMetCertificaat As Boolean = False
 
-        Dim urlEndpoint As EndpointAddress = RetourEndpointAddress(lbOmsluitenMetCertificaat)
+        Dim urlEndpoint As EndpointAddress = CreateEndpointAddress(lbOmsluitenMetCertificaat)
 
         Dim basicSec As BasicHttpSecurity = New BasicHttpSecurity()
         With basicSec
@@ -328,11 +323,11 @@ Partial Public Class BRABEVIO_Export
 
         If lbOmsluitenMetCertificaat Then
 
-            Dim lX509FindType As Security.Cryptography.X509Certificates.X509FindType
-            Dim lstoreLocation As Security.Cryptography.X509Certificates.StoreLocation
-            Dim lstoreName As Security.Cryptography.X509Certificates.StoreName
+            Dim lX509FindType As System.Security.Cryptography.X509Certificates.X509FindType
+            Dim lstoreLocation As System.Security.Cryptography.X509Certificates.StoreLocation
+            Dim lstoreName As System.Security.Cryptography.X509Certificates.StoreName
 
-            Certificate(lstoreLocation, _
+            ConvertCertificateStore(lstoreLocation, _
                         lstoreName, _
                         lX509FindType, _
                         lsCertificateStorelocation, _
@@ -346,9 +341,9 @@ Partial Public Class BRABEVIO_Export
         End If
 
 
-        NullStringMaken("'null' voor een waarde opgegeven")
+        SetServicePointManager("'null' voor een waarde opgegeven")
 
-        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificatie
+        Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateServerCertificate
 
         Dim statusBericht As String = "ManutalAanpassenSync"
         Dim Responseingenomen As New DownloadAsbestprojectResponse
@@ -356,8 +351,8 @@ Partial Public Class BRABEVIO_Export
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
 
-        If Not IsNothing(lVoortgang) Then
-            AddVoortgang(GetMelding(69), lVoortgang)
+        If Not IsNothing(meldingvoor) Then
+            AddVoortgang(GetTaalTekst(69), meldingvoor)
             System.Threading.Thread.Sleep(50)
         End If
 
@@ -373,14 +368,19 @@ Partial Public Class BRABEVIO_Export
             Dim lsTemp As String = ""
             Dim j As Int32 = 0
 
-            File.Delete(".\" + lfileName + "")
+            Directory.CreateDirectory(DownloadFolder)
+            File.Delete(DownloadFolder + lfileName + "")
 
             Try
-                File.WriteAllBytes(".\" + lfileName + lsTemp + "", Responseingenomen.asbestproject)
+                File.WriteAllBytes(DownloadFolder + lfileName + lsTemp + "", Responseingenomen.asbestproject)
 
-                Dim base64String As String = Convert.ToBase64String(Responseingenomen.asbestproject)
-                If File.Exists(".\" + lfileName + lsTemp + "") Then
-
+                Dim base64String As String = System.Convert.ToBase64String(Responseingenomen.asbestproject)
+                If File.Exists(DownloadFolder + lfileName + lsTemp + "") Then
+                    ' The project arrives as an archive of <project>.xml and its attachments, unpacked
+                    ' into a folder named after the project.
+                    ResultFolder = DownloadFolder + lsZaaknummerOpdracht
+                    If Directory.Exists(ResultFolder) Then Directory.Delete(ResultFolder, True)
+                    Compression.ZipFile.ExtractToDirectory(DownloadFolder + lfileName + lsTemp + "", ResultFolder)
                 End If
 
             Catch ex As Exception
@@ -401,35 +401,39 @@ Partial Public Class BRABEVIO_Export
         Catch ex As Exception
             Cursor.Current = Cursors.Default
             Application.DoEvents()
-            pRetour = RetourFoutmelding(ex.Message, pRetour, "")
+            pRetour = SetExternFault(ex.Message, pRetour, "")
         End Try
 
         Return pRetour
 
     End Function
 
-    Public Function OpdrachtAannemen() As StructureRetourResultaat
-        If Not lbToegestaan Then
+    ''' <summary>
+    ''' Accepts the assignment: directly ("1", the default) or conditionally (any other value).
+    ''' </summary>
+    Public Function OpdrachtAannemen(Optional ByVal lsDirectAccepteren As String = "1") As StructureRetourResultaat
+        If Not Activatie Then
             Exit Function
         End If
 
-        Return VerwerkOpdracht("opdrachtAannemen")
+        If lsDirectAccepteren = "1" Then Return Servicebewerking(Helper.vertaling(21252))
+        Return Servicebewerking(Helper.vertaling(21272))
     End Function
 
     Public Function OpdrachtAfwijzen() As StructureRetourResultaat
-        If Not lbToegestaan Then
+        If Not Activatie Then
             Exit Function
         End If
 
-        Return VerwerkOpdracht("opdrachtAfwijzen")
+        Return Servicebewerking(Helper.vertaling(21322))
     End Function
 
     Public Function OpdrachtOpleveren() As StructureRetourResultaat
-        If Not lbToegestaan Then
+        If Not Activatie Then
             Exit Function
         End If
 
-        Return VerwerkOpdracht("opdrachtOpleveren")
+        Return Servicebewerking(Helper.vertaling(21342))
     End Function
 
 #End Region

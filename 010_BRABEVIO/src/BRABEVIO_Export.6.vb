@@ -1,7 +1,7 @@
 Partial Public Class BRABEVIO_Export
 
     ''' <summary>
-    ''' Builds the inventory for case lsZaakID from the Common arrays and sends it to the service in
+    ''' Builds the inventory for case lsZaaknummerOpdracht from the Common arrays and sends it to the service in
     ''' one request. If a reference ID comes back, it then polls the processing status. The returned
     ''' structure carries the outcome, the last status text and the reference ID.
     ''' </summary>
@@ -15,7 +15,7 @@ Partial Public Class BRABEVIO_Export
         Call ResetReturnResult(ExporteerResultatenInventarisatieZaak, ExporteerResultatenInventarisatieZaak)
         ' When the DLL is not valid, the method returns before any input is checked or anything is
         ' sent.
-        If mbDLLGeldig = False Then
+        If Activatie = False Then
             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             ExporteerResultatenInventarisatieZaak.BerichtInfo = ""
             ExporteerResultatenInventarisatieZaak.Bericht = ""
@@ -23,8 +23,8 @@ Partial Public Class BRABEVIO_Export
         End If
         ' Without a case ID nothing can be sent, so the method stops here with a missing-input
         ' error.
-        If Me.lsZaakID = "" Then
-            Return XSetError(Gemeenschappelijk.TEKST_SUB_ONTBREKENDE_INVOERWAARDE_EXPORT, ExporteerResultatenInventarisatieZaak, "")
+        If Me.lsZaaknummerOpdracht = "" Then
+            Return SetExternFault(Gemeenschappelijk.TEKST_SUB_ONTBREKENDE_INVOERWAARDE_EXPORT, ExporteerResultatenInventarisatieZaak, "")
         End If
         Dim lbType As StructureComplexPartType = StructureComplexPartType.NoComplex
         Dim loAdres As LAVSReference.Adres = Nothing
@@ -70,117 +70,117 @@ Partial Public Class BRABEVIO_Export
             ' The Specified flag makes geenBronnen go into the request even when it is False.
             ' geenBronnen is True only when there are no sources at all.
             .geenBronnenSpecified = True
-            If Me.piAantalBronnen = 0 Then
+            If Me.aantalInventarisatieBronnen = 0 Then
                 .geenBronnen = True
             Else
                 .geenBronnen = False
             End If
 
             ' The laboratory fields are filled only when at least one sample exists.
-            If Me.piAantalMonsters > 0 Then
-                .laboratorium = Me.laboratorium
+            If Me.aantalBronMonsters > 0 Then
+                .laboratorium = Me.lsLaboratoriumKenmerk
                 .redenLaboratorium = "niet_van_toepassing_bij_geen_bronbemonstering"
             End If
 
-            .advies = Me.adviesChoice
+            .advies = Me.lsInventarisatieAdvies
 
         End With
 
         'plaatselementen zijn verplicht
-        If Me.piAantalPlaatselementen > 0 Then
+        If Me.aantalPlaatsElementen > 0 Then
             ' The target array is zero-based (0 to n-1), while the Common arrays are read from
             ' index 1 to n.
-            ReDim Preserve paPlaatselement(Me.piAantalPlaatselementen - 1)
-            For iLus As Integer = 1 To Me.piAantalPlaatselementen
+            ReDim Preserve paPlaatselement(Me.aantalPlaatsElementen - 1)
+            For iLus As Integer = 1 To Me.aantalPlaatsElementen
                 paPlaatselement(iLus - 1) = New LAVSReference.InventarisatiePlaatselement
                 ' The array slot receives the object held in the Common array at index iLus.
-                paPlaatselement(iLus - 1) = Me.paPlaatselementCommon(iLus)
-                If Me.lsLogBestand <> "" Then
+                paPlaatselement(iLus - 1) = Me.InventarisatiePlaatsElemennten(iLus)
+                If Me.lsDatadumpfile <> "" Then
                     ' Logging runs in its own Try so a failure while writing one item ends only
                     ' that item's log. The item itself is still exported.
                     Try
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Plaatselement " & iLus, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Plaatselement " & iLus, Me.lsDatadumpfile)
                         ' A Nothing naam throws here. The Catch then logs the error and skips the
                         ' rest of this item's fields.
-                        Call LogToevoegen(paPlaatselement(iLus - 1).naam.ToString, Me.lsLogBestand)
+                        Call LogToevoegen(paPlaatselement(iLus - 1).naam.ToString, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paPlaatselement(iLus - 1).id) Then
                             sLogTekst = paPlaatselement(iLus - 1).id.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paPlaatselement(iLus - 1).isUitsluiting) Then
                             sLogTekst = paPlaatselement(iLus - 1).isUitsluiting.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paPlaatselement(iLus - 1).isUitsluitingSpecified) Then
                             sLogTekst = paPlaatselement(iLus - 1).isUitsluitingSpecified.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paPlaatselement(iLus - 1).toelichtingUitsluiting) Then
                             sLogTekst = paPlaatselement(iLus - 1).toelichtingUitsluiting.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         ' A blank line separates the logged items.
-                        Call LogToevoegen("", Me.lsLogBestand)
+                        Call LogToevoegen("", Me.lsDatadumpfile)
                     Catch ex As Exception
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Plaatselement: " & ex.Message, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Plaatselement: " & ex.Message, Me.lsDatadumpfile)
                     End Try
                 End If
             Next
         End If
 
         'de brontypen zijn verplicht
-        If Me.piAantalBrontypen > 0 Then
-            ReDim Preserve paBrontype(Me.piAantalBrontypen - 1)
-            For iLus As Integer = 1 To Me.piAantalBrontypen
+        If Me.aantalBrontypen > 0 Then
+            ReDim Preserve paBrontype(Me.aantalBrontypen - 1)
+            For iLus As Integer = 1 To Me.aantalBrontypen
                 paBrontype(iLus - 1) = New LAVSReference.Brontype
-                paBrontype(iLus - 1) = Me.paBrontypeCommon(iLus)
-                If Me.lsLogBestand <> "" Then
+                paBrontype(iLus - 1) = Me.BronTypen(iLus)
+                If Me.lsDatadumpfile <> "" Then
                     Try
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Brontype " & iLus, Me.lsLogBestand)
-                        Call LogToevoegen(paBrontype(iLus - 1).naam.ToString, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Brontype " & iLus, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBrontype(iLus - 1).naam.ToString, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).id) Then
                             sLogTekst = paBrontype(iLus - 1).id.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).aanbevolenMaatregel) Then
                             sLogTekst = paBrontype(iLus - 1).aanbevolenMaatregel.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
-                        Call LogToevoegen(paBrontype(iLus - 1).asbesthoudend.ToString, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBrontype(iLus - 1).asbesthoudend.ToString, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).bevestigingsmethode) Then
                             sLogTekst = paBrontype(iLus - 1).bevestigingsmethode.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).binding) Then
                             sLogTekst = paBrontype(iLus - 1).binding.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).smartRisicoanalyse) Then
                             sLogTekst = paBrontype(iLus - 1).smartRisicoanalyse.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).toelichting) Then
                             sLogTekst = paBrontype(iLus - 1).toelichting.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBrontype(iLus - 1).verwijderingsmethode) Then
                             sLogTekst = paBrontype(iLus - 1).verwijderingsmethode.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
-                        Call LogToevoegen("", Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
+                        Call LogToevoegen("", Me.lsDatadumpfile)
                     Catch ex As Exception
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Brontype: " & ex.Message, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Brontype: " & ex.Message, Me.lsDatadumpfile)
                     End Try
                 End If
             Next
@@ -188,80 +188,80 @@ Partial Public Class BRABEVIO_Export
 
         'een binding hoeft niet te bestaan, het veld mag leeg zijn
 
-        If Me.piAantalBronnen > 0 Then
-            ReDim Preserve paBron(Me.piAantalBronnen - 1)
-            For iLus As Integer = 1 To Me.piAantalBronnen
+        If Me.aantalInventarisatieBronnen > 0 Then
+            ReDim Preserve paBron(Me.aantalInventarisatieBronnen - 1)
+            For iLus As Integer = 1 To Me.aantalInventarisatieBronnen
                 paBron(iLus - 1) = New LAVSReference.InventarisatieBron
-                paBron(iLus - 1) = Me.paInventarisatieBronCommon(iLus)
-                If Me.lsLogBestand <> "" Then
+                paBron(iLus - 1) = Me.AllInventarisatieBronnen(iLus)
+                If Me.lsDatadumpfile <> "" Then
                     Try
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Bron " & iLus, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).naam.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).id.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).aantalStuks.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).afmetingPerStuk.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).afmetingPerStukSpecified.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).brontype.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).conditie.ToString, Me.lsLogBestand)
-                        Call LogToevoegen(paBron(iLus - 1).hoeveelheidEenheid.ToString, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Bron " & iLus, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).naam.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).id.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).aantalStuks.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).afmetingPerStuk.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).afmetingPerStukSpecified.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).brontype.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).conditie.ToString, Me.lsDatadumpfile)
+                        Call LogToevoegen(paBron(iLus - 1).hoeveelheidEenheid.ToString, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBron(iLus - 1).nietBemonsterd) Then
                             sLogTekst = paBron(iLus - 1).nietBemonsterd.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBron(iLus - 1).nietBemonsterdSpecified) Then
                             sLogTekst = paBron(iLus - 1).nietBemonsterdSpecified.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBron(iLus - 1).plaats) Then
                             sLogTekst = paBron(iLus - 1).plaats.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paBron(iLus - 1).toelichting) Then
                             sLogTekst = paBron(iLus - 1).toelichting.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
-                        Call LogToevoegen("", Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
+                        Call LogToevoegen("", Me.lsDatadumpfile)
                     Catch ex As Exception
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Bron: " & ex.Message, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Bron: " & ex.Message, Me.lsDatadumpfile)
                     End Try
                 End If
             Next
         End If
 
-        If Me.piAantalMonsters > 0 Then
-            ReDim Preserve paMonster(Me.piAantalMonsters - 1)
-            For iLus As Integer = 1 To Me.piAantalMonsters
+        If Me.aantalBronMonsters > 0 Then
+            ReDim Preserve paMonster(Me.aantalBronMonsters - 1)
+            For iLus As Integer = 1 To Me.aantalBronMonsters
                 paMonster(iLus - 1) = New LAVSReference.Monster
-                paMonster(iLus - 1) = Me.paMonsterCommon(iLus)
-                If Me.lsLogBestand <> "" Then
+                paMonster(iLus - 1) = Me.BronMonsters(iLus)
+                If Me.lsDatadumpfile <> "" Then
                     Try
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Monster " & iLus, Me.lsLogBestand)
-                        Call LogToevoegen(paMonster(iLus - 1).monsterCode.ToString, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Monster " & iLus, Me.lsDatadumpfile)
+                        Call LogToevoegen(paMonster(iLus - 1).monsterCode.ToString, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paMonster(iLus - 1).BronPlaatsChoice) Then
                             sLogTekst = paMonster(iLus - 1).BronPlaatsChoice.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paMonster(iLus - 1).BronPlaatsNaam) Then
                             sLogTekst = paMonster(iLus - 1).BronPlaatsNaam.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paMonster(iLus - 1).labKenmerk) Then
                             sLogTekst = paMonster(iLus - 1).labKenmerk.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
                         sLogTekst = ""
                         If Not IsNothing(paMonster(iLus - 1).typeOnderzoek) Then
                             sLogTekst = paMonster(iLus - 1).typeOnderzoek.ToString
                         End If
-                        Call LogToevoegen(sLogTekst, Me.lsLogBestand)
-                        Call LogToevoegen("Velsavia", Me.lsLogBestand)
+                        Call LogToevoegen(sLogTekst, Me.lsDatadumpfile)
+                        Call LogToevoegen("Velsavia", Me.lsDatadumpfile)
                         ' Any cast failure on the sample values also lands in the Catch below and
                         ' is logged as a Monster error.
                         If Not IsNothing(paMonster(iLus - 1).GeenVelsaviaOfWaarden) Then
@@ -272,51 +272,51 @@ Partial Public Class BRABEVIO_Export
                                 If Not IsNothing(liLoc_MonsterWaarden.Actinoliet) Then
                                     sLogTekst = liLoc_MonsterWaarden.Actinoliet.ToString
                                 End If
-                                Call LogToevoegen("Actinoliet:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Actinoliet:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Amosiet) Then
                                     sLogTekst = liLoc_MonsterWaarden.Amosiet.ToString
                                 End If
-                                Call LogToevoegen("Amosiet:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Amosiet:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Anthophylliet) Then
                                     sLogTekst = liLoc_MonsterWaarden.Anthophylliet.ToString
                                 End If
-                                Call LogToevoegen("Anthophylliet:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Anthophylliet:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Chrysotiel) Then
                                     sLogTekst = liLoc_MonsterWaarden.Chrysotiel.ToString
                                 End If
-                                Call LogToevoegen("Chrysotiel:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Chrysotiel:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Crocidoliet) Then
                                     sLogTekst = liLoc_MonsterWaarden.Crocidoliet.ToString
                                 End If
-                                Call LogToevoegen("Crocidoliet:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Crocidoliet:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Tremoliet) Then
                                     sLogTekst = liLoc_MonsterWaarden.Tremoliet.ToString
                                 End If
-                                Call LogToevoegen("Tremoliet:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Tremoliet:" & sLogTekst, Me.lsDatadumpfile)
                                 sLogTekst = ""
                                 If Not IsNothing(liLoc_MonsterWaarden.Toelichting) Then
                                     sLogTekst = liLoc_MonsterWaarden.Toelichting.ToString
                                 End If
-                                Call LogToevoegen("Toelichting:" & sLogTekst, Me.lsLogBestand)
+                                Call LogToevoegen("Toelichting:" & sLogTekst, Me.lsDatadumpfile)
                             End If
                         End If
-                        Call LogToevoegen("", Me.lsLogBestand)
+                        Call LogToevoegen("", Me.lsDatadumpfile)
                     Catch ex As Exception
-                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Monster: " & ex.Message, Me.lsLogBestand)
+                        Call LogToevoegen(TEKST_SUB_EXPORTEER_RESULTATEN_INVENTARISATIE & " Fout bij Monster: " & ex.Message, Me.lsDatadumpfile)
                     End Try
                 End If
             Next
         End If
         Dim oInventarisatieZaakExport As New LAVSReference.BijwerkenInventarisatieZaakRequest
         oInventarisatieZaakExport.stuurgegevens = New LAVSReference.Stuurgegevens
-        Call StuurgegevensInvullen(oInventarisatieZaakExport.stuurgegevens)
+        Call initSendBericht(oInventarisatieZaakExport.stuurgegevens)
         oInventarisatieZaakExport.zaak = New LAVSReference.zaakIdentifier
-        oInventarisatieZaakExport.zaak.id = Me.lsZaakID
+        oInventarisatieZaakExport.zaak.id = Me.lsZaaknummerOpdracht
         ReDim oInventarisatieZaakExport.inventarisatieGegevens(1)
         ' The inventory, the optional address or complex part and all item arrays go into element
         ' 0.
@@ -332,7 +332,7 @@ Partial Public Class BRABEVIO_Export
             .inventarisatie = objInventarisatieGevonden
             ' Place elements are required, so an empty list is replaced by one default element
             ' with id "1" and naam "Buiten".
-            If Me.piAantalPlaatselementen = 0 Then
+            If Me.aantalPlaatsElementen = 0 Then
                 ReDim paPlaatselement(0)
                 paPlaatselement(0) = New LAVSReference.InventarisatiePlaatselement
                 paPlaatselement(0).id = "1"
@@ -349,7 +349,7 @@ Partial Public Class BRABEVIO_Export
         ' llEnableSSL goes to RetourEndPointAddress first. Transport security and the client
         ' certificate are applied only if it is True after that call.
         Dim llEnableSSL As Boolean = False
-        Dim oEndpointAddress1 As System.ServiceModel.EndpointAddress = RetourEndPointAddress(llEnableSSL)
+        Dim oEndpointAddress1 As System.ServiceModel.EndpointAddress = CreateEndpointAddress(llEnableSSL)
         Dim oSecurity As New System.ServiceModel.BasicHttpSecurity
         With oSecurity
             .Mode = System.ServiceModel.BasicHttpSecurityMode.Transport
@@ -372,22 +372,22 @@ Partial Public Class BRABEVIO_Export
             Dim oStoreLocation As New System.Security.Cryptography.X509Certificates.StoreLocation
             Dim oStoreName As New System.Security.Cryptography.X509Certificates.StoreName
             Dim oFindType As New System.Security.Cryptography.X509Certificates.X509FindType
-            Call StoreParsen(oStoreLocation, oStoreName, oFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
+            Call ConvertCertificateStore(oStoreLocation, oStoreName, oFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
             oPortalServicePortClient.ClientCredentials.ClientCertificate.SetCertificate(oStoreLocation, oStoreName, oFindType, lsCertificateFindValue)
         End If
         Call SetServicePointManager("tls")
         ' ServicePointManager settings apply to the whole process, not just this client. They must
         ' be in place before the request below is sent.
-        System.Net.ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(AddressOf RemoteCertificateValidationCallback)
+        System.Net.ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
 
         Dim sRetourBericht As String = ServiceReturn_Ok
 
-        If Not IsNothing(poVoortgang) Then
-            Call AddVoortgang(TekstOphalen(69), poVoortgang)
+        If Not IsNothing(meldingvoor) Then
+            Call AddVoortgang(GetTaalTekst(69), meldingvoor)
             System.Threading.Thread.Sleep(50)
         End If
-        If Me.lsLogBestand <> "" Then
-            Call LogToevoegen(oInventarisatieZaakExport.zaak.ToString, Me.lsLogBestand)
+        If Me.lsDatadumpfile <> "" Then
+            Call LogToevoegen(oInventarisatieZaakExport.zaak.ToString, Me.lsDatadumpfile)
         End If
 
         Dim loInventarisatieZaakResponse As New LAVSReference.LAVSResponse
@@ -400,8 +400,8 @@ Partial Public Class BRABEVIO_Export
             loInventarisatieZaakResponse = oPortalServicePortClient.bijwerkenInventarisatieZaak(oInventarisatieZaakExport)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             System.Windows.Forms.Application.DoEvents()
-            If Not IsNothing(poVoortgang) Then
-                Call AddVoortgang(TekstOphalen(70), poVoortgang)
+            If Not IsNothing(meldingvoor) Then
+                Call AddVoortgang(GetTaalTekst(70), meldingvoor)
                 System.Threading.Thread.Sleep(50)
             End If
 
@@ -424,10 +424,10 @@ Partial Public Class BRABEVIO_Export
             If ExporteerResultatenInventarisatieZaak.ReferenceIDBericht <> "" Then
                 ' This CInt throws on a reference ID that is not numeric. The outer Catch then
                 ' returns the exception message as the error.
-                iStatusOpvragenScan_1p5_Van_0p25_Seconden = CInt(ExporteerResultatenInventarisatieZaak.ReferenceIDBericht)
+                liReferenceIDBericht = CInt(ExporteerResultatenInventarisatieZaak.ReferenceIDBericht)
                 Dim iCounterOpvragingen As Integer = 0
-                If Not IsNothing(poVoortgang) Then
-                    Call AddVoortgang(Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS, poVoortgang)
+                If Not IsNothing(meldingvoor) Then
+                    Call AddVoortgang(Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS, meldingvoor)
                     System.Threading.Thread.Sleep(50)
                 End If
                 Do
@@ -436,8 +436,8 @@ Partial Public Class BRABEVIO_Export
                     Dim loStatusOpvragenExport As StructureRetourResultaat = StatusOpvraging()
                     If loStatusOpvragenExport.Resultaat = EnumResultaatBerichten.OK Then
                         ExporteerResultatenInventarisatieZaak.StatusBericht = loStatusOpvragenExport.StatusBericht
-                        If Not IsNothing(poVoortgang) Then
-                            Call AddVoortgang(Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS_RESULTAAT_1 & " " & loStatusOpvragenExport.StatusBericht & " " & Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS_RESULTAAT_2, poVoortgang)
+                        If Not IsNothing(meldingvoor) Then
+                            Call AddVoortgang(Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS_RESULTAAT_1 & " " & loStatusOpvragenExport.StatusBericht & " " & Gemeenschappelijk.TEKST_SUB_VERZENDEN_GEGEVENS_STATUS_RESULTAAT_2, meldingvoor)
                             System.Threading.Thread.Sleep(50)
                         End If
                         ' Statuses are compared in upper case, so the service's casing does not
@@ -446,7 +446,7 @@ Partial Public Class BRABEVIO_Export
                             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OK
                             Exit Do
                         ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "VERWERKTERROR" Then
-                            ExporteerResultatenInventarisatieZaak = XSetError(TEKST_SUB_VERWERKTERROR, ExporteerResultatenInventarisatieZaak, "")
+                            ExporteerResultatenInventarisatieZaak = SetExternFault(TEKST_SUB_VERWERKTERROR, ExporteerResultatenInventarisatieZaak, "")
                             ' Resultaat is assigned after XSetError, so the caller gets this
                             ' specific code and not whatever XSetError put in Resultaat.
                             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
@@ -457,7 +457,7 @@ Partial Public Class BRABEVIO_Export
                             ' The 60th such reply ends polling, after 59 pauses of 500 ms each,
                             ' about 29.5 seconds in all.
                             If iCounterOpvragingen >= 60 Then 'na 30 seconden stoppen met opvragen
-                                ExporteerResultatenInventarisatieZaak = XSetError(TEKST_SUB_STATUS_NOG_OP_VERWERKEN_OF_ONTVANGEN, ExporteerResultatenInventarisatieZaak, "")
+                                ExporteerResultatenInventarisatieZaak = SetExternFault(TEKST_SUB_STATUS_NOG_OP_VERWERKEN_OF_ONTVANGEN, ExporteerResultatenInventarisatieZaak, "")
                                 ' Running out of polls is reported as a distinct result. The data
                                 ' was sent, but its processing was not seen to finish within the
                                 ' polling window.
@@ -470,7 +470,7 @@ Partial Public Class BRABEVIO_Export
                     End If
                 Loop
             Else
-                ExporteerResultatenInventarisatieZaak = XSetError(TEKST_SUB_ONTBREKENDE_REFERENCEID, ExporteerResultatenInventarisatieZaak, "")
+                ExporteerResultatenInventarisatieZaak = SetExternFault(TEKST_SUB_ONTBREKENDE_REFERENCEID, ExporteerResultatenInventarisatieZaak, "")
                 ' The call succeeded but returned no reference ID, so processing cannot be polled.
                 ' This gets its own result code.
                 ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OKMaarGeenReferenceIDOntvangen
@@ -483,7 +483,7 @@ Partial Public Class BRABEVIO_Export
 
             ' sOmschrijvingObject names the address or complex part in the error. It is empty when
             ' no complex was given.
-            ExporteerResultatenInventarisatieZaak = XSetError(exError.Message, ExporteerResultatenInventarisatieZaak, sOmschrijvingObject)
+            ExporteerResultatenInventarisatieZaak = SetExternFault(exError.Message, ExporteerResultatenInventarisatieZaak, sOmschrijvingObject)
             Exit Function
         End Try
 

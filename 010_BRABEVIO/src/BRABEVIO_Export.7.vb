@@ -90,7 +90,7 @@ Partial Public Class BRABEVIO_Export
 
         ResetReturnResult(ToevoegenBijlage, ToevoegenBijlage)
 
-        If omJzvV3PJ = False Then
+        If Activatie = False Then
             ToevoegenBijlage.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             ToevoegenBijlage.BerichtInfo = ""
             ToevoegenBijlage.Bericht = ""
@@ -100,8 +100,8 @@ Partial Public Class BRABEVIO_Export
         '---------------------------------------------------------------------------------
         ' Controleer property ReferentieIDBericht
         '---------------------------------------------------------------------------------
-        If E1MqeiGqMr = "" Then
-            ToevoegenBijlage = XAbxYwPnS("PROPERTY ReferentieIDBericht is verplicht", ToevoegenBijlage, "")
+        If lsZaaknummerOpdracht = "" Then
+            ToevoegenBijlage = SetExternFault("PROPERTY ReferentieIDBericht is verplicht", ToevoegenBijlage, "")
             Exit Function
         End If
 
@@ -111,10 +111,10 @@ Partial Public Class BRABEVIO_Export
         Dim ToevoegenBijlageRequest As LAVSReference.ToevoegenBijlageRequest
         ToevoegenBijlageRequest = New LAVSReference.ToevoegenBijlageRequest
         ToevoegenBijlageRequest.stuurgegevens = New LAVSReference.Stuurgegevens
-        l7euNIEF4(ToevoegenBijlageRequest.stuurgegevens)
+        initSendBericht(ToevoegenBijlageRequest.stuurgegevens)
 
         ToevoegenBijlageRequest.zaak = New LAVSReference.zaakIdentifier
-        ToevoegenBijlageRequest.zaak.id = E1MqeiGqMr
+        ToevoegenBijlageRequest.zaak.id = lsZaaknummerOpdracht
         If lbComplex = True AndAlso (lsDocumenttype <> "Niet gedefinieerd" And lsDocumenttype <> "11") Then
             ' Er is een optie "complex of adres" van toepassing
             If lTypeAddressComplex = StructureComplexPartType.Address Then
@@ -134,7 +134,7 @@ Partial Public Class BRABEVIO_Export
         '   Maak de opdrachtgever bekend via de X509 Certificate
         '----------------------------------------------------------------------------------
         lbWerkMetCertificaat = False
-        lEndPoint = Sq45JIfO3(lbWerkMetCertificaat)
+        lEndPoint = CreateEndpointAddress(lbWerkMetCertificaat)
 
         '----------------------------------------------------------------------------------
         '   Zorg voor de juiste Clienttoegang
@@ -156,19 +156,19 @@ Partial Public Class BRABEVIO_Export
         lService = New LAVSReference.PortalServicePortClient(lBasicHttpBinding, lEndPoint)
 
         If lbWerkMetCertificaat = True Then
-            PoDIbqq6ZDRwu0DcpD.yPbgFMPd7W4DolxTh4.mgeNSFqcP(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
+            ConvertCertificateStore(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
             lService.ClientCredentials.ClientCertificate.SetCertificate(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateFindValue)
         End If
-        nFZ9ZaFIn("PortalServicePortBinding")
-        ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf QIio203ON)
+        SetServicePointManager("PortalServicePortBinding")
+        ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
 
         lsWcfEndPoint = "Webservice"
 
         Dim ToevoegenbijlageResponse As New LAVSReference.LAVSResponse
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
-        If IsNothing(YrvqSluqdx) = False Then
-            AddVoortgang(lsBestandsnaam, YrvqSluqdx)
+        If IsNothing(meldingvoor) = False Then
+            AddVoortgang(lsBestandsnaam, meldingvoor)
             Threading.Thread.Sleep(50)
         End If
 
@@ -177,25 +177,25 @@ Partial Public Class BRABEVIO_Export
             Cursor.Current = Cursors.Default
 
             Application.DoEvents()
-            If IsNothing(YrvqSluqdx) = False Then
-                AddVoortgang("Webservice is gestopt", YrvqSluqdx)
+            If IsNothing(meldingvoor) = False Then
+                AddVoortgang("Webservice is gestopt", meldingvoor)
                 Threading.Thread.Sleep(50)
             End If
 
             ToevoegenBijlage.Resultaat = EnumResultaatBerichten.OK
             If ToevoegenbijlageResponse.ItemsElementName.Count > 0 Then
                 For lteller = 1 To ToevoegenbijlageResponse.ItemsElementName.Count
-                    If ToevoegenbijlageResponse.ItemsElementName(lteller - 1).ToString.ToLower = "referenceidbericht" Then
+                    If ToevoegenbijlageResponse.ItemsElementName(lteller - 1).ToString.ToLower = "referenceid" Then
                         ToevoegenBijlage.ReferenceIDBericht = ToevoegenbijlageResponse.Items(lteller - 1).ToString
                         Exit For
                     End If
                 Next
             End If
             If ToevoegenBijlage.ReferenceIDBericht = "" Then
-                ToevoegenBijlage = XAbxYwPnS("Webservice - OK - Geen ReferentieID ontvangen", ToevoegenBijlage, "")
+                ToevoegenBijlage = SetExternFault("Webservice - OK - Geen ReferentieID ontvangen", ToevoegenBijlage, "")
                 ToevoegenBijlage.Resultaat = EnumResultaatBerichten.OKMaarGeenReferenceIDOntvangen
             Else
-                lG6qXBC0U9 = CInt(ToevoegenBijlage.ReferenceIDBericht)
+                liReferenceIDBericht = CInt(ToevoegenBijlage.ReferenceIDBericht)
                 ToevoegenBijlage.StatusBericht = "OK"
                 ToevoegenBijlage.Resultaat = EnumResultaatBerichten.OK
             End If
@@ -203,16 +203,16 @@ Partial Public Class BRABEVIO_Export
             Cursor.Current = Cursors.Default
 
             Application.DoEvents()
-            If IsNothing(YrvqSluqdx) = False Then
-                AddVoortgang("Webservice is gestopt", YrvqSluqdx)
+            If IsNothing(meldingvoor) = False Then
+                AddVoortgang("Webservice is gestopt", meldingvoor)
                 Threading.Thread.Sleep(50)
             End If
 
-            Dim lTmpBewaar As Boolean = zO1qUjnYh1
-            zO1qUjnYh1 = True
-            ToevoegenBijlage = XAbxYwPnS(ex.Message, ToevoegenBijlage, "")
+            Dim lTmpBewaar As Boolean = geentoonmelding
+            geentoonmelding = True
+            ToevoegenBijlage = SetExternFault(ex.Message, ToevoegenBijlage, "")
             lsMsgAll = lsMsgAll & lsBestandsnaam & " - Geen ReferentieID ontvangen - Foutmelding: " & ex.Message & vbCrLf
-            zO1qUjnYh1 = lTmpBewaar
+            geentoonmelding = lTmpBewaar
         End Try
 
     End Function
@@ -237,7 +237,7 @@ Partial Public Class BRABEVIO_Export
 
         ResetReturnResult(VerstuurMeldingVoorOpdracht, VerstuurMeldingVoorOpdracht)
 
-        If omJzvV3PJ = False Then
+        If Activatie = False Then
             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             VerstuurMeldingVoorOpdracht.BerichtInfo = ""
             VerstuurMeldingVoorOpdracht.Bericht = ""
@@ -247,8 +247,8 @@ Partial Public Class BRABEVIO_Export
         '---------------------------------------------------------------------------------
         ' Controleer property ReferentieIDBericht
         '---------------------------------------------------------------------------------
-        If E1MqeiGqMr = "" Then
-            VerstuurMeldingVoorOpdracht = XAbxYwPnS("PROPERTY ReferentieIDBericht is verplicht", VerstuurMeldingVoorOpdracht, "")
+        If lsZaaknummerOpdracht = "" Then
+            VerstuurMeldingVoorOpdracht = SetExternFault("PROPERTY ReferentieIDBericht is verplicht", VerstuurMeldingVoorOpdracht, "")
             Exit Function
         End If
 
@@ -257,25 +257,25 @@ Partial Public Class BRABEVIO_Export
         '----------------------------------------------------------------------------------
         Request = New LAVSReference.ToevoegenMeldingRequest
         Request.stuurgegevens = New LAVSReference.Stuurgegevens
-        l7euNIEF4(Request.stuurgegevens)
+        initSendBericht(Request.stuurgegevens)
 
         Request.zaak = New LAVSReference.zaakIdentifier
-        Request.zaak.id = E1MqeiGqMr
+        Request.zaak.id = lsZaaknummerOpdracht
 
         Request.melding = New LAVSReference.Melding
         With Request.melding
             .type = LAVSReference.meldingType.INVENTARISATIE
-            .begin = pMIqCmsdZI
-            .eind = UWNqMJCWBr
-            .diaCnt = hi8qPl7m3a
-            If aurq0Vvx5G <> "" Then .contactpersoon = aurq0Vvx5G
+            .begin = lsMeldingInventarisatieStart
+            .eind = lsMeldingInventarisatieEind
+            .diaCnt = lsMeldingAantalDia
+            If lsMeldingContactpersoon <> "" Then .contactpersoon = lsMeldingContactpersoon
             .identificatieSpecified = "False"
-            If lsModus = "16" Then
+            If lsModus = "16" Or lsModus = "INTREKKEN" Then
                 ' Annulering
-                If iQrqle3MfJ = "" Then iQrqle3MfJ = "Annulering inventarisatie"
-                .redenAnnulering = iQrqle3MfJ
+                If lsMeldingInventarisatieIntrekkenReden = "" Then lsMeldingInventarisatieIntrekkenReden = "Annulering inventarisatie"
+                .redenAnnulering = lsMeldingInventarisatieIntrekkenReden
                 .identificatieSpecified = "True"
-                .identificatie = CInt(Ke6qsFmnXq)
+                .identificatie = CInt(lsMeldingInventarisatieIntrekken)
             End If
         End With
 
@@ -283,7 +283,7 @@ Partial Public Class BRABEVIO_Export
         '   Maak de opdrachtgever bekend via de X509 Certificate
         '----------------------------------------------------------------------------------
         lbWerkMetCertificaat = False
-        lEndPoint = Sq45JIfO3(lbWerkMetCertificaat)
+        lEndPoint = CreateEndpointAddress(lbWerkMetCertificaat)
 
         '----------------------------------------------------------------------------------
         '   Zorg voor de juiste Clienttoegang
@@ -305,11 +305,11 @@ Partial Public Class BRABEVIO_Export
         lService = New LAVSReference.PortalServicePortClient(lBasicHttpBinding, lEndPoint)
 
         If lbWerkMetCertificaat = True Then
-            PoDIbqq6ZDRwu0DcpD.yPbgFMPd7W4DolxTh4.mgeNSFqcP(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
+            ConvertCertificateStore(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateStorelocation, lsCertificateStoreName, lsCertificateFindTypeSubjectName)
             lService.ClientCredentials.ClientCertificate.SetCertificate(lcCertificateStoreLocation, lcCertificateStoreName, lcCertificateFindType, lsCertificateFindValue)
         End If
-        nFZ9ZaFIn("PortalServicePortBinding")
-        ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf QIio203ON)
+        SetServicePointManager("PortalServicePortBinding")
+        ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
 
         lsWcfEndPoint = "Webservice"
 
@@ -317,8 +317,8 @@ Partial Public Class BRABEVIO_Export
         Dim lteller As Integer
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
-        If IsNothing(YrvqSluqdx) = False Then
-            AddVoortgang("Webservice toevoegenmelding wordt aangeroepen", YrvqSluqdx)
+        If IsNothing(meldingvoor) = False Then
+            AddVoortgang("Webservice toevoegenmelding wordt aangeroepen", meldingvoor)
             Threading.Thread.Sleep(50)
         End If
 
@@ -328,15 +328,15 @@ Partial Public Class BRABEVIO_Export
             Cursor.Current = Cursors.Default
 
             Application.DoEvents()
-            If IsNothing(YrvqSluqdx) = False Then
-                AddVoortgang("Webservice is gestopt", YrvqSluqdx)
+            If IsNothing(meldingvoor) = False Then
+                AddVoortgang("Webservice is gestopt", meldingvoor)
                 Threading.Thread.Sleep(50)
             End If
 
             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OK
             If Response.ItemsElementName.Count > 0 Then
                 For lteller = 1 To Response.ItemsElementName.Count
-                    If Response.ItemsElementName(lteller - 1).ToString.ToLower = "referenceidbericht" Then
+                    If Response.ItemsElementName(lteller - 1).ToString.ToLower = "referenceid" Then
                         VerstuurMeldingVoorOpdracht.ReferenceIDBericht = Response.Items(lteller - 1).ToString
                         Exit For
                     End If
@@ -345,12 +345,12 @@ Partial Public Class BRABEVIO_Export
             VerstuurMeldingVoorOpdracht.MeldingID = Response.meldingId
 
             If VerstuurMeldingVoorOpdracht.ReferenceIDBericht <> "" Then
-                If IsNothing(YrvqSluqdx) = False Then
-                    AddVoortgang("Nu gaan we statusopvragen uitvoeren", YrvqSluqdx)
+                If IsNothing(meldingvoor) = False Then
+                    AddVoortgang("Nu gaan we statusopvragen uitvoeren", meldingvoor)
                     Threading.Thread.Sleep(50)
                 End If
 
-                lG6qXBC0U9 = CInt(VerstuurMeldingVoorOpdracht.ReferenceIDBericht)
+                liReferenceIDBericht = CInt(VerstuurMeldingVoorOpdracht.ReferenceIDBericht)
 
                 Dim lOpvragen As StructureRetourResultaat
                 Dim lWacht As Integer
@@ -359,8 +359,8 @@ Partial Public Class BRABEVIO_Export
                 Do
                     lOpvragen = StatusOpvraging()
                     If lOpvragen.Resultaat = EnumResultaatBerichten.OK Then
-                        If IsNothing(YrvqSluqdx) = False Then
-                            AddVoortgang("Statusopvraging is gedaan", YrvqSluqdx)
+                        If IsNothing(meldingvoor) = False Then
+                            AddVoortgang("Statusopvraging is gedaan", meldingvoor)
                             Threading.Thread.Sleep(50)
                         End If
 
@@ -369,13 +369,13 @@ Partial Public Class BRABEVIO_Export
                             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OK
                             Exit Do
                         ElseIf lOpvragen.StatusBericht.ToUpper = "FOUTIEF" Then
-                            VerstuurMeldingVoorOpdracht = XAbxYwPnS("Melding even naar LAVS kijken msg - ER3012", VerstuurMeldingVoorOpdracht, "")
+                            VerstuurMeldingVoorOpdracht = SetExternFault("Melding even naar LAVS kijken msg - ER3012", VerstuurMeldingVoorOpdracht, "")
                             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                             Exit Do
                         ElseIf lOpvragen.StatusBericht.ToUpper = "ONTVANGEN" Or lOpvragen.StatusBericht.ToUpper = "BEZIG MET VERWERKEN" Then
                             lWacht = lWacht + 1
                             If lWacht >= 6 Then
-                                VerstuurMeldingVoorOpdracht = XAbxYwPnS("Melding even naar LAVS kijken msg - ER3013", VerstuurMeldingVoorOpdracht, "")
+                                VerstuurMeldingVoorOpdracht = SetExternFault("Melding even naar LAVS kijken msg - ER3013", VerstuurMeldingVoorOpdracht, "")
                                 VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OKMaarStatusNogOpVerwerkenOfOntvangen
                                 Exit Do
                             Else
@@ -385,7 +385,7 @@ Partial Public Class BRABEVIO_Export
                     Else
                         lWacht = lWacht + 1
                         If lWacht >= 6 Then
-                            VerstuurMeldingVoorOpdracht = XAbxYwPnS("Melding even naar LAVS kijken msg - ER3013", VerstuurMeldingVoorOpdracht, "")
+                            VerstuurMeldingVoorOpdracht = SetExternFault("Melding even naar LAVS kijken msg - ER3013", VerstuurMeldingVoorOpdracht, "")
                             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OKMaarStatusNogOpVerwerkenOfOntvangen
                             Exit Do
                         Else
@@ -394,19 +394,19 @@ Partial Public Class BRABEVIO_Export
                     End If
                 Loop
             Else
-                VerstuurMeldingVoorOpdracht = XAbxYwPnS("Webservice - OK - Geen ReferentieID ontvangen", VerstuurMeldingVoorOpdracht, "")
+                VerstuurMeldingVoorOpdracht = SetExternFault("Webservice - OK - Geen ReferentieID ontvangen", VerstuurMeldingVoorOpdracht, "")
                 VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OKMaarGeenReferenceIDOntvangen
             End If
         Catch ex As Exception
             Cursor.Current = Cursors.Default
 
             Application.DoEvents()
-            If IsNothing(YrvqSluqdx) = False Then
-                AddVoortgang("Webservice is gestopt", YrvqSluqdx)
+            If IsNothing(meldingvoor) = False Then
+                AddVoortgang("Webservice is gestopt", meldingvoor)
                 Threading.Thread.Sleep(50)
             End If
 
-            VerstuurMeldingVoorOpdracht = XAbxYwPnS(ex.Message, VerstuurMeldingVoorOpdracht, "")
+            VerstuurMeldingVoorOpdracht = SetExternFault(ex.Message, VerstuurMeldingVoorOpdracht, "")
         End Try
 
     End Function
@@ -415,7 +415,7 @@ Partial Public Class BRABEVIO_Export
         lvForm.lblVoortgang.Text = pText
         lvForm.BringToFront()
         Application.DoEvents()
-        If ce9qqtrYFy <> "" Then PoDIbqq6ZDRwu0DcpD.yPbgFMPd7W4DolxTh4.LGZW1w9nw("[GCSREF]" & pText, ce9qqtrYFy)
+        If lsDatadumpfile <> "" Then LogToevoegen("[GCSREF]" & pText, lsDatadumpfile)
     End Sub
 
 

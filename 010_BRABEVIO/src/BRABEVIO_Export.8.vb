@@ -35,6 +35,7 @@ Partial Public Class BRABEVIO_Export
         OngeldigOpdrachttype = 14
         CannotFindCertificate = 15
         OnbekendAdresInOpdracht = 16
+        FoutKoppeling = 17             'Koppeling niet op te zetten (basisgegevens onvolledig)
 
         CertificaatOnjuist = 98
         OnbekendeFout = 99
@@ -95,6 +96,28 @@ Partial Public Class BRABEVIO_Export
         Dim Resultaat As EnumResultaatValidatie
         Dim Bericht As String
         Dim BerichtInfo As String
+    End Structure
+
+    Public Structure LAVSImportComplexAddress
+        Dim Type As String
+        Dim Straat As String
+        Dim Huisnummer As String
+        Dim Huisletter As String
+        Dim Toevoeging As String
+        Dim postcode As String
+        Dim plaats As String
+    End Structure
+
+    ''' <summary>
+    ''' A complex read from a downloaded LAVS project; Addresses holds its addressable parts and
+    ''' complex parts at 1 to NrAddresses.
+    ''' </summary>
+    Public Structure LAVSImportComplexData
+        Dim ComplexID As String
+        Dim ComplexNaam As String
+        Dim LocatieAanduiding As String
+        Dim NrAddresses As Integer
+        Dim Addresses() As LAVSImportComplexAddress
     End Structure
 
 #End Region
@@ -322,7 +345,9 @@ Partial Public Class BRABEVIO_Export
                                             gsDirConfigCentraal As String,
                                             gsDirConfig As String,
                                             gbOntwikkelomgeving As Boolean,
-                                            gsActivation As String) As Boolean
+                                            gsActivation As String,
+                                            Optional gsLAVSEndPointProdFromURL As String = "",
+                                            Optional gsLAVSEndPointInrFromURL As String = "") As Boolean
 
         If Not IsNothing(lvVoortgang) Then
             With lvVoortgang
@@ -346,6 +371,9 @@ Partial Public Class BRABEVIO_Export
         ' The endpoint choice below reads lsTypeVerbindingMaken, so it has to come after this
         ' call.
         gsBRABEVIOExport.ReadIniLAVS() 'wijziging 27-5-2016 en uitlezen
+        ' Addresses handed in by the caller replace those of the configuration.
+        If gsLAVSEndPointProdFromURL <> "" Then gsBRABEVIOExport.lsLavsProductieUrl = gsLAVSEndPointProdFromURL
+        If gsLAVSEndPointInrFromURL <> "" Then gsBRABEVIOExport.lsLavsTestUrl = gsLAVSEndPointInrFromURL
 
         If gsBRABEVIOExport.lsTypeVerbindingMaken = "Productie" Or gbOntwikkelomgeving = True Then '2-11-2016
             gsBRABEVIOExport.SelectEndPointAddress = BRABEVIO_Export.UseEndPointAddress.InrichtingViaCertificaat
@@ -384,8 +412,8 @@ Partial Public Class BRABEVIO_Export
     End Function
 
     ''' <summary>
-    ''' Asks the register for the status of a case and shows it. The return value is always "", so
-    ''' the outcome reaches the caller only through the message and gs41Records.
+    ''' Asks the register for the status of a case and shows it. Returns "OK" when a status was
+    ''' read, otherwise ""; the status itself reaches the caller through the message and gs41Records.
     ''' </summary>
     Public Function LAVSStatusOpvragen(lsLAVSZaaknummer As String,
                                       ByRef lsBerichtID As String,
@@ -440,6 +468,7 @@ Partial Public Class BRABEVIO_Export
                         loGeneral.SetField(gs41Records(li41Record), 5, result.StatusBericht)
                     End If
                 End If
+                Return "OK"
             End If
         End If
 

@@ -49,6 +49,7 @@ Partial Public Class BRABEVIO_Export
     Private lsMeldingInventarisatieEind As String = ""
     Private lsMeldingAantalDia As String = ""
     Private lsMeldingContactpersoon As String = ""
+    Private lsMeldingCalamiteit As String = ""
     Private lsToelichtingAcceptatie As String
     Private geentoonmelding As Boolean = False
     Private meldingvoor As Object = Nothing
@@ -90,17 +91,20 @@ Partial Public Class BRABEVIO_Export
 
     Public WriteOnly Property SelectEndPointAddress() As UseEndPointAddress
         Set(ByVal value As UseEndPointAddress)
-            ' A UseEndPointAddress value not listed here leaves the endpoint at its initial .svc
-            ' file name.
+            ' The value also picks the LAVS environment whose address CreateEndpointAddress uses.
             Select Case value
-                Case UseEndPointAddress.Accept
+                Case UseEndPointAddress.InrichtingViaCertificaat
                     lsWcf_LAVS_approved_outbound_Endpoint = "91b6a6115337dc0fe9b920509820a0b5a670faa1"
-                Case UseEndPointAddress.Acceptatie
+                    lsLAVSOmgeving = My.Resources.ksTest
+                Case UseEndPointAddress.InrichtingOpen
                     lsWcf_LAVS_approved_outbound_Endpoint = "91b6a6115337dc0fe9b920509820a0b5a670faa1"
-                Case UseEndPointAddress.Productie
+                    lsLAVSOmgeving = My.Resources.ksTest
+                Case UseEndPointAddress.ProductieViaCertificaat
                     lsWcf_LAVS_approved_outbound_Endpoint = "91b6a6115337dc0fe9b920509820a0b5a670faa1"
-                Case UseEndPointAddress.Beheer
+                    lsLAVSOmgeving = My.Resources.ksProductie
+                Case UseEndPointAddress.ProductieViaOpen
                     lsWcf_LAVS_approved_outbound_Endpoint = "91b6a6115337dc0fe9b920509820a0b5a670faa1"
+                    lsLAVSOmgeving = My.Resources.ksProductie
             End Select
         End Set
     End Property
@@ -162,6 +166,12 @@ Partial Public Class BRABEVIO_Export
     Public WriteOnly Property MeldingAantalDIA() As String
         Set(ByVal value As String)
             lsMeldingAantalDia = value
+        End Set
+    End Property
+
+    Public WriteOnly Property MeldingCalamiteit() As String
+        Set(ByVal value As String)
+            lsMeldingCalamiteit = value
         End Set
     End Property
 
@@ -358,6 +368,12 @@ Partial Public Class BRABEVIO_Export
 
                 lsLAVSConfigIncludeUitsluitingen = "0"
                 lsLAVSConfigIncludeBeperkingen = "0"
+
+                ' Service addresses of the LAVS environments.
+                lsLAVSUrl = ConfigMarileen.VrijeInstellingen(lsSoftwareName, "LAVSUrl", "")
+                lsLavsProductieUrl = ConfigMarileen.VrijeInstellingen(lsSoftwareName, "LavsProductieUrl", lsLAVSUrl)
+                lsLavsTestUrl = ConfigMarileen.VrijeInstellingen(lsSoftwareName, "LavsTestUrl", lsLAVSUrl)
+                lsLavsOntwikkelingUrl = ConfigMarileen.VrijeInstellingen(lsSoftwareName, "LavsOntwikkelingUrl", lsLAVSUrl)
 
             Catch
 
