@@ -31,6 +31,7 @@ Partial Public Class BRABEVIO_Export
         OpdrachtNietToegewezenAanUwOrganisatie = 10
         OpgegevenContactpersoonBestaatNiet = 11
         ErBestaatAlEenActieveMelding = 12
+        Herhaal = ErBestaatAlEenActieveMelding 'BerichtInfo HERHAAL|<meldingId>
         OngeldigeWaardeVoorLaboratorium = 13
         OngeldigOpdrachttype = 14
         CannotFindCertificate = 15

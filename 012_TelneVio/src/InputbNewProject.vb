@@ -593,7 +593,7 @@ Public Class InputbNewProject
         Me.lblLAVSDatafolderHidden.Text = ""
 
         Dim Resultaat As BRABEVIO.BRABEVIO_Export.StructureRetourResultaat = LAVSDownloadVelsaviaProject(Me.txtLAVSProjectcode.Text, dirLAVSData, Voortgang)
-        If Resultaat.Resultaat <> BRABEVIO.BRABEVIO_Export.RetourResultaat.Successful Then
+        If Resultaat.Resultaat <> BRABEVIO.BRABEVIO_Export.EnumResultaatBerichten.OK Then
             If Not IsNothing(Voortgang) Then
                 Try
                     Voortgang.Close()

@@ -188,7 +188,7 @@ Partial Public Class Inspectie
         ' data does nothing further and shows no message.
         Dim Resultaat As BRABEVIO.BRABEVIO_Export.StructureRetourResultaat = LAVSDownloadVelsaviaProject(txtLAVSProjectnummer.Text, sFileData, Voortgang)
         Dim eLocation As BRABEVIO.BRABEVIO_Export.LAVSImportComplexData
-        If Resultaat.Resultaat <> BRABEVIO.BRABEVIO_Export.LAVS_DOWNLOAD_AANVRAAG_RESULTAAT.OK Then
+        If Resultaat.Resultaat <> BRABEVIO.BRABEVIO_Export.EnumResultaatBerichten.OK Then
             If IsNothing(Voortgang) = False Then
                 Try
                     Voortgang.Close()
