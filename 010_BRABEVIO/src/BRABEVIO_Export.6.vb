@@ -445,7 +445,7 @@ Partial Public Class BRABEVIO_Export
                         If loStatusOpvragenExport.StatusBericht.ToUpper = "VERWERKT" Then
                             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OK
                             Exit Do
-                        ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "VERWERKTERROR" Then
+                        ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "VERWERKTERROR" Or loStatusOpvragenExport.StatusBericht.ToUpper = "FOUTIEF" Then
                             ExporteerResultatenInventarisatieZaak = SetExternFault(TEKST_SUB_VERWERKTERROR, ExporteerResultatenInventarisatieZaak, "")
                             ' Resultaat is assigned after XSetError, so the caller gets this
                             ' specific code and not whatever XSetError put in Resultaat.

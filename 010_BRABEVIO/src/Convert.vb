@@ -44,7 +44,7 @@ Friend Class ConfigXml
     ''' </summary>
     Public Function VrijeInstellingen(ByVal psSectie As String, ByVal psSleutel As String, ByVal psStandaard As String) As String
         If Not File.Exists(msBestand) Then Return psStandaard
-        Dim loInstelling As XElement = Instelling(XDocument.Load(msBestand), psSectie, psSleutel, False)
+        Dim loInstelling As XElement = Instelling(XDocument.Parse(File.ReadAllText(msBestand)), psSectie, psSleutel, False)
         If IsNothing(loInstelling) Then Return psStandaard
         Return loInstelling.@Waarde
     End Function
@@ -52,12 +52,12 @@ Friend Class ConfigXml
     Public Sub VrijeInstellingenSchrijven(ByVal psSectie As String, ByVal psSleutel As String, ByVal psWaarde As String)
         Dim loDocument As XDocument
         If File.Exists(msBestand) Then
-            loDocument = XDocument.Load(msBestand)
+            loDocument = XDocument.Parse(File.ReadAllText(msBestand))
         Else
             loDocument = New XDocument(New XElement("Config"))
         End If
         Instelling(loDocument, psSectie, psSleutel, True).@Waarde = psWaarde
-        loDocument.Save(msBestand)
+        File.WriteAllText(msBestand, loDocument.ToString)
     End Sub
 
     Private Function Instelling(ByVal poDocument As XDocument, ByVal psSectie As String, ByVal psSleutel As String, ByVal pbMaken As Boolean) As XElement
