@@ -17,7 +17,7 @@ Partial Module ConfigFileReader
         Dim N As Object
         Dim O As Object
         Dim X As Object
-        Dim FileNo As Object
+        Dim FileNo As Integer
         Dim ZE As Object
         Dim WQ As Object
         Dim ZT As Object
@@ -344,7 +344,7 @@ Partial Module ConfigFileReader
         End If
         StaticTables.TextValueGK = ""
         ' Runs only after every value is loaded and the file is closed.
-        ApplyLoadedConfig()
+        MSOWP0iVC()
         ' Keeps execution from falling through into the error handler below.
         Exit Sub
 L0:
