@@ -259,13 +259,13 @@ LBL_GETNAMEANDCHECK:
             End Select
             goGeneral.ToLog("Ophalen bestandsinformatie")
             lbFTPBestandIsVerschillend = False
-            ' If the field reads below fail, the defaults stay in place. The dd/MM/yyyy HH:mm:ss
-            ' text gives, for example, "05/03/2024 14:07:09".
+            ' If the field reads below fail, the defaults stay in place. The stamp takes the numeric
+            ' form of the FTP branch, e.g. "20240305140709", as it is compared as a number below.
             lobjFileInfo = lobjSessionOpenned.GetFileInfo(lsRemoteBestand)
-            lsModificationDateTimeFTP = "01/01/1900 00:00:00"
+            lsModificationDateTimeFTP = "19000101000000"
             lsFTPFileSize = "00"
             Try
-                lsModificationDateTimeFTP = Format(lobjFileInfo.LastWriteTime, "dd/MM/yyyy HH:mm:ss")
+                lsModificationDateTimeFTP = Format(lobjFileInfo.LastWriteTime, "yyyyMMddHHmmss")
                 lsFTPFileSize = Trim(lobjFileInfo.Length)
             Catch ex As Exception
             End Try

@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.Net.Sockets
+Imports System.Security.Cryptography
+
+Namespace Lab
+
+    ''' <summary>
+    ''' The lab's FTP and SFTP servers on this machine (.ci/labservers.sh starts them when they are
+    ''' not running), and a temporary folder per test.
+    ''' </summary>
+    Public MustInherit Class LabTestBase
+        Implements IDisposable
+
+        Public Const FtpRoot As String = "ftp://127.0.0.1:21021/"
+        Public Const SftpServer As String = "127.0.0.1:21022"
+        Public Const LabUser As String = "labo"
+        Public Const LabPassword As String = "labo-test"
+        Public Const LabFolder As String = "/srv/labo/"
+
+        Protected ReadOnly msTemp As String = Path.Combine(Path.GetTempPath, "lab" & Guid.NewGuid.ToString("N")) & "/"
+        Protected ReadOnly msId As String = Guid.NewGuid.ToString("N")
+
+        Public Sub New()
+            Directory.CreateDirectory(msTemp)
+            If Not (Listening(21021) And Listening(21022)) Then
+                Dim loScript As Process = Process.Start("bash", """" & RepoFile(".ci/labservers.sh") & """")
+                loScript.WaitForExit()
+            End If
+        End Sub
+
+        Public Overridable Sub Dispose() Implements IDisposable.Dispose
+            Directory.Delete(msTemp, True)
+        End Sub
+
+        Private Shared Function Listening(ByVal liPort As Integer) As Boolean
+            Try
+                Using loClient As New TcpClient("127.0.0.1", liPort)
+                    Return True
+                End Using
+            Catch ex As SocketException
+                Return False
+            End Try
+        End Function
+
+        Friend Shared Function RepoFile(ByVal lsName As String) As String
+            Dim loDir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            While Not File.Exists(Path.Combine(loDir.FullName, "TelneVio.sln"))
+                loDir = loDir.Parent
+            End While
+            Return Path.Combine(loDir.FullName, lsName)
+        End Function
+
+        Protected Function Folder(ByVal lsName As String) As String
+            Directory.CreateDirectory(msTemp & lsName)
+            Return msTemp & lsName & "/"
+        End Function
+
+        ''' <summary>
+        ''' Puts a file on the lab server (as the lab user's own) and sets its time.
+        ''' </summary>
+        Protected Shared Sub PutOnServer(ByVal lsPath As String, ByVal lsText As String, ByVal ldTime As Date)
+            Directory.CreateDirectory(Path.GetDirectoryName(LabFolder & lsPath))
+            File.WriteAllText(LabFolder & lsPath, lsText)
+            File.SetLastWriteTimeUtc(LabFolder & lsPath, ldTime)
+            Process.Start("chown", "-R " & LabUser & ":" & LabUser & " " & LabFolder & "Aanbod " & LabFolder & "Opdrachten").WaitForExit()
+        End Sub
+
+        ''' <summary>
+        ''' The server's host key fingerprint as ssh-keygen -l shows it, from its public key.
+        ''' </summary>
+        Protected Shared Function SftpFingerprint() As String
+            Dim lsKey() As String = File.ReadAllText("/var/lib/labservers/ssh_host_ed25519_key.pub").Split(" "c)
+            Using loSha As SHA256 = SHA256.Create()
+                Return lsKey(0) & " 255 " & Convert.ToBase64String(loSha.ComputeHash(Convert.FromBase64String(lsKey(1)))).TrimEnd("="c)
+            End Using
+        End Function
+
+    End Class
+
+End Namespace
