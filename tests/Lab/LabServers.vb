@@ -1,12 +1,14 @@
 Imports System.IO
 Imports System.Net.Sockets
+Imports System.Reflection
 Imports System.Security.Cryptography
 
 Namespace Lab
 
     ''' <summary>
     ''' The lab's FTP and SFTP servers on this machine (.ci/labservers.sh starts them when they are
-    ''' not running), and a temporary folder per test.
+    ''' not running), a temporary folder per test, and the texts of the message boxes the code shows:
+    ''' each is closed at once, so a test never waits on one.
     ''' </summary>
     Public MustInherit Class LabTestBase
         Implements IDisposable
@@ -19,9 +21,12 @@ Namespace Lab
 
         Protected ReadOnly msTemp As String = Path.Combine(Path.GetTempPath, "lab" & Guid.NewGuid.ToString("N")) & "/"
         Protected ReadOnly msId As String = Guid.NewGuid.ToString("N")
+        Protected ReadOnly Meldingen As New List(Of String)
+        Private WithEvents mMeldingTimer As New Windows.Forms.Timer With {.Interval = 200}
 
         Public Sub New()
             Directory.CreateDirectory(msTemp)
+            mMeldingTimer.Start()
             If Not (Listening(21021) And Listening(21022)) Then
                 Dim loScript As Process = Process.Start("bash", """" & RepoFile(".ci/labservers.sh") & """")
                 loScript.WaitForExit()
@@ -29,7 +34,17 @@ Namespace Lab
         End Sub
 
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
+            mMeldingTimer.Dispose()
             Directory.Delete(msTemp, True)
+        End Sub
+
+        Private Sub SluitMeldingen(ByVal sender As Object, ByVal e As EventArgs) Handles mMeldingTimer.Tick
+            For Each loForm As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList
+                If loForm.GetType.Name = "MessageBoxForm" Then
+                    Meldingen.Add(CStr(loForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(loForm)))
+                    loForm.Close()
+                End If
+            Next
         End Sub
 
         Private Shared Function Listening(ByVal liPort As Integer) As Boolean
