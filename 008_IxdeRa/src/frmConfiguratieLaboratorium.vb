@@ -827,14 +827,14 @@ Next1:
 
             Dim Resultaat As String = laboratorium.HaalAanbodBestandOp("")
 
-            ' "ERROR-2" gets a plain message, "ONVIND5A" counts as success, and any other result
-            ' goes to MeldError.
+            ' "ERROR-2" gets a plain message, "OK" (a fetched offer) counts as success, and any other
+            ' result goes to MeldError.
             If Resultaat = "ERROR-2" Then
 
                 MsgBox("Het aanbodbestand kon niet worden opgehaald. Controleer de gegevens van de server.", vbInformation, _SoftwareNaam)
 
             Else
-                If Resultaat = "ONVIND5A" Then
+                If Resultaat = "OK" Then
 
                     ' The fetched name and timestamp land in the boxes and are kept only if the
                     ' user then saves.

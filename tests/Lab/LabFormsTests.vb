@@ -79,6 +79,22 @@ Namespace Lab
         End Sub
 
         <Fact>
+        Public Sub ConfigurationFormTestButtonFetchesTheOfferFile()
+            Dim lsCentral As String = Folder("central")
+            PutOnServer("Aanbod/" & msId & "/AanbodBestandLabA.xml", "<aanbod><urgentieCode urgentieCode=""3"" waarde=""Later"" /></aanbod>", New Date(2024, 3, 5, 14, 7, 9))
+            Dim loForm As frmConfiguratieLaboratorium = OpenConfiguratie(lsCentral, "1")
+            loForm.FtpPathTextBox.Text = FtpRoot & "Aanbod/" & msId
+
+            loForm.TestFtpButton.PerformClick()
+
+            Assert.Equal({"Het aanbodbestand is opgehaald."}, Meldingen)
+            Assert.True(File.Exists(lsCentral & "AanbodBestandLabA.xml"))
+            Assert.Equal("20240305140709", loForm.AanbodbestandDateTimeTextBox.Text)
+            Assert.Equal({"3"}, loForm.UrgentieComboBox.Items.Cast(Of String).ToArray)
+            loForm.Close()
+        End Sub
+
+        <Fact>
         Public Sub ConfigurationFormWithoutActivationClosesAtOnce()
             Dim loForm As frmConfiguratieLaboratorium = OpenConfiguratie(Folder("central"), "X")
             Assert.Equal("NOK", loForm.GetResult.Result)
