@@ -11,7 +11,7 @@ LAB_USER=labo
 LAB_ROOT=/srv/labo
 STATE=/var/lib/labservers
 
-listening() { ss -ltn 2>/dev/null | grep -q "127.0.0.1:$1 "; }
+listening() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 
 if ! command -v vsftpd >/dev/null || ! command -v sshd >/dev/null; then
   export DEBIAN_FRONTEND=noninteractive
