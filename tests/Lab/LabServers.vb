@@ -36,6 +36,9 @@ Namespace Lab
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
             mMeldingTimer.Dispose()
             Directory.Delete(msTemp, True)
+            For Each lsMap As String In {"Aanbod/", "Opdrachten/"}
+                If Directory.Exists(LabFolder & lsMap & msId) Then Directory.Delete(LabFolder & lsMap & msId, True)
+            Next
         End Sub
 
         Private Sub SluitMeldingen(ByVal sender As Object, ByVal e As EventArgs) Handles mMeldingTimer.Tick
