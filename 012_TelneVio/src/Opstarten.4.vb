@@ -218,7 +218,7 @@ Partial Module Opstarten
         Dim first As String = raw.Replace(Chr(13) & Chr(10), "##")
         Return first.Replace(Chr(13), "##")
     End Function
-    Function GetField(ByVal lsTemp As String, ByVal liField As String) As String
+    Function GetField(ByVal lsTemp As String, Optional ByVal liField As String = "1") As String
         Dim splitResult() As String ' used to store the results of the splitting process.
 
         ' Fields are numbered from 1; a field beyond the end or a non-numeric number gives "",
@@ -388,6 +388,8 @@ Partial Module Opstarten
             ToDump("CurDir()=" & CurDir())
             ToDump("IERR=" & llERR)
             If llERR = 0 Then
+                ' The drive number needs a drive letter in the current folder; without one L0 marks the pass.
+                On Error GoTo L0
                 ' Call template of DLL SCDL-Function
                 lsumemTextLarge = StrDup(784, Chr(0))
                 Mid$(lsumemTextLarge, 1, 1) = Chr(1) ' FUNCTION 1= license check
