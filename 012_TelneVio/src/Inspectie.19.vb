@@ -3,7 +3,6 @@ Imports RALVORIA.Barcode
 Imports RALVORIA.Asbestos
 Imports RALVORIA.Reporting
 Imports RALVORIA.General
-Imports MySql.Data.MySqlClient
 Imports RALVORIA.APEX
 Imports System.IO
 Imports RALVORIA.VelsaviaProjectenDB

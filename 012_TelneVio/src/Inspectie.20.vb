@@ -260,7 +260,7 @@ Partial Public Class Inspectie
                         ' For the other targets, the file only counts as added when a file with
                         ' the returned name exists in gsDirProjectAktueel. Otherwise the name goes
                         ' to the not-added list shown after the loop.
-                        sProjectfoutFileName = gsRALVORIAGeneral.DragAndDropDetermineFilename(sfile, gsDirProjectAktueel, nietgoed, gsProjnaam, "2")
+                        sProjectfoutFileName = gsRALVORIAGeneral.DragAndDropDetermineFilename(sfile, gsDirProjectAktueel, nietgoed, gsProjnaam)
                         If IO.File.Exists(gsDirProjectAktueel & sProjectfoutFileName) Then
                             DateiDarfHinzugefuegtWerden = True
                         End If

@@ -184,7 +184,7 @@ Partial Public Class Inspectie
         ' other name falls back to accepting.
         If tsc.Name.ToString.ToLower = "mnLAVSSluiten".ToLower Then lsFunction = "LAVSOpleverenOpdracht"
 
-        Dim objLAVSProgress As New Voortgang
+        Dim objLAVSProgress As New BRABEVIO.Voortgang
         If LAVS.LAVSOpdrachtActie(lsFunction, txtLAVSZaaknummerProject.Text.ToUpper.Trim, "", True, objLAVSProgress) = "OK" Then
             If tsc.Name.ToString.ToLower = "mnLAVSSluiten".ToLower Then
                 ' Status "5" goes with the closing call and "2" with accepting. Timestamps are 14
@@ -276,7 +276,7 @@ Partial Public Class Inspectie
             Exit Sub
         End If
 
-        Dim objLAVSProgress As New Voortgang
+        Dim objLAVSProgress As New BRABEVIO.Voortgang
         If LAVS.LAVSMeldingversturen(txtLAVSZaaknummerProject.Text.ToUpper.Trim, objLAVSProgress) = "OK" Then
             ' Status "3" is recorded only when the register returns "OK".
             gsLAVSStatusExport = "3"
@@ -455,7 +455,7 @@ Partial Public Class Inspectie
         ' A row whose record is no longer in gs41Records is ignored.
         If lint41record < 1 Then Exit Sub
         'vraag status op
-        Dim objLAVSProgress As New Voortgang
+        Dim objLAVSProgress As New BRABEVIO.Voortgang
         Dim objLAVS As New BRABEVIO_Export
         If objLAVS.LAVSStatusOpvragen(txtLAVSZaaknummerProject.Text.ToUpper.Trim, GetField(lsGelogd, 6), lint41record, gs41Records, objLAVSProgress, gsSoftwareNaam, gsDirConfigCentraal, gsDirConfig, gbOntwikkelomgeving, "YOUR_LAVS_TOKEN") = "OK" Then
             '41 opslaan

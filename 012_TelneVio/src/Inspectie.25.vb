@@ -184,7 +184,7 @@ Partial Public Class Inspectie
                 ' behind it.
                 MilestonesExport.CloseTimewaxExport(FormProgressBarTimewax, False)
 
-                sTekst = gsRALVORIAGeneral.InputBox("", "Wachtwoord Timewax login", "Geef éénmalig het wachtwoord voor Timewax logging voor '" & .Client & "', '" & .Username & "'", "0", "", Nothing, "1")
+                sTekst = gsRALVORIAGeneral.InputBox("", "Wachtwoord Timewax login", "Geef éénmalig het wachtwoord voor Timewax logging voor '" & .Client & "', '" & .Username & "'", "0", "", Nothing)
                 ' An empty answer or a cancel stops here, and nothing is written to the ini.
                 If sTekst = "" Then
                     Exit Sub

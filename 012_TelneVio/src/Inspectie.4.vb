@@ -73,9 +73,9 @@ Partial Public Class Inspectie
             '20110429
             If gbComplex = False Or (gbComplex = True And gsShowBronForAddress <> "") Then
                 '<--- 20110429
-                If chlbBronUitvoerendInspecteur.CheckedItems.Count <> 0 Then
+                If chlbBronUitvoerendInspecteur.CheckedItems.Count = 0 Then
                     ' Outside plan mode, except for a complex project without an address selected,
-                    ' the save is refused while any inspector in chlbBronUitvoerendInspecteur is
+                    ' the save is refused while no inspector in chlbBronUitvoerendInspecteur is
                     ' checked.
                     MsgBox(Opstarten.TEKST(3940), MsgBoxStyle.Information, Opstarten.gsSoftwareNaam)
                     Return False

@@ -336,10 +336,10 @@ Partial Public Class Inspectie
                     NameChanged = False
                     ' The name comparison ignores case. When the name changed, the marker
                     ' selection swaps the old name for the new one, tagged "|RUIMTE|0".
-                    If gsRALVORIAGeneral.GetField(FLDS(liFlds)).ToLower <> txtRuimteNaam.Text.ToLower Then
+                    If gsRALVORIAGeneral.GetField(FLDS(liFlds), 1).ToLower <> txtRuimteNaam.Text.ToLower Then
                         NameChanged = True
                         If Not IsNothing(gsRALVORIAGraphicsMarkerPlusGeneral) Then
-                            gsRALVORIAGraphicsMarkerPlusGeneral.TextSelectionRemove = gsRALVORIAGeneral.GetField(FLDS(liFlds))
+                            gsRALVORIAGraphicsMarkerPlusGeneral.TextSelectionRemove = gsRALVORIAGeneral.GetField(FLDS(liFlds), 1)
                             gsRALVORIAGraphicsMarkerPlusGeneral.TextSelectionAdd = txtRuimteNaam.Text & "|RUIMTE|0"
                         End If
                     End If

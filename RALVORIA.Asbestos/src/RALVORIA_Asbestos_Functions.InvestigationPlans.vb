@@ -147,8 +147,10 @@ Partial Public Class RALVORIA_Asbestos_Functions
     ''' Shows the plan of the open project: its description in the label and as the only entry of
     ''' the combo. A pre-2017 project shows its inventory type instead.
     ''' </summary>
-    Public Sub SetTypeInventarisaties(ByVal Label As Label, ByVal ComboBox As ComboBox, ByVal InvestigationPlanSelected As Integer, ByVal NrInvestigationPlans As Integer, ByVal InvestigationPlans() As InvestigationPlan, ByVal TypeInventarisatie As String)
-        ComboBox.Items.Clear()
+    Public Sub SetTypeInventarisaties(ByVal Label As Label, ByVal ComboBox As Control, ByVal InvestigationPlanSelected As Integer, ByVal NrInvestigationPlans As Integer, ByVal InvestigationPlans() As InvestigationPlan, ByVal TypeInventarisatie As String)
+        ' The inspection form shows the plan in a label, other forms offer it in a combo box.
+        Dim lCombo As ComboBox = TryCast(ComboBox, ComboBox)
+        If Not IsNothing(lCombo) Then lCombo.Items.Clear() Else ComboBox.Text = ""
         Label.Text = ""
         If InvestigationPlanSelected < 1 OrElse InvestigationPlanSelected > NrInvestigationPlans Then Exit Sub
         With InvestigationPlans(InvestigationPlanSelected)
@@ -157,9 +159,13 @@ Partial Public Class RALVORIA_Asbestos_Functions
             Else
                 Label.Text = .Description
             End If
-            ComboBox.Items.Add(.Description)
+            If IsNothing(lCombo) Then
+                ComboBox.Text = .Description
+            Else
+                lCombo.Items.Add(.Description)
+                lCombo.SelectedIndex = 0
+            End If
         End With
-        ComboBox.SelectedIndex = 0
     End Sub
 
 #Region "Lists Doel rapport and Omvang (reikwijdte)"
