@@ -65,15 +65,17 @@ Partial Public Class Inspectie
                     lsBron = lsRuimte.Substring(lsRuimte.IndexOf("B") + 1)
                     lsRuimte = lsRuimte.Substring(0, lsRuimte.IndexOf("B"))
                 End If
-                TabRuimteBronnen.TabPages.Clear()
-                TabRuimteBronnen.TabPages.Add(TabPageRuimte)
+                ' Een ruimte toont haar gegevens en uitsluitingen, een bron haar ruimte en zichzelf;
+                ' de ruimte blijft het eerste tabblad.
                 FillRuimtegegevens(lsRuimte)
                 If lsBron = "" Then
-                    TabRuimteBronnen.TabPages.Add(TabPageRuimteUitslBep)
+                    If TabRuimteBronnen.TabPages.Contains(TabPageBronnen) Then TabRuimteBronnen.TabPages.Remove(TabPageBronnen)
+                    If Not TabRuimteBronnen.TabPages.Contains(TabPageRuimteUitslBep) Then TabRuimteBronnen.TabPages.Add(TabPageRuimteUitslBep)
                     ToonTabblad(TabRuimteBronnen, TabPageRuimte)
                     StartTimerFotoMapUitlezen("Ruimte")
                 Else
-                    TabRuimteBronnen.TabPages.Add(TabPageBronnen)
+                    If TabRuimteBronnen.TabPages.Contains(TabPageRuimteUitslBep) Then TabRuimteBronnen.TabPages.Remove(TabPageRuimteUitslBep)
+                    If Not TabRuimteBronnen.TabPages.Contains(TabPageBronnen) Then TabRuimteBronnen.TabPages.Add(TabPageBronnen)
                     ToonTabblad(TabRuimteBronnen, TabPageBronnen)
                     FillBrongegevens(lsBron)
                     If tabBronnenSub.SelectedTab Is tabpageBronAlgemeen Then StartTimerFotoMapUitlezen("Bron")

@@ -180,6 +180,9 @@ Partial Public Class Inspectie
     Public Sub FillBrongegevensMonsters(ByVal lsField As String)
         Dim lsBronIndex As String = GetField(lsField, 37)
         Dim loKolommen As Dictionary(Of DataGridViewColumn, Integer) = MonsterKolommen()
+        ' Samples are typed into the grid's new row only with input method "0"; the other methods
+        ' add them through the dialog, and SaveBrongegevens then counts every row as a sample.
+        dgvBronMonsters.AllowUserToAddRows = (gsMonsterinvoerMethode = "0")
         dgvBronMonsters.Rows.Clear()
         lstMonsterDelete.Items.Clear()
         lstMonsterFotosAll.Items.Clear()

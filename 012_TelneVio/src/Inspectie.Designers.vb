@@ -883,7 +883,6 @@ Partial Class Inspectie
         Me.btnOpslaan.TabIndex = 7
         Me.btnOpslaan.Text = "Vastleggen"
         Me.btnOpslaan.UseVisualStyleBackColor = True
-        Me.btnOpslaan.Visible = False
         '
         'btnCancel
         '
