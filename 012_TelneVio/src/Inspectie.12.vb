@@ -248,7 +248,7 @@ Partial Public Class Inspectie
                     Next
                     ' The tree node is removed even when no matching room row was found in the
                     ' arrays.
-                    treeProject.Nodes.Remove(treeProject.SelectedNode)
+                    treeProject.SelectedNode.Remove()
 
                     If gbComplex Then
                         'reregister locatie_gebouw_id
@@ -362,7 +362,7 @@ Partial Public Class Inspectie
                             Exit For
                         End If
                     Next
-                    treeProject.Nodes.Remove(treeProject.SelectedNode)
+                    treeProject.SelectedNode.Remove()
 
                     'reregister locatie_gebouw_id
                     If gbComplex Then

@@ -112,28 +112,38 @@ Partial Public Class Inspectie
     End Function
 
     ''' <summary>
-    ''' Bij een kopie van een bron worden de materiaalmonsters van het origineel (objectcode
-    ''' lsOudeCode) in de kopie (lsNieuweCode) opgenomen als visuele monsters die ernaar verwijzen.
+    ''' Bij een kopie van een bron (objectcode lsOudeCode naar lsNieuweCode) worden, volgens de
+    ''' instellingen VerwijsMateriaalmonstersAlsVMBijKopie en HandhaafVMmonstersBijKopie, de
+    ''' materiaalmonsters van het origineel visuele monsters van de kopie die ernaar verwijzen, en
+    ''' blijven de visuele monsters van het origineel ook bij de kopie.
     ''' </summary>
     Public Sub VerwijsMateriaalmonstersAlsVMBijKopieEtc(ByVal lsOudeCode As String, ByVal lsNieuweCode As String)
         If lsOudeCode = "" Then Exit Sub
         Dim liAantal As Integer = giNr14Records
         For liIndex As Integer = 1 To liAantal
-            If gs14Records(liIndex).StartsWith("14|" & lsOudeCode & "|") AndAlso GetField(gs14Records(liIndex), 3) = "1" Then
-                Dim lsRecord As String = gs14Records(liIndex)
-                giMonsterIndex += 1
-                giNr14Records += 1
-                ReDim Preserve gs14Records(giNr14Records)
-                SetField(lsRecord, 2, lsNieuweCode)
-                SetField(lsRecord, 3, "5")
-                SetField(lsRecord, 5, giNr14Records.ToString)
-                SetField(lsRecord, 6, "")
-                SetField(lsRecord, 10, GetField(gs14Records(liIndex), 4))
-                SetField(lsRecord, 19, giMonsterIndex.ToString)
-                SetField(lsRecord, 20, "")
-                SetField(lsRecord, 21, "")
-                gs14Records(giNr14Records) = lsRecord
+            If Not gs14Records(liIndex).StartsWith("14|" & lsOudeCode & "|") Then Continue For
+            Dim lsType As String = GetField(gs14Records(liIndex), 3)
+            Dim lsReferentie As String
+            If lsType = "1" AndAlso gsVerwijsMateriaalmonstersAlsVMBijKopie = "1" Then
+                lsReferentie = GetField(gs14Records(liIndex), 4)
+            ElseIf lsType = "5" AndAlso gsHandhaafVMmonstersBijKopie = "1" Then
+                lsReferentie = GetField(gs14Records(liIndex), 10)
+            Else
+                Continue For
             End If
+            Dim lsRecord As String = gs14Records(liIndex)
+            giMonsterIndex += 1
+            giNr14Records += 1
+            ReDim Preserve gs14Records(giNr14Records)
+            SetField(lsRecord, 2, lsNieuweCode)
+            SetField(lsRecord, 3, "5")
+            SetField(lsRecord, 5, giNr14Records.ToString)
+            SetField(lsRecord, 6, "")
+            SetField(lsRecord, 10, lsReferentie)
+            SetField(lsRecord, 19, giMonsterIndex.ToString)
+            SetField(lsRecord, 20, "")
+            SetField(lsRecord, 21, "")
+            gs14Records(giNr14Records) = lsRecord
         Next
     End Sub
 
