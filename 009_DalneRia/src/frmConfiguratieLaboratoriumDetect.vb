@@ -222,6 +222,12 @@ Public Class frmConfiguratieLaboratoriumDetect
             mVestigingID = strVestigingID
         End Set
     End Property
+
+    ''' <summary>
+    ''' The lab record's setting that the program passes in and reads back (012 Configuratie.7);
+    ''' the form has no field for it, so it comes back unchanged.
+    ''' </summary>
+    Public Property VoegRuimtenaamToe As String
 #End Region
 
 #Region "Subs"

@@ -198,7 +198,7 @@ Partial Public Class frmLabOpdrachtDetect
         GetMainTabs().Font = _baseFont
 
         Me.Icon = _formIcon
-        Me.Text = _formTitle & ModuleLoader.GetStringById(26356) & _textProvider.TEKST(29, FileTransferHelpers.Entries, ModuleLoader.GetStringById(26366))
+        Me.Text = _SoftwareNaam & ModuleLoader.GetStringById(26356) & _textProvider.TEKST(29, FileTransferHelpers.Entries, ModuleLoader.GetStringById(26366))
 
         GetResultsTab().Text = _textProvider.TEKST(32, FileTransferHelpers.Entries, ModuleLoader.GetStringById(26372))
         GetInfoLabel().Text = _textProvider.TEKST(33, FileTransferHelpers.Entries, ModuleLoader.GetStringById(26378))
@@ -248,7 +248,7 @@ Partial Public Class frmLabOpdrachtDetect
         ' An empty laboratory name means no laboratory is configured: the user is told, a result
         ' is set, and the form closes.
         If GetLabel14().Text = "" Then
-            MsgBox(ModuleLoader.GetStringById(26574), MsgBoxStyle.Information, _formTitle)
+            MsgBox(ModuleLoader.GetStringById(26574), MsgBoxStyle.Information, _SoftwareNaam)
             _results(0).Result = ModuleLoader.GetStringById(26900)
             Me.Close()
             Exit Sub

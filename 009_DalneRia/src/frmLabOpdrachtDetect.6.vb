@@ -40,7 +40,7 @@ Partial Public Class frmLabOpdrachtDetect
 
         ' Nothing is submitted unless the lab info file exists.
         If Not File.Exists(_labInfoFile) Then
-            MsgBox(_textProvider.TEKST(81, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29318)), MsgBoxStyle.Information, titel)
+            MsgBox(_textProvider.TEKST(81, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29318)), MsgBoxStyle.Information, _SoftwareNaam)
             Enabled = True
             System.Windows.Forms.Application.DoEvents()
             Exit Sub
@@ -63,7 +63,7 @@ Partial Public Class frmLabOpdrachtDetect
         ' saved at this point, even if this check fails.
         If GetResultsGrid().Rows.Count < 2 Then validateclean = False
         If Not validateclean Then
-            MsgBox(_textProvider.TEKST(82, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29390)), MsgBoxStyle.Information, titel)
+            MsgBox(_textProvider.TEKST(82, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29390)), MsgBoxStyle.Information, _SoftwareNaam)
             Enabled = True
             System.Windows.Forms.Application.DoEvents()
             Exit Sub
@@ -77,7 +77,7 @@ Partial Public Class frmLabOpdrachtDetect
             ' controleer monsternaam leegwaarden
             Monstername = GetResultsGrid().Rows(i - 1).Cells(ModuleLoader.GetStringById(29396)).Value
             If Monstername = "" Then
-                MsgBox(_textProvider.TEKST(83, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29422)), MsgBoxStyle.Information, titel)
+                MsgBox(_textProvider.TEKST(83, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29422)), MsgBoxStyle.Information, _SoftwareNaam)
                 Enabled = True
                 System.Windows.Forms.Application.DoEvents()
                 Exit Sub
@@ -85,7 +85,7 @@ Partial Public Class frmLabOpdrachtDetect
             ' controleer lokatie leegwaarden
             Monstername = GetResultsGrid().Rows(i - 1).Cells(ModuleLoader.GetStringById(29428)).Value
             If Monstername = "" Then
-                MsgBox(_textProvider.TEKST(84, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29458)), MsgBoxStyle.Information, titel)
+                MsgBox(_textProvider.TEKST(84, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29458)), MsgBoxStyle.Information, _SoftwareNaam)
                 Enabled = True
                 System.Windows.Forms.Application.DoEvents()
                 Exit Sub
@@ -93,7 +93,7 @@ Partial Public Class frmLabOpdrachtDetect
             If Monstername.ToLower = ModuleLoader.GetStringById(29464).ToLower Then
                 Monstername = GetResultsGrid().Rows(i - 1).Cells(GetTextBoxColumn4().Index).Value
                 If Monstername = "" Then
-                    MsgBox(_textProvider.TEKST(85, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29494)), MsgBoxStyle.Information, titel)
+                    MsgBox(_textProvider.TEKST(85, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29494)), MsgBoxStyle.Information, _SoftwareNaam)
                     Enabled = True
                     System.Windows.Forms.Application.DoEvents()
                     Exit Sub
@@ -107,7 +107,7 @@ Partial Public Class frmLabOpdrachtDetect
 
                 End Try
                 If Bemonsterd = -1 Then
-                    MsgBox(_textProvider.TEKST(86, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29500)), MsgBoxStyle.Information, titel)
+                    MsgBox(_textProvider.TEKST(86, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29500)), MsgBoxStyle.Information, _SoftwareNaam)
                     Enabled = True
                     System.Windows.Forms.Application.DoEvents()
                     Exit Sub
@@ -115,7 +115,7 @@ Partial Public Class frmLabOpdrachtDetect
                 ' The inclusive range is 75 to 6480. CInt rounds decimal text, so "74.6" passes as
                 ' 75.
                 If Not (Bemonsterd >= 75 And Bemonsterd <= 6480) Then
-                    MsgBox(_textProvider.TEKST(86, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29506)), MsgBoxStyle.Information, titel)
+                    MsgBox(_textProvider.TEKST(86, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29506)), MsgBoxStyle.Information, _SoftwareNaam)
                     Enabled = True
                     System.Windows.Forms.Application.DoEvents()
                     Exit Sub
@@ -130,7 +130,7 @@ Partial Public Class frmLabOpdrachtDetect
                     Dim Monstername2 As String = GetResultsGrid().Rows(j - 1).Cells(ModuleLoader.GetStringById(29538)).Value
                     If Monstername.ToLower = Monstername2.ToLower Then
                         If GetResultsGrid().Rows(i - 1).Cells(ModuleLoader.GetStringById(29564)).Value.ToString.ToLower = GetResultsGrid().Rows(j - 1).Cells(ModuleLoader.GetStringById(29594)).Value.ToString.ToLower Then
-                            MsgBox(_textProvider.TEKST(87, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29624)), MsgBoxStyle.Information, titel)
+                            MsgBox(_textProvider.TEKST(87, FileTransferHelpers.Entries, ModuleLoader.GetStringById(29624)), MsgBoxStyle.Information, _SoftwareNaam)
                             Enabled = True
                             System.Windows.Forms.Application.DoEvents()
                             Exit Sub
@@ -155,9 +155,9 @@ Partial Public Class frmLabOpdrachtDetect
         Dim EmailAdres As String = _pendingSettings.ReadValue(ModuleLoader.GetStringById(29738) & _activeLaboIndex.ToString, ModuleLoader.GetStringById(29766), "")
         Dim Klant As String = EmailAdres
         Dim OrigineelMail As String = Klant
-        ' If stripping returns a specific value, the untouched address is used instead.
+        ' If decrypting gives a specific value, the untouched address is used instead.
         FileTransferHelpers.InitializeKeys(ModuleLoader.GetStringById(29792))
-        Klant = Trim(FileTransferHelpers.StripAddress(Klant))
+        Klant = Trim(FileTransferHelpers.DecryptString(Klant))
         If Klant = ModuleLoader.GetStringById(29854) Then Klant = OrigineelMail
         EmailAdres = Klant
         WriteLogEntry(ModuleLoader.GetStringById(29868))
@@ -353,7 +353,7 @@ Partial Public Class frmLabOpdrachtDetect
             WriteLogEntry(ModuleLoader.GetStringById(30426))
             Dim IL As New CommunicatieDetect
             IL.Activation = ModuleLoader.GetStringById(30498)
-            IL.DatadumpFile = PathDatadump
+            IL.DatadumpFile = _DatadumpFile
             ' One call per group. Later results decide whether the run stops, which status the
             ' files get, and how the result row is marked.
             Dim Resultaat As String = IL.RegistreerAanvraagDetect(Naam, EmailAdres, _exportPath, request)
@@ -370,7 +370,7 @@ Partial Public Class frmLabOpdrachtDetect
                 VoortgangScherm.Dispose()
                 VoortgangScherm = Nothing
                 ' Substring(2) drops the first two characters of the result before it is shown.
-                MsgBox(_textProvider.TEKST(91, FileTransferHelpers.Entries, ModuleLoader.GetStringById(30588)) & ModuleLoader.GetStringById(30594) & Resultaat.Substring(2), MsgBoxStyle.Information, titel)
+                MsgBox(_textProvider.TEKST(91, FileTransferHelpers.Entries, ModuleLoader.GetStringById(30588)) & ModuleLoader.GetStringById(30594) & Resultaat.Substring(2), MsgBoxStyle.Information, _SoftwareNaam)
                 Enabled = True
                 System.Windows.Forms.Application.DoEvents()
                 Exit Sub

@@ -118,7 +118,7 @@ Partial Class frmLabOpdrachtDetect
         Me.ComboBoxColumn1.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
         Me.ComboBoxColumn1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ComboBoxColumn1.HeaderText = "PC-Naam"
-        Me.ComboBoxColumn1.Name = "DataGridViewComboBoxColumn1"
+        Me.ComboBoxColumn1.Name = "Monstercode"
         Me.ComboBoxColumn1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.ComboBoxColumn1.Sorted = True
         Me.ComboBoxColumn1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
@@ -156,7 +156,7 @@ Partial Class frmLabOpdrachtDetect
         Me.ComboBoxColumn2.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
         Me.ComboBoxColumn2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ComboBoxColumn2.HeaderText = "Status"
-        Me.ComboBoxColumn2.Name = "Status_id"
+        Me.ComboBoxColumn2.Name = "isARS"
         Me.ComboBoxColumn2.Width = 78
         '
         'TextBoxColumn5
@@ -168,7 +168,7 @@ Partial Class frmLabOpdrachtDetect
         'ButtonColumn1
         '
         Me.ButtonColumn1.HeaderText = ""
-        Me.ButtonColumn1.Name = "VerwijderenDatagrid"
+        Me.ButtonColumn1.Name = "del"
         Me.ButtonColumn1.Text = "Verwijderen"
         Me.ButtonColumn1.UseColumnTextForButtonValue = True
         '
