@@ -194,7 +194,7 @@ Public Class AnalyseResultatenDetect
             lResponse = Client.GetAnalyseResultaat(srequest)
             ' The XML file path comes back through lsTijdelijkXML. XMLFilenaam is set only on the
             ' branch that accepts the result.
-            If MaakXMLResultatenBestand(lResponse, sRequest.AanvraagId.ToString, lsTijdelijkXML) <> "okay" Then
+            If MaakXMLResultatenBestand(lResponse, sRequest.AanvraagId.ToString, lsTijdelijkXML) <> "Detect_0104 - XMLbestand weggeschreven" Then
                 If lokMakeDataDump = True Then
                     ToDump("MakeXMLNeerlegBestand error bij aanroep")
 
@@ -435,7 +435,7 @@ Public Class AnalyseResultatenDetect
                     ReDim Preserve muAnRes(liTaAnRes)
                     'Index naar analysemonster koppeling    
                     muAnRes(liTaAnRes).IndexKoppelAnalysemonsters = liMon
-                    Dim lsAnalyseComponentName As String = lsResponse.Monsters(liLoop - 1).Resultaten(liLoop2 - 1).ComponentCode
+                    Dim lsAnalyseComponentName As String = Format(lsResponse.Monsters(liLoop - 1).Resultaten(liLoop2 - 1).ComponentCode, "000")
                     Dim lsMeetWaarde As String = lsResponse.Monsters(liLoop - 1).Resultaten(liLoop2 - 1).Meetwaarde
                     Dim lsComponentNaam As String
                     Call VertaalComponentCode(lsAnalyseComponentName, lsComponentNaam, lsMeetWaarde, _
@@ -596,7 +596,7 @@ Public Class AnalyseResultatenDetect
         Try
             Dim lsCertificaat As Byte()
             lsCertificaat = Client.GetCertificaat(srequest)
-            Dim lsBestandsNaam As String = "\" + lokStrProjectCode + "-" + lsGuidID + ".pdf"
+            Dim lsBestandsNaam As String = "\" + lokStrProjectCode + "-" + lsGuidID
             Dim lsOptelling As String = ""
             Dim liOptelling As Integer = 0
             Do While (System.IO.File.Exists(lokStrDirProjectAktueel + lsBestandsNaam + lsOptelling + ".pdf"))
