@@ -1,0 +1,132 @@
+Imports System.IO
+Imports Xunit
+
+Namespace Detect
+
+    ''' <summary>
+    ''' The lab jobs of 009 against the Détect web service stand-in: an order registered, its results
+    ''' read back as the results XML, the certificate PDF fetched, and the answers while there are
+    ''' no results yet.
+    ''' </summary>
+    Public Class DetectServiceTests
+        Inherits DetectServiceBase
+
+        <Fact>
+        Public Sub RegisteredOrderComesBackAsTheResultsXml()
+            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P17")
+            Assert.Equal("OK", Registreer(loRequest))
+
+            ' The lab keeps the request with its samples as they were sent.
+            Dim loKept As DetectService.DetectService.Aanvraag = Service.Aanvragen(loRequest.AanvraagId)
+            Assert.Equal("P17", loKept.ProjectCode)
+            Assert.Equal({"M1|Kelder|Golfplaat", "M2|Zolder|Kit"}, loKept.Monsters.Select(Function(m) m.Monsternummer & "|" & m.Locatie & "|" & m.Toepassing).ToArray)
+
+            Assert.True(Service.Analyseer(loRequest.AanvraagId, 700, "2-5%", "Chrysotiel (%)"))
+            Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P17")
+            Assert.Equal("Detect_0097 - Succesvol resultaat meegegeven", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
+
+            Dim lsFile As String = msTemp & "project\P17-" & loRequest.AanvraagId.ToString & ".xml"
+            Assert.Equal(lsFile, loResultaten.XMLFilenaam)
+            Dim loXml As XElement = XElement.Load(lsFile.Replace("\", "/"))
+            Dim loProject As XElement = loXml.Element("Analyseproject")
+            Assert.Equal(loKept.CertificaatNummer, loProject.Element("Certificaatnummer").Value)
+            Assert.Equal("P17", loProject.Element("ProjectCode").Value)
+            Assert.Equal("Dorpsstraat 1, Utrecht", loProject.Element("ProjectNaam").Value)
+            ' One sample element for each sample sent, with its application as observed material.
+            Assert.Equal({"M1|Golfplaat", "M2|Kit"}, loXml.Elements("Analysemonster").Select(Function(m) m.Element("AnlMons").Value & "|" & m.Element("ToepassingNaam").Value).ToArray)
+            Assert.Equal({"1|Chrysotiel |2-5%|700", "2|Chrysotiel |2-5%|700"},
+                         loXml.Elements("Analyseresultaat").Select(Function(r) r.Element("IndexKoppelAnalysemonsters").Value & "|" & r.Element("AnalyseNaam").Value & "|" & r.Element("Meetwaarde").Value & "|" & r.Element("Componentcode").Value).ToArray)
+
+            ' Read again, the file is written anew under the same name.
+            Assert.Equal("Detect_0097 - Succesvol resultaat meegegeven", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
+            Assert.Equal(lsFile, loResultaten.XMLFilenaam)
+        End Sub
+
+        <Fact>
+        Public Sub ComponentCodesAreTranslatedToTheirNames()
+            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P18")
+            loRequest.Monsters = {loRequest.Monsters(0)}
+            Assert.Equal("OK", Registreer(loRequest))
+            Service.Analyseer(loRequest.AanvraagId, 36, "0,4", "Cadmium (mg/kg ds)")
+            Service.Analyseer(loRequest.AanvraagId, 2, "12", "Al")
+            Service.Analyseer(loRequest.AanvraagId, 701, "<1%", "Amosiet (%)")
+            Service.Analyseer(loRequest.AanvraagId, 702, "n.a.", "Crocidoliet")
+            Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P18")
+            Assert.StartsWith("Detect_0097", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
+
+            ' A known code gets its fixed name and its symbol after the value; any other code the
+            ' lab's description up to "(".
+            Assert.Equal({"Cadmium|0,4|Cd|036", "Aluminium|12|Al|002", "Amosiet |<1%|701", "Crocidoliet|n.a.|702"},
+                         XElement.Load(CStr(loResultaten.XMLFilenaam).Replace("\", "/")).Elements("Analyseresultaat").Select(Function(r) r.Element("AnalyseNaam").Value & "|" & r.Element("Meetwaarde").Value & "|" & r.Element("Componentcode").Value).ToArray)
+        End Sub
+
+        <Fact>
+        Public Sub CertificateIsFetchedAsPdf()
+            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P19")
+            Assert.Equal("OK", Registreer(loRequest))
+            Service.Analyseer(loRequest.AanvraagId, 700, "2-5%", "Chrysotiel (%)")
+            Dim liBijlagen As Integer = 1
+            Dim lsBijlagen() As String = {"", "eerder.pdf"}
+
+            Assert.Equal("Detect_0109 - bestand opvragen gelukt", Resultaten("P19").HaalPDFCertificatenBestandOp(loRequest.AanvraagId.ToString, liBijlagen, lsBijlagen))
+
+            ' The file is added behind the attachments the caller already had.
+            Assert.Equal(2, liBijlagen)
+            Assert.Equal({"", "eerder.pdf", msTemp & "project\P19-" & loRequest.AanvraagId.ToString & ".pdf"}, lsBijlagen)
+            Dim lsPdf As String = File.ReadAllText(lsBijlagen(2).Replace("\", "/"), Text.Encoding.GetEncoding(1252))
+            Assert.StartsWith("%PDF-1.4", lsPdf)
+            Assert.Contains("(Analysecertificaat " & Service.Aanvragen(loRequest.AanvraagId).CertificaatNummer & ")", lsPdf)
+            Assert.Contains("(Monster M2 \(Zolder\): Chrysotiel \(%\) = 2-5%)", lsPdf)
+            Assert.EndsWith("%%EOF" & vbLf, lsPdf)
+        End Sub
+
+        <Fact>
+        Public Sub WithoutResultsTheLabAnswersNotYetAvailable()
+            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P20")
+            Assert.Equal("OK", Registreer(loRequest))
+            Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P20")
+            Dim liBijlagen As Integer = 0
+            Dim lsBijlagen() As String = {""}
+
+            ' Registered but not analysed, and an id the lab does not know.
+            Assert.Equal("Detect_0099 - Nog geen resultaat beschikbaar", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
+            Assert.Equal("Detect_0099 - Nog geen resultaat beschikbaar", loResultaten.LeesAnalyseresultatenEnMaakXML(Guid.NewGuid.ToString))
+            Assert.Equal("", loResultaten.XMLFilenaam)
+            Assert.Equal("Detect_0111 - fout bij aanroep functie", loResultaten.HaalPDFCertificatenBestandOp(loRequest.AanvraagId.ToString, liBijlagen, lsBijlagen))
+            Assert.Equal(0, liBijlagen)
+            Assert.Empty(Directory.GetFiles(msTemp & "project"))
+            Assert.Equal("Detect_0093 - Geen correct GUID aanwezig", loResultaten.LeesAnalyseresultatenEnMaakXML("P20-1"))
+        End Sub
+
+        <Fact>
+        Public Sub RegistrationErrorsAreToldApart()
+            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P21")
+            Assert.Equal("OK", Registreer(loRequest))
+            ' The lab refuses a request it already has: an error on the lab's side.
+            Assert.Equal("Bij Registreer Analyse heeft er zich een fout voorgedaan bij tegenpartij.", Registreer(loRequest))
+            ' A wrong password is refused by the lab's server.
+            Assert.Equal("Bij Registreer Analyse heeft zich een onbekende fout voorgedaan.", Registreer(Aanvraag("P21"), "verkeerd"))
+            ' No lab at the address: nothing came back from the laboratory.
+            Assert.Equal("Bij Registreer Analyse heeft een fout zich voorgedaan. Er is geen terugmelding van het laboratorium ontvangen.",
+                         Registreer(Aanvraag("P21"), lsAddress:="https://localhost:" & FreePort().ToString & "/Labuitwisseling.svc"))
+            Assert.StartsWith("Ongeldig ULR voor van tegenpartij.", Registreer(Aanvraag("P21"), lsAddress:="geen adres"))
+            Assert.Single(Service.Aanvragen)
+        End Sub
+
+        <Fact>
+        Public Sub LabCallsNeedTheirActivation()
+            Dim loCommunicatie As New DalneRia.CommunicatieDetect
+            loCommunicatie.Activation = "on"
+            Assert.Equal("Laboratorium niet actief", loCommunicatie.RegistreerAanvraagDetect(LabUser, LabPassword, Address, Aanvraag("P22")))
+            Assert.Empty(Service.Aanvragen)
+
+            Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P22")
+            loResultaten.Activation = "ACTIVATION_KEY"
+            Dim liBijlagen As Integer = 0
+            Assert.Equal("Detect_0092 - Activatie ontbreekt", loResultaten.LeesAnalyseresultatenEnMaakXML(Guid.NewGuid.ToString))
+            Assert.Equal("Detect_0105 - Activatie ontbreekt", loResultaten.HaalPDFCertificatenBestandOp(Guid.NewGuid.ToString, liBijlagen, Nothing))
+        End Sub
+
+    End Class
+
+End Namespace
