@@ -595,7 +595,7 @@ Public Class frmConfiguratieLaboratoriumDetect
     ''' </summary>
     Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtNaamRapport.TextChanged, txtNaam.TextChanged, txtAdres.TextChanged, txtPostcode.TextChanged, txtPlaatsnaam.TextChanged, txtKVKNummer.TextChanged, txtVestigingsID.TextChanged
 
-        Dim txtTarget As System.Windows.Forms.TextBox = Nothing
+        Dim txtTarget As System.Windows.Forms.TextBox = CType(sender, TextBox)
         Dim txtSender As TextBox = CType(sender, TextBox)
 
         If txtSender.Name = Localization.ModuleLoader.GetStringById(19786) Then
