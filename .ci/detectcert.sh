@@ -30,6 +30,6 @@ fi
 
 if ! cmp -s ca.crt "/usr/local/share/ca-certificates/$CA_NAME.crt"; then
   cp ca.crt "/usr/local/share/ca-certificates/$CA_NAME.crt"
-  update-ca-certificates >/dev/null
+  update-ca-certificates >/dev/null 2>&1
 fi
 if command -v cert-sync >/dev/null; then cert-sync --quiet /etc/ssl/certs/ca-certificates.crt; fi
