@@ -8,7 +8,6 @@ Imports System.Collections.Specialized
 Imports System.IO
 Imports System.Net
 Imports System.Text
-Imports System.Web
 
 Public Class QRDownloadService
     Implements IDisposable
@@ -39,9 +38,13 @@ Public Class QRDownloadService
             Dim liStatus As Integer = 200
             Dim lsAnswer As String
             If lContext.Request.HttpMethod = "POST" Then
-                Dim lFields As NameValueCollection
+                ' The form fields are decoded here: System.Web's decoder would switch Mono's
+                ' configuration system to the web one for the whole process.
+                Dim lFields As New NameValueCollection
                 Using lReader As New StreamReader(lContext.Request.InputStream)
-                    lFields = HttpUtility.ParseQueryString(lReader.ReadToEnd)
+                    For Each lsPair As String In lReader.ReadToEnd.Split("&"c).Where(Function(p) p.Contains("="))
+                        lFields.Add(WebUtility.UrlDecode(lsPair.Substring(0, lsPair.IndexOf("="c))), WebUtility.UrlDecode(lsPair.Substring(lsPair.IndexOf("="c) + 1)))
+                    Next
                 End Using
                 If lFields("client") = "" OrElse (lFields("technique") = "2" AndAlso (lFields("street") = "" OrElse lFields("city") = "")) Then
                     liStatus = 400
