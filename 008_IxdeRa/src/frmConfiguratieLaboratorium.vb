@@ -50,7 +50,7 @@ Public Class frmConfiguratieLaboratorium
     ''' ResultActivation is True only when ActivationCode is "1". It is set back to False if
     ''' creating the general functions throws.
     ''' </summary>
-    Public Sub New(ByVal ActivationCode As String, ByRef ResultActivation As Boolean, ConfigCentralFolder As String, psLogFile As String)
+    Public Sub New(ByVal ActivationCode As String, ByRef ResultActivation As Boolean, ConfigCentralFolder As String, psLogFile As String, Optional psLogPermission As String = "")
         ' This call is required by the designer.
         InitializeComponent()
 
@@ -190,6 +190,11 @@ Public Class frmConfiguratieLaboratorium
             _AanbodbestandDateTime = value
         End Set
     End Property
+
+    ' Kept for the caller's laboratory record; this form has no fields for them.
+    Public Property VoegRuimtenaamToe As String = "0"
+    Public Property AnalyseLuchtStandaard As String = ""
+    Public Property AnalyseKleefStandaard As String = ""
 
     Public Property UrgentieStandaard As String
         Get
