@@ -11,7 +11,7 @@ LAB_USER=labo
 LAB_ROOT=/srv/labo
 STATE=/var/lib/labservers
 
-listening() { ss -ltn 2>/dev/null | grep -q "127.0.0.1:$1 "; }
+listening() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 
 if ! command -v vsftpd >/dev/null || ! command -v sshd >/dev/null; then
   export DEBIAN_FRONTEND=noninteractive
@@ -41,7 +41,7 @@ local_root=$LAB_ROOT
 pasv_enable=YES
 pasv_address=127.0.0.1
 pasv_min_port=21030
-pasv_max_port=21040
+pasv_max_port=21099
 seccomp_sandbox=NO
 secure_chroot_dir=/var/run/vsftpd/empty
 pam_service_name=vsftpd

@@ -50,7 +50,7 @@ Public Class frmConfiguratieLaboratorium
     ''' ResultActivation is True only when ActivationCode is "1". It is set back to False if
     ''' creating the general functions throws.
     ''' </summary>
-    Public Sub New(ByVal ActivationCode As String, ByRef ResultActivation As Boolean, ConfigCentralFolder As String, psLogFile As String)
+    Public Sub New(ByVal ActivationCode As String, ByRef ResultActivation As Boolean, ConfigCentralFolder As String, psLogFile As String, Optional psLogPermission As String = "")
         ' This call is required by the designer.
         InitializeComponent()
 
@@ -190,6 +190,11 @@ Public Class frmConfiguratieLaboratorium
             _AanbodbestandDateTime = value
         End Set
     End Property
+
+    ' Kept for the caller's laboratory record; this form has no fields for them.
+    Public Property VoegRuimtenaamToe As String = "0"
+    Public Property AnalyseLuchtStandaard As String = ""
+    Public Property AnalyseKleefStandaard As String = ""
 
     Public Property UrgentieStandaard As String
         Get
@@ -827,14 +832,14 @@ Next1:
 
             Dim Resultaat As String = laboratorium.HaalAanbodBestandOp("")
 
-            ' "ERROR-2" gets a plain message, "ONVIND5A" counts as success, and any other result
-            ' goes to MeldError.
+            ' "ERROR-2" gets a plain message, "OK" (a fetched offer) counts as success, and any other
+            ' result goes to MeldError.
             If Resultaat = "ERROR-2" Then
 
                 MsgBox("Het aanbodbestand kon niet worden opgehaald. Controleer de gegevens van de server.", vbInformation, _SoftwareNaam)
 
             Else
-                If Resultaat = "ONVIND5A" Then
+                If Resultaat = "OK" Then
 
                     ' The fetched name and timestamp land in the boxes and are kept only if the
                     ' user then saves.
