@@ -35,7 +35,7 @@ Namespace Lab
         <Fact>
         Public Sub ResultsFileIsWrittenValidAgainstItsSchema()
             Dim lsXsd As String = Asbestos.AsbestosFunctionsTests.SampleConfig("AnalyseResultaten.xsd")
-            Assert.Equal("okay", Schrijf("<LABORATORIUMCOMMUNICATIE_ACTIVATION_KEY>", msTemp & "P1.xml", lsXsd))
+            Assert.Equal("okay", Schrijf("IXDERA-ANALYSERESULTATEN-7M3Q-R9T2", msTemp & "P1.xml", lsXsd))
 
             Dim loXml As XElement = XElement.Load(msTemp & "P1.xml")
             Assert.Equal("C-17", loXml.Element("Analyseproject").Element("Certificaatnummer").Value)
@@ -48,13 +48,13 @@ Namespace Lab
         <Fact>
         Public Sub ResultsFileNeedsActivationAndAMatchingSchema()
             Dim lsXsd As String = Asbestos.AsbestosFunctionsTests.SampleConfig("AnalyseResultaten.xsd")
-            Assert.Equal("Activatie ontbreekt", Schrijf("<ALGEMENE_MODULES_ACTIVATION_KEY>", msTemp & "P1.xml", lsXsd))
+            Assert.Equal("Activatie ontbreekt", Schrijf("<LABORATORIUMCOMMUNICATIE_ACTIVATION_KEY>", msTemp & "P1.xml", lsXsd))
             Assert.False(File.Exists(msTemp & "P1.xml"))
 
             ' A lab schema whose component codes have four digits finds the file invalid.
             File.WriteAllText(msTemp & "strict.xsd", File.ReadAllText(lsXsd).Replace("<xs:element name=""Componentcode"" type=""xs:string"" minOccurs=""0"" />",
                 "<xs:element name=""Componentcode"" minOccurs=""0""><xs:simpleType><xs:restriction base=""xs:string""><xs:pattern value=""[0-9]{4}"" /></xs:restriction></xs:simpleType></xs:element>"))
-            Assert.StartsWith("Het resultatenbestand voldoet niet aan", Schrijf("<LABORATORIUMCOMMUNICATIE_ACTIVATION_KEY>", msTemp & "P1.xml", msTemp & "strict.xsd"))
+            Assert.StartsWith("Het resultatenbestand voldoet niet aan", Schrijf("IXDERA-ANALYSERESULTATEN-7M3Q-R9T2", msTemp & "P1.xml", msTemp & "strict.xsd"))
         End Sub
 
     End Class
