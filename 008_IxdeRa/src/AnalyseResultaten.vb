@@ -8,7 +8,7 @@ Imports System.Xml.Schema
 ''' </summary>
 Public Class AnalyseResultaten
 
-    Private Const ActivationCodeAnalyseResultaten As String = "<LABORATORIUMCOMMUNICATIE_ACTIVATION_KEY>"
+    Private Const ActivationCodeAnalyseResultaten As String = "IXDERA-ANALYSERESULTATEN-7M3Q-R9T2"
     Private mbActivated As Boolean = False
 
     Public Structure DefAnalyseprojecten
