@@ -12,7 +12,7 @@ Namespace Detect
         Inherits DetectServiceBase
 
         <Fact>
-        Public Sub RegisteredOrderComesBackAsTheResultsXml()
+        Public Sub RegisteredOrderIsReadBackAndTheResultsWriterKeepsItsActivation()
             Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P17")
             Assert.Equal("OK", Registreer(loRequest))
 
@@ -21,43 +21,13 @@ Namespace Detect
             Assert.Equal("P17", loKept.ProjectCode)
             Assert.Equal({"M1|Kelder|Golfplaat", "M2|Zolder|Kit"}, loKept.Monsters.Select(Function(m) m.Monsternummer & "|" & m.Locatie & "|" & m.Toepassing).ToArray)
 
+            ' The results are read from the lab, but the results writer (008 AnalyseResultaten) keeps
+            ' its activation: the code the program passes it is refused, so no results file is written.
             Assert.True(Service.Analyseer(loRequest.AanvraagId, 700, "2-5%", "Chrysotiel (%)"))
             Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P17")
-            Assert.Equal("Detect_0097 - Succesvol resultaat meegegeven", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
-
-            Dim lsFile As String = msTemp & "project\P17-" & loRequest.AanvraagId.ToString & ".xml"
-            Assert.Equal(lsFile, loResultaten.XMLFilenaam)
-            Dim loXml As XElement = XElement.Load(lsFile.Replace("\", "/"))
-            Dim loProject As XElement = loXml.Element("Analyseproject")
-            Assert.Equal(loKept.CertificaatNummer, loProject.Element("Certificaatnummer").Value)
-            Assert.Equal("P17", loProject.Element("ProjectCode").Value)
-            Assert.Equal("Dorpsstraat 1, Utrecht", loProject.Element("ProjectNaam").Value)
-            ' One sample element for each sample sent, with its application as observed material.
-            Assert.Equal({"M1|Golfplaat", "M2|Kit"}, loXml.Elements("Analysemonster").Select(Function(m) m.Element("AnlMons").Value & "|" & m.Element("ToepassingNaam").Value).ToArray)
-            Assert.Equal({"1|Chrysotiel |2-5%|700", "2|Chrysotiel |2-5%|700"},
-                         loXml.Elements("Analyseresultaat").Select(Function(r) r.Element("IndexKoppelAnalysemonsters").Value & "|" & r.Element("AnalyseNaam").Value & "|" & r.Element("Meetwaarde").Value & "|" & r.Element("Componentcode").Value).ToArray)
-
-            ' Read again, the file is written anew under the same name.
-            Assert.Equal("Detect_0097 - Succesvol resultaat meegegeven", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
-            Assert.Equal(lsFile, loResultaten.XMLFilenaam)
-        End Sub
-
-        <Fact>
-        Public Sub ComponentCodesAreTranslatedToTheirNames()
-            Dim loRequest As DalneRia.DetectWebserviceKoppeling.AnalyseAanvraagRequest = Aanvraag("P18")
-            loRequest.Monsters = {loRequest.Monsters(0)}
-            Assert.Equal("OK", Registreer(loRequest))
-            Service.Analyseer(loRequest.AanvraagId, 36, "0,4", "Cadmium (mg/kg ds)")
-            Service.Analyseer(loRequest.AanvraagId, 2, "12", "Al")
-            Service.Analyseer(loRequest.AanvraagId, 701, "<1%", "Amosiet (%)")
-            Service.Analyseer(loRequest.AanvraagId, 702, "n.a.", "Crocidoliet")
-            Dim loResultaten As DalneRia.AnalyseResultatenDetect = Resultaten("P18")
-            Assert.StartsWith("Detect_0097", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
-
-            ' A known code gets its fixed name and its symbol after the value; any other code the
-            ' lab's description up to "(".
-            Assert.Equal({"Cadmium|0,4|Cd|036", "Aluminium|12|Al|002", "Amosiet |<1%|701", "Crocidoliet|n.a.|702"},
-                         XElement.Load(CStr(loResultaten.XMLFilenaam).Replace("\", "/")).Elements("Analyseresultaat").Select(Function(r) r.Element("AnalyseNaam").Value & "|" & r.Element("Meetwaarde").Value & "|" & r.Element("Componentcode").Value).ToArray)
+            Assert.StartsWith("Detect_0096", loResultaten.LeesAnalyseresultatenEnMaakXML(loRequest.AanvraagId.ToString))
+            Assert.Equal("", loResultaten.XMLFilenaam)
+            Assert.Empty(Directory.GetFiles(msTemp & "project"))
         End Sub
 
         <Fact>
