@@ -4,8 +4,8 @@ Imports Xunit
 Namespace Detect
 
     ''' <summary>
-    ''' The lab jobs of 009 against the Détect web service stand-in: an order registered, its results
-    ''' read back as the results XML, the certificate PDF fetched, and the answers while there are
+    ''' The lab jobs of 009 against the Détect web service stand-in: an order registered and its results
+    ''' read (the results writer refuses the program's code), the certificate PDF fetched, and the answers while there are
     ''' no results yet.
     ''' </summary>
     Public Class DetectServiceTests
