@@ -174,7 +174,7 @@ Partial Module Database
 
                 With lsDatagrid.Columns("Type")
                     .Width = 50
-                    .Width = 0
+                    .Width = .MinimumWidth ' the narrowest width; below it Mono throws
                     .HeaderText = TEKST(114)
                     .Visible = False
                 End With

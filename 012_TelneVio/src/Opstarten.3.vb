@@ -1027,6 +1027,8 @@ Partial Module Opstarten
                     If (gbMakeDataDump) Then ToDump("call dbSetConnection")
                     dbSetConnection(gsDirDatabase & gsProjectDatabase)
                     If (gbMakeDataDump) Then ToDump("call dbSetConnection UIT")
+                    BepaalLengteDatabaseVelden(gsDirDatabase & gsProjectDatabase)
+                    checkDatabase(gsDirDatabase & gsProjectDatabase)
 
 
                     If gsTypeOfSplash <> "" Then
