@@ -174,7 +174,8 @@ Partial Module Database
 
                 With lsDatagrid.Columns("Type")
                     .Width = 50
-                    .Width = 0
+                    ' The narrowest a column can be (a width of 0 is refused under Mono).
+                    .Width = .MinimumWidth
                     .HeaderText = TEKST(114)
                     .Visible = False
                 End With
