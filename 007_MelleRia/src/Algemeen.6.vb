@@ -12,7 +12,7 @@ Partial Public Class Algemeen
                                       Optional ByRef btButton As Object = Nothing, Optional ByRef btButton2 As Object = Nothing, Optional ByRef btButton3 As Object = Nothing, _
                                     Optional ByRef btButton4 As Object = Nothing)
 
-        If lsModus = "fill" Then
+        If lsModus = "Show" Then
             Dim lsControlDefinitie As String
             Dim lsColorDefinitionInventarisatie As String = Nothing
             Dim lsColorDefinitionRapportage As String = Nothing
