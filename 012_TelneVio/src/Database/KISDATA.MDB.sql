@@ -1,11 +1,11 @@
 -- KISDATA.MDB, the client register (KIS) of KisForm and NieuwProjectUitPDF: table Relaties, one
 -- row per relation; the new ID_Relatie is MAX + 1. The build makes it an empty SQLite file for the
--- OleDb stand-in.
+-- OleDb stand-in. KisForm reads the first four columns by position.
 CREATE TABLE Relaties (
     ID_Relatie INTEGER PRIMARY KEY,
-    Bedrijf TEXT(255),
     Klantnummer TEXT(255),
     Crediteurnummer TEXT(255),
+    Bedrijf TEXT(255),
     Correspondentie_adres TEXT(255),
     Postcode TEXT(255),
     Plaats TEXT(255),
