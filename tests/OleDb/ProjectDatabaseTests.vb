@@ -11,6 +11,7 @@ Namespace OleDbTests
 
     ' The project index (VelsaviaProjecten.mdb) through the program's Database module, on the OleDb
     ' stand-in and the template database the build makes. Forms: run under xvfb-run.
+    <Collection("TelneVio")>
     Public Class ProjectDatabaseTests
         Implements IDisposable
 
