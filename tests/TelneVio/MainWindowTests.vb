@@ -1,0 +1,113 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports TelneVio
+Imports Xunit
+
+Namespace TelneVioTests
+
+    ''' <summary>The main window (Hoofdmenu) and the jobs of its menus, behind the licence check.</summary>
+    <Collection("TelneVio")>
+    Public Class MainWindowTests
+        Inherits ProgramBase
+
+        <Fact>
+        Public Sub MainWindowListsTheProjectsOfTheDatabase()
+            Assert.Equal(0, CreateProjectDatabase(gsDirDatabase & gsProjectDatabase))
+            Call EmptyGlobalVariables(True)
+            giInvestigationPlanSelected = 1
+            For Each lsCode As String In {"P-2024-001", "P-2024-002"}
+                gsProjnaam = lsCode
+                gsDirProjectAktueel = gsDirProject & lsCode & "\"
+                Assert.Equal(0, AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase))
+            Next
+            gsProjnaam = "P-2024-002"
+            ChangeRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "1", "ARCHIVE")
+
+            Hoofdmenu()
+
+            Assert.Equal({"P-2024-001"}, Codes(frmHoofdmenu.grdvProjects))
+            Assert.Equal({"P-2024-002"}, Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+            Assert.Empty(Meldingen)
+        End Sub
+
+        <Fact>
+        Public Sub NewProjectAppearsInTheList()
+            NieuwProject("P-2024-010")
+
+            Assert.Equal({"P-2024-010"}, Codes(frmHoofdmenu.grdvProjects))
+            Dim loRij As DataGridViewRow = frmHoofdmenu.grdvProjects.Rows(0)
+            Assert.Equal("Gemeente Ede", loRij.Cells("Opdrachtgever").Value)
+            Assert.True(File.Exists(CStr(loRij.Cells("AsbFileLocation").Value) & CStr(loRij.Cells("AsbFile").Value)))
+            Assert.Empty(Meldingen)
+        End Sub
+
+        <Fact>
+        Public Sub OpenProjectShowsItInTheInspectionForm()
+            NieuwProject("P-2024-020")
+            Dim lsProject As String = "", lsOpdrachtgever As String = "", lsStraat As String = ""
+            WhenShown(Of Inspectie)(Sub(loForm)
+                                        lsProject = loForm.lblProjectName.Text
+                                        lsOpdrachtgever = loForm.txtOpdrachtgeverNaam.Text
+                                        lsStraat = loForm.txtLocatieStreet.Text
+                                        loForm.Close()
+                                    End Sub)
+
+            frmHoofdmenu.btnOpenen.PerformClick()
+
+            Assert.EndsWith("P-2024-020", lsProject)
+            Assert.Equal("Gemeente Ede", lsOpdrachtgever)
+            Assert.Equal("Dorpsstraat", lsStraat)
+            Assert.True(frmHoofdmenu.Visible)
+        End Sub
+
+        <Fact>
+        Public Sub CopyMakesANewProjectFromTheSelectedOne()
+            NieuwProject("P-2024-030")
+            WhenShown(Of InputbNewProject)(Sub(loForm)
+                                               loForm.txtNaamproject.Text = "P-2024-031"
+                                               loForm.btnOK.PerformClick()
+                                           End Sub)
+
+            Kies(frmHoofdmenu, "mnProjectKopieren")
+
+            Assert.Equal({"P-2024-030", "P-2024-031"}, Codes(frmHoofdmenu.grdvProjects).OrderBy(Function(c) c).ToArray)
+            Dim loRij As DataGridViewRow = frmHoofdmenu.grdvProjects.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ProjectCode").Value) = "P-2024-031")
+            Assert.Equal("Gemeente Ede", loRij.Cells("Opdrachtgever").Value)
+            Assert.True(File.Exists(CStr(loRij.Cells("AsbFileLocation").Value) & "P-2024-031.ASB"))
+        End Sub
+
+        <Fact>
+        Public Sub ArchiveAndDeArchive()
+            NieuwProject("P-2024-040")
+            Antwoorden.Enqueue(DialogResult.Yes)
+            Kies(frmHoofdmenu, "mnProjectArchiveren")
+            Assert.Empty(Codes(frmHoofdmenu.grdvProjects))
+            Assert.Equal({"P-2024-040"}, Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+
+            frmHoofdmenu.tabSelectieProjecten.SelectedTab = frmHoofdmenu.tabpageProjectenArchief
+            Antwoorden.Enqueue(DialogResult.Yes)
+            Kies(frmHoofdmenu, "mnProjectDeArchiveren")
+            Assert.Equal({"P-2024-040"}, Codes(frmHoofdmenu.grdvProjects))
+            Assert.Empty(Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+            Assert.Equal(2, Meldingen.Count)
+        End Sub
+
+        <Fact>
+        Public Sub DeleteFromTheArchiveRemovesTheProject()
+            NieuwProject("P-2024-050")
+            Dim lsMap As String = CStr(frmHoofdmenu.grdvProjects.Rows(0).Cells("AsbFileLocation").Value)
+            Antwoorden.Enqueue(DialogResult.Yes)
+            Kies(frmHoofdmenu, "mnProjectVerwijderen")
+            Assert.Equal({"P-2024-050"}, Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+
+            frmHoofdmenu.tabSelectieProjecten.SelectedTab = frmHoofdmenu.tabpageProjectenArchief
+            Antwoorden.Enqueue(DialogResult.Yes)
+            Kies(frmHoofdmenu, "mnProjectVerwijderen")
+            Assert.Empty(Codes(frmHoofdmenu.grdvProjects))
+            Assert.Empty(Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+            Assert.False(File.Exists(lsMap & "P-2024-050.ASB"))
+        End Sub
+
+    End Class
+
+End Namespace
