@@ -108,6 +108,30 @@ Namespace TelneVioTests
             Assert.False(File.Exists(lsMap & "P-2024-050.ASB"))
         End Sub
 
+        ''' <summary>
+        ''' Behind a refused licence the licence window names no licensed user; the about window
+        ''' names the program and its version.
+        ''' </summary>
+        <Fact>
+        Public Sub LicenceAndAboutWindowsOpen()
+            Dim lsLicentie() As String = Nothing
+            WhenShown(Of LicentieInfo)(Sub(loForm)
+                                           lsLicentie = {loForm.lblTitle.Text, loForm.lblInfo1.Text}
+                                           loForm.btnOK.PerformClick()
+                                       End Sub)
+            Kies(Hoofdmenu(), "LicentieToolStripMenuItem")
+            Assert.Equal({gsSoftwareNaam & " - " & gsVersieFull, TEKST(1721)}, lsLicentie)
+
+            Dim lsAbout As String = Nothing
+            WhenShown(Of About)(Sub(loForm)
+                                    lsAbout = loForm.lblTitle.Text
+                                    loForm.btnOK.PerformClick()
+                                End Sub)
+            Kies(frmHoofdmenu, "InformatieToolStripMenuItem")
+            Assert.Equal(gsSoftwareNaam & " - " & TEKST(191) & " " & gsVersieFull, lsAbout)
+            Assert.Empty(Meldingen)
+        End Sub
+
     End Class
 
 End Namespace

@@ -184,12 +184,15 @@ Namespace TelneVioTests
             Next
         End Sub
 
-        ''' <summary>Runs the action on the program's form of type T once it is on screen (inside its modal loop).</summary>
+        ''' <summary>
+        ''' Runs the action on the program's form of type T once it is on screen, its Load done
+        ''' (Mono's shown_raised), inside its modal loop.
+        ''' </summary>
         Protected Shared Sub WhenShown(Of T As Form)(ByVal lAction As Action(Of T))
             Dim lTimer As New Timer With {.Interval = 100}
             AddHandler lTimer.Tick, Sub()
-                                        Dim lForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                        If lForm Is Nothing OrElse Not lForm.Visible Then Exit Sub
+                                        Dim lForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                        If lForm Is Nothing Then Exit Sub
                                         lTimer.Dispose()
                                         lAction(lForm)
                                     End Sub
