@@ -177,10 +177,10 @@ Partial Public Class WizardCommuniceren
                     ' and this undoes them.
                     lsEntryName = System.IO.Path.GetFileName(ZELEMENTS.Name)
                     System.IO.File.Delete(FolderName & lsEntryName)
-                    ' The "\\?\" prefix allows paths beyond the normal length limit. FolderName
-                    ' must be absolute and end with a separator, because the name is appended
-                    ' directly.
-                    fstream = System.IO.File.Create("\\?\" & FolderName & lsEntryName, 2048)
+                    ' The "\\?\" prefix allows paths beyond the normal length limit, for a full drive
+                    ' path (Mono has none). FolderName must end with a separator, because the name
+                    ' is appended directly.
+                    fstream = System.IO.File.Create(If(FolderName Like "?:\*", "\\?\", "") & FolderName & lsEntryName, 2048)
                     Do
                         lSize = s.Read(buff, 0, 2048)
                         If lSize = 0 Then

@@ -91,7 +91,8 @@ Partial Public Class WizardCommuniceren
 
                 System.IO.File.Delete(FolderName & lsName)
 
-                fs = File.Create("\\?\" & FolderName & lsName, 2048)
+                ' The long-path prefix holds only for a full drive path; Mono has none.
+                fs = File.Create(If(FolderName Like "?:\*", "\\?\", "") & FolderName & lsName, 2048)
                 Do
                     count = z.Read(data, 0, 2048)
                     If (count = 0) Then Exit Do

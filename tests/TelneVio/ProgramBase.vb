@@ -50,6 +50,9 @@ Namespace TelneVioTests
             Dim lbOK As Boolean
             gsRALVORIAAlgemeen.Activation = "Mimer"
             gsRALVORIAGeneral = New RALVORIA_General_Functions("ACTIVATION-CODE-PLACEHOLDER", lbOK)
+            ' The program's file name, as Main takes it from a Windows path.
+            gsExecutableName = Path.GetFileName(GetType(Hoofdmenu).Assembly.Location)
+            gsExecutableRapportage = gsExecutableName.Replace("TaldaTo Velsavia", "TaldaTo Velsavia Rapportage")
             gbrapportagesFromCloud = False
             gbKISFromCloud = False
             gbModusVoorbereiding = False

@@ -1,0 +1,76 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Windows.Forms
+Imports TelneVio
+Imports Xunit
+
+Namespace TelneVioTests
+
+    ''' <summary>
+    ''' The send/receive wizard (WizardCommuniceren) against the tablet stand-in on this machine,
+    ''' which TCPconfig.dat of the central config folder points at.
+    ''' </summary>
+    <Collection("TelneVio")>
+    Public Class CommunicerenTests
+        Inherits ProgramBase
+
+        Private ReadOnly mvTablet As TabletServer.TabletServer
+
+        Public Sub New()
+            mvTablet = New TabletServer.TabletServer(msRoot & "tablet", 0, 0)
+            mvTablet.Start()
+            File.WriteAllText(gsDirConfigCentraal & "TCPconfig.dat", String.Join(vbCrLf, {mvTablet.Port.ToString, mvTablet.FilePort.ToString, "127.0.0.1", "127.0.0.1", "True", "JDV", "0", "0", "0", "20"}) & vbCrLf)
+            ReadTCPConfig()
+        End Sub
+
+        Public Overrides Sub Dispose()
+            mvTablet.Stop()
+            MyBase.Dispose()
+        End Sub
+
+        Private Function Communiceer(ByVal lsMenu As String) As String()
+            Dim lsVoortgang() As String = Nothing
+            WhenShown(Of WizardCommuniceren)(Sub(loForm)
+                                                 If loForm.pnlSelectProject.Visible Then loForm.btnNext.PerformClick()
+                                                 lsVoortgang = loForm.lstVoortgang.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
+                                                 ' Mono leaves a dialog disabled when a dialog it opened hides itself (Hide) instead of closing.
+                                                 loForm.Enabled = True
+                                                 loForm.btnNext.PerformClick()
+                                             End Sub)
+            Kies(frmHoofdmenu, lsMenu)
+            Return lsVoortgang
+        End Function
+
+        ''' <summary>
+        ''' The selected project is packed and pushed to the tablet, which gives the inspector's
+        ''' package back in the same exchange: the project is already there, so the program asks
+        ''' which projects to overwrite, keeps a backup and archives the received file; the sent
+        ''' project goes to the archive list.
+        ''' </summary>
+        <Fact>
+        Public Sub ProjectGoesToTheTabletAndComesBack()
+            NieuwProject("P-2024-060")
+            Dim lsMap As String = CStr(frmHoofdmenu.grdvProjects.Rows(0).Cells("AsbFileLocation").Value)
+            Dim lsOverschrijven() As String = Nothing
+            WhenShown(Of KeuzelijstVoorSelectie)(Sub(loForm)
+                                                     lsOverschrijven = loForm.lstKeuzelijst.Items.Cast(Of String).ToArray
+                                                     loForm.lstKeuzelijst.SelectedIndex = 0
+                                                     loForm.btnOK.PerformClick()
+                                                 End Sub)
+
+            Dim lsVoortgang() As String = Communiceer("mnProjectCommuniceren")
+
+            Assert.Equal({"P-2024-060.ASB"}, lsOverschrijven)
+            Assert.Contains(TEKST(1121), lsVoortgang)
+            Assert.Contains("   > P-2024-060", lsVoortgang)
+            Assert.Single(Directory.GetFiles(gsDirReceivedArchive, "*_P-2024-060.ASB"))
+            Assert.Single(Directory.GetFiles(lsMap & "Backup"))
+            Assert.Empty(Directory.GetFiles(mvTablet.InspectorFolder("JDV")))
+            Assert.Equal({"P-2024-060"}, Codes(frmHoofdmenu.grdvInventarisatiesArchief))
+            Assert.Empty(Meldingen)
+        End Sub
+
+    End Class
+
+End Namespace
