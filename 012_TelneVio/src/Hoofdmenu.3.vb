@@ -389,9 +389,10 @@ Partial Public Class Hoofdmenu
     ''' </summary>
     Private Sub mnProjectNieuwUitEmail_Click(sender As Object, e As EventArgs) Handles mnProjectNieuwUitEmail.Click
         SearchWindowCheckAndClose()
+        ' Not disposed: Mono's grid clears its selection on Dispose, and the form's selection
+        ' handler then finds no selected order.
         Dim lvForm As New frmNieuwProjectFromPDF
         If lvForm.ShowDialog() = DialogResult.OK Then NieuwProjectUitPDF.CreateProjectfromPDF(lvForm, True)
-        lvForm.Dispose()
     End Sub
 
     ''' <summary>

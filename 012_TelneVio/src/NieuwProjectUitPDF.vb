@@ -759,7 +759,7 @@ FoutZonderC:
             cmd = Nothing
 
             'Alle records ophalen die nog verwerkt moeten worden.
-            lsSQL = "Select opdrachtID, EmailDate,EmailFrom,EmailSubject,EmailBody,LocatieAdres,LocatiePostcode,LocatiePlaats,LocatieHuisnummer,LocatieLEtter,LocatieToevoegsel,planningStart,planningEnd,ContactgegevensBewoner,opdrachtOpmerkingen,bouwjaar,opdrachtgeverNaam,eigenaarNaam "
+            lsSQL = "Select opdrachtID, EmailDate,EmailFrom,EmailSubject,EmailBody,LocatieAdres,LocatiePostcode,LocatiePlaats,LocatieHuisnummer,LocatieLetter,LocatieToevoegsel,planningStart,planningEnd,ContactgegevensBewoner,opdrachtOpmerkingen,bouwjaar,opdrachtgeverNaam,eigenaarNaam "
             lsSQL = lsSQL & "From opdrachtinformatie "
             lsSQL = lsSQL & "Where verwerkt = 0 "
             lsSQL = lsSQL & "Order By EmailDate "
