@@ -11,8 +11,9 @@ Namespace TelneVioTests
     ''' The program as Sub Main leaves it behind its licence check, on a copy of sample-config (run
     ''' from inside its config folder, as README starts it): the ini and lists read, the libraries
     ''' loaded, the folders checked, and the main window shown. Only the tests pass the activation
-    ''' codes of the general and asbestos libraries. Message boxes are answered (Antwoorden, by the button of that text; else
-    ''' closed) and their texts kept in Meldingen; WhenShown drives the program's own dialogs.
+    ''' codes of the general, applications, asbestos and MelleRia libraries. Message boxes are
+    ''' answered (Antwoorden, by the button of that text) or closed, their texts kept in
+    ''' Meldingen; WhenShown drives the program's own dialogs.
     ''' </summary>
     Public MustInherit Class ProgramBase
         Implements IDisposable
