@@ -6,7 +6,9 @@ Friend Module VisualBasicLineInput
 
     Friend Function LineInput(ByVal FileNumber As Integer) As String
         LineInput = Microsoft.VisualBasic.FileSystem.LineInput(FileNumber)
-        If LineInput.StartsWith(ChrW(&HFEFF)) Then LineInput = LineInput.Substring(1)
+        ' Compared as a character: a culture comparison ignores the zero-width mark, so StartsWith
+        ' would find it at the start of every line and cut off each first character.
+        If LineInput.StartsWith(ChrW(&HFEFF), StringComparison.Ordinal) Then LineInput = LineInput.Substring(1)
     End Function
 
 End Module
