@@ -1,48 +1,75 @@
 Imports System.IO
-Imports Xunit
+Imports System.Reflection
+Imports System.Windows.Forms
 Imports TelneVio
-Imports TelneVio.Opstarten
+Imports Xunit
 
-Namespace Inspectie
+Namespace TelneVioTests
 
+    ''' <summary>
+    ''' The inspection form (Inspectie), behind the licence check: a small project of its own (one
+    ''' room "Kelder" with one source "Vloerzeil"), written by the program and listed in its project
+    ''' database, opened from the main window as the user opens it. Each test drives the form while
+    ''' it is open (Bewerk) and closes it.
+    ''' </summary>
+    <Collection("TelneVio")>
     Public Class InspectieTests
+        Inherits ProgramBase
+
+        Private ReadOnly moFouten As New List(Of Exception)
+
+        Public Sub New()
+            AddHandler Application.ThreadException, AddressOf Fout
+            ' The colour of required fields, as the configuration window stores it (its default):
+            ' 007's own default is one of its hidden strings, which the placeholder loader returns
+            ' as its number, a transparent colour that no text box takes.
+            gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "-10281"
+        End Sub
+
+        Public Overrides Sub Dispose()
+            RemoveHandler Application.ThreadException, AddressOf Fout
+            MyBase.Dispose()
+        End Sub
+
+        Private Sub Fout(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+            moFouten.Add(e.Exception)
+        End Sub
 
         <Fact>
         Public Sub TreeNavigatesToProjectRoomAndSource()
-            Dim lsAsb As String = MaakProject("NAV1")
-            Run(lsAsb, Sub(f)
-                           Kies(f, "N1T1")
-                           Assert.True(f.tabProjectgegevens.Visible)
-                           Assert.Same(f.tabpageProjectidentificatie, f.tabProjectgegevens.SelectedTab)
-                           Assert.Equal("Proefproject NAV1", f.txtProjectnaam.Text)
-                           Kies(f, "N2R1")
-                           Assert.True(f.TabRuimteBronnen.Visible)
-                           Assert.Same(f.TabPageRuimte, f.TabRuimteBronnen.SelectedTab)
-                           Assert.Equal("Kelder", f.txtRuimteNaam.Text)
-                           Kies(f, "N2R1B2")
-                           Assert.Same(f.TabPageBronnen, f.TabRuimteBronnen.SelectedTab)
-                           Assert.Equal("Vloerzeil", f.txtBronNaam.Text)
-                       End Sub)
+            Bewerk(MaakProject("NAV1"), Sub(f)
+                                            Kies(f, "N1T1")
+                                            Assert.True(f.tabProjectgegevens.Visible)
+                                            Assert.Same(f.tabpageProjectidentificatie, f.tabProjectgegevens.SelectedTab)
+                                            Assert.Equal("Proefproject NAV1", f.txtProjectnaam.Text)
+                                            Kies(f, "N2R1")
+                                            Assert.True(f.TabRuimteBronnen.Visible)
+                                            Assert.Same(f.TabPageRuimte, f.TabRuimteBronnen.SelectedTab)
+                                            Assert.Equal("Kelder", f.txtRuimteNaam.Text)
+                                            Kies(f, "N2R1B2")
+                                            Assert.Same(f.TabPageBronnen, f.TabRuimteBronnen.SelectedTab)
+                                            Assert.Equal("Vloerzeil", f.txtBronNaam.Text)
+                                        End Sub)
         End Sub
 
         <Fact>
         Public Sub ChangesAreSavedWithVastleggenIntoTheAsbFile()
             Dim lsAsb As String = MaakProject("SAVE1")
-            Run(lsAsb, Sub(f)
-                           Kies(f, "N1T1")
-                           f.txtProjectnaam.Text = "Gewijzigd project"
-                           Kies(f, "N2R1")
-                           f.txtRuimteOmschrijving.Text = "Kruipruimte"
-                           Assert.True(f.btnOpslaan.Enabled)
-                           f.btnOpslaan.PerformClick()
-                           Assert.False(f.btnOpslaan.Enabled)
-                           Kies(f, "N2R1B2")
-                           f.txtBronOmschrijving.Text = "Zeil op de vloer"
-                           Assert.True(f.btnOpslaan.Enabled)
-                           f.btnOpslaan.PerformClick()
-                           Assert.False(f.btnOpslaan.Enabled)
-                           f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
-                       End Sub)
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T1")
+                              f.txtProjectnaam.Text = "Gewijzigd project"
+                              Kies(f, "N2R1")
+                              f.txtRuimteOmschrijving.Text = "Kruipruimte"
+                              Assert.True(f.btnOpslaan.Enabled)
+                              f.btnOpslaan.PerformClick()
+                              Assert.False(f.btnOpslaan.Enabled)
+                              Kies(f, "N2R1B2")
+                              f.txtBronOmschrijving.Text = "Zeil op de vloer"
+                              Assert.True(f.btnOpslaan.Enabled)
+                              f.btnOpslaan.PerformClick()
+                              Assert.False(f.btnOpslaan.Enabled)
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
             Dim lsInhoud As String = File.ReadAllText(lsAsb)
             Assert.Contains("0|Gewijzigd project|", lsInhoud)
             Assert.Contains("1|Kelder|Kruipruimte|", lsInhoud)
@@ -51,82 +78,179 @@ Namespace Inspectie
 
         <Fact>
         Public Sub RoomIsAddedAndDeleted()
-            Dim lsAsb As String = MaakProject("ROOM1")
-            Run(lsAsb, Sub(f)
-                           Beantwoord("Zolder")
-                           f.mnRuimteToevoegen.PerformClick()
-                           Dim loRuimten As TreeNode = f.treeProject.Nodes.Find("N2T3", True)(0)
-                           Assert.Equal(2, loRuimten.Nodes.Count)
-                           Assert.Equal("Zolder", loRuimten.Nodes(1).Text)
-                           Assert.Same(loRuimten.Nodes(1), f.treeProject.SelectedNode)
-                           Assert.Equal("Zolder", f.txtRuimteNaam.Text)
-                           Assert.Equal("1", KEYFLD(NFLDS))
-                           Assert.Equal("Zolder", GetField(FLDS(NFLDS), 1))
-                           f.mnRuimteVerwijderen.PerformClick()
-                           Assert.Equal(1, loRuimten.Nodes.Count)
-                           Assert.Equal(2, NFLDS)
-                           Assert.DoesNotContain(FLDS.Skip(1).Take(NFLDS), Function(r) GetField(r, 1) = "Zolder")
-                       End Sub)
+            Bewerk(MaakProject("ROOM1"), Sub(f)
+                                             Beantwoord("Zolder")
+                                             f.mnRuimteToevoegen.PerformClick()
+                                             Dim loRuimten As TreeNode = f.treeProject.Nodes.Find("N2T3", True)(0)
+                                             Assert.Equal(2, loRuimten.Nodes.Count)
+                                             Assert.Equal("Zolder", loRuimten.Nodes(1).Text)
+                                             Assert.Same(loRuimten.Nodes(1), f.treeProject.SelectedNode)
+                                             Assert.Equal("Zolder", f.txtRuimteNaam.Text)
+                                             Assert.Equal("1", KEYFLD(NFLDS))
+                                             Assert.Equal("Zolder", GetField(FLDS(NFLDS), 1))
+                                             Antwoorden.Enqueue(DialogResult.Yes)
+                                             f.mnRuimteVerwijderen.PerformClick()
+                                             Assert.Equal(1, loRuimten.Nodes.Count)
+                                             Assert.Equal(2, NFLDS)
+                                             Assert.DoesNotContain(FLDS.Skip(1).Take(NFLDS), Function(r) GetField(r, 1) = "Zolder")
+                                         End Sub)
         End Sub
 
         <Fact>
         Public Sub PipeAndHashAreRefusedInTextFields()
-            Dim lsAsb As String = MaakProject("PIPE1")
-            Run(lsAsb, Sub(f)
-                           Kies(f, "N1T1")
-                           For Each loVeld As TextBox In New TextBox() {f.txtProjectnaam, f.txtRuimteOmschrijving, f.txtOpdrachtomschrijving}
-                               Dim loPipe As New KeyPressEventArgs("|"c)
-                               Dim loHash As New KeyPressEventArgs("#"c)
-                               Dim loLetter As New KeyPressEventArgs("a"c)
-                               GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loVeld, New Object() {loPipe})
-                               GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loVeld, New Object() {loHash})
-                               GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loVeld, New Object() {loLetter})
-                               Assert.True(loPipe.Handled, loVeld.Name)
-                               Assert.True(loHash.Handled, loVeld.Name)
-                               Assert.False(loLetter.Handled, loVeld.Name)
-                           Next
-                       End Sub)
+            Bewerk(MaakProject("PIPE1"), Sub(f)
+                                             Kies(f, "N1T1")
+                                             Dim loOnKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                             For Each loVeld As TextBox In {f.txtProjectnaam, f.txtRuimteOmschrijving, f.txtOpdrachtomschrijving, f.txtBronOmschrijving}
+                                                 For Each lcTeken As Char In "|#a"
+                                                     Dim loToets As New KeyPressEventArgs(lcTeken)
+                                                     loOnKeyPress.Invoke(loVeld, {loToets})
+                                                     Assert.True(loToets.Handled = (lcTeken <> "a"c), loVeld.Name & " " & lcTeken)
+                                                 Next
+                                             Next
+                                         End Sub)
         End Sub
 
         <Fact>
         Public Sub SourceWithSampleIsAdded()
             Dim lsAsb As String = MaakProject("BRON1")
-            Run(lsAsb, Sub(f)
-                           Kies(f, "N2R1")
-                           Beantwoord("Kit")
-                           f.mnRuimteAddBron.PerformClick()
-                           Dim loRuimte As TreeNode = f.treeProject.Nodes.Find("N2R1", True)(0)
-                           Assert.Equal(2, loRuimte.Nodes.Count)
-                           Assert.Equal("Kit", f.txtBronNaam.Text)
-                           Assert.True(f.btnOpslaan.Enabled)
-                           f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
-                           Application.DoEvents()
-                           Beantwoord("")
-                           f.btnBronMonstersAdd.PerformClick()
-                           Assert.Equal(1, f.dgvBronMonsters.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
-                           f.btnOpslaan.PerformClick()
-                           Assert.False(f.btnOpslaan.Enabled)
-                           f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
-                       End Sub)
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1")
+                              Beantwoord("Kit")
+                              f.mnRuimteAddBron.PerformClick()
+                              Dim loRuimte As TreeNode = f.treeProject.Nodes.Find("N2R1", True)(0)
+                              Assert.Equal(2, loRuimte.Nodes.Count)
+                              Assert.Equal("Kit", f.txtBronNaam.Text)
+                              Assert.True(f.btnOpslaan.Enabled)
+                              f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
+                              Application.DoEvents()
+                              Beantwoord("")
+                              f.btnBronMonstersAdd.PerformClick()
+                              Assert.Equal(1, f.dgvBronMonsters.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                              f.btnOpslaan.PerformClick()
+                              Assert.False(f.btnOpslaan.Enabled)
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
             Dim lsRegels() As String = File.ReadAllLines(lsAsb)
             Dim lsBron As String = lsRegels.Single(Function(r) r.StartsWith("2|Kit|"))
-            Dim lsIndex As String = GetField(lsBron, 38)
-            Dim lsMonster As String = lsRegels.Single(Function(r) r.StartsWith("14|" & lsIndex & "|"))
+            Dim lsMonster As String = lsRegels.Single(Function(r) r.StartsWith("14|" & GetField(lsBron, 38) & "|"))
             Assert.Equal("1", GetField(lsMonster, 3))
             Assert.NotEqual("", GetField(lsMonster, 4))
         End Sub
 
+        ''' <summary>
+        ''' The report is made by the reporting library (003), which refuses the placeholder key that
+        ''' the program passes it (TEKST 3320); the form stays usable.
+        ''' </summary>
         <Fact>
         Public Sub ReportGoesThroughTheReportingLibraryWhichRefusesTheProgramsPlaceholderKey()
             Dim lsAsb As String = MaakProject("RAP1")
             File.WriteAllLines(gsDirConfig & "Reporting.ini", {"[Auteur]", "Naam=A. Auteur", "[Projectleider]", "Naam=P. Leider"})
             gsRALVORIAAlgemeen.CompanyName = "Voorbeeld Asbestinventarisatie B.V."
-            Run(lsAsb, Sub(f)
-                           f.mnCreateWordDocument.PerformClick()
-                           Assert.True(f.Enabled)
-                       End Sub)
-            Assert.Contains(TEKST(3320), msMeldingen)
+            Bewerk(lsAsb, Sub(f)
+                              f.mnCreateWordDocument.PerformClick()
+                              Assert.True(f.Enabled)
+                          End Sub)
+            Assert.Contains(TEKST(3320), Meldingen)
         End Sub
+
+        ''' <summary>
+        ''' A new project written by the program (SchrijfASB) in the projects folder and listed in
+        ''' the project database: one room "Kelder" with one source "Vloerzeil". Returns the .ASB file.
+        ''' </summary>
+        Private Function MaakProject(ByVal lsNaam As String) As String
+            Assert.Equal(0, CreateProjectDatabase(gsDirDatabase & gsProjectDatabase))
+            Dim lsDir As String = gsDirProject & lsNaam & "\"
+            Directory.CreateDirectory(ProperPath(lsDir))
+            EmptyGlobalVariables(True)
+            gsProjnaam = lsNaam
+            PROJOMSCH = "Proefproject " & lsNaam
+            gsDirProjectAktueel = lsDir
+            gsASBFilenaam = lsDir & lsNaam & ".ASB"
+            giInvestigationPlanSelected = General_2017.giNrInvestigationPlans
+            gsOpdrachtgeverNaam = "Gemeente Ergens" : gsLocationStreet = "Dorpsstraat" : gsLocationNumber = "12" : POSTCODE = "1234AB" : WOONPLAATS = "Ergens"
+            NFLDS = 2
+            giFldsTreeviewIndex = 2
+            ReDim KEYFLD(2), FLDS(2), gsFldsTreeviewIndex(2)
+            KEYFLD(1) = "1" : gsFldsTreeviewIndex(1) = "1"
+            FLDS(1) = "Kelder|Onder het huis|J. de Vries||1|"
+            KEYFLD(2) = "2" : gsFldsTreeviewIndex(2) = "2"
+            Dim lsBron As String = "Vloerzeil|Vloerbedekking" & New String("|"c, 73)
+            SetField(lsBron, 5, "J. de Vries")
+            SetField(lsBron, 8, "1")
+            SetField(lsBron, 37, "2")
+            SetField(lsBron, 40, "B1")
+            FLDS(2) = lsBron
+            giRuimteObjectIndex = 2
+            Dim lsFout As String = ""
+            SchrijfASB(gsASBFilenaam, "", lsFout)
+            LockAsbFile("UNLOCK", gsASBFilenaam)
+            Assert.Equal(0, AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase))
+            Return ProperPath(lsDir) & lsNaam & ".ASB"
+        End Function
+
+        ''' <summary>
+        ''' Opens the project from the main window's list (Openen) and runs lStappen while the
+        ''' inspection form is open; the form is then closed. A failure of the steps or of the form is
+        ''' thrown again afterwards.
+        ''' </summary>
+        Private Sub Bewerk(ByVal lsAsb As String, ByVal lStappen As Action(Of Inspectie))
+            Dim loFout As Exception = Nothing
+            Dim lbGedaan As Boolean = False
+            WhenShown(Of Inspectie)(Sub(loForm)
+                                        lbGedaan = True
+                                        Try
+                                            lStappen(loForm)
+                                        Catch ex As Exception
+                                            loFout = ex
+                                        End Try
+                                        loForm.Close()
+                                        ' A form that a failed step left refusing to close is ended all the same.
+                                        If loForm.Visible Then loForm.Dispose()
+                                    End Sub)
+            Dim loHoofdmenu As Hoofdmenu = Hoofdmenu()
+            Dim lsCode As String = Path.GetFileNameWithoutExtension(lsAsb)
+            Dim loRij As DataGridViewRow = loHoofdmenu.grdvProjects.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ProjectCode").Value) = lsCode)
+            loHoofdmenu.grdvProjects.CurrentCell = loRij.Cells("ProjectCode")
+            loHoofdmenu.btnOpenen.PerformClick()
+            If Not IsNothing(loFout) Then Throw New Exception("Steps failed", loFout)
+            If moFouten.Count > 0 Then Throw New Exception("Form failed", moFouten(0))
+            Assert.True(lbGedaan, "the inspection form did not open")
+        End Sub
+
+        ''' <summary>Selects the tree node with key lsKey, as a click in the tree does.</summary>
+        Private Shared Sub Kies(ByVal loForm As Inspectie, ByVal lsKey As String)
+            Dim loNodes() As TreeNode = loForm.treeProject.Nodes.Find(lsKey, True)
+            Assert.NotEmpty(loNodes)
+            loForm.treeProject.SelectedNode = loNodes(0)
+            Application.DoEvents()
+        End Sub
+
+        ''' <summary>
+        ''' Answers the next dialog that opens (an input box): lsTekst goes into its first text or
+        ''' combo box, then its accept button is clicked.
+        ''' </summary>
+        Private Shared Sub Beantwoord(ByVal lsTekst As String)
+            Dim loBestaand As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+            Dim loTimer As New Timer With {.Interval = 150}
+            AddHandler loTimer.Tick, Sub()
+                                         Dim loForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not loBestaand.Contains(f) AndAlso f.Visible AndAlso f.GetType.Name <> "MessageBoxForm")
+                                         If IsNothing(loForm) Then Exit Sub
+                                         loTimer.Dispose()
+                                         Dim loVeld As Control = AlleControls(loForm).FirstOrDefault(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Visible AndAlso c.Enabled)
+                                         If Not IsNothing(loVeld) AndAlso lsTekst <> "" Then loVeld.Text = lsTekst
+                                         If Not IsNothing(loForm.AcceptButton) Then
+                                             loForm.AcceptButton.PerformClick()
+                                         Else
+                                             loForm.DialogResult = DialogResult.OK
+                                         End If
+                                     End Sub
+            loTimer.Start()
+        End Sub
+
+        Private Shared Function AlleControls(ByVal loParent As Control) As IEnumerable(Of Control)
+            Return loParent.Controls.Cast(Of Control).SelectMany(Function(c) (New Control() {c}).Concat(AlleControls(c)))
+        End Function
 
     End Class
 
