@@ -155,10 +155,53 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' The LAVS notification of a case accepted at the LAVS stand-in goes through the LAVS library
+        ''' (010), which refuses the placeholder key that the program passes it: nothing reaches the
+        ''' stand-in, the form reports a failed send and adds no notification note.
+        ''' </summary>
+        <Fact>
+        Public Sub LAVSNotificationGoesThroughTheLAVSLibraryWhichRefusesTheProgramsPlaceholderKey()
+            Using loLAVS As New LAVS.LAVSOmgeving
+                Dim lsZaak As String = loLAVS.AangenomenZaak()
+                ' The program's own configuration points the library at the stand-in, under the
+                ' program's name.
+                For Each lsMap As String In {loLAVS.DirCentraal, loLAVS.DirConfig}
+                    Dim loConfig As XElement = XElement.Load(lsMap & "\Config.xml")
+                    For Each loSectie As XElement In loConfig.Elements("Sectie").Where(Function(x) x.@Naam = LAVS.LAVSOmgeving.Software)
+                        loSectie.@Naam = gsSoftwareNaam
+                    Next
+                    LAVS.LAVSOmgeving.SchrijfConfig(If(lsMap = loLAVS.DirCentraal, gsDirConfigCentraal, gsDirConfig), loConfig)
+                Next
+                ' Behind a licence with the LAVS link; the project holds the accepted case.
+                gsLAVSExportFlag = "1"
+                Dim liNotities As Integer = -1
+                Bewerk(MaakProject("LAVS1", lsZaak), Sub(f)
+                                                 Assert.Equal(lsZaak, f.txtLAVSZaaknummerProject.Text)
+                                                 Assert.True(f.mnLAVSMelding.Enabled)
+                                                 Kies(f, "N1T3")
+                                                 f.dtpPlanningAanvang.Value = Today
+                                                 f.dtpPlanningEindeVerwacht.Value = Today
+                                                 f.cmbPlanningAanvangTijdstip.Text = "09:00"
+                                                 f.cmbPlanningEindeVerwachtTijdstip.Text = "17:00"
+                                                 For liItem As Integer = 0 To f.lstPlanningUitvoerenDoor.Items.Count - 1
+                                                     f.lstPlanningUitvoerenDoor.SetItemChecked(liItem, True)
+                                                 Next
+                                                 Dim liVoor As Integer = f.lstNotitiesAfspraken.Items.Count
+                                                 gsResultaatLAVSMelding = ""
+                                                 f.mnLAVSMelding.PerformClick()
+                                                 liNotities = f.lstNotitiesAfspraken.Items.Count - liVoor
+                                             End Sub)
+                Assert.Equal("ERRORSENDING", gsResultaatLAVSMelding)
+                Assert.Equal(0, liNotities)
+                Assert.Empty(loLAVS.Portaal.ZaakMeldingen(lsZaak))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' A new project written by the program (SchrijfASB) in the projects folder and listed in
         ''' the project database: one room "Kelder" with one source "Vloerzeil". Returns the .ASB file.
         ''' </summary>
-        Private Function MaakProject(ByVal lsNaam As String) As String
+        Private Function MaakProject(ByVal lsNaam As String, Optional ByVal lsLAVSZaak As String = "") As String
             Assert.Equal(0, CreateProjectDatabase(gsDirDatabase & gsProjectDatabase))
             Dim lsDir As String = gsDirProject & lsNaam & "\"
             Directory.CreateDirectory(ProperPath(lsDir))
@@ -182,6 +225,7 @@ Namespace TelneVioTests
             SetField(lsBron, 40, "B1")
             FLDS(2) = lsBron
             giRuimteObjectIndex = 2
+            gsLAVSZaaknummer = lsLAVSZaak
             Dim lsFout As String = ""
             SchrijfASB(gsASBFilenaam, "", lsFout)
             LockAsbFile("UNLOCK", gsASBFilenaam)
