@@ -185,7 +185,7 @@ Partial Public Class Inspectie
         End If
     End Sub
 
-    Private Sub lstTekeningenProject_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTekeningenProject.SelectedIndexChanged
+    Private Sub lstTekeningenProject_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTekeningenProject.SelectedIndexChanged, lstTekeningenProject.SelectedValueChanged
         Dim lbGekozen As Boolean = lstTekeningenProject.SelectedIndex > -1
         btnTekeningenProject.Enabled = lbGekozen
         btnTekeningenProjectOpen.Enabled = lbGekozen
@@ -236,6 +236,60 @@ Partial Public Class Inspectie
         lForm.ShowDialog(Me)
         lForm.Dispose()
         FillAnalyseOpdrachten("")
+    End Sub
+
+    ' Een tik in een veld dat de focus al heeft geeft geen GotFocus: het toetsenbord komt dan
+    ' alsnog op het scherm.
+    Private Sub Invoerveld_Aangetikt(ByVal sender As Object, ByVal e As MouseEventArgs) Handles txtBronAfTeBakenenGebied.MouseClick, txtComplexcode.MouseDown
+        If e.Button = MouseButtons.Left Then ShowKeyboard("")
+    End Sub
+
+    ' Een tik op de pagina naast de velden beëindigt de invoer: het veld verliest de focus (en
+    ' daarmee verdwijnt het toetsenbord).
+    Private Sub tabpageNAWGegevens_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabpageNAWGegevens.Click
+        Me.ActiveControl = Nothing
+    End Sub
+
+    ' Het type inventarisatie ligt vast sinds het project is aangemaakt en het label kan het
+    ' afkappen: een tik erop toont de onderzoeksopzet en het type voluit.
+    Private Sub lblInspectieTypeInventarisaties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblInspectieTypeInventarisaties.Click
+        If lblInspectieTypeInventarisaties.Text.Trim = "" Then Exit Sub
+        MsgBox(cmbOnderzoekOpzet.Text & vbCrLf & lblInspectieTypeInventarisaties.Text, MsgBoxStyle.Information, gsSoftwareNaam)
+    End Sub
+
+    ' De aangevinkte rapporteurs van de Timewax-rapportboeking horen bij de projectgegevens
+    ' (gsTimewaxAddReportDateTimeDoor), zoals de uitvoerders van de planning.
+    Private Sub lstTimewaxAddReportDateTimeDoor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTimewaxAddReportDateTimeDoor.SelectedIndexChanged
+        If Not gbNietReageren Then SetControlsProjectChange(True, 0)
+    End Sub
+
+    ' Enter in het LAVS-zaaknummer: het nummer wordt gecontroleerd en de LAVS-menu's volgen het.
+    Private Sub txtLAVSZaaknummerProject_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtLAVSZaaknummerProject.KeyDown
+        If e.KeyCode <> Keys.Enter Then Exit Sub
+        e.SuppressKeyPress = True
+        txtLAVSZaaknummerProject.Text = txtLAVSZaaknummerProject.Text.ToUpper.Trim
+        LAVS.FillLAVSStatus()
+    End Sub
+
+    ' De mijlpalen worden vanuit het opgeslagen project geëxporteerd: bij het openen van het menu
+    ' worden openstaande wijzigingen eerst vastgelegd.
+    Private Sub mnMijlpalenExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnMijlpalenExport.Click
+        If btnOpslaan.Enabled Then btnOpslaan_Click(btnOpslaan, e)
+    End Sub
+
+    ' Het kader van de risicobeoordeling (BRL) in de kleur van de risicoklasse; in de cirkel het
+    ' aantal punten als het label daarvoor niet getoond wordt.
+    Private Sub Risicobeoordeling_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles pnlRisicobeoordeling.Paint, circRisicobeoordeling.Paint
+        If sender Is pnlRisicobeoordeling Then
+            If circRisicobeoordeling.Text = "" Then Exit Sub
+            Using loPen As New Pen(circRisicobeoordeling.ProgressColor, 2)
+                e.Graphics.DrawRectangle(loPen, 1, 1, pnlRisicobeoordeling.ClientSize.Width - 3, pnlRisicobeoordeling.ClientSize.Height - 3)
+            End Using
+        ElseIf Not lbRisicobeoordelingPunten.Visible AndAlso lbRisicobeoordelingPunten.Text <> "" Then
+            Dim loVlak As Rectangle = circRisicobeoordeling.ClientRectangle
+            loVlak.Y += loVlak.Height \ 4
+            TextRenderer.DrawText(e.Graphics, lbRisicobeoordelingPunten.Text, circRisicobeoordeling.Font, loVlak, circRisicobeoordeling.ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+        End If
     End Sub
 
 End Class
