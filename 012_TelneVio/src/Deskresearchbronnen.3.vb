@@ -254,7 +254,7 @@ Partial Public Class Deskresearchbronnen
             Else
                 gsDeskresearchRecords(liItem) = ""
             End If
-            treeOverzicht.Nodes.Remove(treeOverzicht.SelectedNode)
+            treeOverzicht.SelectedNode.Remove()
             lbChanged = True
             lbVerwijderd = True
         End If

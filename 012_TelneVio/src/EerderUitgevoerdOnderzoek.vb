@@ -521,7 +521,7 @@ Public Class EerderUitgevoerdOnderzoek
             ' the form closes.
             gsEerderUitgevoerdOnderzoek(liMRecord) = ""
 
-            treeOverzicht.Nodes.Remove(treeOverzicht.SelectedNode)
+            treeOverzicht.SelectedNode.Remove()
 
             lbChanged = True
             lbVerwijderd = True

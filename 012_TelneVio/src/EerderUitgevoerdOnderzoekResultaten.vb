@@ -347,7 +347,7 @@ Public Class EerderUitgevoerdOnderzoekResultaten
             ' Tree node names carry that index, so removing the entry would make them point at the
             ' wrong record.
             lstRecordsEerderOndResultatenShadow.Items(liIndexInList) = ""
-            treeOverzicht.Nodes.Remove(treeOverzicht.SelectedNode)
+            treeOverzicht.SelectedNode.Remove()
 
             lbChanged = True
             lbVerwijderd = True

@@ -445,7 +445,7 @@ Public Class UitsluitingBeperkingAlgemeen
             ' every remaining "N1I" node name valid while the form is open. Blank slots are
             ' removed when the form closes.
             gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) = ""
-            treeOverzicht.Nodes.Remove(treeOverzicht.SelectedNode)
+            treeOverzicht.SelectedNode.Remove()
 
             lbChanged = True
             ' This triggers compaction of gsUitslBepZBE when the form closes.

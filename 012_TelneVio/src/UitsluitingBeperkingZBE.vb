@@ -317,7 +317,7 @@ Public Class UitsluitingBeperkingZBE
             ' The slot is blanked rather than removed, so the "N1I<index>" names of the other
             ' nodes still match their array slots. The closing handler compacts the list later.
             gsUitslBepZBE(liIndexUitsluitingBeperking) = ""
-            treeOverzicht.Nodes.Remove(treeOverzicht.SelectedNode)
+            treeOverzicht.SelectedNode.Remove()
             lbChanged = True
             lbVerwijderd = True
         End If
