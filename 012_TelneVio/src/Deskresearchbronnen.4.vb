@@ -292,10 +292,9 @@ Partial Public Class Deskresearchbronnen
                             End If
                         Loop
                     End If
-                    ' Both paths get the \\?\ prefix, so the source name and gsDirProjectAktueel
-                    ' must be full absolute paths. File.Copy does not overwrite, which is why a
-                    ' free name is found first. A failed copy is not caught in this handler.
-                    File.Copy("\\?\" + .FileName, "\\?\" + gsDirProjectAktueel + lsSelFile)
+                    ' A full drive path gets the \\?\ prefix. File.Copy does not overwrite, which
+                    ' is why a free name is found first. A failed copy is not caught in this handler.
+                    File.Copy(If(.FileName Like "?:\*", "\\?\", "") + .FileName, If(gsDirProjectAktueel Like "?:\*", "\\?\", "") + gsDirProjectAktueel + lsSelFile)
 
                     ' The source folder is remembered under a separate key for notes and for desk
                     ' research. lblAanroepModus decides which key is used.
