@@ -160,6 +160,8 @@ Partial Public Class Algemeen
             lsRefresh.Add(lsValue)
         Loop
         SaveLocationRefreshPathsNumber = lsRefresh.Count
+        ' Hoofdmenu reads Path1..PathN at 1..N (its index 0 is the project folder).
+        lsRefresh.Insert(0, "")
         SaveLocationRefreshPaths = lsRefresh.ToArray
     End Sub
 #End Region

@@ -247,7 +247,7 @@ Namespace MelleRiaTests
             Assert.Equal({"", "E:\Archief\"}, loAlgemeen.SaveLocationSjabloonPathArchive)
             Assert.Equal({"1", "0"}, loAlgemeen.SaveLocationSjabloonDefault)
             Assert.Equal(1, loAlgemeen.SaveLocationRefreshPathsNumber)
-            Assert.Equal("D:\Projecten\", loAlgemeen.SaveLocationRefreshPaths(0))
+            Assert.Equal("D:\Projecten\", loAlgemeen.SaveLocationRefreshPaths(1))
         End Sub
 
     End Class
