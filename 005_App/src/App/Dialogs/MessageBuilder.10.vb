@@ -7,22 +7,18 @@ Partial Module MessageBuilder
     ''' Passes the wording of a numbered message on to ReportBuilder.ShowMessage: the message table of
     ''' BuildMessage where it holds the id, else that of BuildDialog.
     ''' </summary>
-    Private Function ShowNumberedMessage(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String) As Integer
+    Public Sub ShowMessage(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String)
         Dim content As DialogContent = BuildMessage(messageId, text1, text2, text3)
         If content.Description = "" Then content = BuildDialog(messageId, text1, text2, text3)
-        Return ReportBuilder.ShowMessage(content.Description, content.Order, content.Name)
-    End Function
-
-    Public Sub ShowValidationMessage(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String)
-        ShowNumberedMessage(messageId, text1, text2, text3)
+        ReportBuilder.ShowMessage(content.Description, content.Order, content.Name)
     End Sub
 
-    Public Sub ShowMessage(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String)
-        ShowNumberedMessage(messageId, text1, text2, text3)
+    Public Sub ShowValidationMessage(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String)
+        ShowMessage(messageId, text1, text2, text3)
     End Sub
 
     Public Sub ShowSoftwareError(ByVal messageId As Integer, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String)
-        ShowNumberedMessage(messageId, text1, text2, text3)
+        ShowMessage(messageId, text1, text2, text3)
     End Sub
 
 End Module
