@@ -121,7 +121,7 @@ Partial Public Class RALVORIA_Reporting_Functions
 
         ' The module takes its folder, data file, type list and settings file as one field list,
         ' under the mode (its own text 49220) in which LoadReport reads such a list.
-        Dim lsReport As String = DirConfig & Chr(16) & lsAPRFile & Chr(16) & ZalroRel.General.ProperPath(msDirConfigCentral) & ListFile & Chr(16) & Path.GetFileName(IniFile)
+        Dim lsReport As String = DirConfig & Chr(16) & lsAPRFile & Chr(16) & lsList & Chr(16) & Path.GetFileName(IniFile)
         Try
             Dim lReport As ZalroRel.ZalroRel_Functions.result = moReportModule.VerwerkRapport(lsReport, 0, ZalroRel.General.GetField(lsRows(0), 1), "", StringTable.StringTable.VertaalTekst(49220))
             If Not String.IsNullOrEmpty(lReport.Header) OrElse Not String.IsNullOrEmpty(lReport.Message) Then Return Result(ASB2APRFile_ResultCode.NOTOK, lReport.Header & " " & lReport.Message, Owner)
