@@ -31,10 +31,11 @@ Namespace Report
             Directory.Delete(msTemp, True)
         End Sub
 
-        Private Sub WriteData(ByVal header As String)
+        Private Sub ImportData(ByVal header As String)
             Dim lines As New List(Of String) From {"0" & header}
             lines.AddRange(Enumerable.Repeat("0", 1500))
             File.WriteAllLines(msData, lines)
+            ConfigFileReader.RunImport()
         End Sub
 
         Private Function RewrittenAsSpec() As Boolean
@@ -44,8 +45,7 @@ Namespace Report
         <Fact>
         Public Sub LoadReadsItsHeaderKind()
             ReportHelpers.AcknowledgementTableDefault = ""
-            WriteData("2034")
-            ConfigFileReader.RunImport()
+            ImportData("2034")
             Assert.Equal("3578", ReportHelpers.AcknowledgementTableDefault)
             Assert.True(RewrittenAsSpec())
         End Sub
@@ -53,8 +53,7 @@ Namespace Report
         <Fact>
         Public Sub LoadConfigFileReadsItsHeaderKind()
             ReportHelpers.ConfigText27 = ""
-            WriteData("2042")
-            ConfigFileReader.RunImport()
+            ImportData("2042")
             Assert.Equal("4298", ReportHelpers.ConfigText27)
             Assert.True(RewrittenAsSpec())
         End Sub
@@ -62,8 +61,7 @@ Namespace Report
         <Fact>
         Public Sub ImportFileReadsItsHeaderKind()
             ReportHelpers.JYaQJOpoj1 = "before"
-            WriteData("2050")
-            ConfigFileReader.RunImport()
+            ImportData("2050")
             Assert.Equal("", ReportHelpers.JYaQJOpoj1)
             Assert.True(RewrittenAsSpec())
         End Sub
@@ -71,8 +69,7 @@ Namespace Report
         <Fact>
         Public Sub ImportRecordsReadsItsHeaderKind()
             StaticTables.TextValueGH = ""
-            WriteData("2060")
-            ConfigFileReader.RunImport()
+            ImportData("2060")
             Assert.Equal("5652", StaticTables.TextValueGH)
             Assert.True(RewrittenAsSpec())
         End Sub
@@ -80,8 +77,7 @@ Namespace Report
         <Fact>
         Public Sub ReadConfigFileReadsItsHeaderKind()
             StaticTables.TextValueGH = ""
-            WriteData("2072")
-            ConfigFileReader.RunImport()
+            ImportData("2072")
             Assert.Equal("6590", StaticTables.TextValueGH)
             Assert.True(RewrittenAsSpec())
         End Sub
@@ -118,8 +114,7 @@ Namespace Report
         <Fact>
         Public Sub UnknownHeaderLoadsNothing()
             StaticTables.TextValueGH = "unchanged"
-            WriteData("9999")
-            ConfigFileReader.RunImport()
+            ImportData("9999")
             Assert.Equal("unchanged", StaticTables.TextValueGH)
             Assert.Equal("09999", File.ReadAllLines(msData)(0))
         End Sub
