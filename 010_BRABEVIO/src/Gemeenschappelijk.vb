@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Texts and checks shared by BRABEVIO_Export and the LAVS configuration form. The texts come
 ''' from text tables that are not part of this library: each accessor returns the number or name
@@ -28,11 +26,8 @@ Friend Module Gemeenschappelijk
         Return psEntityId
     End Function
 
-    ''' <summary>
-    ''' Status 0 when the configuration folder exists, 1 when it does not.
-    ''' </summary>
     Public Sub InstellingenDirectories(ByRef piStatus As Integer, ByVal psDirConfigCentraal As String)
-        piStatus = If(Directory.Exists(psDirConfigCentraal), 0, 1)
+        Global.BRABEVIO.Convert.ControleerConfigMap(piStatus, psDirConfigCentraal)
     End Sub
 
 End Module
