@@ -12,6 +12,10 @@ Namespace TelneVioTests
 
         <Fact>
         Public Sub MainWindowListsTheProjectsOfTheDatabase()
+            ' Main's start left the inspectors of the list and the client register behind.
+            Assert.Equal(1, giNrInspecteurs)
+            Assert.Equal("J. de Vries", gsInspecteurs(1))
+            Assert.Equal(1, KisModule.KISMODE)
             Assert.Equal(0, CreateProjectDatabase(gsDirDatabase & gsProjectDatabase))
             Call EmptyGlobalVariables(True)
             giInvestigationPlanSelected = 1

@@ -27,7 +27,7 @@ Namespace TelneVioTests
         Public Sub New()
             CopyFolder(RepoFile("sample-config"), msRoot)
             Dim lsProgram As String = AppDomain.CurrentDomain.BaseDirectory
-            For Each lsFile As String In Directory.GetFiles(lsProgram, "*.mdb")
+            For Each lsFile As String In Directory.GetFiles(lsProgram).Where(Function(f) f.ToLower.EndsWith(".mdb"))
                 File.Copy(lsFile, msRoot & Path.GetFileName(lsFile))
             Next
             Directory.CreateDirectory(msRoot & "projecten")
@@ -76,6 +76,7 @@ Namespace TelneVioTests
             Dim liPos As Integer
             LAADTEKST(liPos)
             gsRALVORIAApplications = New RALVORIA.Applications.RALVORIA_Applications_Functions("LogicNPSFGV4d5ft6yu78io05454dfghrad", lbOK, gsDirConfigCentraal)
+            Assert.True(lbOK)
             gsTypeOfSplash = ""
             gsProjectNieuwEigenDatabase = "0"
             gsStandaardBronnenModus = "0"
@@ -115,6 +116,7 @@ Namespace TelneVioTests
             gsRALVORIAApplications.SoftwareNaam = gsSoftwareNaam
             gsLogPermission = gsRALVORIAApplications.LogPermissionRead(gsDirConfigCentraal & "ConfigAlgemeen.ini")
             gsRALVORIAAsbestos = New RALVORIA.Asbestos.RALVORIA_Asbestos_Functions("RALVORIA-ASBESTOS-5K8W-Q2T7-N4R9", lbOK, gsDirConfigCentraal, gsDirConfig, gsNameLogFile, False)
+            Assert.True(lbOK)
             With gsRALVORIAAsbestos
                 .SoftwareName = gsSoftwareNaam
                 .DirTabTipKeyboard = gsDirTabTipKeyboard
