@@ -1655,9 +1655,6 @@ Module mod_VelsaviaProjectenDB
         lsDBInfo.LoadCloudItems("", frmHoofdmenu.grdvInventarisatiesArchief, 1, "", "")
     End Sub
     ''' <summary>
-    ''' Booleans are stored in the records as "1" or "0".
-    ''' </summary>
-    ''' <summary>
     ''' The project as it stands in the globals, as the structure that the project database saves:
     ''' the inverse of FillGlobalVariables. sRecords gets the record lines of the location and
     ''' sources matrix (3 and 5), iRecordnr their number.
@@ -2067,6 +2064,9 @@ Module mod_VelsaviaProjectenDB
         Return s
     End Function
 
+    ''' <summary>
+    ''' Booleans are stored in the records as "1" or "0".
+    ''' </summary>
     Private Function Boolean2String(input As Boolean) As String
         If input = True Then
             Return "1"
