@@ -259,10 +259,6 @@ Partial Public Class Inspectie
         SetControlsProjectChange(True, 0)
     End Sub
 
-    Private Sub ProjectlijstGewijzigd(ByVal sender As Object, ByVal e As EventArgs) Handles lstOverzichtItems.SelectedIndexChanged, lstOverzichtItemsNiet.SelectedIndexChanged, lstDoelRapport.SelectedIndexChanged, lstOmvang.SelectedIndexChanged
-        SetControlsProjectChange(True, 0)
-    End Sub
-
 #End Region
 
 #Region "Opslag en uitvoer"

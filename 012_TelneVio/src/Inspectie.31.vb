@@ -114,7 +114,7 @@ Partial Public Class Inspectie
         If e.KeyChar = "|" Or e.KeyChar = "#" Then e.Handled = True
     End Sub
 
-    ''' <summary>Een gewijzigd gegeven van het project; tijdens het vullen (gbNietReageren) telt het niet.</summary>
+    ''' <summary>Een gewijzigd gegeven van het project (tijdens het vullen laat SetControlsProjectChange het liggen).</summary>
     Private Sub Projectveld_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
         cmbAanleiding.TextChanged, cmbECRemediationSituation.TextChanged, cmbECRemediationWeather.TextChanged, cmbTechVerantwoordelijke.TextChanged, cmbTechVerantwoordelijke1.TextChanged, _
         txtAfwOnregelm.TextChanged, txtArboMiddelenVoldoenToel.TextChanged, txtBeperkingen.TextChanged, txtBouwgeschiedenis.TextChanged, txtBouwjaar.TextChanged, _
@@ -137,8 +137,10 @@ Partial Public Class Inspectie
         txtToekomstigGebruik.TextChanged, txtVooronderzoekVoldoetToel.TextChanged, txtWerkplanVoldoetToel.TextChanged, _
         cmbAanleiding.SelectedIndexChanged, cmbECRemediationSituation.SelectedIndexChanged, cmbECRemediationWeather.SelectedIndexChanged, cmbProjectKelder.SelectedIndexChanged, cmbProjectTechnischeRuimte.SelectedIndexChanged, _
         cmbProjectTypeobject.SelectedIndexChanged, cmbProjectZolder.SelectedIndexChanged, _
-        chkBouwwerkWoningen.CheckedChanged, chkLAVSOpnemenInComplex.CheckedChanged
-        If Not gbNietReageren Then SetControlsProjectChange(True, 0)
+        chkBouwwerkWoningen.CheckedChanged, chkLAVSOpnemenInComplex.CheckedChanged, _
+        lstOverzichtItems.SelectedIndexChanged, lstOverzichtItemsNiet.SelectedIndexChanged, lstDoelRapport.SelectedIndexChanged, lstOmvang.SelectedIndexChanged, _
+        lstTimewaxAddReportDateTimeDoor.SelectedIndexChanged
+        SetControlsProjectChange(True, 0)
     End Sub
 
     ''' <summary>Een gewijzigd gegeven van de ruimte zet de ruimte in bewerking.</summary>
@@ -148,11 +150,11 @@ Partial Public Class Inspectie
         txtRuimteVisueleWaarnemingen.TextChanged, _
         txtRuimteAfmetingen.SelectedValueChanged, updRuimteMinimumMonstersKleef.ValueChanged, updRuimteMinimumMonstersLucht.ValueChanged, _
         optRuimteVisueleWaarnemingenPotRisicoJa.CheckedChanged, optRuimteVisueleWaarnemingenPotRisicoNee.CheckedChanged
-        If Not gbNietReageren Then SetControlsRuimteChange(True, 0)
+        SetControlsRuimteChange(True, 0)
     End Sub
 
     Private Sub optBronDestructief_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optBronDestructiefJa.CheckedChanged, optBronDestructiefNee.CheckedChanged
-        If Not gbNietReageren Then SetControlsBronChange(True, 1)
+        SetControlsBronChange(True, 1)
     End Sub
 
 
@@ -255,12 +257,6 @@ Partial Public Class Inspectie
     Private Sub lblInspectieTypeInventarisaties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblInspectieTypeInventarisaties.Click
         If lblInspectieTypeInventarisaties.Text.Trim = "" Then Exit Sub
         MsgBox(cmbOnderzoekOpzet.Text & vbCrLf & lblInspectieTypeInventarisaties.Text, MsgBoxStyle.Information, gsSoftwareNaam)
-    End Sub
-
-    ' De aangevinkte rapporteurs van de Timewax-rapportboeking horen bij de projectgegevens
-    ' (gsTimewaxAddReportDateTimeDoor), zoals de uitvoerders van de planning.
-    Private Sub lstTimewaxAddReportDateTimeDoor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTimewaxAddReportDateTimeDoor.SelectedIndexChanged
-        If Not gbNietReageren Then SetControlsProjectChange(True, 0)
     End Sub
 
     ' Enter in het LAVS-zaaknummer: het nummer wordt gecontroleerd en de LAVS-menu's volgen het.
