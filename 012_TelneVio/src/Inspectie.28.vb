@@ -333,44 +333,39 @@ Partial Public Class Inspectie
 
 #Region "Lijsten van het project"
 
-    ''' <summary>
-    ''' Vult de lijst notities en afspraken met de titels (veld 2); de schaduwlijst houdt per regel
-    ''' de index in gsNotitiesAfspraken.
-    ''' </summary>
-    Public Sub FillNotitiesAfspraken()
-        lstNotitiesAfspraken.Items.Clear()
-        lstNotitiesAfsprakenSchaduw.Items.Clear()
-        For liIndex As Integer = 1 To giNrNotitiesAfspraken
-            If gsNotitiesAfspraken(liIndex) <> "" Then
-                lstNotitiesAfspraken.Items.Add(GetField(gsNotitiesAfspraken(liIndex), 2))
-                lstNotitiesAfsprakenSchaduw.Items.Add(liIndex.ToString)
+    ' Vult loLijst met lTekst van elk record 1 t/m liAantal dat niet leeg is en, als lsVeld2
+    ' gegeven is, dat in veld 2 heeft; loSchaduw houdt per regel de index van het record.
+    Private Sub VulLijst(ByVal loLijst As ListBox, ByVal loSchaduw As ListBox, ByVal lsRecords() As String, ByVal liAantal As Integer,
+                         ByVal lTekst As Func(Of String, String), Optional ByVal lsVeld2 As String = Nothing)
+        loLijst.Items.Clear()
+        loSchaduw.Items.Clear()
+        For liIndex As Integer = 1 To liAantal
+            If lsRecords(liIndex) <> "" AndAlso (lsVeld2 Is Nothing OrElse GetField(lsRecords(liIndex), 2) = lsVeld2) Then
+                loLijst.Items.Add(lTekst(lsRecords(liIndex)))
+                loSchaduw.Items.Add(liIndex.ToString)
             End If
         Next
+    End Sub
+
+    ' De titel of naam van een record in de lijsten: veld 2.
+    Private Function Veld2(ByVal lsRecord As String) As String
+        Return GetField(lsRecord, 2)
+    End Function
+
+    ''' <summary>Vult de lijst notities en afspraken met de titels (veld 2).</summary>
+    Public Sub FillNotitiesAfspraken()
+        VulLijst(lstNotitiesAfspraken, lstNotitiesAfsprakenSchaduw, gsNotitiesAfspraken, giNrNotitiesAfspraken, AddressOf Veld2)
         btnNotitiesAfsprakenEdit.Enabled = lstNotitiesAfspraken.Items.Count > 0
     End Sub
 
-    ''' <summary>Vult de bronnen van het deskresearch (titel, veld 2) met hun index als schaduw.</summary>
+    ''' <summary>Vult de bronnen van het deskresearch (titel, veld 2).</summary>
     Public Sub FillBronnenDeskresearch()
-        lstDeskresearchbron.Items.Clear()
-        lstDeskresearchbronSchaduw.Items.Clear()
-        For liIndex As Integer = 1 To giNrDeskresearchRecords
-            If gsDeskresearchRecords(liIndex) <> "" Then
-                lstDeskresearchbron.Items.Add(GetField(gsDeskresearchRecords(liIndex), 2))
-                lstDeskresearchbronSchaduw.Items.Add(liIndex.ToString)
-            End If
-        Next
+        VulLijst(lstDeskresearchbron, lstDeskresearchbronSchaduw, gsDeskresearchRecords, giNrDeskresearchRecords, AddressOf Veld2)
     End Sub
 
-    ''' <summary>Vult de tekeningen van het project (naam, veld 2) met hun index als schaduw.</summary>
+    ''' <summary>Vult de tekeningen van het project (naam, veld 2).</summary>
     Public Sub FillTekeningenProject()
-        lstTekeningenProject.Items.Clear()
-        lstTekeningenProjectShadow.Items.Clear()
-        For liIndex As Integer = 1 To giNrTekeningenProject
-            If gsTekeningenProject(liIndex) <> "" Then
-                lstTekeningenProject.Items.Add(GetField(gsTekeningenProject(liIndex), 2))
-                lstTekeningenProjectShadow.Items.Add(liIndex.ToString)
-            End If
-        Next
+        VulLijst(lstTekeningenProject, lstTekeningenProjectShadow, gsTekeningenProject, giNrTekeningenProject, AddressOf Veld2)
     End Sub
 
     ''' <summary>
@@ -400,26 +395,12 @@ Partial Public Class Inspectie
 
     ''' <summary>De uitsluitingen en beperkingen van het project: records 13 met veld 2 "ALGEMEEN".</summary>
     Public Sub FillUitsluitingenBeperkingenProject()
-        lstBeperkingenSep.Items.Clear()
-        lstBeperkingenSepShadow.Items.Clear()
-        For liIndex As Integer = 1 To giNrUitslBepZBE
-            If gsUitslBepZBE(liIndex) <> "" AndAlso GetField(gsUitslBepZBE(liIndex), 2) = "ALGEMEEN" Then
-                lstBeperkingenSep.Items.Add(UitslBepTekst(gsUitslBepZBE(liIndex)))
-                lstBeperkingenSepShadow.Items.Add(liIndex.ToString)
-            End If
-        Next
+        VulLijst(lstBeperkingenSep, lstBeperkingenSepShadow, gsUitslBepZBE, giNrUitslBepZBE, AddressOf UitslBepTekst, "ALGEMEEN")
     End Sub
 
     ''' <summary>De uitsluitingen, beperkingen en ZBE van een ruimte: records 13 met haar index in veld 2.</summary>
     Public Sub FillUitsluitingenBeperkingenZBE(ByVal lsRuimteIndex As String)
-        lstUitslBepZBE.Items.Clear()
-        lstUitslBepZBEShadow.Items.Clear()
-        For liIndex As Integer = 1 To giNrUitslBepZBE
-            If gsUitslBepZBE(liIndex) <> "" AndAlso GetField(gsUitslBepZBE(liIndex), 2) = lsRuimteIndex Then
-                lstUitslBepZBE.Items.Add(UitslBepTekst(gsUitslBepZBE(liIndex)))
-                lstUitslBepZBEShadow.Items.Add(liIndex.ToString)
-            End If
-        Next
+        VulLijst(lstUitslBepZBE, lstUitslBepZBEShadow, gsUitslBepZBE, giNrUitslBepZBE, AddressOf UitslBepTekst, lsRuimteIndex)
     End Sub
 
     ''' <summary>
