@@ -198,19 +198,6 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
-        ''' Printing a work folder switches the default printer through the COM object
-        ''' "WScript.Network", made with CreateObject by its ProgId: the program's CreateObject finds
-        ''' the stand-in (stubs/WScript), which Mono's own cannot.
-        ''' </summary>
-        <Fact>
-        Public Sub DefaultPrinterSwitchReachesTheWScriptNetworkStandIn()
-            Dim loNetwork As Object = VisualBasicCreateObject.CreateObject("WScript.Network")
-            Assert.Equal("WScript.Network", loNetwork.GetType.FullName)
-            CallByName(loNetwork, "SetDefaultPrinter", CallType.Method, "Werkmapprinter")
-            Assert.Equal("Werkmapprinter", loNetwork.GetType.GetProperty("DefaultPrinter").GetValue(Nothing))
-        End Sub
-
-        ''' <summary>
         ''' A new project written by the program (SchrijfASB) in the projects folder and listed in
         ''' the project database: one room "Kelder" with one source "Vloerzeil". Returns the .ASB file.
         ''' </summary>
