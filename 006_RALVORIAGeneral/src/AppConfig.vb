@@ -5,11 +5,10 @@ Imports System.Security.Cryptography
 Imports System.Text
 
 ''' <summary>
-''' State shared by the library: activation, log file, software name and the decimal separators,
-''' with the date and crypto helpers the functions use.
+''' State shared by the library: log file, software name and the decimal separators, with the
+''' date and crypto helpers the functions use. The activation belongs to each instance.
 ''' </summary>
 Friend Module AppConfig
-    Public IsActivated As Boolean = False
     Public LogFileName As String = ""
     Public SoftwareName As String = ""
     Public DecimalDigit As String = "."

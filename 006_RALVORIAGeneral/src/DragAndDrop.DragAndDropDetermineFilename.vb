@@ -23,7 +23,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsDirFile As String
         Dim lsExtension As String
         Dim lsName As String
-        If AppConfig.IsActivated = False Then Return DragAndDropProcessFile_ResultCode.NotActivated
+        If IsActivated = False Then Return DragAndDropProcessFile_ResultCode.NotActivated
         If IsNothing(lsFile) OrElse lsFile.Trim = "" Then Return DragAndDropProcessFile_ResultCode.NoFileName
         If IsNothing(lsDirProject) OrElse lsDirProject.Trim = "" Then Return DragAndDropProcessFile_ResultCode.NoProjectFolder
         If IsNothing(lbRemoveDateTime) Then lbRemoveDateTime = False
@@ -111,7 +111,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Function FileNameJHT2JPG(ByVal Filename As String, ByVal DirProject As String) As String
         Dim lsName As String = Filename
-        If AppConfig.IsActivated = False OrElse IsNothing(Filename) OrElse Filename.Trim = "" Then Return ""
+        If IsActivated = False OrElse IsNothing(Filename) OrElse Filename.Trim = "" Then Return ""
         If Not lsName.ToLower.EndsWith(StringResources.GetString(5436)) Then Return Filename
         lsName = lsName.Substring(0, lsName.Length - 4)
         If File.Exists(DirProject & lsName & StringResources.GetString(5448)) OrElse File.Exists(lsName & StringResources.GetString(5460)) Then
@@ -134,7 +134,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' Substring throws.
     ''' </summary>
     Public Overridable Function FileNameJPG2JHT(ByVal FileName As String, ByVal DirProject As String) As String
-        If AppConfig.IsActivated = False OrElse IsNothing(FileName) OrElse FileName.Trim = "" Then Return ""
+        If IsActivated = False OrElse IsNothing(FileName) OrElse FileName.Trim = "" Then Return ""
         If FileName.ToLower.EndsWith(StringResources.GetString(5598)) Then Return FileName
         If IsNothing(DirProject) Then DirProject = ""
         If File.Exists(DirProject & FileName.Substring(0, FileName.LastIndexOf(StringResources.GetString(5610))) & StringResources.GetString(5616)) OrElse File.Exists(FileName.Substring(0, FileName.LastIndexOf(StringResources.GetString(5628))) & StringResources.GetString(5634)) Then

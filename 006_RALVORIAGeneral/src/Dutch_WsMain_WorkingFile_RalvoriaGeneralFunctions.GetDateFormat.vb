@@ -8,7 +8,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lbValid As Boolean = Nothing
         Dim lsFormat As String
         Dim lsDate As String = Nothing
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         lsFormat = ""
         Try
             Dim lsToday As String = CStr(Now.Date)

@@ -8,7 +8,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsDate As String
         Dim lsPart As String
         Dim ldDate As Date
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         ldDate = Now.Date
         lsDate = Year(ldDate).ToString
         If Len(lsDate) = 1 Then lsDate = StringResources.GetString(5060) & lsDate

@@ -5,7 +5,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' 1,234,5 becomes 1,234.5.
     ''' </summary>
     Public Overridable Function CheckAndChangeDecimalSeparator(ByVal Value As String) As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         If IsNothing(Value) Then Return ""
         Dim lsValue As String
         Dim liPos As Integer = 0

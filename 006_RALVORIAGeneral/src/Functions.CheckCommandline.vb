@@ -11,7 +11,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' setting the ByRef flags.
     ''' </summary>
     Public Overridable Function CheckCommandline(ByRef Commandline As String, ByVal SoftwareName As String, Optional ByRef ShowTranslationNumbers As String = "0", Optional ByRef ModusPrepare As Boolean = False) As CheckCommandline_ResultCode
-        If AppConfig.IsActivated = False Then Return CheckCommandline_ResultCode.NOTACTIVATED
+        If IsActivated = False Then Return CheckCommandline_ResultCode.NOTACTIVATED
         If Commandline.StartsWith(StringResources.GetString(8708)) Then
             MsgBox(StringResources.GetString(8726), MsgBoxStyle.Exclamation, SoftwareName)
             Return CheckCommandline_ResultCode.UpdateCouldNotExecuted

@@ -9,7 +9,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Function GetDataField(ByVal Field As String, ByVal drRow As DataRow) As String
         Dim lsValue As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         lsValue = ""
         Try
             lsValue = drRow(Field).ToString

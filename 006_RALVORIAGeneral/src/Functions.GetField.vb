@@ -6,7 +6,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Function GetField(ByVal Record As String, ByVal Field As String) As String
         Dim lsFields() As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         If IsNothing(Record) Then Return ""
         lsFields = Split(Record, StringResources.GetString(5036))
         Try

@@ -6,7 +6,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Function GetIniKeyValue(ByVal IniKey As String) As String
         Dim lsValue As String = ""
-        If AppConfig.IsActivated = False Then Return lsValue
+        If IsActivated = False Then Return lsValue
         Try
             If IsNothing(IniKey) = False AndAlso IniKey.IndexOf(StringResources.GetString(5024)) > 0 Then
                 lsValue = IniKey.Substring(IniKey.IndexOf(StringResources.GetString(5030)) + 1).Trim

@@ -8,7 +8,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Sub HideKeyboard(ByVal ShowKeyboardDynamicly As String, ByVal DoNotReact As Boolean)
         Dim lhWnd As IntPtr
-        If AppConfig.IsActivated = False Then Exit Sub
+        If IsActivated = False Then Exit Sub
         If ShowKeyboardDynamicly = StringResources.GetString(5274) And Not DoNotReact Then
             Try
                 lhWnd = New IntPtr(0)

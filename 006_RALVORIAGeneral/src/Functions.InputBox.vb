@@ -11,7 +11,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lCursor As Cursor
         Dim lfInput As Global.RALVORIA.General.Inputbox
         Dim lsAnswer As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         lCursor = Cursor.Current
         Cursor.Current = Cursors.Default
         Application.DoEvents()

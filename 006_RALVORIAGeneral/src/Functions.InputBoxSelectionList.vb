@@ -11,7 +11,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lCursor As Cursor
         Dim lfQuestion As AnswerPrompt.QuestionForm
         Dim lsAnswer As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         If OnlySelection AndAlso IsNothing(Selections) = False AndAlso Selections.Length < 2 Then
             If IsNothing(Selections) = False AndAlso IsNothing(Selections(1)) = False AndAlso Selections(1) <> "" Then
                 Return Selections(0)

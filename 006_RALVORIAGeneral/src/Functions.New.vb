@@ -8,10 +8,10 @@ Partial Public Class RALVORIA_General_Functions
     Public Sub New(ByVal ActivationCode As String, ByRef ResultActivation As Boolean)
         MyBase.New()
 
-        AppConfig.IsActivated = False
+        IsActivated = False
         ResultActivation = False
         If ActivationCode = "ACTIVATION-CODE-PLACEHOLDER" Then
-            AppConfig.IsActivated = True
+            IsActivated = True
             ResultActivation = True
         End If
 

@@ -6,7 +6,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Overridable Function ProperPath(ByVal Path As String) As String
         Dim lsPath As String
-        If AppConfig.IsActivated = False Then Return Path
+        If IsActivated = False Then Return Path
         If IsNothing(Path) Then Return ""
         lsPath = Path.Trim
         Try

@@ -34,7 +34,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsLines() As String
         Dim srRead As StreamReader
 
-        If AppConfig.IsActivated = False Then
+        If IsActivated = False Then
             lResult.Result = ReadWriteTranslationTable_ResultCode.NOTACTIVATED
             Return lResult
         End If

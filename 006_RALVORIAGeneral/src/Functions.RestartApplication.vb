@@ -15,7 +15,7 @@ Partial Public Class RALVORIA_General_Functions
     ''' </summary>
     Public Function RestartApplication(ByVal DirProgram As String, ByVal FileNameToRestart As String, ByVal Commandline As String) As RestartApplication_ResultCode
         Dim lsUpdater As String
-        If AppConfig.IsActivated = False Then Return RestartApplication_ResultCode.NOTACTIVATED
+        If IsActivated = False Then Return RestartApplication_ResultCode.NOTACTIVATED
         lsUpdater = ""
         lsUpdater = StringResources.GetString(9124)
         If Not File.Exists(DirProgram & lsUpdater) Then lsUpdater = StringResources.GetString(9158)

@@ -3,10 +3,10 @@ Partial Public Class RALVORIA_General_Functions
     ''' Activation is cleared first, so a wrong code also ends an earlier activation.
     ''' </summary>
     Public Sub SetActivationCode(ByVal ActivationCode As String, ByRef ResultActivation As Boolean)
-        AppConfig.IsActivated = False
+        IsActivated = False
         ResultActivation = False
         If ActivationCode = "ACTIVATION-CODE-PLACEHOLDER" Then
-            AppConfig.IsActivated = True
+            IsActivated = True
             ResultActivation = True
         End If
     End Sub

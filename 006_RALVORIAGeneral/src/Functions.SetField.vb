@@ -8,7 +8,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsFields() As String
         Dim lsRecord As String
         Dim i As Integer
-        If AppConfig.IsActivated = False Then Exit Sub
+        If IsActivated = False Then Exit Sub
         If IsNothing(Record) OrElse IsNothing(Value) OrElse IsNothing(Field) OrElse Field < 1 Then
             Record = ""
         Else

@@ -9,7 +9,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsParts() As String
         Dim lsVersion As String
         Dim lsVersionFull As String
-        If AppConfig.IsActivated = False OrElse IsNothing(ApplicationProductVersion) OrElse ApplicationProductVersion.Trim = "" Then Exit Sub
+        If IsActivated = False OrElse IsNothing(ApplicationProductVersion) OrElse ApplicationProductVersion.Trim = "" Then Exit Sub
         lsVersion = ApplicationProductVersion
         lsVersionFull = ApplicationProductVersion
         If lsVersion.EndsWith(StringResources.GetString(8994)) Then lsVersion = lsVersion.Substring(0, lsVersion.Length - 2)

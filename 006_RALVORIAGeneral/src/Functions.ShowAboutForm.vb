@@ -10,7 +10,7 @@ Partial Public Class RALVORIA_General_Functions
     Public Overridable Function ShowAboutForm(ByVal FormTitle As String, ByVal HeaderText As String, ByVal InfoText1 As String, ByVal InfoText2 As String, ByVal OKButtonText As String, ByVal Icon As Icon) As Boolean
         Dim lCursor As Cursor
         Dim lfAbout As AboutForm
-        If AppConfig.IsActivated = False Then Return False
+        If IsActivated = False Then Return False
         lCursor = Cursor.Current
         Cursor.Current = Cursors.Default
         ' DoEvents lets the default cursor appear before the form is built.

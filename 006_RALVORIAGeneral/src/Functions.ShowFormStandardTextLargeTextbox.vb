@@ -26,7 +26,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lfFiles() As FileInfo
         Dim lsDir As String
 
-        If AppConfig.IsActivated = False Then Return ShowFormStandardTextLargeTextbox_ResultCode.NOTACTIVATED
+        If IsActivated = False Then Return ShowFormStandardTextLargeTextbox_ResultCode.NOTACTIVATED
         If IsNothing(SoftwareName) OrElse SoftwareName.Trim = "" Then Return ShowFormStandardTextLargeTextbox_ResultCode.NoSoftwareName
         If IsNothing(ConfigurationFolder) OrElse ConfigurationFolder.Trim = "" Then Return ShowFormStandardTextLargeTextbox_ResultCode.NoConfigurationFolder
         If Not Directory.Exists(ConfigurationFolder) Then Return ShowFormStandardTextLargeTextbox_ResultCode.ConfigurationFolderDoesNotExist

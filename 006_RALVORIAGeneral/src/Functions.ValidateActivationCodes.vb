@@ -10,7 +10,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim i As Integer
         ' Returns False while the library is not activated, before the list is checked. An empty
         ' or missing list never validates.
-        If AppConfig.IsActivated = False Then Return False
+        If IsActivated = False Then Return False
         If IsNothing(AllowedActivationCodes) = True OrElse AllowedActivationCodes.Count <= 0 Then Return False
         If IsNothing(ActivationCode) = True Then ActivationCode = ""
         ' Comparison ignores case and surrounding spaces. Null entries are skipped, and a null

@@ -10,7 +10,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lbValid As Boolean
         Dim lsFormat As String
         Dim lsDate As String
-        If AppConfig.IsActivated = False Then Return ""
+        If IsActivated = False Then Return ""
         lsDate = ""
         lsFormat = ""
         Try

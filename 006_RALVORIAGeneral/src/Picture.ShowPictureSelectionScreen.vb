@@ -66,7 +66,7 @@ Partial Public Class RALVORIA_General_Functions
         lResult.Message = ""
         ' Cleared first, so every early return leaves no stale selection.
         SelectedPicture = ""
-        If AppConfig.IsActivated = False Then
+        If IsActivated = False Then
             lResult.Code = ShowPictureSelectionScreen_ResultCode.NotActivated
             If AppConfig.LogFileName <> "" Then ToLog(StringResources.GetString(5734))
             Return lResult

@@ -2,6 +2,8 @@ Imports System.Runtime.InteropServices.StructLayoutAttribute
 Imports System.Windows.Forms
 
 Public Class RALVORIA_General_Functions
+    ' Set by the code this instance was given (New, SetActivationCode); other instances keep theirs.
+    Private IsActivated As Boolean = False
 
     ''' <summary>
     ''' Opening the file in append mode and writing a start line proves it can be written. Only then

@@ -107,7 +107,7 @@ Namespace Applications
         <Fact>
         Public Sub ReadConfigurationFillsSettingsLevelsAndUsers()
             Dim lFunctions = Activated()
-            Dim lsConfig As String = AppState.DataFieldReader.ProperPath(msTemp)
+            Dim lsConfig As String = msTemp & Path.DirectorySeparatorChar
             File.WriteAllText(lsConfig & "Visual.xml.org", "<Visual />")
             File.WriteAllText(lsConfig & "Config.ini", "[Visual]" & vbCrLf & "CompanyName=Asbestbureau" & vbCrLf & "[EmailSettings]" & vbCrLf & "SMTP=localhost" & vbCrLf)
             File.WriteAllText(lsConfig & "Pm.xml.org", "<Pm>" &

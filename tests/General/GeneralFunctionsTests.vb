@@ -4,7 +4,8 @@ Imports System.Threading
 Imports RALVORIA.General
 Imports Xunit
 
-' The library keeps its activation in one shared state, so its tests must not run side by side.
+' The library keeps its log file and separators in one shared state, so its tests must not run
+' side by side.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Namespace General
@@ -34,32 +35,50 @@ Namespace General
         End Function
 
         <Fact>
-        Public Sub NotActivatedInstanceAnswersEmpty()
-            Dim lbOK As Boolean = True
-            Dim lFunctions As New RALVORIA_General_Functions("BORB5per4res6phrehuphaCRupha4", lbOK)
+        Public Sub InstancesOfTheLibrariesAreRefusedAndLeaveTheProgramsActivated()
+            Dim lFunctions = Activated()
+            Dim lbOK As Boolean
+            ' The applications library (004) and MelleRia (007) make their own, with their own codes.
+            Dim lApplications As New RALVORIA.Applications.RALVORIA_Applications_Functions("LogicNPSFGV4d5ft6yu78io05454dfghrad", lbOK, msTemp)
+            Dim lAlgemeen As New MelleRia.Algemeen With {.Activation = "Mimer"}
             Dim lsTexts() As String = {"", "Tekst"}
-            Assert.False(lbOK)
-            Assert.Equal("", lFunctions.GetField("a", 1))
-            Assert.Equal(" map ", lFunctions.ProperPath(" map "))
-            Assert.Equal(RALVORIA_General_Functions.CheckCommandline_ResultCode.NOTACTIVATED, lFunctions.CheckCommandline("x", "Test"))
-            Assert.Equal(RALVORIA_General_Functions.ReadWriteTranslationTable_ResultCode.NOTACTIVATED, lFunctions.ReadWriteTranslationTable(msTemp, "t.txt", lsTexts).Result)
+            Dim lRefused As RALVORIA_General_Functions = Activation.AppState.DataFieldReader
+            Assert.Equal("", lRefused.GetField("a|b", 1))
+            Assert.Equal(" map ", lAlgemeen.gsRALVORIAGeneral.ProperPath(" map "))
+            Assert.Equal(RALVORIA_General_Functions.CheckCommandline_ResultCode.NOTACTIVATED, lRefused.CheckCommandline("x", "Test"))
+            Assert.Equal(RALVORIA_General_Functions.ReadWriteTranslationTable_ResultCode.NOTACTIVATED, lRefused.ReadWriteTranslationTable(msTemp, "t.txt", lsTexts).Result)
+            Assert.Equal("b", lFunctions.GetField("a|b", 2))
         End Sub
 
         <Fact>
-        Public Sub GetFieldSplitsRecordOnSeparator()
-            Dim lsSep As String = StringResources.GetString(5036)
+        Public Sub RecordFieldsAreReadAndSet()
             Dim lFunctions = Activated()
-            Dim lsRecord As String = "12" & lsSep & " Dak " & lsSep & "Asbest"
-            Assert.Equal("Dak", lFunctions.GetField(lsRecord, 2))
-            Assert.Equal("Asbest", lFunctions.GetField(lsRecord, "3"))
-            Assert.Equal("", lFunctions.GetField(lsRecord, 4))
+            Dim lsRecord As String = "Piet de Vries| 0417 |piet@asbestlab.nl|0|"
+            Assert.Equal("Piet de Vries", lFunctions.GetField(lsRecord, 1))
+            Assert.Equal("0417", lFunctions.GetField(lsRecord, "2"))
+            Assert.Equal("piet@asbestlab.nl", lFunctions.GetField(lsRecord, 3))
+            Assert.Equal("", lFunctions.GetField(lsRecord, 9))
+            lFunctions.SetField(lsRecord, 2, "0418")
+            Assert.Equal("Piet de Vries|0418|piet@asbestlab.nl|0|", lsRecord)
+            ' A "|" in the value would split the field; a field past the end grows the record.
+            lFunctions.SetField(lsRecord, 6, "Oss|5042")
+            Assert.Equal("Piet de Vries|0418|piet@asbestlab.nl|0||Oss5042|", lsRecord)
         End Sub
 
         <Fact>
         Public Sub ProperPathTrimsAndAddsSeparator()
             Dim lFunctions = Activated()
-            Assert.Equal("C:\Projecten" & StringResources.GetString(5018), lFunctions.ProperPath("  C:\Projecten "))
+            Assert.Equal("C:\Projecten\", lFunctions.ProperPath("  C:\Projecten "))
+            Assert.Equal("C:\Projecten\", lFunctions.ProperPath("C:\Projecten\"))
             Assert.Equal("", lFunctions.ProperPath(Nothing))
+        End Sub
+
+        <Fact>
+        Public Sub SetTextReplacesMarkersAndShowsNumbersWhenAsked()
+            Dim lFunctions = Activated()
+            Assert.Equal("Postcode 5188 AB Oss" & Environment.NewLine & "Kerk straat", lFunctions.SetText(12, "Postcode 5188 AB Oss[CRLF]Kerk[SPACE]straat", "0"))
+            Assert.Equal("12", lFunctions.SetText(12, "Postcode 5188 AB Oss", "1"))
+            Assert.Equal("", lFunctions.SetText(12, " [Empty] ", "0"))
         End Sub
 
         <Fact>
@@ -80,40 +99,32 @@ Namespace General
 
         <Fact>
         Public Sub ArchiveDateIsYearMonthDay()
-            Dim ldToday As Date = Now.Date
-            Dim lsMonth As String = ldToday.Month.ToString
-            Dim lsDay As String = ldToday.Day.ToString
-            If lsMonth.Length < 2 Then lsMonth = StringResources.GetString(5078) & lsMonth
-            If lsDay.Length < 2 Then lsDay = StringResources.GetString(5084) & lsDay
-            Assert.Equal(ldToday.Year.ToString & lsMonth & lsDay, Activated().ArchiveDate())
+            Assert.Equal(Now.ToString("yyyyMMdd"), Activated().ArchiveDate())
         End Sub
 
         <Fact>
         Public Sub CheckCommandlineStripsOptions()
-            Dim lsCommandline As String = StringResources.GetString(8968) & " " & StringResources.GetString(8984) & " Project 12"
+            Dim lsCommandline As String = "-NR -VB Project 12"
             Dim lsNumbers As String = ""
             Dim lbPrepare As Boolean
             Assert.Equal(RALVORIA_General_Functions.CheckCommandline_ResultCode.OK, Activated().CheckCommandline(lsCommandline, "Test", lsNumbers, lbPrepare))
             Assert.Equal("Project 12", lsCommandline)
-            Assert.Equal(StringResources.GetString(8978), lsNumbers)
+            Assert.Equal("1", lsNumbers)
             Assert.True(lbPrepare)
         End Sub
 
         <Fact>
         Public Sub TranslationTableIsReadAndRewritten()
-            ' ProperPath ends the folder with the separator string, so the table lies under it.
-            Dim lsFolder As String = Path.Combine(msTemp, "cfg")
-            Dim lsTable As String = Path.DirectorySeparatorChar & "vertaling.txt"
-            Dim lsFile As String = lsFolder & StringResources.GetString(5018) & lsTable
+            ' A real folder, given without its separator.
+            Dim lsFolder As String = Path.Combine(msTemp, "vertaal")
+            Dim lsFile As String = Path.Combine(lsFolder, "vertaling.txt")
             Dim lsTexts() As String = {"", "Opslaan", "Sluiten"}
-            Directory.CreateDirectory(lsFolder & StringResources.GetString(5018))
-            File.WriteAllText(lsFile, "2" & StringResources.GetString(4964) & "Afsluiten")
-            Assert.Equal(RALVORIA_General_Functions.ReadWriteTranslationTable_ResultCode.OK, Activated().ReadWriteTranslationTable(lsFolder, lsTable, lsTexts).Result)
-            Assert.Equal("Opslaan", lsTexts(1))
-            Assert.EndsWith("Afsluiten", lsTexts(2))
-            Dim lsWritten As String = File.ReadAllText(lsFile)
-            Assert.StartsWith(StringResources.GetString(4970), lsWritten)
-            Assert.Contains("Opslaan", lsWritten)
+            Directory.CreateDirectory(lsFolder)
+            File.WriteAllText(lsFile, "'commentaar" & Environment.NewLine & "0002=Afsluiten = stoppen" & Environment.NewLine)
+            Assert.Equal(RALVORIA_General_Functions.ReadWriteTranslationTable_ResultCode.OK, Activated().ReadWriteTranslationTable(lsFolder, "vertaling.txt", lsTexts).Result)
+            Assert.Equal({"", "Opslaan", "Afsluiten = stoppen"}, lsTexts)
+            Assert.Contains("0001=Opslaan", File.ReadAllLines(lsFile))
+            Assert.Contains("0002=Afsluiten = stoppen", File.ReadAllLines(lsFile))
         End Sub
 
         <Fact>
@@ -144,11 +155,10 @@ Namespace General
         Public Sub FillComboBoxTakesFirstFieldFromLocalFile()
             Dim lsCentral As String = Path.Combine(msTemp, "centraal") & Path.DirectorySeparatorChar
             Dim lsLocal As String = Path.Combine(msTemp, "lokaal") & Path.DirectorySeparatorChar
-            Dim lsSep As String = StringResources.GetString(5036)
             Directory.CreateDirectory(lsCentral)
             Directory.CreateDirectory(lsLocal)
             File.WriteAllText(lsCentral & "keuzes.txt", "Centraal" & vbCrLf)
-            File.WriteAllText(lsLocal & "keuzes.txt", "Dakplaten" & lsSep & "1" & vbCrLf & vbCrLf & "Vloerzeil" & lsSep & "2" & vbCrLf)
+            File.WriteAllText(lsLocal & "keuzes.txt", "Dakplaten|1|" & vbCrLf & vbCrLf & "Vloerzeil|2|" & vbCrLf)
             Using lCombo As New ComboBox
                 lCombo.Items.Add("oud")
                 Activated().FillComboBoxSelectionsFromFile(lCombo, "keuzes.txt", lsCentral, lsLocal)

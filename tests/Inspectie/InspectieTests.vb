@@ -198,6 +198,39 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' The milestone menu of MileStones.ini, behind the milestones library's code (only the test passes
+        ''' it): a milestone already sent asks first; sent again, the export goes to the APEX library, which
+        ''' refuses the placeholder key that the program passes it (TEKST 3257), so nothing reaches the
+        ''' receiver folder and no 55-record is added.
+        ''' </summary>
+        <Fact>
+        Public Sub MilestoneExportAsksForOneSentAndGoesToTheAPEXLibraryWhichRefusesTheProgramsPlaceholderKey()
+            Dim lsOntvanger As String = msRoot & "ontvanger"
+            Directory.CreateDirectory(lsOntvanger)
+            File.WriteAllLines(gsDirConfigCentraal & "MileStones.ini", {"[SubMenu1]", "Name=Inventarisatie gereed", "Status=Gereed", "StatusCode=INVG", "[SubMenu2]", "Name=Rapport verstuurd", "Status=Verstuurd", "StatusCode=RAPV", "[Receiver]", "Folder1=" & lsOntvanger})
+            IniFileShowHide.WriteString("ShowTab", "Mijlpalen", "1")
+            gsFlagMileStones = "1"
+            Dim lbOK As Boolean
+            gsRALVORIAMilestones = New RALVORIA.Applications.RALVORIA_Milestones_Functions("LogicNPSFGV4d5ft6yu78io05454dfghrad", lbOK, gsDirConfigCentraal)
+            Bewerk(MaakProject("MIJL1"), Sub(f)
+                                             Dim loItems = f.mnMijlpalenExport.DropDownItems.Cast(Of ToolStripItem).ToList
+                                             Assert.Equal({"Inventarisatie gereed", "Rapport verstuurd"}, loItems.Select(Function(i) i.Text))
+                                             giNrMileStonesExported = 1
+                                             gsMileStonesExported = {"", "55|01-02-2024 10:00|Verstuurd|RAPV|MIJL1_APEX.xml|||||"}
+                                             Antwoorden.Enqueue(DialogResult.No)
+                                             loItems(1).PerformClick()
+                                             Assert.Contains(Meldingen, Function(m) m.Contains("'RAPV'"))
+                                             Meldingen.Clear()
+                                             Antwoorden.Enqueue(DialogResult.Yes)
+                                             loItems(1).PerformClick()
+                                             Assert.True(f.Enabled)
+                                         End Sub)
+            Assert.Contains(TEKST(3257), Meldingen)
+            Assert.Empty(Directory.GetFiles(lsOntvanger))
+            Assert.Equal(1, giNrMileStonesExported)
+        End Sub
+
+        ''' <summary>
         ''' A new project written by the program (SchrijfASB) in the projects folder and listed in
         ''' the project database: one room "Kelder" with one source "Vloerzeil". Returns the .ASB file.
         ''' </summary>

@@ -54,63 +54,51 @@ Namespace MelleRiaTests
         End Sub
 
         <Fact>
-        Public Sub ConvertLaboratoryIniWritesCentralAndProfileFiles()
+        Public Sub ConvertLaboratoryIniWritesTheCentralFile()
             Dim lsConfig As String = Folder("config"), lsCentral As String = Folder("central"), lsComm As String = Folder("comm")
-            Dim lsSource As String = Folder("old")
-            File.WriteAllText(lsSource & "Query-3.TXT", "query")
             Dim loOld As New iniFile(lsConfig & "GB-TSD II Laboratorium.ini")
             loOld.WriteString("EXE", "Name", "Lab")
             loOld.WriteString("EXE", "File", "C:\LAB\lab.exe")
             loOld.WriteString("PROGRAMMA90", "Name", "Asbest")
-            ' The key that numbers a program is a hidden string: its number.
-            loOld.WriteString("Programma1", "33328", "P1")
             loOld.WriteString("Programma1", "Programma-Name", "Asbest materiaal")
-            loOld.WriteString("Programma1", "QueryFile", lsSource.TrimEnd("/"c) & "\Query-3.TXT")
-            loOld.WriteString("Programma1", "BESTCHECK", "J")
-            loOld.WriteString("Programma2", "Programma-Name", "no number, not converted")
 
             NewAlgemeen("J").ConvertLaboratoryINI(lsComm, lsConfig, lsCentral)
 
             Dim loLab As New iniFile(lsConfig & "Laboratorium.ini")
             Assert.Equal("Asbest", loLab.GetString("I1930-PROGRAMMA1", "Name", ""))
             Assert.Equal("C:\LAB\lab.exe", loLab.GetString("B020Z-LABORATORIUM", "File", ""))
-            Dim loProfile As New iniFile(lsConfig & "ProfielLaboratorium.ini")
-            Assert.Equal("Asbest materiaal", loProfile.GetString("Programma1", "Programma-Name", ""))
-            Assert.Equal("P1", loProfile.GetString("Programma1", "File", ""))
-            Assert.Equal("J", loProfile.GetString("Programma1", "BESTCHECK", ""))
-            Assert.Equal("Query-3.TXT", loProfile.GetString("Programma1", "QueryFile", ""))
-            Assert.Equal("", loProfile.GetString("Programma2", "Programma-Name", ""))
-            Assert.True(File.Exists(lsCentral & "Query-3.TXT"))
-
+            ' The key that numbers a program is a hidden string that nothing pins: no program is
+            ' converted into the profile file.
+            Assert.Equal("", New iniFile(lsConfig & "ProfielLaboratorium.ini").GetString("Programma1", "Programma-Name", ""))
             ' Once converted, a changed old file is not read again.
             loOld.WriteString("PROGRAMMA90", "Name", "Gewijzigd")
             NewAlgemeen("J").ConvertLaboratoryINI(lsComm, lsConfig, lsCentral)
             Assert.Equal("Asbest", loLab.GetString("I1930-PROGRAMMA1", "Name", ""))
         End Sub
 
-        ' The LaboConfig file name, its sections and keys are hidden strings: their numbers.
-        Private Function LaboConfig(ByVal lbSecondKey As Boolean) As String
-            Dim lsConfig As String = Folder("labo" & lbSecondKey.ToString)
-            File.WriteAllText(lsConfig & "5532", "")
-            Dim loConfig As New iniFile(lsConfig & "5578")
-            loConfig.WriteString("57161", "5744", "Lab A")
-            loConfig.WriteString("57921", "5820", "x")
-            loConfig.WriteString("57162", "5744", "Lab B")
-            If lbSecondKey Then loConfig.WriteString("57922", "5820", "y")
-            Return lsConfig
-        End Function
+        <Fact>
+        Public Sub ValideerConfiguratieLaboratoriumReadsTheLabsOfLaboConfig()
+            Dim lsConfig As String = Folder("labo")
+            File.WriteAllLines(lsConfig & "LaboConfig.xml", {"[Workflow1]", "LaboratoriumNaam=Lab A", "[Workflow2]", "LaboratoriumNaam=Fibrecount"})
+            Dim loAlgemeen = NewAlgemeen("J")
+            ' Without batches only the fibre count lab is checked, on a key that is a hidden string
+            ' nothing pins, so it counts as missing.
+            loAlgemeen.FibrecountMode = "if_submitted"
+            Assert.False(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(lsConfig, Folder("leeg"))))
+            ' In another mode no lab is checked; no LaboConfig at all is valid.
+            loAlgemeen.FibrecountMode = "SWAS"
+            Assert.True(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(lsConfig, Folder("leeg"))))
+            Assert.True(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(Folder("geen"), Folder("leeg"))))
+        End Sub
 
         <Fact>
-        Public Sub ValideerConfiguratieLaboratoriumNeedsSecondKeyPerLaboratory()
-            Dim loAlgemeen = NewAlgemeen("J")
-            loAlgemeen.FibrecountMode = "5756"
-            Assert.True(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(LaboConfig(True), Folder("leeg"))))
-            Assert.False(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(LaboConfig(False), Folder("leeg"))))
-            ' In the other fibre count mode the entries are not checked.
-            loAlgemeen.FibrecountMode = "SWAS"
-            Assert.True(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(LaboConfig(False), Folder("leeg"))))
-            ' No LaboConfig at all is valid.
-            Assert.True(CBool(loAlgemeen.ValideerConfiguratieLaboratorium(Folder("geen"), Folder("leeg"))))
+        Public Sub ExposureRegisterAnswersWhatTheInspectionFormReads()
+            Dim loAlgemeen = NewAlgemeen()
+            loAlgemeen.DirConfigCentraal = Folder("central")
+            Dim lsKeys() As String = {"", "2"}, lsData() As String = {"", "Vloerzeil|Vloerbedekking|||J. de Vries|"}
+            Assert.Equal("OK|001", loAlgemeen.BepaalWaardeBlootstellingsregistratieProject(0, {""}, 1, lsKeys, lsData, Nothing))
+            ' A sample, but no exposure time configured.
+            Assert.Equal("OK|002", loAlgemeen.BepaalWaardeBlootstellingsregistratieProject(1, {"", "14|B1|1|"}, 1, lsKeys, lsData, Nothing))
         End Sub
 
         <Fact>

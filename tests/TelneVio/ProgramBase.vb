@@ -151,9 +151,6 @@ Namespace TelneVioTests
             gsRALVORIAGraphicsMarkerPlusGeneral = Nothing
             dbSetConnection(gsDirDatabase & gsProjectDatabase)
             Meldingen.Clear()
-            ' 006's activation is process-wide, and each library that makes its own instance with
-            ' its own code ends it: the test's code again, last.
-            gsRALVORIAGeneral.SetActivationCode("ACTIVATION-CODE-PLACEHOLDER", lbOK)
 
             NieuweFormulieren()
         End Sub
