@@ -463,6 +463,7 @@ Partial Public Class Configuratie
             Next
         End If
         txtInspecteur.Text = Opstarten.gsNickName 'laatste gebruiktte naam
+        VulLijstInspecteurs()
         'Hier de inspecteurs toevoegen die default moeten worden afgedrukt op rapport bij Naam projectleider
         With Me.chlbInspecteurDefault
             .Items.Clear()

@@ -196,8 +196,74 @@ Partial Public Class Configuratie
 
     End Sub
 
-    Private Sub lstInspecteurs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' The inspectors of INSPECTEURS.DAT, then an entry for a new one.
+    ''' </summary>
+    Private Sub VulLijstInspecteurs()
+        lstInspecteurs.Items.Clear()
+        For i As Integer = 1 To giNrInspecteurs
+            lstInspecteurs.Items.Add(gsInspecteurs(i))
+        Next
+        lstInspecteurs.Items.Add("<Nieuw>")
+    End Sub
 
+    ''' <summary>
+    ''' The picked inspector (its number in the list, one past the last for a new one, kept in
+    ''' lblInspecteursDefModus) is shown in the inspector panel; the rest of the form waits.
+    ''' </summary>
+    Private Sub lstInspecteurs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstInspecteurs.SelectedIndexChanged
+        If lstInspecteurs.SelectedIndex < 0 Then Exit Sub
+        Dim liIndex As Integer = lstInspecteurs.SelectedIndex + 1
+        lblInspecteursDefModus.Text = liIndex.ToString
+        txtInsp1.Text = If(liIndex <= giNrInspecteurs, gsInspecteurs(liIndex), "")
+        txtInsp7.Text = If(liIndex <= giNrInspecteurs, gsInspecteursEmail(liIndex), "")
+        With frmInspecteurs
+            .Left = (Me.Width - .Width) / 2
+            .Top = (Me.Height - .Height) / 2
+            .Visible = True
+            .BringToFront()
+        End With
+        Me.TabControl1.Enabled = False
+        Me.btnOK.Enabled = False
+        Me.btnCancel.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Stores the inspector as a "name|number|e-mail|out of service" line of INSPECTEURS.DAT (a new
+    ''' one gets its place in the list as number and is in service), then the lists are read
+    ''' again. A name is required.
+    ''' </summary>
+    Private Sub btnInspecteurSubOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInspecteurSubOK.Click
+        If txtInsp1.Text.Trim = "" Then
+            MsgBox(TEKST(229), MsgBoxStyle.Information, gsSoftwareNaam)
+            Exit Sub
+        End If
+        Dim liIndex As Integer = CInt(lblInspecteursDefModus.Text)
+        Dim lsRegels As New List(Of String)
+        For i As Integer = 1 To giNrInspecteurs
+            lsRegels.Add(gsInspecteurs(i) & "|" & gsInspecteursNummer(i) & "|" & gsInspecteursEmail(i) & "|" & gsInspecteursUitDienst(i))
+        Next
+        Dim lsRegel As String = txtInsp1.Text.Trim & "|" & If(liIndex <= giNrInspecteurs, gsInspecteursNummer(liIndex), liIndex.ToString) & "|" & txtInsp7.Text.Trim & "|" & If(liIndex <= giNrInspecteurs, gsInspecteursUitDienst(liIndex), "0")
+        If liIndex <= giNrInspecteurs Then lsRegels(liIndex - 1) = lsRegel Else lsRegels.Add(lsRegel)
+        Try
+            IO.File.WriteAllText(CheckCfgMap("INSPECTEURS.DAT"), String.Join(vbCrLf, lsRegels) & vbCrLf, System.Text.Encoding.Default)
+        Catch ex As Exception
+            MsgBox(TEKST(2997), MsgBoxStyle.Information, gsSoftwareNaam)
+            Exit Sub
+        End Try
+        ReadLijsten()
+        frmHoofdmenu.SetMenusKlaarzetten()
+        VulLijstInspecteurs()
+        btnInspecteurSubQuit_Click(sender, e)
+    End Sub
+
+    Private Sub btnInspecteurSubQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInspecteurSubQuit.Click
+        Me.TabControl1.Enabled = True
+        Me.btnOK.Enabled = True
+        Me.btnCancel.Enabled = True
+        Me.frmInspecteurs.Visible = False
+        ' So that picking the same inspector again shows the panel again.
+        lstInspecteurs.SelectedIndex = -1
     End Sub
 
     Private Sub TextBoxNumbers_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtApexImportPPCPort.KeyPress, txtApexImportTimeOutAccept.KeyPress, txtTimeOutAccept.KeyPress

@@ -296,6 +296,7 @@ Partial Class Configuratie
         Me.lblMonsterInvoer2 = New System.Windows.Forms.Label()
         Me.tabInspecteurs = New System.Windows.Forms.TabPage()
         Me.chlbInspecteurDefault = New System.Windows.Forms.CheckedListBox()
+        Me.lstInspecteurs = New System.Windows.Forms.ListBox()
         Me.txtProjEmail = New System.Windows.Forms.TextBox()
         Me.txtProjTelefoon = New System.Windows.Forms.TextBox()
         Me.txtProjNaam = New System.Windows.Forms.TextBox()

@@ -943,6 +943,7 @@ Partial Class Configuratie
         '
         tabInspecteurs.AutoScroll = True
         tabInspecteurs.Controls.Add(chlbInspecteurDefault)
+        tabInspecteurs.Controls.Add(lstInspecteurs)
         tabInspecteurs.Controls.Add(txtProjEmail)
         tabInspecteurs.Controls.Add(txtProjTelefoon)
         tabInspecteurs.Controls.Add(txtProjNaam)
@@ -969,6 +970,13 @@ Partial Class Configuratie
         tabInspecteurs.TabIndex = 11
         tabInspecteurs.Text = "DIA's"
         tabInspecteurs.UseVisualStyleBackColor = True
+        '
+        'lstInspecteurs
+        '
+        lstInspecteurs.Location = New System.Drawing.Point(9, 56)
+        lstInspecteurs.Name = "lstInspecteurs"
+        lstInspecteurs.Size = New Size(157, 92)
+        lstInspecteurs.TabIndex = 12
         '
         'chlbInspecteurDefault
         '

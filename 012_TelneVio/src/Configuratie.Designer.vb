@@ -6,6 +6,7 @@ Partial Class Configuratie
     Friend WithEvents FocusTimer As System.Windows.Forms.Timer
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents frmInspecteurs As System.Windows.Forms.Panel
+    Friend WithEvents lstInspecteurs As System.Windows.Forms.ListBox
     Friend WithEvents btnInspecteurSubQuit As System.Windows.Forms.Button
     Friend WithEvents btnInspecteurSubOK As System.Windows.Forms.Button
     Friend WithEvents lblInspecteur1 As System.Windows.Forms.Label

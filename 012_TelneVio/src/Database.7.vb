@@ -178,8 +178,9 @@ Einde:
                     For check As Integer = 0 To lsFilesDatabase.Length - 1
                         ' Matching uses the file name only and ignores case. A file with the same
                         ' name in another folder counts as already registered. Empty entries
-                        ' compare as "".
-                        If (lsFilesDatabase(check).ToLower.Substring(lsFilesDatabase(check).LastIndexOf("\") + 1) = PathAsb.ToLower.Substring(PathAsb.LastIndexOf("\") + 1)) Then
+                        ' compare as "". The folder listing and the database may write either
+                        ' path separator.
+                        If Path.GetFileName(lsFilesDatabase(check)).ToLower = Path.GetFileName(PathAsb).ToLower Then
                             FlagNotInDB = False
                             Exit For
                         End If
@@ -194,8 +195,8 @@ Einde:
                     End If
                     If FlagNotInDB Then
                         Dim lsPath = lfFiles(Item).ToString
-                        Dim lsName = lsPath.Substring(lsPath.LastIndexOf("\") + 1)
-                        Dim lsFolder = lsPath.Substring(0, lsPath.LastIndexOf("\") + 1)
+                        Dim lsName = Path.GetFileName(lsPath)
+                        Dim lsFolder = Path.GetDirectoryName(lsPath)
                         Dim lsLines As String()
                         lsLines = Nothing
                         Try

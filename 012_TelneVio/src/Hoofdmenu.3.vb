@@ -48,14 +48,16 @@ Partial Public Class Hoofdmenu
 
 
     ''' <summary>
-    ''' Fills both project lists, sets the menus of the tab shown and, for a project named at the
-    ''' start (mode "1" open, mode "2" new), goes on with it once the window is shown.
+    ''' Fills both project lists, sets the menus of the tab shown, then those of the licence flags
+    ''' and ShowHide.ini and, for a project named at the start (mode "1" open, mode "2" new), goes
+    ''' on with it once the window is shown.
     ''' </summary>
     Private Sub Hoofdmenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvProjects, "0", "")
         LoadDbItems(gsDirDatabase & gsProjectDatabase, "", grdvInventarisatiesArchief, "1", "")
         tabSelectieProjecten_SelectedIndexChanged(sender, e)
         grdvInventarisaties_Click(sender, e)
+        SetControlsMainForm()
     End Sub
 
     Private Sub Hoofdmenu_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
@@ -177,6 +179,8 @@ Partial Public Class Hoofdmenu
         gsDirArchiefLocatieAktueel = ""
         gsASBFilenaam = lsNieuwDir & lsNieuwFile
         SchrijfASB(gsASBFilenaam, "OPSLAANDOORGAAN", "")
+        ' SchrijfASB leaves the file locked; the main window holds no project open.
+        LockAsbFile("UNLOCK", gsASBFilenaam)
         AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase)
         LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, grdvProjects, "0", "")
         Call grdvInventarisaties_Click(sender, e)
@@ -307,6 +311,10 @@ Partial Public Class Hoofdmenu
         Dim liStatus As Short
         Call EmptyGlobalVariables(False)
         Call READASBASC(liStatus, lsNieuwDir & lsFile, False)
+        ' A conversion save while reading locks the file.
+        LockAsbFile("UNLOCK", lsNieuwDir & lsFile)
+        ' An unread project (READASBASC said why) leaves its record as it was.
+        If liStatus <> 0 Then Exit Sub
         gsProjnaam = lsNaam
         gsDirProjectAktueel = lsNieuwDir
         ChangeRecordOfProjectDatabase(gsDirDatabase & gsProjectDatabase, "0", "")

@@ -432,6 +432,26 @@ EndProgress:
 
     End Sub
 
+    ''' <summary>
+    ''' The items 1-35 of the three klaarzetten menus (projects, configuration, program) take the
+    ''' names of the inspectors in service, in the order of INSPECTEURS.DAT; the rest are
+    ''' "###Hidden" and not shown. "Alle" takes the text that mnKlaarzettenConfig compares.
+    ''' </summary>
+    Public Sub SetMenusKlaarzetten()
+        mnKlaarzettenConfigAlle.Text = TEKST(3000)
+        mnKlaarzettenProgramAlle.Text = TEKST(3000)
+        Dim lsNamen As New List(Of String)
+        For i As Integer = 1 To giNrInspecteurs
+            If gsInspecteursUitDienst(i) <> "1" Then lsNamen.Add(gsInspecteurs(i))
+        Next
+        For n As Integer = 1 To 35
+            For Each lvItem As ToolStripItem In {mnProjectKlaarzettenVoorVerzending.DropDownItems("mnKlaarzetten" & n), mnConfiguratieKlaarzettenVoorVerzending.DropDownItems("mnKlaarzettenConfig" & n), mnProgrammaKlaarzettenVoorVerzending.DropDownItems("mnKlaarzettenProgram" & n)}
+                lvItem.Text = If(n <= lsNamen.Count, lsNamen(n - 1), "###Hidden")
+                lvItem.Visible = n <= lsNamen.Count
+            Next
+        Next
+    End Sub
+
 #End Region
 
     ''' <summary>

@@ -127,6 +127,13 @@ Partial Public Class Hoofdmenu
           If bGevonden = True Then
             If Not CheckNewProjectName(sNewProjectName, gsDirProjectAktueel, True) Then bGevonden = False
           End If
+          ' A code cleaned of characters a file name can't hold also names the folder: the dialog
+          ' builds the folder from the code it shows.
+          If bGevonden = True AndAlso sNewProjectName <> .txtNaamproject.Text.Trim Then
+            .txtNaamproject.Text = sNewProjectName
+            gsDirProjectAktueel = .txtLocatieOpslag.Text
+            IO.Directory.CreateDirectory(gsDirProjectAktueel)
+          End If
           ' This is set on every pass, and it stays empty unless preparation mode uses alternative
           ' location mode 2.
           gsDirArchiefLocatieAktueel = sOpslaglocatieAlternatief

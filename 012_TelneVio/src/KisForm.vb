@@ -67,12 +67,12 @@ Public Class KisForm
             If grdKlanten.Rows.Count > 0 Then
                 For j = 1 To grdKlanten.Rows.Count
                     If lsTypeKlant = "KN|" Then
-                        If Trim(grdKlanten.Rows(j - 1).Cells("Bedrijf").Value.ToString) = Trim(lsKlantNaam.ToLower) Then
+                        If Trim(grdKlanten.Rows(j - 1).Cells("Bedrijf").Value.ToString.ToLower) = Trim(lsKlantNaam.ToLower) Then
                             i = j - 1
                             Exit For
                         End If
                     ElseIf lsTypeKlant = "LN|" Then
-                        If Trim(grdKlanten.Rows(j - 1).Cells("Correspondentie_adres").Value.ToString) = Trim(lsKlantNaam.ToLower) Then
+                        If Trim(grdKlanten.Rows(j - 1).Cells("Correspondentie_adres").Value.ToString.ToLower) = Trim(lsKlantNaam.ToLower) Then
                             i = j - 1
                             Exit For
                         End If
@@ -82,6 +82,8 @@ Public Class KisForm
         End If
         ToDump("KisForm Load LASTKLANTNUMMER UIT")
 
+        ' An empty register has no row to select.
+        If grdKlanten.Rows.Count = 0 Then Exit Sub
         grdKlanten.Rows(i).Selected = True
         ' LoadDbKIS binds and formats frmKis.grdKlanten, so the selection is set there as well.
         frmKis.grdKlanten.Rows(i).Selected = True
@@ -492,6 +494,8 @@ Verdergaan1:
                 If dWidth < 0 Then
                     dWidth = 200
                 End If
+                ' .NET takes the minimum for a smaller width; Mono refuses it.
+                If dWidth < col.MinimumWidth Then dWidth = col.MinimumWidth
                 col.Width = dWidth
                 col = Nothing
             Next
@@ -606,6 +610,8 @@ Afronden:
 
     Private Sub btnExitSave_Click(sender As Object, e As EventArgs) Handles btnExitSave.Click, tstrpClose.Click
         gsKisResult = "EXITSAVE"
+        ' The chosen client is the one KisForm_Load selects next time.
+        If Not IsNothing(grdKlanten.CurrentRow) Then LASTKLANTNUMMER = "KN|" & CStr(grdKlanten.CurrentRow.Cells("Bedrijf").Value)
         Close()
     End Sub
 

@@ -32,7 +32,8 @@ Module KisModule
         gsKISTabelnaam = oIniFile.GetString("KIS", "Tabel", "Relaties")
         gsKISVeldenTonen = oIniFile.GetString("KIS", "VeldenTonen", "")
         gsKISVeldenNamen = oIniFile.GetString("KIS", "VeldenNamen", "ID_Relatie|Klantnummer|Crediteurnummer|Bedrijf|Correspondentie_adres|Postcode|Plaats|Telefoon_Bedrijf|Fax_Bedrijf|Land|Rechtspersoon|Initialen|Voorvoegsel|Achternaam|Geslacht|Afdeling")
-        gsKISVeldenBreedte = oIniFile.GetString("KIS", "VeldenBreedte", "")
+        ' Percentages of the columns that KisForm shows by default (1, 3, 4, 6 and 13).
+        gsKISVeldenBreedte = oIniFile.GetString("KIS", "VeldenBreedte", "0|15|0|30|25|0|15|0|0|0|0|0|0|15")
 
         If File.Exists(gsKISDatabase) Then
             KISMODE = 1

@@ -130,6 +130,11 @@ Partial Module Opstarten
             End Try
 
             gsDirRALVORIAServerConfig = ProperPath(IniFileVelsaviaIni.GetAppSetting("Directories", "RALVORIAServerConfig", ""))
+            ' The inspectors' communication folders (one subfolder per name) that klaarzetten
+            ' fills; its menus are offered only when it is set.
+            gsDirRALVORIAServerInspectors = ProperPath(IniFileVelsaviaIni.GetAppSetting("Directories", "RALVORIAServerInspectors", ""))
+            gbmnProjectKlaarzettenVoorVerzending = gsDirRALVORIAServerInspectors <> ""
+            gbmnProjectKlaarzettenConfigprogram = gbmnProjectKlaarzettenVoorVerzending
             gsDirUitwisselmapFotos = ProperPath(IniFileVelsaviaIni.GetAppSetting("Directories", "UitwisselmapFotos", ""))
 
             gsButtonFotosNietTonen = IniFileVelsaviaIni.GetAppSetting("General", "ButtonFotosNietTonen", "0")
@@ -325,6 +330,7 @@ Partial Module Opstarten
             IniFileVelsaviaIni.WriteString("Directories", "Database", gsDirDatabase)
             IniFileVelsaviaIni.WriteString("Directories", "SendReceive", gsDirCommunicatie)
             IniFileVelsaviaIni.WriteString("Directories", "RALVORIAServerConfig", gsDirRALVORIAServerConfig)
+            IniFileVelsaviaIni.WriteString("Directories", "RALVORIAServerInspectors", gsDirRALVORIAServerInspectors)
             IniFileVelsaviaIni.WriteString("Directories", "UitwisselmapFotos", gsDirUitwisselmapFotos)
             IniFileVelsaviaIni.WriteString("General", "ButtonFotosNietTonen", gsButtonFotosNietTonen)
 

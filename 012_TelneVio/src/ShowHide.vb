@@ -67,6 +67,7 @@ Partial Module ShowHide
         If Not gbmnProjectKlaarzettenVoorVerzending Then
             frmHoofdmenu.mnProjectKlaarzettenVoorVerzending.Visible = False
         End If
+        frmHoofdmenu.SetMenusKlaarzetten()
 
         'Configuratie LAVS Koppeling
         Call gsRALVORIAAlgemeen.SetMenuCommon("ConfiguratieLAVSKoppeling", gsShowHideMenusDefault(8), frmHoofdmenu.mnLAVSConfiguratie)

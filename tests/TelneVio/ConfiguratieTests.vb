@@ -35,6 +35,65 @@ Namespace TelneVioTests
             Assert.Equal({"smtp.example.nl", "2525", "Asbest Advies Ede"}, lsGelezen)
         End Sub
 
+        ''' <summary>
+        ''' A new inspector (the last entry of the list) is refused without a name; with one it is
+        ''' a line of INSPECTEURS.DAT and an item of the klaarzetten menus.
+        ''' </summary>
+        <Fact>
+        Public Sub InspectorAddedIsStoredAndInTheMenus()
+            WhenShown(Of Configuratie)(Sub(loForm)
+                                           loForm.lstInspecteurs.SelectedIndex = loForm.lstInspecteurs.Items.Count - 1
+                                           loForm.btnInspecteurSubOK.PerformClick()
+                                           loForm.txtInsp1.Text = "P. Jansen"
+                                           loForm.txtInsp7.Text = "p.jansen@example.org"
+                                           loForm.btnInspecteurSubOK.PerformClick()
+                                           loForm.btnOK.PerformClick()
+                                       End Sub)
+            Kies(Hoofdmenu(), "mnConfigConfiguratie")
+
+            Assert.Equal({TEKST(229)}, Meldingen)
+            Assert.Equal({"J. de Vries|1|j.devries@example.org|0", "P. Jansen|2|p.jansen@example.org|0"}, File.ReadAllLines(msRoot & "INSPECTEURS.DAT"))
+            Assert.Equal("P. Jansen", frmHoofdmenu.mnConfiguratieKlaarzettenVoorVerzending.DropDownItems("mnKlaarzettenConfig2").Text)
+        End Sub
+
+        ''' <summary>
+        ''' The client register opens from the configuration; clients added there are listed, and
+        ''' the one chosen is selected when it opens again.
+        ''' </summary>
+        <Fact>
+        Public Sub ClientsAddedInTheRegisterAreOffered()
+            Dim lsKlanten() As String = Nothing, lsGekozen As String = Nothing
+            WhenShown(Of Configuratie)(Sub(loConfig)
+                                           loConfig.TabControl1.SelectedTab = loConfig.TabDiversen
+                                           WhenShown(Of KisForm)(Sub(loKis)
+                                                                     For Each lsBedrijf As String In {"Bouwbedrijf De Wit", "Sloopbedrijf Ede"}
+                                                                         WhenShown(Of KisModify)(Sub(loForm)
+                                                                                                     loForm.BedrijfTextBox.Text = lsBedrijf
+                                                                                                     loForm.Correspondentie_adresTextBox.Text = "Markt 1"
+                                                                                                     loForm.PlaatsTextBox.Text = "Ede"
+                                                                                                     loForm.btnOK.PerformClick()
+                                                                                                 End Sub)
+                                                                         Kies(loKis, "tstrpMnAdd")
+                                                                     Next
+                                                                     lsKlanten = loKis.grdKlanten.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Bedrijf").Value)).ToArray
+                                                                     loKis.grdKlanten.CurrentCell = loKis.grdKlanten.Rows(1).Cells(1)
+                                                                     Kies(loKis, "tstrpClose")
+                                                                 End Sub)
+                                           loConfig.btnKIS2.PerformClick()
+                                           WhenShown(Of KisForm)(Sub(loKis)
+                                                                     lsGekozen = CStr(loKis.grdKlanten.CurrentRow.Cells("Bedrijf").Value)
+                                                                     Kies(loKis, "tstrpMnQuit")
+                                                                 End Sub)
+                                           loConfig.btnKIS2.PerformClick()
+                                           loConfig.btnOK.PerformClick()
+                                       End Sub)
+            Kies(Hoofdmenu(), "mnConfigConfiguratie")
+
+            Assert.Equal({"Bouwbedrijf De Wit", "Sloopbedrijf Ede"}, lsKlanten)
+            Assert.Equal("Sloopbedrijf Ede", lsGekozen)
+            Assert.Empty(Meldingen)
+        End Sub
+
     End Class
 
 End Namespace

@@ -46,6 +46,13 @@ Namespace TelneVioTests
         End Sub
 
         <Fact>
+        Public Sub NewProjectFolderTakesTheCleanedCode()
+            NieuwProject("ASB/2025:7")
+            Assert.Equal({"ASB20257"}, Codes(frmHoofdmenu.grdvProjects))
+            Assert.EndsWith("ASB20257\", CStr(frmHoofdmenu.grdvProjects.Rows(0).Cells("AsbFileLocation").Value))
+        End Sub
+
+        <Fact>
         Public Sub OpenProjectShowsItInTheInspectionForm()
             NieuwProject("P-2024-020")
             Dim lsProject As String = "", lsOpdrachtgever As String = "", lsStraat As String = ""
@@ -93,7 +100,11 @@ Namespace TelneVioTests
             Kies(frmHoofdmenu, "mnProjectDeArchiveren")
             Assert.Equal({"P-2024-040"}, Codes(frmHoofdmenu.grdvProjects))
             Assert.Empty(Codes(frmHoofdmenu.grdvInventarisatiesArchief))
-            Assert.Equal(2, Meldingen.Count)
+            Assert.Equal({TEKST(214) & " 'P-2024-040' " & TEKST(215), TEKST(214) & " 'P-2024-040' " & TEKST(2227)}, Meldingen)
+            ' The project went to the archive and back with its data and file in place.
+            Dim loRij As DataGridViewRow = frmHoofdmenu.grdvProjects.Rows(0)
+            Assert.Equal("Gemeente Ede", loRij.Cells("Opdrachtgever").Value)
+            Assert.True(File.Exists(CStr(loRij.Cells("AsbFileLocation").Value) & CStr(loRij.Cells("AsbFile").Value)))
         End Sub
 
         <Fact>
@@ -110,6 +121,58 @@ Namespace TelneVioTests
             Assert.Empty(Codes(frmHoofdmenu.grdvProjects))
             Assert.Empty(Codes(frmHoofdmenu.grdvInventarisatiesArchief))
             Assert.False(File.Exists(lsMap & "P-2024-050.ASB"))
+        End Sub
+
+        <Fact>
+        Public Sub OverviewRebuildAddsNoProjectItLists()
+            NieuwProject("P-2024-060")
+            Kies(frmHoofdmenu, "mnFileOverzichtControleren")
+            Assert.Equal({"P-2024-060"}, Codes(frmHoofdmenu.grdvProjects))
+            Assert.Equal({TEKST(221)}, Meldingen)
+        End Sub
+
+        <Fact>
+        Public Sub MovedProjectIsListedAtItsNewFolder()
+            NieuwProject("P-2024-069")
+            WhenShown(Of InputbNewProject)(Sub(loForm)
+                                               loForm.txtNaamproject.Text = "P-2024-070"
+                                               loForm.btnOK.PerformClick()
+                                           End Sub)
+            Kies(frmHoofdmenu, "mnProjectKopieren")
+            Dim lsNieuw As String = msRoot & "verplaatst"
+            ' The folder dialog (Mono's CommonDialog form) answers OK with the new folder.
+            Dim lTimer As New Timer With {.Interval = 100}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim loDialoog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm")
+                                        If loDialoog Is Nothing Then Exit Sub
+                                        lTimer.Dispose()
+                                        frmHoofdmenu.FolderBrowserDialog1.SelectedPath = lsNieuw
+                                        loDialoog.DialogResult = DialogResult.OK
+                                    End Sub
+            lTimer.Start()
+            Kies(frmHoofdmenu, "mnProjectmapVerplaatsen")
+
+            Assert.Empty(Meldingen)
+            Dim loRij As DataGridViewRow = frmHoofdmenu.grdvProjects.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ProjectCode").Value) = "P-2024-070")
+            Assert.Equal(ProperPath(lsNieuw), loRij.Cells("AsbFileLocation").Value)
+            Assert.True(File.Exists(lsNieuw & "/P-2024-070.ASB"))
+        End Sub
+
+        ''' <summary>
+        ''' A project made ready for an inspector of INSPECTEURS.DAT (its item of the menu) lands in
+        ''' that inspector's folder of the configured inspectors' folder and is recorded as sent.
+        ''' </summary>
+        <Fact>
+        Public Sub KlaarzettenPutsTheProjectInTheInspectorsFolder()
+            IniFileVelsaviaIni.WriteString("Directories", "RALVORIAServerInspectors", msRoot & "inspecteurs")
+            ReadIni("START")
+            NieuwProject("P-2024-080")
+            Assert.Equal("J. de Vries", frmHoofdmenu.mnProjectKlaarzettenVoorVerzending.DropDownItems("mnKlaarzetten1").Text)
+
+            Kies(frmHoofdmenu, "mnKlaarzetten1")
+
+            Assert.True(File.Exists(msRoot & "inspecteurs/J. de Vries/VelsaviaCE/P-2024-080.ASB"))
+            Assert.Equal("J. de Vries", frmHoofdmenu.grdvProjects.Rows(0).Cells("VerzondenAan").Value)
         End Sub
 
         ''' <summary>
