@@ -92,20 +92,50 @@ Partial Public Class RALVORIA_Reporting_Functions
         If Not File.Exists(lsScript) Then Return Result(ASB2APRFile_ResultCode.ScriptFileCannotBeOpened, lsScript, Owner)
 
         ' The data file in the [SPEC] form that the module's loader ProcessModeSix reads (the form
-        ' ConfigFileReader.MSOWP0iVC writes), one value a line and no rooms: line 46 holds the report
-        ' type, lines 116 to 121 the project's header blocks, which the section BuildReport5 writes;
-        ' the module's other values stay empty. Its first line is the module's marker (TextValueN)
-        ' and the header that RunImport takes for this loader, both from the module's own table;
-        ' it is written as the module writes its files, so that its LineInput reads it.
+        ' ConfigFileReader.MSOWP0iVC writes), one value a line: line 46 holds the report type, lines
+        ' 116 to 121 the project's header blocks, which the section BuildReport5 writes, line 101 the
+        ' UniqueID of the project's investigation plan (0-record field 56), line 69 the numbers of
+        ' its samples (14-records, field 4) and line 71 -1 (no sample text of the module's list).
+        ' The count on line 152 is followed by the groups: each room (1-record) with its sample
+        ' numbers and, as its columns, the sources (2-records) that follow it, a source's samples
+        ' being the 14-records whose field 2 is its field 38. The module's other values stay empty.
+        ' Its first line is the module's marker (TextValueN) and the header that RunImport takes
+        ' for this loader, both from the module's own table; it is written as the module writes its
+        ' files, so that its LineInput reads it.
         Dim lsAPRFile As String = Path.ChangeExtension(ASBFile, ".APR")
         Dim lsProject() As String = lsLines(0).Split("|"c)
-        Dim lsData() As String = Enumerable.Repeat("", 165).ToArray
+        Dim lsData As List(Of String) = Enumerable.Repeat("", 165).ToList
         lsData(0) = StringTable.StringTable.GetString(50978) & StringTable.StringTable.GetString(2082)
         lsData(46) = ZalroRel.General.GetField(lsRows(0), 1)
         lsData(116) = lsProject(1).Split("#"c)(0)
         For i As Integer = 1 To 5
             If i + 2 < lsProject.Length Then lsData(116 + i) = lsProject(i + 2)
         Next
+        If lsProject.Length > 55 Then lsData(101) = lsProject(55)
+        Dim lsRecords As String()() = lsLines.Select(Function(l) l.Split("|"c)).ToArray
+        Dim lsSamples As String()() = lsRecords.Where(Function(f) f(0) = "14" AndAlso f.Length > 3).ToArray
+        Dim lSamplesOf As Func(Of IEnumerable(Of String()), String) = Function(lsSources) String.Join(", ", lsSamples.Where(Function(m) lsSources.Any(Function(b) b.Length > 37 AndAlso b(37) = m(1))).Select(Function(m) m(3)))
+        Dim lRooms As New List(Of List(Of String()))
+        For Each lsRecord As String() In lsRecords.Where(Function(f) (f(0) = "1" OrElse f(0) = "2") AndAlso f.Length > 1)
+            If lsRecord(0) = "1" Then lRooms.Add(New List(Of String()))
+            If lRooms.Count > 0 Then lRooms.Last.Add(lsRecord)
+        Next
+        lsData(69) = lSamplesOf(lsRecords.Where(Function(f) f(0) = "2"))
+        lsData(71) = "-1"
+        lsData(152) = CStr(lRooms.Count)
+        Dim lsGroups As New List(Of String)
+        For liRoom As Integer = 1 To lRooms.Count
+            Dim lsRoom As String = lRooms(liRoom - 1)(0)(1)
+            Dim lsSources As String()() = lRooms(liRoom - 1).Skip(1).ToArray
+            lsGroups.AddRange({"1,HUATTR_" & liRoom & "=" & lsRoom & ";", lsRoom, "", "", "", "", "", "", "", "", lSamplesOf(lsSources), "", "-1", "", "", "", "", CStr(lsSources.Length)})
+            For Each lsSource As String() In lsSources
+                lsGroups.AddRange({"2,HUATTR_" & lsSource(1) & ";", lsSource(1)})
+                lsGroups.AddRange(Enumerable.Repeat("", 52))
+            Next
+        Next
+        ' After the groups' closing lines, one value a source, before the last two lines.
+        lsData.InsertRange(163, Enumerable.Repeat("", lRooms.Sum(Function(r) r.Count - 1)))
+        lsData.InsertRange(153, lsGroups)
         Try
             If File.Exists(lsAPRFile) Then File.SetAttributes(lsAPRFile, FileAttributes.Normal)
             Dim liFile As Integer = FreeFile()

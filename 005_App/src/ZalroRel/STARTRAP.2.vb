@@ -72,7 +72,9 @@ Partial Module STARTRAP
     End Sub
 
     ''' <summary>
-    ''' Calls the section writer that the command in o(1) names, with the line's fields.
+    ''' Calls the section writer that the command in o(1) names, with the line's fields. Of
+    ''' ReportGeneration's overloads of BuildReport, the one with 12 parameters (the summary of the
+    ''' rooms, their sources and samples) is named with that count.
     ''' </summary>
     Private Sub RunSection(ByRef o() As String)
         Dim v As Boolean = StaticTables.WriteDraftOnDoc
@@ -101,6 +103,8 @@ Partial Module STARTRAP
             Case "AsbestosReport.GenerateReport" : AsbestosReport.ReportBuilder.GenerateReport(o, v)
             Case "WriteGeometricCostCertificate" : AsbestosReport.ReportBuilder.WriteGeometricCostCertificate(o, counter, v)
             Case "ReportGeneration.BuildReport" : ReportGeneration.ReportBuilder.BuildReport(o)
+            Case "ReportGeneration.BuildReport/12" : ReportGeneration.ReportBuilder.BuildReport(o(2), o(3), o(4), o(5), o(6), o(7), o(8), o(9), CInt(Val(o(10))), CInt(Val(o(11))), CInt(Val(o(12))), v)
+            Case "BuildReportPage" : ReportGeneration.ReportBuilder.BuildReportPage(o(2), o(3), o(4), o(5), v)
             Case "ExportReportFiles" : ReportGeneration.ReportBuilder.ExportReportFiles(o(1), o, v)
             Case "ExportReport" : ReportGeneration.ReportBuilder.ExportReport(o, v)
             Case "ProcessElementReportSG" : ReportGeneration.ReportBuilder.ProcessElementReportSG(o)

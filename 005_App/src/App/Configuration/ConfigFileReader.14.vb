@@ -1,3 +1,5 @@
+Imports RALVORIA.Asbestos.Investigation
+
 Namespace App.Configuration
 Partial Module ConfigFileReader
 
@@ -341,6 +343,9 @@ Partial Module ConfigFileReader
         End If
         ReadMultiLineEntry(fileNumber, SecondaryPath)
         FileClose(fileNumber)
+        ' The report takes the project's investigation plan: of the plans that LoadReport read, the
+        ' one whose UniqueID RALVORIA.Reporting's CreateReportASBFile writes as TextValueCX.
+        If Not IsNothing(AsbestosFunctionsHelper.Functions) Then CurrentIndex = AsbestosFunctionsHelper.Functions.GetInvestigationPlanSelected(LookupTables.StaticTables.TextValueCX, "", False, AsbestosFunctionsHelper.PlanCount, AsbestosFunctionsHelper.InvestigationPlans, "")
         LookupTables.StaticTables.TextValueGK = ""
         MSOWP0iVC()
     End Sub
