@@ -506,6 +506,20 @@ Public Class InzienLabOpdracht
 
             DataTableReferenties = dsLaboratorium.Tables("ORDER_REF")
 
+            ' An order that the program writes itself (IxdeRa MaakOpdrachtXML: data_opdracht,
+            ' data_onderzoek, ...) has no ORDER_REF: each of its rows is shown, a field a line.
+            If IsNothing(DataTableReferenties) Then
+                For Each loTabel As DataTable In dsLaboratorium.Tables
+                    For Each loRij As DataRow In loTabel.Rows
+                        DocumentTextControl.SelText = vbLf & loTabel.TableName & vbLf
+                        For Each loKolom As DataColumn In loTabel.Columns
+                            DocumentTextControl.SelText = loKolom.ColumnName & ": " & GetDataField(loKolom.ColumnName, loRij) & vbLf
+                        Next
+                    Next
+                Next
+                GoTo KopieOpslaan
+            End If
+
             ' Returning here leaves the heading already written above in the control and skips
             ' saving the Word copy.
             If IsNothing(DataTableReferenties) OrElse DataTableReferenties.Rows.Count = 0 Then
@@ -810,6 +824,7 @@ Public Class InzienLabOpdracht
         End If
 
 
+KopieOpslaan:
         ' The Word copy takes the order file name minus its last four characters, which assumes a
         ' dot and a three-letter extension. For example, "D:\orders\o1.txt" gives the name "o1"
         ' and the folder "D:\orders\Labo\", so the copy is "D:\orders\Labo\o1.doc".

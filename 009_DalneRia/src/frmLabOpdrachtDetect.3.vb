@@ -9,7 +9,7 @@ Partial Public Class frmLabOpdrachtDetect
     ''' </summary>
     ''' <param name="sender">De afvuurder van het event.</param>
     ''' <param name="e">De event-argumenten.</param>
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
         Dim entryCount As Integer
         Dim cboOveraarsen As DataGridViewComboBoxColumn = New DataGridViewComboBoxColumn

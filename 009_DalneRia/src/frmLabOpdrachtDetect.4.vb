@@ -155,7 +155,7 @@ Partial Public Class frmLabOpdrachtDetect
         lsSamenstelling = lsPakket
     End Sub
 
-    Private Sub OnEditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub OnEditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles ResultsGrid.EditingControlShowing
         If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(ModuleLoader.GetStringById(28688)).Index Then
             ' The cast assumes the editing control of this column is a ComboBox.
             Dim Foreground As ComboBox = CType(e.Control, ComboBox)
@@ -168,7 +168,7 @@ Partial Public Class frmLabOpdrachtDetect
         End If
     End Sub
 
-    Private Sub OnRowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub OnRowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles ResultsGrid.RowsRemoved
         ' Any removal invalidates the remembered result index.
         _currentResultIndex = -1
 

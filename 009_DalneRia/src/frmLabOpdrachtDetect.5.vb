@@ -7,7 +7,7 @@ Partial Public Class frmLabOpdrachtDetect
 
 #Region "Frm"
 
-    Private Sub RowSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RowSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResultsGrid.SelectionChanged
 
         Dim i As Integer
 

@@ -13,7 +13,7 @@ Partial Public Class frmLabOpdrachtDetect
     ''' group it writes a request file, an optional companion file and a printout, and records one
     ''' result row.
     ''' </summary>
-    Private Sub SubmitLabOpdrachten(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubmitLabOpdrachten(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         Dim bestandsstream1_Renamed As FileStream
         Dim LuchtMonstersArray() As Luchtmonster
         Dim MateriaalMonstersArray() As Materiaalmonster
@@ -614,7 +614,8 @@ Partial Public Class frmLabOpdrachtDetect
         VoortgangScherm.Dispose()
         VoortgangScherm = Nothing
         ' The form closes only after every group has been processed. When a submission stops the
-        ' run, the form stays open and enabled.
+        ' run, the form stays open and enabled. (Mono closes no disabled form.)
+        Enabled = True
         Me.Close()
     End Sub
 

@@ -26,11 +26,11 @@ Partial Public Class frmLabOpdrachtDetect
         Return Trim(lsValue)
     End Function
 
-    Private Sub HandleCloseClick(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub HandleCloseClick(ByVal e As System.Object, ByVal o As System.EventArgs) Handles ExportMenuItem.Click, SaveButton.Click
         Me.Close()
     End Sub
 
-    Private Sub SelectTabPage(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub SelectTabPage(ByVal e As System.Object, ByVal o As System.EventArgs) Handles StartButton.Click
         Me.GetMainTabs().SelectedTab = Me.GetSettingsTab()
     End Sub
 
@@ -74,7 +74,7 @@ Partial Public Class frmLabOpdrachtDetect
         Return True
     End Function
 
-    Private Sub HandleRequiredFieldsChanged(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub HandleRequiredFieldsChanged(ByVal e As System.Object, ByVal o As System.EventArgs) Handles InputTextBox.TextChanged, PathTextBox.TextChanged, LogTextBox.TextChanged, TextBox7.TextChanged, TextBox6.TextChanged, TextBox5.TextChanged
         Me.SetEnabledVerplichteVeldenAlgemeen()
     End Sub
 
@@ -121,7 +121,7 @@ Partial Public Class frmLabOpdrachtDetect
 
     End Sub
     'Delete row from GridView
-    Private Sub HandleGridCellClick(ByVal e As System.Object, ByVal o As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub HandleGridCellClick(ByVal e As System.Object, ByVal o As System.Windows.Forms.DataGridViewCellEventArgs) Handles ResultsGrid.CellClick
 
         'alleen als een regel niet helemaal leeg is werkt dit
         If o.RowIndex > (Me.GetResultsGrid().Rows.Count - 2) Then

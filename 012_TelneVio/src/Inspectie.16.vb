@@ -153,8 +153,8 @@ Partial Public Class Inspectie
                                     End If
                                 End If
                                 If lbReader = True Then
-                                    If myInzienLabOpdracht.PrintLabopdracht("PRINT", gsDirConfigCentraal) = "OK" Then
-                                        'ok
+                                    If myInzienLabOpdracht.PrintLabopdracht("PRINT", gsDirConfigCentraal) = "" Then
+                                        myInzienLabOpdracht.ShowDialog()
                                     End If
                                 End If
                             Else

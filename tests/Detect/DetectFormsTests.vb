@@ -6,7 +6,7 @@ Namespace Detect
 
     ''' <summary>
     ''' The Détect lab configuration form as the program opens it (012 Configuratie.7), with its
-    ''' "test web service" button against the stand-in, and the validation of a Détect lab setup.
+    ''' "test web service" button against the stand-in, the order form, and the validation of a Détect lab setup.
     ''' </summary>
     <Collection("Forms")>
     Public Class DetectFormsTests
@@ -68,6 +68,83 @@ Namespace Detect
             Assert.Equal(Localization.ModuleLoader.GetStringById(19140), loForm.GetResult.Result)
             Assert.False(loForm.Visible)
             Assert.Empty(Meldingen)
+        End Sub
+
+        ' The records the program hands the order form, fields split on Chr(0): a sample (index, type, code and
+        ' date in fields 2, 3, 4 and 13), and the rooms and sources it was taken from (linked by the index in field 38).
+        Private Shared Function Record(ByVal ParamArray lsVelden() As String) As String
+            Return String.Join(Chr(0), lsVelden)
+        End Function
+
+        ' A pick in one of the grid's combo boxes, as the user makes it.
+        Private Shared Sub Kies(ByVal loGrid As Windows.Forms.DataGridView, ByVal liRij As Integer, ByVal lsKolom As String, ByVal lsWaarde As String)
+            loGrid.CurrentCell = loGrid.Rows(liRij).Cells(lsKolom)
+            loGrid.BeginEdit(True)
+            CType(loGrid.EditingControl, Windows.Forms.ComboBox).SelectedItem = lsWaarde
+            loGrid.EndEdit()
+        End Sub
+
+        ''' <summary>
+        ''' An order made in the order form through its controls, for the lab of the lab information file
+        ''' (LaboratoriumLogin.ini as 012 writes it). The form builds the request with both samples and
+        ''' writes it beside the project, but the lab link it makes (CommunicatieDetect) gets its activation
+        ''' code from a hidden string, which stays a number: the link refuses and nothing reaches the lab.
+        ''' </summary>
+        <Fact>
+        Public Sub OrderMadeInTheFormIsWrittenButItsLabLinkKeepsItsActivation()
+            Dim loLabs As New RALVORIA.General.iniFile(msTemp & "LaboratoriumLogin.ini")
+            loLabs.WriteString("Laboratorium2", "Naam", "Detect Lab")
+            loLabs.WriteString("Laboratorium2", "FTPUser", LabUser)
+            loLabs.WriteString("Laboratorium2", "FTPPassword", LabPassword)
+            Dim loForm As New frmLabOpdrachtDetect
+            With loForm
+                .Activation = "Active"
+                .RemoteAddressActive = Address
+                .DirConfigCentraal = msTemp
+                .BestandLaboratoriumInformatie = msTemp & "LaboratoriumLogin.ini"
+                .IndexLaboActief = 2
+                .ConfigBestand = msTemp & "Velsavia.ini"
+                .DirProjectAktueel = msTemp
+                .ProjectCode = "P30" : .ProjectNaam = "Kantoor" : .ProjectAdres = "Dorpsstraat 1" : .ProjectPlaats = "Utrecht"
+                .BeschikbareMonsters = Record("", "1", "", "M1", "", "", "", "", "", "", "", "", "05-03-2024")
+                .BeschikbareMonsters = Record("", "2", "", "M2")
+                .RuimteBronnen = Record("TRANSPORTMANIFEST", "Kelder") & New String(Chr(0), 36) & "0"
+                .RuimteBronnen = Record("", "Golfplaat", "", "", "", "Kees") & New String(Chr(0), 32) & "1"
+                .RuimteBronnen = Record("TRANSPORTMANIFEST", "Zolder") & New String(Chr(0), 36) & "0"
+                .RuimteBronnen = Record("", "Kit") & New String(Chr(0), 36) & "2"
+            End With
+            ' The form's own general functions check the e-mail addresses; only the test gives them their code.
+            GetType(frmLabOpdrachtDetect).GetField("_commonModule", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(loForm).Activation = "Mimer"
+            loForm.Show()
+            Assert.Equal("Detect Lab", loForm.GetLabel14.Text)
+            Assert.False(loForm.GetStartButton.Enabled)
+
+            ' The required contact fields open the samples tab.
+            loForm.GetInputTextBox.Text = "Jansen" : loForm.GetPathTextBox.Text = "jansen@example.nl" : loForm.GetLogTextBox.Text = "030-1234567"
+            loForm.GetTextBox7.Text = "Pietersen" : loForm.GetTextBox6.Text = "pietersen@example.nl" : loForm.GetTextBox5.Text = "030-7654321"
+            loForm.GetStartButton.PerformClick()
+            Assert.Same(loForm.GetSettingsTab, loForm.GetMainTabs.SelectedTab)
+
+            ' Each sample picked in a new row, with the analysis asked for.
+            Dim loGrid As Windows.Forms.DataGridView = loForm.GetResultsGrid
+            For liRij As Integer = 0 To 1
+                Kies(loGrid, liRij, "Monstercode", "M" & (liRij + 1).ToString)
+                Kies(loGrid, liRij, "isARS", "NEN5896Materiaal")
+            Next
+            loForm.GetOkButton.PerformClick()
+            Assert.True(loForm.IsDisposed)
+            Assert.Empty(Service.Aanvragen)
+            Assert.Empty(Meldingen)
+
+            Dim loResult As frmLabOpdrachtDetect.OpdrachtResult = loForm.GetResult(1)
+            Assert.Equal(Localization.ModuleLoader.GetStringById(31172), loResult.Result)
+            Dim lsOrder() As String = File.ReadAllLines(loResult.BestandsLocatie & loResult.Bestandsnaam)
+            Assert.Equal({loResult.IDOpdracht, "P30", "Dorpsstraat 1", "Utrecht"}, lsOrder.Take(4))
+            Assert.Equal({"", "", "Jansen", "jansen@example.nl", "030-1234567", "", "", "Pietersen", "pietersen@example.nl", "030-7654321"}, lsOrder.Skip(5).Take(10))
+            Assert.Equal("Kees", lsOrder(16))
+            ' The analysis, the number of samples, then each sample's room, code and source.
+            Assert.Equal({"NEN5896Materiaal", "2", "Kelder", "M1", "Golfplaat", "Zolder", "M2", "Kit"},
+                         lsOrder.SkipWhile(Function(lsRegel) lsRegel <> "NEN5896Materiaal").Where(Function(lsRegel) lsRegel <> ""))
         End Sub
 
         Private Function Valideer(ByRef lsMonsters() As String, ByRef liNrMonsters As Integer, ByVal lsFlds() As String, Optional ByVal ls14Records() As String = Nothing) As String

@@ -119,6 +119,33 @@ Namespace MelleRiaTests
             Assert.False(Directory.Exists(Path.Combine(msTemp, "Labo")))
         End Sub
 
+        ' An order as the program writes it (008's order form), read against the order schema it names.
+        <Fact>
+        Public Sub InzienLabOpdrachtShowsAnOrderTheProgramWrote()
+            File.Copy(Asbestos.AsbestosFunctionsTests.SampleConfig("LaboratoriumCommunicatie_1.schema"), Path.Combine(msTemp, "order.schema"))
+            Dim loIni As New RALVORIA.General.iniFile(msTemp & "/Lab.ini")
+            loIni.WriteString("\LaboratoriumCommunicatie_1", "#01.schema", msTemp & "\order.schema")
+            Dim lbActivated As Boolean
+            Dim lsFile As String = "", lsId As String = "", lsMonsters As String = "", lsIndexen As String = "", lsRuw As String = ""
+            Using loLab As New IxdeRa.frmLabOpdracht("X21MV9878Y9E12346821321385491359V8  Valdato Opdrachtverlening", lbActivated, msTemp & "/", msTemp & "/")
+                loLab.BestandLaboratoriumInformatie = msTemp & "/Lab.ini"
+                loLab.DirProjectWerk = msTemp & "/"
+                loLab.Show()
+                Assert.Equal("OK", loLab.MaakOpdrachtXML(1, "P1", "Kantoor Dorpsstraat", lsFile, lsId, lsMonsters, lsIndexen, lsRuw))
+            End Using
+            Using loForm As New InzienLabOpdracht
+                loForm.BestandsnaamOpdrachtbestand = msTemp & "\" & lsFile
+                loForm.Laboratorium = "Lab Noord"
+                loForm.XSDOpdrachtbestandToUse = msTemp & "\order.schema"
+                Assert.Equal("", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+                Dim lsShown As String = loForm.DocumentTextControl.Text
+                Assert.Contains("Laboratorium: Lab Noord", lsShown)
+                Assert.Contains("data_opdracht" & vbLf & "l_labOpdId: 1" & vbLf & "l_labId: " & lsId & vbLf, lsShown)
+                Assert.Contains("s_projectNummer: P1" & vbLf & "s_projectNaam: Kantoor Dorpsstraat" & vbLf, lsShown)
+                Assert.True(File.Exists(Path.Combine(msTemp, "Labo", lsFile.Replace(".xml", ".doc"))))
+            End Using
+        End Sub
+
         <Fact>
         Public Sub AboutShowsTheTextsItIsGiven()
             Using loForm As New About
