@@ -154,6 +154,8 @@ Public Class Aanbodbestand
         End Select
 
         'Zoek het aanbodbestand in de verschillende mappen, totdat je het vindt
+        ' The lab's configured offer file; without one, the first "AanbodBestand…" file.
+        Dim lsGezochtBestand As String = If(m_strAanbodBestand = "", "AanbodBestand", m_strAanbodBestand).ToLower
         lsServerFullPath = "/"
         ' For WinSCP the search starts at "/", optionally adds the user folder when the flag is
         ' "J", then adds "Aanbod/". Plain FTP takes its folder from m_strFTPServer instead.
@@ -206,13 +208,13 @@ LBL_GETNAMEANDCHECK:
             If Not IsNothing(loRemoteDirectory) AndAlso loRemoteDirectory.Files.Count > 0 Then
                 goGeneral.ToLog("Files in directory=" & loRemoteDirectory.Files.Count.ToString)
                 lsFilename = ""
-                ' Files is zero-based, hence f - 1. The first name starting with "aanbodbestand"
+                ' Files is zero-based, hence f - 1. The first name starting with the searched name
                 ' in any letter case ends the scan. For manifest and user-folder matches, a later
                 ' match overwrites an earlier one.
                 For f = 1 To loRemoteDirectory.Files.Count
                     goGeneral.ToLog("File found in directory:" & loRemoteDirectory.Files(f - 1).Name)
                     'Look for 81, 319, via AanbodBestand
-                    If loRemoteDirectory.Files(f - 1).Name.ToLower.StartsWith("AanbodBestand".ToLower) Then
+                    If loRemoteDirectory.Files(f - 1).Name.ToLower.StartsWith(lsGezochtBestand) Then
                         lsRemoteBestand = lsServerFullPath & loRemoteDirectory.Files(f - 1).Name
                         Exit For
                     ElseIf loRemoteDirectory.Files(f - 1).Name.ToLower = "manifest.txt" Or loRemoteDirectory.Files(f - 1).Name.ToLower = "manifest" Or loRemoteDirectory.Files(f - 1).Name.ToLower = "manifest.xml" Then
@@ -306,7 +308,7 @@ LBL_GETNAMEANDCHECK:
                 For f = 0 To UBound(lasFilenames)
                     If Len(lasFilenames(f)) > 0 AndAlso lasFilenames(f) <> vbNullString AndAlso lasFilenames(f) <> vbLf Then
                         'Look for 81, 319, via AanbodBestand
-                        If lasFilenames(f).ToLower.StartsWith("AanbodBestand".ToLower) Then
+                        If lasFilenames(f).ToLower.StartsWith(lsGezochtBestand) Then
                             lsRemoteBestand = m_strFTPServer & lasFilenames(f)
                             ' Exit Do leaves both the inner For and the read loop at the first
                             ' match.

@@ -63,8 +63,43 @@ Public Class AddResultManually
 
     Public Structure ConfiguratieResult
         Dim Result As String
+        ' The result typed by hand, as AnalyseResultaten writes it; results from index 1.
+        Dim Laboratorium As String
+        Dim Analyseproject As AnalyseResultaten.DefAnalyseprojecten
+        Dim AantalResultaten As Integer
+        Dim Analyseresultaten() As AnalyseResultaten.DefAnalyseResultaten
     End Structure
     Private m_Result As ConfiguratieResult
+
+    ''' <summary>
+    ''' Keeps what was typed: the report's file, date of receipt, place and lab, and each grid row
+    ''' (status, parameter and their aliases) as a result of the report's sample.
+    ''' </summary>
+    Private Sub tstrpSave_Click(sender As Object, e As EventArgs) Handles tstrpSave.Click
+        DataGridView2.EndEdit()
+        m_Result.Laboratorium = ComboBox2.Text.Trim
+        With m_Result.Analyseproject
+            .Bestandsnaam = TextBox1.Text.Trim
+            .DatumOntvangstLabOpdracht = Format(DateTimePicker1.Value, "yyyy-MM-dd")
+            .Opmerking = txtNaamRapport.Text.Trim
+        End With
+        m_Result.AantalResultaten = 0
+        ReDim m_Result.Analyseresultaten(0)
+        For Each loRij As DataGridViewRow In DataGridView2.Rows
+            If loRij.IsNewRow Then Continue For
+            m_Result.AantalResultaten += 1
+            ReDim Preserve m_Result.Analyseresultaten(m_Result.AantalResultaten)
+            With m_Result.Analyseresultaten(m_Result.AantalResultaten)
+                .IndexKoppelAnalysemonsters = 1
+                .Status = CStr(loRij.Cells(DataGridViewTextBoxColumn13.Index).Value)
+                .AnalyseNaam = CStr(loRij.Cells(DataGridViewTextBoxColumn14.Index).Value)
+                .Componentcode = CStr(loRij.Cells(DataGridViewTextBoxColumn22.Index).Value)
+                .Meetwaarde = CStr(loRij.Cells(DataGridViewTextBoxColumn23.Index).Value)
+            End With
+        Next
+        m_Result.Result = "OK"
+        Me.Close()
+    End Sub
 
     ''' <summary>
     ''' ConfiguratieResult is a structure, so callers get a copy.

@@ -195,12 +195,22 @@ Namespace Global.FtpSessions
             Return Veld(lsRecord, "|", liVeld)
         End Function
 
+        ''' <summary>
+        ''' As GetField; the order form's sort entries ("key (record") end their key with " (".
+        ''' </summary>
         Public Function ExtractField(ByVal lsRecord As String, ByVal liVeld As Integer) As String
-            Return Veld(lsRecord, "|", liVeld)
+            If IsNothing(lsRecord) Then Return ""
+            Return Veld(lsRecord.Replace(" (", "|"), "|", liVeld)
         End Function
 
+        ''' <summary>
+        ''' Word liVeld (from 1) of a list entry such as "Voorkeurparam.  (value", the last word
+        ''' holding the rest, without the bracket that opens it.
+        ''' </summary>
         Public Function GetPart(ByVal lsRecord As String, ByVal liVeld As Integer) As String
-            Return Veld(lsRecord, "|", liVeld)
+            Dim lsDelen() As String = Split(lsRecord, " ", liVeld)
+            If liVeld > lsDelen.Length Then Return ""
+            Return lsDelen(liVeld - 1).TrimStart("("c).Trim
         End Function
 
         ''' <summary>

@@ -816,10 +816,10 @@ Next1:
             .FTPUser = FtpUserTextBox.Text
             .FTPPassword = FtpPasswordTextBox.Text
             .FTPFingerprint = FtpFingerprintTextBox.Text
-            ' "FTP" only for the Sftp-named radio; otherwise "MAP".
-            .FTPTechnique = "MAP"
+            ' "winscp" (SFTP) for the Sftp-named radio; otherwise "FTP".
+            .FTPTechnique = "FTP"
             If SftpTechniqueRadio.Checked = True Then
-                .FTPTechnique = "FTP"
+                .FTPTechnique = "winscp"
 
             End If
 

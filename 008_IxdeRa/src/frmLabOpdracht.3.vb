@@ -11,7 +11,7 @@ Partial Public Class frmLabOpdracht
     ''' <summary>
     ''' Only the two columns tested below get a selection handler. Edits in other columns get none.
     ''' </summary>
-    Private Sub HandleEditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub HandleEditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles resultsGrid.EditingControlShowing
 
         ' ****************************************************************
         ' Purpose:  selectedIndexChangedEvent toevoegen in gridcontrols (jammer dat er geen factory voorhanden is)
@@ -29,7 +29,7 @@ Partial Public Class frmLabOpdracht
 
     End Sub
 
-    Private Sub ValidateSelectedTab(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValidateSelectedTab(ByVal sender As Object, ByVal e As System.EventArgs) Handles mainTabs.SelectedIndexChanged
 
         ' ****************************************************************
         ' Purpose:  beletten op de onderzoekentab onder te klikken vooraleer er een cliënt/staal geselecteerd is
@@ -96,8 +96,8 @@ Partial Public Class frmLabOpdracht
 
     ''' <summary>
     ''' With sWaarde empty, the call comes from a combo box event and sender must be that ComboBox.
-    ''' A non-empty sWaarde is used as the selection and sender is ignored. An iRijIndex of -1
-    ''' targets the current row. CurrentCell must not be Nothing.
+    ''' A non-empty sWaarde is a sample (LoadLabTasks filling its rows) used as the selection, and
+    ''' sender is ignored. An iRijIndex of -1 targets the current row.
     ''' </summary>
     Private Sub UpdateRowFromSelection(ByVal sender As Object, ByVal e As System.EventArgs, Optional ByVal sWaarde As String = "", Optional ByVal iRijIndex As Integer = -1)
 
@@ -117,7 +117,7 @@ Partial Public Class frmLabOpdracht
         Dim liTel As Integer
         Dim cmbPakket As ComboBox
 
-        If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(43808)).Index Then
+        If sWaarde <> "" OrElse GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(43808)).Index Then
 
             ' cmbColumn is only assigned when sWaarde is empty, and that is also the only case
             ' where cmbColumn.Text is read below.

@@ -5,7 +5,7 @@ Imports System.Xml
 Partial Public Class frmLabOpdracht
     Inherits System.Windows.Forms.Form
 
-    Private Sub LoadLabTasks(sender As Object, e As EventArgs)
+    Private Sub LoadLabTasks(sender As Object, e As EventArgs) Handles categoryComboBox.SelectedIndexChanged
 
         Dim CodeColumn As System.Windows.Forms.DataGridViewComboBoxColumn = New System.Windows.Forms.DataGridViewComboBoxColumn
         _selectedIndex = -1
@@ -118,7 +118,7 @@ Partial Public Class frmLabOpdracht
             End If
         Next
 
-        CodeColumn = CType(GetResultsGrid().Columns("LCVeldWaarde"), DataGridViewComboBoxColumn)
+        CodeColumn = CType(GetResultsGrid().Columns("ParReference"), DataGridViewComboBoxColumn)
         _addedCount = 0
         ' Slot 0 stays unused. Names are stored at 1 to _addedCount, which matches the loop that
         ' searches them further down.
@@ -250,7 +250,7 @@ Partial Public Class frmLabOpdracht
         SetEnabledVerplichteVeldenAlgemeen()
     End Sub
 
-    Private Sub HandleRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs)
+    Private Sub HandleRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles resultsGrid.RowsRemoved
 
         _currentRowIndex = -1
 

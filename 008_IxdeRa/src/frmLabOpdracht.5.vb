@@ -35,7 +35,7 @@ Partial Public Class frmLabOpdracht
 
 #Region " Methods "
 
-    Private Sub GridSelectionChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub GridSelectionChanged(ByVal e As Object, ByVal o As System.EventArgs) Handles resultsGrid.SelectionChanged
 
         If IsNothing(GetResultsGrid().CurrentRow) Then
             Return

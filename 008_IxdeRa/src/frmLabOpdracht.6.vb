@@ -8,7 +8,7 @@ Partial Public Class frmLabOpdracht
 
     'MIJN METHODES
 
-    Private Sub SendLabOrderClick(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub SendLabOrderClick(ByVal e As Object, ByVal o As System.EventArgs) Handles saveButton.Click, helpButton.Click
 
         Dim entryCount As Integer
         Dim directoryList As String()
@@ -168,13 +168,15 @@ Partial Public Class frmLabOpdracht
         Dim uploadOk As Boolean = True
         Dim orderStatus As String = ""
         Dim communicationMessage As String = ""
+        Dim connectionType As String = "", uploadPath As String = ""
 
         If (communicationType = StringResources.LookupTable.GetString(49518)) Or (communicationType = StringResources.LookupTable.GetString(49524)) Then
 
             senderId = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49530) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49558), "")
             virtualSender = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49576) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49604), "")
             ftpFolder = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49622) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49650), "")
-            Dim connectionType As String = communicationType
+            ' The stored method ("2" SFTP) is handed to Communicatie as its technique.
+            connectionType = If(communicationType = StringResources.LookupTable.GetString(49524), "winscp", "FTP")
             ftpUser = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49676) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49704), "")
             ftpPassword = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49736) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49764), StringResources.LookupTable.GetString(49800))
             Dim ftpHost As String = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49806) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49834), "")
@@ -259,10 +261,12 @@ Partial Public Class frmLabOpdracht
 
             'Monsterbestand verzenden naar laboratorium-- OK - UPLOADEN NAAR DIRECTORY WAAR LABOBESTANDEN NAAR TOE MOETEN
 
+            ' The order's name holds "#", which a URI would take as its fragment.
+            uploadPath = If(communicationType = StringResources.LookupTable.GetString(50084), ftpCommand, senderId & Uri.EscapeDataString(orderFileName))
             If communicationType = StringResources.LookupTable.GetString(50084) Then
                 uploadResult = com.FTPUploadFile(_remark & orderFileName, ftpCommand, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
             Else
-                uploadResult = com.FTPUploadFile(_remark & orderFileName, senderId & orderFileName, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
+                uploadResult = com.FTPUploadFile(_remark & orderFileName, uploadPath, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
             End If
 
             ' A result without the success prefix marks the order as not sent (_monsterSpace). The
@@ -393,16 +397,17 @@ Partial Public Class frmLabOpdracht
         End If
 
         ' Only an order whose FTP upload failed gets a copy and a follow-up file under
-        ' _monsterType.
+        ' _monsterType, named O_<project>_<order>_<customer code> as the list of waiting orders
+        ' and its resend (012 OverzichtNietVerzondenOpdrachten, OpnieuwVerzendenLabopdracht) read them.
         If orderStatus = _monsterSpace Then
+            Dim unsentFileName As String = "O_" & _laboratoryName & "_" & orderId & "_" & GetDetailLabel().Text & ".XML"
             Try
-                File.Copy(_remark & orderFileName, _monsterType & orderFileName, True)
+                Directory.CreateDirectory(_monsterType)
+                File.Copy(_remark & orderFileName, _monsterType & unsentFileName, True)
             Catch ex As Exception
             End Try
-            ' The follow-up name drops the last four characters of the order file name and adds
-            ' the suffix. A 14-character name keeps its first 10 characters. A name shorter than
-            ' four characters throws here.
-            Dim statusFileName As String = orderFileName.Substring(0, orderFileName.Length - 4) & StringResources.LookupTable.GetString(51614)
+            ' The follow-up name drops the extension of the copy and adds the suffix.
+            Dim statusFileName As String = unsentFileName.Substring(0, unsentFileName.Length - 4) & StringResources.LookupTable.GetString(51614)
 
             'Eerst de oude opdrachtbestand verwijderen
             Try
@@ -447,6 +452,14 @@ Partial Public Class frmLabOpdracht
                 statusWriter.WriteLine(ftpPassword)
                 statusWriter.Close()
                 statusStream.Close()
+                ' Where the resend sends it: the upload as made above.
+                Dim resendInfo As New Configuration2.IniFile(_monsterType & statusFileName)
+                resendInfo.WriteString("Verzenden", "UploadPath", uploadPath)
+                resendInfo.WriteString("Verzenden", "FTPPath", senderId)
+                resendInfo.WriteString("Verzenden", "FTPUser", virtualSender)
+                resendInfo.WriteString("Verzenden", "FTPPass", ftpFolder)
+                resendInfo.WriteString("Verzenden", "FTPType", connectionType)
+                resendInfo.WriteString("Verzenden", "FTPFingerprint", ftpUser)
             End If
         End If
 

@@ -198,7 +198,7 @@ Partial Public Class frmLabOpdracht
         ' uses the same range.
         For liLusNr = 1 To GetResultsGrid().Rows.Count - 1
 
-            lsList = GetResultsGrid().Rows(liLusNr - 1).Cells("s_stalenlijst").Value
+            lsList = GetResultsGrid().Rows(liLusNr - 1).Cells("ParCodeMarketingOorsprong").Value
 
             If (lsLabo.ToLower.IndexOf("@" & lsList.ToLower & "@") = -1) Then
 
@@ -208,7 +208,7 @@ Partial Public Class frmLabOpdracht
                 lsIndex = ""
 
                 ' Zoek index voor monster in lijst of vul index met 100 + rij van monster in grid
-                lsList = GetResultsGrid().Rows(liLusNr - 1).Cells("s_stalenlijst").Value
+                lsList = GetResultsGrid().Rows(liLusNr - 1).Cells("ParCodeMarketingOorsprong").Value
 
                 ' The index comes from field 19 of the first _lines entry (1-based) whose field 4
                 ' equals the list name. Without a match it becomes 100 plus the loop counter, e.g.
@@ -240,7 +240,7 @@ Partial Public Class frmLabOpdracht
                 lsMonsters = lsMonsters & lsList & "','"
                 lsIndexen = lsIndexen & lsIndex & ","
 
-                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("s_materiaal").Value
+                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("IdentCode").Value
                 AppHelpers.AddColumnValue("s_naamMonster", lsMateriaal, loDrOpd, 100)
 
                 ' Initiate all extras
@@ -323,7 +323,7 @@ Partial Public Class frmLabOpdracht
 
                 End If
 
-                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("s_datumtoix").Value
+                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("ConfidenceLevel").Value
 
                 If (lsMateriaal <> "") Then
 
@@ -331,7 +331,7 @@ Partial Public Class frmLabOpdracht
 
                 End If
 
-                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("s_duur").Value
+                lsMateriaal = GetResultsGrid().Rows(liLusNr - 1).Cells("KostPrijs").Value
 
                 If (lsMateriaal <> "") Then
 
@@ -424,7 +424,7 @@ Partial Public Class frmLabOpdracht
 
                 For liBep = 1 To GetResultsGrid().Rows.Count - 1
 
-                    lsBep = GetResultsGrid().Rows(liBep - 1).Cells("S_gevraagdeBepaling").Value
+                    lsBep = GetResultsGrid().Rows(liBep - 1).Cells("ParReference").Value
 
                     If (lsBep.ToLower = lsList.ToLower) Then
 
@@ -453,7 +453,7 @@ Partial Public Class frmLabOpdracht
                         loDrOpd = loDTLus.NewRow
                         AppHelpers.AddColumnValue("l_labVerpakkingId", llTempId, loDrOpd)
 
-                        lsBep = GetResultsGrid().Rows(liBep - 1).Cells("S_gevraagdeBepaling").Value
+                        lsBep = GetResultsGrid().Rows(liBep - 1).Cells("ParReference").Value
 
                         ' Zoek CODE en NAAM van de bepaling
                         ZoekPakketSamenstelling(lsBep, lsBepCode, lsBepNaam)

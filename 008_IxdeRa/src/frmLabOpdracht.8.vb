@@ -17,11 +17,11 @@ Partial Public Class frmLabOpdracht
         Dim MonstersRuw As String
     End Structure
 
-    Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeButton.Click
         Me.Close()
     End Sub
 
-    Private Sub HandleGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub HandleGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles resultsGrid.CellClick
 
         Dim strColumnaam As String
 
@@ -33,13 +33,13 @@ Partial Public Class frmLabOpdracht
 
         ' The column name is compared in lower case, so any casing of the delete-button column
         ' name matches.
-        If strColumnaam.ToLower = "btnverwijderen" Then
+        If strColumnaam.ToLower = "bestellijnopen" Then
             GetResultsGrid().Rows.RemoveAt(e.RowIndex)
         End If
 
     End Sub
 
-    Private Sub HandleTabSwitch(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleTabSwitch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles saveToolStripButton.Click
         GetMainTabs().SelectedTab = GetSecondTabPage()
     End Sub
 
@@ -76,7 +76,7 @@ Partial Public Class frmLabOpdracht
 
     End Function
 
-    Private Sub OnGeneralFieldsChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGeneralFieldsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles categoryComboBox.TextChanged
         SetEnabledVerplichteVeldenAlgemeen()
     End Sub
 
@@ -84,11 +84,11 @@ Partial Public Class frmLabOpdracht
 
     End Sub
 
-    Private Sub OnSecondaryFieldChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSecondaryFieldChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles unitComboBox.TextChanged
         SetEnabledVerplichteVeldenAlgemeen()
     End Sub
 
-    Private Sub OnTertiaryFieldChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnTertiaryFieldChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles searchTextBox.TextChanged
         SetEnabledVerplichteVeldenAlgemeen()
     End Sub
 

@@ -757,7 +757,8 @@ Partial Public Class Hoofdmenu
                             ' That includes their offer file, which is then not packaged.
                             If sdetectLab <> "1" Then
 
-                                If strCommunicatieMethode = "2" Or strCommunicatieMethode = "3" Then
+                                ' FTP ("1") and SFTP ("2") labs, as the lab configuration stores them.
+                                If strCommunicatieMethode = "1" Or strCommunicatieMethode = "2" Then
 
                                     Dim ftppathAanbodbestand As String = iniF2.GetString("Laboratorium" & iIndexLogin.ToString, "FTPPath", "")
                                     Dim ftpuserAanbodbestand As String = iniF2.GetString("Laboratorium" & iIndexLogin.ToString, "FTPUser", "")
@@ -803,7 +804,8 @@ Partial Public Class Hoofdmenu
                                                 .FTPUser = ftpuserAanbodbestand
                                                 .FTPPassword = ftppwdAanbodbestand
                                                 .FTPFingerprint = ftpfingerprintAanbodbestand
-                                                .FTPTechnique = ftpcommmethode
+                                                ' The offer file goes over SFTP as technique "winscp".
+                                                .FTPTechnique = If(ftpcommmethode = "2", "winscp", "FTP")
                                                 .FTPAddUserNameToPath = ftpadduserpath
 
 

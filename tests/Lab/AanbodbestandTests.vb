@@ -1,5 +1,6 @@
 Imports System.IO
 Imports IxdeRa
+Imports TelneVio
 Imports Xunit
 
 Namespace Lab
@@ -51,9 +52,6 @@ Namespace Lab
         <Fact>
         Public Sub OfferFileFromSftpIsFoundInTheUsersFolder()
             Dim lsCentral As String = Folder("central")
-            For Each lsFile As String In Directory.GetFiles(LabFolder & "Aanbod", "AanbodBestand*")
-                File.Delete(lsFile)
-            Next
             PutOnServer("Aanbod/" & LabUser & "/AanbodBestandLab.xml", "<aanbod>sftp</aanbod>", New Date(2024, 3, 5, 14, 7, 9))
             Dim loAanbod As Aanbodbestand = NewAanbodbestand(lsCentral, SftpServer, "winscp")
 
@@ -65,6 +63,34 @@ Namespace Lab
             loAanbod.FTPFingerprint = "ssh-ed25519 255 " & New String("A"c, 43)
             loAanbod.AanbodBestandDateTimeStamp = ""
             Assert.StartsWith("Geen verbinding SFTP", loAanbod.HaalAanbodBestandOp("Terugkoppel"))
+        End Sub
+
+    End Class
+
+    ''' <summary>
+    ''' The main window fetches each FTP or SFTP lab's own offer file when it sets out the
+    ''' configuration for an inspector (Hoofdmenu2, LaboratoriumLogin.ini).
+    ''' </summary>
+    <Collection("TelneVio")>
+    Public Class AanbodbestandHoofdmenuTests
+        Inherits TelneVioTests.ProgramBase
+
+        <Fact>
+        Public Sub SftpLabsOwnOfferFileIsFetchedFromTheMainWindow()
+            LabTestBase.StartServers()
+            Dim lsNoord As String = "AanbodBestandNoord" & Guid.NewGuid.ToString("N") & ".xml", lsOost As String = lsNoord.Replace("Noord", "Oost")
+            LabTestBase.PutOnServer("Aanbod/" & lsOost, "<aanbod>Oost</aanbod>", New Date(2024, 3, 5, 14, 7, 9))
+            LabTestBase.PutOnServer("Aanbod/" & lsNoord, "<aanbod>Noord</aanbod>", New Date(2024, 3, 5, 14, 7, 9))
+            File.WriteAllText(gsDirConfigCentraal & "LaboratoriumLogin.ini", "[Laboratorium1]" & vbLf & "Naam=LabNoord" & vbLf & "Aanbodbestand=" & lsNoord & vbLf &
+                "CommunicatieMethode=2" & vbLf & "FTPPath=" & LabTestBase.SftpServer & vbLf & "FTPUser=" & LabTestBase.LabUser & vbLf &
+                "FTPPassword=" & LabTestBase.LabPassword & vbLf & "FTPFingerprint=" & LabTestBase.SftpFingerprint() & vbLf)
+
+            Kies(Hoofdmenu(), "mnKlaarzettenConfig1")
+            File.Delete(LabTestBase.LabFolder & "Aanbod/" & lsOost)
+            File.Delete(LabTestBase.LabFolder & "Aanbod/" & lsNoord)
+
+            Assert.Equal("<aanbod>Noord</aanbod>", File.ReadAllText(gsDirConfigCentraal & lsNoord))
+            Assert.Equal("20240305140709", New RALVORIA.General.iniFile(gsDirConfigCentraal & "LaboratoriumLogin.ini").GetString("Laboratorium1", "AanbodbestandDateTimeStamp", ""))
         End Sub
 
     End Class

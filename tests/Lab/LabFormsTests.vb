@@ -119,6 +119,32 @@ Namespace Lab
             Assert.False(loForm.Visible)
         End Sub
 
+        <Fact>
+        Public Sub ResultTypedByHandIsKeptForTheResultsFile()
+            Dim lbActivated As Boolean
+            Dim loForm As New AddResultManually("<ACTIVATION_CODE>", lbActivated, Folder("central"))
+            loForm.Show()
+            loForm.TextBox1.Text = "P1-handmatig.xml"
+            loForm.DateTimePicker1.Value = New Date(2024, 3, 5)
+            loForm.ComboBox2.Text = "LabA"
+            ' The choices the lab's offer gives.
+            loForm.DataGridViewTextBoxColumn13.Items.Add("Aangetoond")
+            loForm.DataGridViewTextBoxColumn14.Items.Add("Chrysotiel")
+            loForm.DataGridView2.Rows.Add("Aangetoond", "Chrysotiel", "101", "2-5%")
+            loForm.tstrpSave.PerformClick()
+            Assert.False(loForm.Visible)
+
+            Dim loKept As AddResultManually.ConfiguratieResult = loForm.GetResult
+            Assert.Equal({"OK", "LabA"}, {loKept.Result, loKept.Laboratorium})
+            Dim loWriter As New AnalyseResultaten With {.Activation = "IXDERA-ANALYSERESULTATEN-7M3Q-R9T2"}
+            Dim loMonster() As AnalyseResultaten.DefAnalysemonsters = {Nothing, New AnalyseResultaten.DefAnalysemonsters With {.AnlMons = "M1", .IndexKoppelAnalyseprojecten = 1}}
+            Assert.Equal("okay", loWriter.SchrijfXMLAnalyseresultaten(loKept.Analyseproject, 1, loMonster, loKept.AantalResultaten, loKept.Analyseresultaten, msTemp & "P1.xml", Asbestos.AsbestosFunctionsTests.SampleConfig("AnalyseResultaten.xsd")))
+            Dim loXml As XElement = XElement.Load(msTemp & "P1.xml")
+            Assert.Equal({"P1-handmatig.xml", "2024-03-05"}, {loXml.Element("Analyseproject").Element("Bestandsnaam").Value, loXml.Element("Analyseproject").Element("DatumOntvangstLabOpdracht").Value})
+            Dim loRes As XElement = loXml.Element("Analyseresultaat")
+            Assert.Equal({"Aangetoond", "Chrysotiel", "101", "2-5%"}, {"Status", "AnalyseNaam", "Componentcode", "Meetwaarde"}.Select(Function(n) loRes.Element(n).Value).ToArray)
+        End Sub
+
     End Class
 
 End Namespace

@@ -5,9 +5,10 @@ Imports Xunit
 Namespace Lab
 
     ''' <summary>
-    ''' A lab order: the order form writes the order XML, which goes to the lab's folder on its FTP
-    ''' or SFTP server, as the form's send step does.
+    ''' A lab order made in the order form: its send button writes the order XML and sends it to the
+    ''' lab's FTP or SFTP server, as the lab's section of its information file says.
     ''' </summary>
+    <Collection("TelneVio")>
     Public Class LabOpdrachtTests
         Inherits LabTestBase
 
@@ -15,85 +16,87 @@ Namespace Lab
         Private Const Activatie As String = "X21MV9878Y9E12346821321385491359V8  Valdato Opdrachtverlening"
 
         ''' <summary>
-        ''' The order form, loaded for a lab whose information file names the order schema.
+        ''' The order form for lab 1 of an information file (its package, code list, order schema
+        ''' and, in [Laboratorium1], its server), offering two samples of project P1.
         ''' </summary>
-        Private Function LoadedForm(ByVal lsWork As String) As frmLabOpdracht
+        Private Function LoadedForm(ByVal lsServer As String) As frmLabOpdracht
             Dim lsConfig As String = Folder("config")
-            File.Copy(Asbestos.AsbestosFunctionsTests.SampleConfig("LaboratoriumCommunicatie_1.schema"), lsConfig & "LaboratoriumCommunicatie_1.schema")
-            Dim loIni As New RALVORIA.General.iniFile(lsConfig & "Lab.ini")
-            loIni.WriteString("\LaboratoriumCommunicatie_1", "#01.schema", lsConfig.TrimEnd("/"c) & "\LaboratoriumCommunicatie_1.schema")
-            loIni.WriteString("Pakket1", "Naam", "Standaard")
+            File.Copy(Asbestos.AsbestosFunctionsTests.SampleConfig("LaboratoriumCommunicatie_1.schema"), lsConfig & "LaboratoriumCommunicatie_1.schema", True)
+            ' The lab's code list and its template: a registration and the code it takes.
+            Dim loCodes As New DataSet("LabCode")
+            loCodes.ReadXml(New StringReader("<LabCode><ConfigWaarden><Registratie>Asbest</Registratie><Zendcode>A</Zendcode></ConfigWaarden>" &
+                "<Code><Code_ID>1</Code_ID><Code_Code>ASB</Code_Code><Code_Zendcode>A1</Code_Zendcode></Code>" &
+                "<RegistratieCode><RegistratieCode_Id>1</RegistratieCode_Id><Registratie_ID>1</Registratie_ID></RegistratieCode>" &
+                "<RegistratieCodeItem><RegistratieCode_Id>1</RegistratieCode_Id><RegistratieCode_Code>NEN5896</RegistratieCode_Code></RegistratieCodeItem></LabCode>"))
+            loCodes.WriteXml(lsConfig & "LabCode.Config")
+            loCodes.WriteXmlSchema(lsConfig & "LabCode.xsd")
+            File.WriteAllText(lsConfig & "LaboratoriumLogin.ini", "[Pakket1]" & vbLf & "Naam=LabA" & vbLf & "[LabCodeConfigCode1]" & vbLf & "Code=LabA" & vbLf &
+                "[LabCodeConfigRegistratieCodeList1]" & vbLf & "Value=K42" & vbLf & "[LabCodeConfigLabCode1]" & vbLf & "Value=LabCode.Config" & vbLf &
+                "[LabCodeConfigTemplate1]" & vbLf & "Value=" & lsConfig & "LabCode.xsd" & vbLf & "[LabCodeConfigTransfer_Type1]" & vbLf & "Value=Asbest" & vbLf &
+                "[LabCodeConfigZendcodeLab1]" & vbLf & "Value=ASB" & vbLf & "[\LaboratoriumCommunicatie_1]" & vbLf & "#01.schema=" & lsConfig & "LaboratoriumCommunicatie_1.schema" & vbLf &
+                "[Laboratorium1]" & vbLf & lsServer & vbLf & "FTPUser=" & LabUser & vbLf & "FTPPassword=" & LabPassword & vbLf)
 
             Dim lbActivated As Boolean
             Dim loForm As New frmLabOpdracht(Activatie, lbActivated, lsConfig, Folder("comm"))
             Assert.True(lbActivated)
             With loForm
-                .BestandLaboratoriumInformatie = lsConfig & "Lab.ini"
-                .DirProjectWerk = lsWork
+                .BestandLaboratoriumInformatie = lsConfig & "LaboratoriumLogin.ini"
+                .DirProjectWerk = Folder("werk")
                 .DirProjectAktueel = Folder("project")
+                .OpslaanNietVerzondenOpdrachten = msTemp & "Niet verzonden opdrachten/"
+                .StatusCorrectVerzonden = "Verzonden"
+                .StatusWelAangemaaktNietVeronden = "Niet verzonden"
                 .ProjectCode = "P1"
                 .ProjectNaam = "Kantoor Dorpsstraat"
                 .ContactpersoonNaam = "Jansen"
-                .ContactpersoonEmail = "jansen@example.nl"
+                .BeschikbareMonsters = "07|1|S|M1"
+                .BeschikbareMonsters = "07|2|S|M2"
                 .Show()
             End With
             Return loForm
         End Function
 
+        ''' <summary>
+        ''' Sends the order that the form offers and returns the samples of the order file it left in
+        ''' the lab's folder lsMap.
+        ''' </summary>
+        Private Function Verzend(ByVal loForm As frmLabOpdracht, ByVal lsMap As String) As String()
+            Assert.Equal("K42", loForm.GetDetailLabel().Text)
+            Assert.True(loForm.GetSaveButton().Enabled)
+            loForm.GetSaveButton().PerformClick()
+            Assert.Empty(Meldingen)
+            Assert.Equal("Verzonden", loForm.GetResult.Status)
+            Dim loXml As XDocument = XDocument.Parse(File.ReadAllText(LabFolder & lsMap & loForm.GetResult.Bestandsnaam))
+            Return loXml.Root.Elements.Where(Function(e) e.Name.LocalName = "data_onderzoek").Select(Function(e) e.Elements.First(Function(c) c.Name.LocalName = "s_naamClient").Value).ToArray
+        End Function
+
         <Fact>
-        Public Sub OrderXmlIsWrittenAndUploadedWithItsSizeChecked()
-            Dim lsWork As String = Folder("werk")
-            Dim loForm As frmLabOpdracht = LoadedForm(lsWork)
-            Assert.Equal("Standaard", loForm.GetCategoryComboBox().Text)
-            ' The customer code, which the lab's code list gives.
-            loForm.GetDetailLabel().Text = "K42"
+        Public Sub OrderMadeInTheFormGoesToTheLabsFtpAndSftpServer()
+            PutOnServer("Opdrachten/" & msId & "/" & LabUser & "/.keep", "", Date.UtcNow)
+            Dim loForm As frmLabOpdracht = LoadedForm("CommunicatieMethode=1" & vbLf & "FTPPath=" & FtpRoot & "Opdrachten/" & msId & "/")
+            Assert.Equal({"M1", "M2"}, Verzend(loForm, "Opdrachten/" & msId & "/" & LabUser & "/"))
 
-            Dim lsFile As String = "", lsId As String = "", lsMonsters As String = "", lsIndexen As String = "", lsRuw As String = ""
-            Assert.Equal("OK", loForm.MaakOpdrachtXML(1, "P1", "Kantoor Dorpsstraat", lsFile, lsId, lsMonsters, lsIndexen, lsRuw))
-            loForm.Close()
-            Assert.Equal("Laboratoriumcommunicatie-173P1#" & lsId & "#K42#5-Opdracht.xml", lsFile)
-            Dim loXml As XDocument = XDocument.Load(lsWork & lsFile)
-            Dim loOrder As XElement = loXml.Root.Elements.First(Function(e) e.Name.LocalName = "data_opdracht")
-            Assert.Equal("LaboratoriumCommunicatie", loXml.Root.Name.LocalName)
-            Assert.Equal(lsId, loOrder.Elements.First(Function(e) e.Name.LocalName = "l_labId").Value)
-            Assert.Equal("P1", loOrder.Elements.First(Function(e) e.Name.LocalName = "s_projectNummer").Value)
-            Assert.Equal("Jansen", loOrder.Elements.First(Function(e) e.Name.LocalName = "s_product").Value)
-            Assert.Equal("jansen@example.nl", loOrder.Elements.First(Function(e) e.Name.LocalName = "s_contactPersoon").Value)
-
-            ' The sender's folder is looked for on the server, then the order goes into it.
-            PutOnServer("Opdrachten/" & msId & "/.keep", "", Date.UtcNow)
-            Dim loCom As New Communicatie
-            Dim liNr As Integer, lsList() As String = Nothing
-            Assert.Equal("", loCom.FTPGetDirectoryList(FtpRoot & "Opdrachten/", "", LabUser, LabPassword, "FTP", "", liNr, lsList, ""))
-            Assert.Contains(msId, lsList)
-
-            Dim lsUri As String = FtpRoot & "Opdrachten/" & msId & "/" & Uri.EscapeDataString(lsFile)
-            Dim liSize As Long = New FileInfo(lsWork & lsFile).Length
-            Assert.Equal("Controle: geslaagd / FTP bestand: " & liSize & " Grote origineel bestand: " & liSize,
-                         loCom.FTPUploadFile(lsWork & lsFile, lsUri, FtpRoot, LabUser, LabPassword, "FTP", "", Folder("central")))
-            Assert.Equal(File.ReadAllBytes(lsWork & lsFile), File.ReadAllBytes(LabFolder & "Opdrachten/" & msId & "/" & lsFile))
-
-            ' A refused login sends nothing.
-            Assert.Equal("Geen verbinding FTP: ", loCom.FTPUploadFile(lsWork & lsFile, lsUri & ".2", FtpRoot, LabUser, "fout", "FTP", "", Folder("central")))
-            Assert.False(File.Exists(LabFolder & "Opdrachten/" & msId & "/" & lsFile & ".2"))
+            PutOnServer("Requests/" & LabUser & "/.keep", "", Date.UtcNow)
+            loForm = LoadedForm("CommunicatieMethode=2" & vbLf & "FTPPath=" & SftpServer & vbLf & "FTPFingerprint=" & SftpFingerprint())
+            Assert.Equal({"M1", "M2"}, Verzend(loForm, "Requests/" & LabUser & "/"))
+            File.Delete(LabFolder & "Requests/" & LabUser & "/" & loForm.GetResult.Bestandsnaam)
         End Sub
 
         <Fact>
-        Public Sub OrderGoesOverSftpIntoTheSendersFolder()
-            Dim lsWork As String = Folder("werk")
-            File.WriteAllText(lsWork & "order#1#5-Opdracht.xml", "<LaboratoriumCommunicatie />")
+        Public Sub OrderThatCannotBeSentWaitsForTheResend()
+            ' The sender's folder is not on the server yet, so the upload fails.
+            Dim loForm As frmLabOpdracht = LoadedForm("CommunicatieMethode=1" & vbLf & "FTPPath=" & FtpRoot & "Opdrachten/" & msId & "/")
+            loForm.GetSaveButton().PerformClick()
+            Assert.Equal("Niet verzonden", loForm.GetResult.Status)
+            Dim lsWacht As String = msTemp & "Niet verzonden opdrachten/O_P1_" & loForm.GetResult.IDOpdracht & "_K42"
+            Assert.True(File.Exists(lsWacht & ".OINF"))
+
+            ' Resent from the list of waiting orders once the folder is there.
             PutOnServer("Opdrachten/" & msId & "/.keep", "", Date.UtcNow)
-            Dim loCom As New Communicatie
-            Dim liNr As Integer, lsList() As String = Nothing
-
-            Assert.Equal("", loCom.FTPGetDirectoryList("", SftpServer, LabUser, LabPassword, "winscp", SftpFingerprint(), liNr, lsList, "/Opdrachten/"))
-            Assert.Contains(msId, lsList)
-            Assert.StartsWith("Controle: geslaagd",
-                              loCom.FTPUploadFile(lsWork & "order#1#5-Opdracht.xml", "/Opdrachten/" & msId & "/", SftpServer, LabUser, LabPassword, "winscp", SftpFingerprint(), Folder("central")))
-            Assert.Equal("<LaboratoriumCommunicatie />", File.ReadAllText(LabFolder & "Opdrachten/" & msId & "/order#1#5-Opdracht.xml"))
-
-            ' A wrong host key stops the upload.
-            Assert.StartsWith("Geen verbinding SFTP", loCom.FTPUploadFile(lsWork & "order#1#5-Opdracht.xml", "/Opdrachten/" & msId & "/", SftpServer, LabUser, LabPassword, "winscp", "ssh-ed25519 255 x", Folder("central")))
+            TelneVio.gsDirConfigCentraal = msTemp
+            Assert.Equal("OK", TelneVio.OpnieuwVerzendenLabopdracht("17|||" & loForm.GetResult.IDOpdracht & "|K42", "P1"))
+            Assert.Equal(File.ReadAllText(loForm.GetResult.BestandsLocatie & loForm.GetResult.Bestandsnaam), File.ReadAllText(LabFolder & "Opdrachten/" & msId & "/" & loForm.GetResult.Bestandsnaam))
+            Assert.False(File.Exists(lsWacht & ".OINF"))
         End Sub
 
     End Class

@@ -27,6 +27,10 @@ Namespace Lab
         Public Sub New()
             Directory.CreateDirectory(msTemp)
             mMeldingTimer.Start()
+            StartServers()
+        End Sub
+
+        Friend Shared Sub StartServers()
             If Not (Listening(21021) And Listening(21022)) Then
                 Dim loScript As Process = Process.Start("bash", """" & RepoFile(".ci/labservers.sh") & """")
                 loScript.WaitForExit()
@@ -76,17 +80,17 @@ Namespace Lab
         ''' <summary>
         ''' Puts a file on the lab server (as the lab user's own) and sets its time.
         ''' </summary>
-        Protected Shared Sub PutOnServer(ByVal lsPath As String, ByVal lsText As String, ByVal ldTime As Date)
+        Friend Shared Sub PutOnServer(ByVal lsPath As String, ByVal lsText As String, ByVal ldTime As Date)
             Directory.CreateDirectory(Path.GetDirectoryName(LabFolder & lsPath))
             File.WriteAllText(LabFolder & lsPath, lsText)
             File.SetLastWriteTimeUtc(LabFolder & lsPath, ldTime)
-            Process.Start("chown", "-R " & LabUser & ":" & LabUser & " " & LabFolder & "Aanbod " & LabFolder & "Opdrachten").WaitForExit()
+            Process.Start("chown", "-R " & LabUser & ":" & LabUser & " " & LabFolder & "Aanbod " & LabFolder & "Opdrachten " & LabFolder & "Requests").WaitForExit()
         End Sub
 
         ''' <summary>
         ''' The server's host key fingerprint as ssh-keygen -l shows it, from its public key.
         ''' </summary>
-        Protected Shared Function SftpFingerprint() As String
+        Friend Shared Function SftpFingerprint() As String
             Dim lsKey() As String = File.ReadAllText("/var/lib/labservers/ssh_host_ed25519_key.pub").Split(" "c)
             Using loSha As SHA256 = SHA256.Create()
                 Return lsKey(0) & " 255 " & Convert.ToBase64String(loSha.ComputeHash(Convert.FromBase64String(lsKey(1)))).TrimEnd("="c)
