@@ -396,6 +396,15 @@ Partial Public Class Hoofdmenu
     End Sub
 
     ''' <summary>
+    ''' A new project from the own project database: its rows to choose from; OK makes the project.
+    ''' </summary>
+    Private Sub mnProjectNieuwUitEigenDatabase_Click(sender As Object, e As EventArgs) Handles mnProjectNieuwUitEigenDatabase.Click
+        SearchWindowCheckAndClose()
+        Dim lvForm As New SelectProjectKoppelEigenDatabase
+        lvForm.ShowDialog()
+    End Sub
+
+    ''' <summary>
     ''' The search window: the first row of the shown list that holds the typed text is selected.
     ''' </summary>
     Private Sub tstrpSearchrecord_Click(sender As Object, e As EventArgs) Handles tstrpSearchrecord.Click

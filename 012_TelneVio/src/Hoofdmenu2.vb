@@ -1142,11 +1142,11 @@ Partial Public Class Hoofdmenu
 
         End If
 
-        ' The file list is taken before Config.zip is created in the same folder, so the archive
-        ' never includes itself.
+        ' The file list is taken before CONFIG.ZIP (the name the receiving wizard looks for) is
+        ' created in the same folder, so the archive never includes itself.
         Dim strFilesZIP() As String = Directory.GetFiles(sMapWork, "*.*")
 
-        Dim strBestandZIP As String = sMapWork & "Config.zip"
+        Dim strBestandZIP As String = sMapWork & "CONFIG.ZIP"
 
         Dim transfer As New WizardCommuniceren
         ' iResult 1 is treated as a zip failure and aborts before anything is distributed; any
@@ -1279,15 +1279,15 @@ Partial Public Class Hoofdmenu
                     Try
                         ' Attributes are cleared first so a read-only old package can be deleted.
                         ' The copy below overwrites as well.
-                        If System.IO.File.Exists(sMapZIP & "Config.zip") Then
-                            System.IO.File.SetAttributes(sMapZIP & "Config.zip", FileAttributes.Normal)
-                            System.IO.File.Delete(sMapZIP & "Config.zip")
+                        If System.IO.File.Exists(sMapZIP & "CONFIG.ZIP") Then
+                            System.IO.File.SetAttributes(sMapZIP & "CONFIG.ZIP", FileAttributes.Normal)
+                            System.IO.File.Delete(sMapZIP & "CONFIG.ZIP")
                         End If
                     Catch ex As Exception
                     End Try
 
                     Try
-                        System.IO.File.Copy(sMapWork & "Config.zip", sMapZIP & "Config.zip", True)
+                        System.IO.File.Copy(sMapWork & "CONFIG.ZIP", sMapZIP & "CONFIG.ZIP", True)
                         succes = True
 
                     Catch ex As Exception

@@ -485,6 +485,111 @@ Einde:
         Application.DoEvents()
 
     End Sub
+    ''' <summary>
+    ''' A new project from a row of the own project database, made as CreateProjectfromPDF makes
+    ''' one from an order: the new-project dialog (its code from the row), the project file and
+    ''' its row in the project database. [Koppel] of the ini names the column of each field.
+    ''' </summary>
+    Public Sub CreateProjectfromDatabase(lsGrid As DataGridView, liRow As Integer, lsFileConfigFile As String)
+        Dim Veld = Function(lsVeld As String) GetfieldDatabaseImport(lsVeld, lsGrid, liRow, lsFileConfigFile)
+        Dim liErr As Integer
+        Dim lsProjectCode As String = ""
+        Dim lsOnderzoekOpzet As String = ""
+        Dim lsOnderwerpAnders As String = ""
+        Dim lsBouwwerkOverige As String = ""
+        Dim larProject(70) As String
+
+        gbAanroepBijAanmakenUitNieuweDatabase = True
+        Dim inpAanvragenNewProject As New InputbNewProject
+        With inpAanvragenNewProject
+            .Text = TEKST(111) '111 = Nieuw project aanmaken.
+            .lblOpslaglocatiePad.Text = ProperPath(gsDirProject)
+            .lblOpslaglocatiePadAchtervoegsel.Text = ""
+            .lblArchieflocatiePad.Text = ProperPath(gsDirProject)
+            .lblArchieflocatiePadAchtervoegsel.Text = ""
+            .txtNaamproject.Text = Veld("Projectcode")
+            .txtLAVSProjectcode.Text = "LAVS-VELSAVIA-"
+            .txtLAVSZaaknummer.Text = "INVENTARISATIE-"
+            .optTypeInventoryAdress.Checked = True
+            Do
+                .ShowDialog()
+                gbNietReageren = False
+                If .DialogResult = System.Windows.Forms.DialogResult.Cancel Then GoTo Einde
+                lsProjectCode = .txtNaamproject.Text.Trim
+                gsDirProjectAktueel = .txtLocatieOpslag.Text
+                lsOnderzoekOpzet = .cmbOnderzoekOpzet.Text
+                If lsProjectCode <> "" Then
+                    If Not Directory.Exists(gsDirProjectAktueel) Then Directory.CreateDirectory(gsDirProjectAktueel)
+                    If CheckDir(gsDirProjectAktueel) AndAlso CheckNewProjectName(lsProjectCode, gsDirProjectAktueel, True) Then Exit Do
+                End If
+            Loop
+        End With
+        gsDirArchiefLocatieAktueel = ""
+
+        larProject(1) = "0"
+        larProject(3) = Veld("TypeInventarisatie")
+        larProject(4) = Veld("LocatieAdres")
+        larProject(5) = Veld("LocatiePostcode")
+        larProject(6) = Veld("LocatiePlaats")
+        larProject(9) = Veld("Opdrachtgever")
+        larProject(13) = GetfieldDatabaseImport("OnderwerpInspectie", lsGrid, liRow, lsFileConfigFile, lsOnderwerpAnders)
+        If larProject(13) = "" Then larProject(13) = SetDefaultValueOnderwerp("Onderwerp", "", True)
+        larProject(14) = lsOnderwerpAnders
+        larProject(23) = Veld("Bouwjaar")
+        larProject(43) = "3"
+        larProject(56) = "AddDef"
+        larProject(57) = "0" 'Duiden wij aan als hoofdproject
+        larProject(58) = Veld("LocatieHuisnummer")
+        larProject(59) = Veld("LocatieLetter")
+        larProject(60) = Veld("LocatieToevoeging")
+        larProject(62) = "0"
+        For giNrRecord As Integer = 1 To giNrInvestigationPlans
+            If gsInvestigationPlan(giNrRecord).Description.ToLower = lsOnderzoekOpzet.ToLower Then
+                larProject(56) = gsInvestigationPlan(giNrRecord).UniqueID
+                If gsFlagNEN2991 = "1" Then larProject(62) = gsInvestigationPlan(giNrRecord).NEN2991
+                Exit For
+            End If
+        Next
+        Dim lsBouwwerk As String = GetfieldDatabaseImport("Bouwwerk", lsGrid, liRow, lsFileConfigFile, lsBouwwerkOverige)
+        If lsBouwwerk = "" Then lsBouwwerk = SetDefaultValueBouwwerk("Bouwwerk", "", True)
+
+        SetNotitieAfsprakenDefault()
+        gs78Record = "78|||0|"
+        gsRALVORIAGeneral.SetField(gs78Record, 2, gsDirProjectAktueel)
+        gsRALVORIAGeneral.SetField(gs78Record, 5, gsRALVORIAAlgemeen.SaveLocationModus)
+        gsRALVORIAGeneral.SetField(gs78Record, 6, gsRALVORIAAlgemeen.ArchiveerAlternatieveLocatieModus)
+
+        Try
+            Using lsWriter As New StreamWriter(gsDirProjectAktueel & lsProjectCode & "." & gsASBExtension, False, System.Text.Encoding.Default)
+                lsWriter.WriteLine(String.Join("|", larProject.Skip(1)) & "|")
+                lsWriter.WriteLine("61|||" & Veld("LocatieInGebruik") & "|" & lsBouwwerk & "|" & lsBouwwerkOverige & "|||||")
+                For liRegel As Integer = 1 To giNrNotitiesAfspraken
+                    If gsNotitiesAfspraken(liRegel) <> "" Then lsWriter.WriteLine(gsNotitiesAfspraken(liRegel))
+                Next
+                lsWriter.WriteLine("51|" & String.Join("|", {"Opdrachtgever", "OpdrachtgeverAdres", "OpdrachtgeverPostcode", "OpdrachtgeverPlaats"}.Select(Veld)) & "|||||||")
+                lsWriter.WriteLine("52|" & String.Join("|", {"Eigenaar", "EigenaarAdres", "EigenaarPostcode", "EigenaarPlaats"}.Select(Veld)) & "||||||")
+                lsWriter.WriteLine(gs78Record)
+            End Using
+        Catch ex As Exception
+            MsgBox(TEKST(2252), MsgBoxStyle.Information, gsSoftwareNaam)
+            GoTo Einde
+        End Try
+
+        'Nieuwe ASB uitlezen en naar database van de projecten wegschrijven
+        gsProjnaam = lsProjectCode
+        Call READASBASC(liErr, gsDirProjectAktueel & lsProjectCode & "." & gsASBExtension, True, "")
+        Call LockAsbFile("UNLOCK", gsDirProjectAktueel & lsProjectCode & "." & gsASBExtension)
+        If liErr = 1 Then
+            MsgBox(TEKST(2253), MsgBoxStyle.Information, gsSoftwareNaam)
+            GoTo Einde
+        End If
+        AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase)
+        Call LoadDbItems(gsDirDatabase & gsProjectDatabase, gsProjnaam, frmHoofdmenu.grdvProjects, "0", "")
+
+Einde:
+        gbAanroepBijAanmakenUitNieuweDatabase = False
+    End Sub
+
     Public Function GetfieldDatabaseImport(ByVal lsVeld As String, lsGrid As DataGridView, ByVal liRow As Integer,
                                            lsFileConfigFile As String, Optional ByRef lsValue2 As String = "") As String
 

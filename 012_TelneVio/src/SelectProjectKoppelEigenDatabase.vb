@@ -1,5 +1,8 @@
 Public Class SelectProjectKoppelEigenDatabase
 
+    ''' <summary>KoppelEigenProjectdatabase.ini, found as Configuratie finds it: central, else local.</summary>
+    Private msIniFile As String
+
     Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Let op: eerste regel hoogte ZONDER GROOTSTE RESOLUTIE == 448 (400 breed) met grootste resolutie 404 (700 breed)
@@ -17,6 +20,18 @@ Public Class SelectProjectKoppelEigenDatabase
         ' Translated captions replace the designer texts.
         Me.btnOK.Text = TEKST(8)
         Me.btnCancel.Text = TEKST(7)
+
+        ' The rows of the own project database's table ([General] Database, Tabel: an Access file).
+        msIniFile = If(Not System.IO.File.Exists(gsDirConfigCentraal & "KoppelEigenProjectdatabase.ini") AndAlso System.IO.File.Exists(gsDirConfig & "KoppelEigenProjectdatabase.ini"), gsDirConfig, gsDirConfigCentraal) & "KoppelEigenProjectdatabase.ini"
+        Dim loIniFile As New iniFile(msIniFile)
+        Dim ltRows As New DataTable
+        Try
+            Dim laAdapter As New OleDb.OleDbDataAdapter("SELECT * FROM [" & loIniFile.GetString("General", "Tabel", "") & "]", New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & loIniFile.GetString("General", "Database", "")))
+            laAdapter.Fill(ltRows)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, gsSoftwareNaam)
+        End Try
+        Me.grdSelectieProject.DataSource = ltRows
 
     End Sub
 
@@ -38,6 +53,10 @@ Public Class SelectProjectKoppelEigenDatabase
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+
+        ' The project is made from the chosen row, then the dialog closes.
+        If Not IsNothing(Me.grdSelectieProject.CurrentRow) Then CreateProjectfromDatabase(Me.grdSelectieProject, Me.grdSelectieProject.CurrentRow.Index, msIniFile)
+        Me.Close()
 
     End Sub
 

@@ -99,7 +99,8 @@ Partial Public Class WizardCommuniceren
             Do
                 If TCPStream.DataAvailable Then
                     dNow3 = Now()
-                    bytesRead = TCPStream.Read(ReceivedBytes, 0, FtpClient.ReceiveBufferSize)
+                    ' The buffer's own length: the socket's buffer size can grow after the ReDim above.
+                    bytesRead = TCPStream.Read(ReceivedBytes, 0, ReceivedBytes.Length)
                     totalBytes += bytesRead
                     fs.Write(ReceivedBytes, 0, bytesRead)
                     myVoortGang.Visible = True

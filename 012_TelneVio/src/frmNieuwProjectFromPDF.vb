@@ -262,7 +262,8 @@ Public Class frmNieuwProjectFromPDF
         btnCreate.Enabled = True
 
         'Er is niets in het grid dus ook geen selectie
-        If DataGridView1.Rows.Count = 0 Then
+        ' While the grid changes its selection, SelectionChanged comes with none selected for a moment.
+        If DataGridView1.Rows.Count = 0 OrElse DataGridView1.SelectedRows.Count = 0 Then
             'Buttons uit
             btnCreateAndGoto.Enabled = False
             btnCreate.Enabled = False

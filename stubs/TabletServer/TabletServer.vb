@@ -2,8 +2,11 @@
 ' inspectors' tablets talk to, which can't be had here. It speaks the wizard's protocol on
 ' localhost: text commands on one port ("[NickName]", "[PushFile]", "[SendFilesType]", ...) and
 ' the package bytes on a second ("FTP") port. A package sent by an inspector is kept in
-' <folder>\<nickname>\ and given back, oldest first, when that inspector asks for files.
+' <folder>\<nickname>\ and given back, oldest first, when that inspector asks for files; what
+' klaarzetten put in <folder>\<nickname>\VelsaviaCE\ (or VelsaviaEindcontrole\) goes to it as
+' one package.
 Imports System.IO
+Imports System.IO.Compression
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
@@ -59,7 +62,14 @@ Namespace Global.TabletServer
             Do Until mbStopped
                 Try
                     Dim lvClient As TcpClient = mvCommands.AcceptTcpClient()
-                    Dim lvThread As New Thread(Sub() Session(lvClient)) With {.IsBackground = True}
+                    ' A dropped connection ends that exchange, not the server.
+                    Dim lvThread As New Thread(Sub()
+                                                   Try
+                                                       Session(lvClient)
+                                                   Catch ex As IOException
+                                                   Catch ex As SocketException
+                                                   End Try
+                                               End Sub) With {.IsBackground = True}
                     lvThread.Start()
                 Catch ex As SocketException
                     Exit Do
@@ -99,6 +109,7 @@ Namespace Global.TabletServer
                                 ReceivePackage(Path.Combine(InspectorFolder(lsNick), lsName), CLng(lsFields(1)))
                                 Send(lvStream, "[ACCEPTED]")
                             Case "[SendFilesType]"
+                                PackPrepared(InspectorFolder(lsNick), If(lsFields(1) = "ASBESTEINDCONTROLE", "VelsaviaEindcontrole", "VelsaviaCE"))
                                 GivePackage(lvStream, InspectorFolder(lsNick))
                         End Select
                     Next
@@ -119,6 +130,17 @@ Namespace Global.TabletServer
             End Using
             If File.Exists(FileName) Then File.Delete(FileName)
             File.Move(FileName & ".part", FileName)
+        End Sub
+
+        ''' <summary>
+        ''' The files that klaarzetten put in the inspector's folder of this program (the software
+        ''' name the wizard sends) become one package beside the others, and leave that folder.
+        ''' </summary>
+        Private Sub PackPrepared(ByVal Folder As String, ByVal Program As String)
+            Dim lsPrepared As String = Path.Combine(Folder, Program)
+            If Not Directory.Exists(lsPrepared) OrElse Directory.GetFileSystemEntries(lsPrepared).Length = 0 Then Exit Sub
+            ZipFile.CreateFromDirectory(lsPrepared, Path.Combine(Folder, Program & "_" & Now.ToString("yyyyMMddHHmmssfff") & ".zip"))
+            Directory.Delete(lsPrepared, True)
         End Sub
 
         ''' <summary>

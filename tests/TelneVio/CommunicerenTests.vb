@@ -71,6 +71,25 @@ Namespace TelneVioTests
             Assert.Empty(Meldingen)
         End Sub
 
+        ''' <summary>
+        ''' Klaarzetten of the configuration for an inspector (its menu item named, the inspectors'
+        ''' folder that of the tablet stand-in) gives that inspector a package that the receiving
+        ''' wizard applies to the central config folder.
+        ''' </summary>
+        <Fact>
+        Public Sub ConfigurationPackageIsAppliedOnReceipt()
+            Dim lsLijst As String = File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT")
+            gsDirRALVORIAServerInspectors = ProperPath(msRoot & "tablet")
+            Hoofdmenu().mnKlaarzettenConfig1.Text = "JDV"
+            frmHoofdmenu.mnKlaarzettenConfig1.PerformClick()
+            File.WriteAllText(gsDirConfigCentraal & "HOOFDGR.DAT", "")
+
+            Communiceer("mnProjectCommuniceren")
+
+            Assert.Equal(lsLijst, File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT"))
+            Assert.Empty(Directory.GetFileSystemEntries(mvTablet.InspectorFolder("JDV")))
+        End Sub
+
     End Class
 
 End Namespace
