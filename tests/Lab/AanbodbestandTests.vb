@@ -85,6 +85,7 @@ Namespace Lab
                 "CommunicatieMethode=2" & vbLf & "FTPPath=" & LabTestBase.SftpServer & vbLf & "FTPUser=" & LabTestBase.LabUser & vbLf &
                 "FTPPassword=" & LabTestBase.LabPassword & vbLf & "FTPFingerprint=" & LabTestBase.SftpFingerprint() & vbLf)
 
+            gsDirRALVORIAServerInspectors = ProperPath(msRoot & "inspecteurs")
             Kies(Hoofdmenu(), "mnKlaarzettenConfig1")
             File.Delete(LabTestBase.LabFolder & "Aanbod/" & lsOost)
             File.Delete(LabTestBase.LabFolder & "Aanbod/" & lsNoord)
