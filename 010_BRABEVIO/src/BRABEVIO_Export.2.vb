@@ -42,10 +42,10 @@ Partial Public Class BRABEVIO_Export
     End Function
 
     Public Sub WriteIniLAVS()
-        Dim ObjIniFile As RALVORIA.General.IniFile
+        Dim ObjIniFile As ConfigXml
 
         Try
-            ObjIniFile = New RALVORIA.General.IniFile(lsIniFileCentraal & My.Resources.ksLAVSGegevensIniFile)
+            ObjIniFile = New ConfigXml(lsIniFileCentraal & My.Resources.ksLAVSGegevensIniFile)
         Catch Ex As Exception
         End Try
 
@@ -53,37 +53,37 @@ Partial Public Class BRABEVIO_Export
             ' The type is reset from the resource value before it is saved, so any earlier value
             ' in the field is replaced.
             lsEntityConcernedIdType = My.Resources.ksLAVSEntityConcernedID_Type
-            ObjIniFile.Writestring(My.Resources.ksLAVSEntityConcernedID_Type, CStr(My.Resources.ksAlgemeen), lsEntityConcernedIdType)
-            ObjIniFile.Writestring(My.Resources.ksLAVSEntityConcernedID_Raw, CStr(My.Resources.ksAlgemeen), lsEntityConcernedIdRaw)
-            ObjIniFile.Writestring(My.Resources.ksLAVSEntitityConcernedSubID_Type, CStr(My.Resources.ksAlgemeen), lsEntitityConcernedSubIdType)
-            ObjIniFile.Writestring(My.Resources.ksLAVSEntitityConcernedSubID_Raw, CStr(My.Resources.ksAlgemeen), lsEntitityConcernedSubIdRaw)
-            ObjIniFile.Writestring(My.Resources.ksLAVSExportOrganisatie, CStr(My.Resources.ksAlgemeen), lsLAVSExportOrganisatie)
-            ObjIniFile.Writestring(My.Resources.ksGebruikVoorMaatregelen, CStr(My.Resources.ksAlgemeen), lsGebruikVoorMaatregelen)
-            ObjIniFile.Writestring(My.Resources.ksExporteerAnalyseResultatenVoorVM, CStr(My.Resources.ksAlgemeen), lsExporteerAnalyseResultatenVoorVM)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntityConcernedID_Type, lsEntityConcernedIdType)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntityConcernedID_Raw, lsEntityConcernedIdRaw)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntitityConcernedSubID_Type, lsEntitityConcernedSubIdType)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntitityConcernedSubID_Raw, lsEntitityConcernedSubIdRaw)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSExportOrganisatie, lsLAVSExportOrganisatie)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksGebruikVoorMaatregelen, lsGebruikVoorMaatregelen)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksExporteerAnalyseResultatenVoorVM, lsExporteerAnalyseResultatenVoorVM)
 
-            ObjIniFile.Writestring(My.Resources.ksCertificateStorelocation, CStr(My.Resources.ksAlgemeen), lsCertificateStorelocation)
-            ObjIniFile.Writestring(My.Resources.ksCertificateStoreName, CStr(My.Resources.ksAlgemeen), lsCertificateStoreName)
-            ObjIniFile.Writestring(My.Resources.ksCertificateFindTypeSubjectName, CStr(My.Resources.ksAlgemeen), lsCertificateFindTypeSubjectName)
-            ObjIniFile.Writestring(My.Resources.ksCertificateFindValue, CStr(My.Resources.ksAlgemeen), lsCertificateFindValue)
-            ObjIniFile.Writestring(My.Resources.ksTypeVerbindingMaken, CStr(My.Resources.ksAlgemeen), lsTypeVerbindingMaken)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateStorelocation, lsCertificateStorelocation)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateStoreName, lsCertificateStoreName)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateFindTypeSubjectName, lsCertificateFindTypeSubjectName)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateFindValue, lsCertificateFindValue)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksTypeVerbindingMaken, lsTypeVerbindingMaken)
 
         Catch Ex As Exception
         End Try
 
-        ' The user and contact person are stored in the same-named INI file under the message log
-        ' directory, separate from the identity and certificate settings above.
+        ' The user and contact person are stored in the same-named file in the user's config
+        ' folder, separate from the identity and certificate settings above.
         Try
-            ObjIniFile = New RALVORIA.General.IniFile(lsIniFile & My.Resources.ksLAVSGegevensIniFile)
+            ObjIniFile = New ConfigXml(lsIniFile & My.Resources.ksLAVSGegevensIniFile)
         Catch Ex As Exception
         End Try
 
         Try
-            ObjIniFile.Writestring(My.Resources.ksLAVSExportGebruiker, CStr(My.Resources.ksAlgemeen), lsLAVSExportGebruiker)
-            ObjIniFile.Writestring(My.Resources.ksLAVSMeldingContactpersoon, CStr(My.Resources.ksAlgemeen), lsLAVSMeldingContactpersoon)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSExportGebruiker, lsLAVSExportGebruiker)
+            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSMeldingContactpersoon, lsLAVSMeldingContactpersoon)
         Catch Ex As Exception
         End Try
 
-        ' Reloads the settings after writing, so the fields reflect what is stored in the INI
+        ' Reloads the settings after writing, so the fields reflect what is stored in the
         ' files.
         ReadIniLAVS()
 

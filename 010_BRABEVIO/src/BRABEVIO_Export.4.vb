@@ -413,6 +413,8 @@ Partial Public Class BRABEVIO_Export
     ''' </summary>
     Public Function OpdrachtAannemen(Optional ByVal lsDirectAccepteren As String = "1") As StructureRetourResultaat
         If Not Activatie Then
+            ResetReturnResult(OpdrachtAannemen, OpdrachtAannemen)
+            OpdrachtAannemen.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             Exit Function
         End If
 
@@ -422,6 +424,8 @@ Partial Public Class BRABEVIO_Export
 
     Public Function OpdrachtAfwijzen() As StructureRetourResultaat
         If Not Activatie Then
+            ResetReturnResult(OpdrachtAfwijzen, OpdrachtAfwijzen)
+            OpdrachtAfwijzen.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             Exit Function
         End If
 
@@ -430,6 +434,8 @@ Partial Public Class BRABEVIO_Export
 
     Public Function OpdrachtOpleveren() As StructureRetourResultaat
         If Not Activatie Then
+            ResetReturnResult(OpdrachtOpleveren, OpdrachtOpleveren)
+            OpdrachtOpleveren.Resultaat = EnumResultaatBerichten.GebruikDLLNietToegestaan
             Exit Function
         End If
 

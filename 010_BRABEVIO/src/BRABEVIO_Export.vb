@@ -332,12 +332,13 @@ Partial Public Class BRABEVIO_Export
                 lsEntityConcernedIdType = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedIdType", "UBO")
 
                 lsEntityConcernedIdRaw = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedIdRaw", "")
-                lsEntityConcernedId = Global.BRABEVIO.Convert.RemoveFirstZeroFromString(ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedId", ""), lsEntityConcernedIdType)
+                ' Without an id of their own, the ids are the numbers saved by the configuration form.
+                lsEntityConcernedId = Global.BRABEVIO.Convert.RemoveFirstZeroFromString(ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedId", lsEntityConcernedIdRaw), lsEntityConcernedIdType)
 
                 lsEntitityConcernedSubIdType = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedSubIdType", "KVK_SUB")
 
                 lsEntitityConcernedSubIdRaw = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedSubIdRaw", "")
-                lsEntitityConcernedSubId = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedSubId", "")
+                lsEntitityConcernedSubId = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedSubId", lsEntitityConcernedSubIdRaw)
 
                 lsLAVSExportOrganisatie = ConfigMarileen.VrijeInstellingen("lavs", "LAVSExportOrganisatie", "")
                 lsGebruikVoorMaatregelen = ConfigMarileen.VrijeInstellingen("lavs", "GebruikVoorMaatregelen", "false")

@@ -52,6 +52,13 @@ End Module
 Friend Class Helper
 
     Public Shared Function vertaling(ByVal piNummer As Integer) As String
+        Select Case piNummer
+            Case 22056 : Return "referenceid" ' BRABEVIO_Export.7.vb:339 reads the same reply item by this name
+            Case 22104 : Return "VERWERKT" ' BRABEVIO_Export.7.vb:368, the same status loop
+            Case 22142 : Return "FOUTIEF" ' BRABEVIO_Export.7.vb:371, the same status loop
+            Case 22264 : Return "ONTVANGEN" ' BRABEVIO_Export.7.vb:375, the same status loop
+            Case 22286 : Return "BEZIG MET VERWERKEN" ' BRABEVIO_Export.7.vb:375, the same status loop
+        End Select
         Return piNummer.ToString
     End Function
 

@@ -84,7 +84,8 @@ Public Class LAVSExportConfiguratie
 
         ' Wordt het scherm geopend vanuit een actief window
         If mbActivatie = False Then
-            ' Niet geopend vanuit specifiek window
+            ' Niet geopend vanuit specifiek window: de weigering gaat terug naar de aanroeper
+            mResult.Result = BRABEVIO_Export.EnumResultaatValidatie.GebruikDLLNietToegestaan.ToString
             Close()
         Else
             ' Alleen configuratie wordt geopend vanuit een activated window

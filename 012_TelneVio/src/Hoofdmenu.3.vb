@@ -323,7 +323,12 @@ Partial Public Class Hoofdmenu
 
     Private Sub mnLAVSConfiguratie_Click(sender As Object, e As EventArgs) Handles mnLAVSConfiguratie.Click
         Using lvForm As New BRABEVIO.LAVSExportConfiguratie
+            lvForm.Activation = "YOUR_LAVS_LICENSE_KEY"
+            lvForm.SoftwareNaam = gsSoftwareNaam
+            lvForm.ConfigCentraal = gsDirConfigCentraal
+            lvForm.Config = gsDirConfig
             lvForm.ShowDialog()
+            If lvForm.GetResult.Result <> "" Then MsgBox(lvForm.GetResult.Result, MsgBoxStyle.Information, gsSoftwareNaam)
         End Using
     End Sub
 

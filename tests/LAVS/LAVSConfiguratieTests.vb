@@ -1,5 +1,5 @@
-Imports System.IO
 Imports BRABEVIO
+Imports TelneVio
 Imports Xunit
 
 Namespace LAVS
@@ -7,20 +7,23 @@ Namespace LAVS
     Public Class LAVSConfiguratieTests
 
         ''' <summary>
-        ''' The LAVS settings form, opened as the program's menu does, stores what was typed when OK
-        ''' is clicked: company data in the central folder, user data in the user's folder.
+        ''' What the LAVS settings form saves when OK is clicked (company data in the central
+        ''' folder, the user in the user's folder) is what the library's next call uses.
         ''' </summary>
         <Fact>
-        Public Sub ConfigurationFormSavesItsSettings()
-            Dim lsMap As String = Path.Combine(Path.GetTempPath, "lavsconfig_" & Guid.NewGuid.ToString("N")) & "/"
-            Directory.CreateDirectory(lsMap & "centraal/")
-            Directory.CreateDirectory(lsMap & "gebruiker/")
-            Try
+        Public Sub SettingsSavedInTheFormAreUsedByTheNextCall()
+            Using loOmgeving As New LAVSOmgeving
+                ' A new organisation: only the portal's address is set.
+                LAVSOmgeving.SchrijfConfig(loOmgeving.DirCentraal, <Config>
+                                                                       <Sectie Naam=<%= LAVSOmgeving.Software %>>
+                                                                           <Instelling Naam="LavsProductieUrl" Waarde=<%= loOmgeving.Adres %>/>
+                                                                       </Sectie>
+                                                                   </Config>)
                 Dim loForm As New LAVSExportConfiguratie
                 loForm.Activation = "ActivationRegistry"
                 loForm.SoftwareNaam = LAVSOmgeving.Software
-                loForm.ConfigCentraal = lsMap & "centraal/"
-                loForm.Config = lsMap & "gebruiker/"
+                loForm.ConfigCentraal = loOmgeving.DirCentraal
+                loForm.Config = loOmgeving.DirConfig
                 loForm.Show()
                 loForm.txtKVKNummer.Text = "87654321"
                 loForm.txtOrgtxtNaamOrganisatie.Text = "Asbestinventarisatie Noord BV"
@@ -28,26 +31,31 @@ Namespace LAVS
                 loForm.txtGebruiker.Text = "P. Bakker"
                 loForm.txtMeldingContactpersoon.Text = "A. Smit"
                 loForm.btnOK.PerformClick()
-
                 Assert.True(loForm.IsDisposed)
-                Dim lsCentraal As String = File.ReadAllText(Directory.GetFiles(lsMap & "centraal/").Single)
-                Assert.Contains("=87654321", lsCentraal)
-                Assert.Contains("=Asbestinventarisatie Noord BV", lsCentraal)
-                Assert.Contains("=CN=Asbestinventarisatie Noord", lsCentraal)
-                Dim lsGebruiker As String = File.ReadAllText(Directory.GetFiles(lsMap & "gebruiker/").Single)
-                Assert.Contains("=P. Bakker", lsGebruiker)
-                Assert.Contains("=A. Smit", lsGebruiker)
-            Finally
-                Directory.Delete(lsMap, True)
-            End Try
+
+                Dim loExport As BRABEVIO_Export = loOmgeving.Export()
+                Assert.Equal({"87654321", "P. Bakker"}, {loExport.lsEntityConcernedId, loExport.lsLAVSExportGebruiker})
+                Dim loProject As DataSet = Nothing
+                loOmgeving.NieuwProject("", loProject)
+                Assert.Equal("Asbestinventarisatie Noord BV", loProject.Tables("Opdrachtgever").Rows(0)("naam"))
+            End Using
         End Sub
 
+    End Class
+
+    <Collection("TelneVio")>
+    Public Class LAVSMenuTests
+        Inherits TelneVioTests.ProgramBase
+
+        ''' <summary>
+        ''' The main window's LAVS configuration menu opens the settings form with the program's
+        ''' own key, which the library refuses: the program shows the refusal.
+        ''' </summary>
         <Fact>
-        Public Sub ConfigurationFormClosesWithoutItsActivation()
-            Dim loForm As New LAVSExportConfiguratie
-            loForm.Activation = "ActivationMenu"
-            loForm.Show()
-            Assert.True(loForm.IsDisposed)
+        Public Sub LAVSConfigurationMenuShowsTheRefusalOfTheProgramsKey()
+            gsLAVSExportFlag = "1"
+            Kies(Hoofdmenu(), "mnLAVSConfiguratie")
+            Assert.Equal({"GebruikDLLNietToegestaan"}, Meldingen)
         End Sub
 
     End Class

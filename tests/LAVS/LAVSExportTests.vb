@@ -42,27 +42,24 @@ Namespace LAVS
         End Sub
 
         <Fact>
-        Public Sub WithoutActivationNothingIsRead()
+        Public Sub WithoutActivationNothingIsReadOrSent()
             Dim loExport As BRABEVIO_Export = Ingesteld("YOUR_LAVS_LICENSE_KEY")
             Assert.Equal("", loExport.lsEntityConcernedId)
             Assert.Equal(BRABEVIO_Export.EnumResultaatValidatie.GebruikDLLNietToegestaan, loExport.ValidateBaseInformation().Resultaat)
             Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.GebruikDLLNietToegestaan, loExport.CreateVelsaviaProject().Resultaat)
+            loExport.ZaaknummerOpdracht = "INVENTARISATIE-0000001"
+            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.GebruikDLLNietToegestaan, loExport.OpdrachtAannemen().Resultaat)
+            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.GebruikDLLNietToegestaan, loExport.OpdrachtAfwijzen().Resultaat)
+            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.GebruikDLLNietToegestaan, loExport.OpdrachtOpleveren().Resultaat)
         End Sub
 
         <Fact>
-        Public Sub CreatedProjectGetsACaseAndItsStatusIsProcessed()
-            Dim loExport As BRABEVIO_Export = mOmgeving.Export()
-            Dim loAangemaakt As BRABEVIO_Export.StructureRetourResultaat = loExport.CreateVelsaviaProject()
-            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loAangemaakt.Resultaat)
-            Assert.StartsWith("LAVS-VELSAVIA-", loAangemaakt.StatusBericht)
-            Dim lsZaak As String = mOmgeving.Portaal.ZaakVanProject(loAangemaakt.StatusBericht)
+        Public Sub CreatedProjectIsDownloadedWithItsCase()
+            Dim lsZaak As String = ""
+            Dim loProject As DataSet = Nothing
+            Assert.StartsWith("LAVS-VELSAVIA-", mOmgeving.NieuwProject(lsZaak, loProject))
             Assert.StartsWith("INVENTARISATIE-", lsZaak)
-
-            loExport.ZaaknummerOpdracht = lsZaak
-            loExport.ReferenceIDBericht = CInt(loAangemaakt.ReferenceIDBericht)
-            Dim loStatus As BRABEVIO_Export.StructureRetourResultaat = loExport.StatusOpvraging()
-            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loStatus.Resultaat)
-            Assert.Equal("VERWERKT", loStatus.StatusBericht)
+            Assert.Equal("Asbestinventarisatie Zuid BV", loProject.Tables("Opdrachtgever").Rows(0)("naam"))
         End Sub
 
         <Fact>
@@ -75,35 +72,37 @@ Namespace LAVS
             Assert.Contains("999999", loStatus.Bericht)
         End Sub
 
+        ''' <summary>
+        ''' Accepting and delivering report what the portal answered to each.
+        ''' </summary>
         <Fact>
-        Public Sub DownloadedProjectHoldsItsCase()
+        Public Sub AssignmentIsAcceptedAndDelivered()
             Dim lsZaak As String = ""
-            Dim lsProject As String = mOmgeving.NieuwProject(lsZaak)
+            mOmgeving.NieuwProject(lsZaak)
             Dim loExport As BRABEVIO_Export = mOmgeving.Export()
-            loExport.ZaaknummerOpdracht = lsProject
-            Dim lsMap As String = ""
-            Dim loResultaat As BRABEVIO_Export.StructureRetourResultaat = loExport.DownloadVelsaviaProject(lsMap, mOmgeving.Map & "LAVSDownload/")
-            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loResultaat.Resultaat)
-
-            Dim loData As New DataSet
-            loData.ReadXml(Path.Combine(lsMap, lsProject & ".xml"))
-            Assert.Equal(lsZaak, loData.Tables("subZaken").Rows(0)("id"))
-            Assert.Equal("Asbestinventarisatie Zuid BV", loData.Tables("Opdrachtgever").Rows(0)("naam"))
+            loExport.ZaaknummerOpdracht = lsZaak
+            Dim loResultaat As BRABEVIO_Export.StructureRetourResultaat = loExport.OpdrachtAannemen("1")
+            Assert.Equal({"OK", "VERWERKT"}, {loResultaat.Resultaat.ToString, loResultaat.StatusBericht})
+            loResultaat = loExport.OpdrachtOpleveren()
+            Assert.Equal({"OK", "VERWERKT"}, {loResultaat.Resultaat.ToString, loResultaat.StatusBericht})
         End Sub
 
+        ''' <summary>
+        ''' A rejection with only blanks as explanation is refused by the portal (FOUTIEF) and
+        ''' reported so; with an explanation it is processed.
+        ''' </summary>
         <Fact>
-        Public Sub AssignmentIsAcceptedDeliveredOrRejected()
-            Dim lsZaak As String = mOmgeving.AangenomenZaak()
+        Public Sub RejectionWithoutExplanationIsRefused()
+            Dim lsZaak As String = ""
+            mOmgeving.NieuwProject(lsZaak)
             Dim loExport As BRABEVIO_Export = mOmgeving.Export()
             loExport.ZaaknummerOpdracht = lsZaak
-            loExport.OpdrachtOpleveren()
-            Assert.Equal("OPGELEVERD", mOmgeving.Portaal.ZaakStatus(lsZaak))
-
-            mOmgeving.NieuwProject(lsZaak)
-            loExport.ZaaknummerOpdracht = lsZaak
+            loExport.ToelichtingAcceptatie = "   "
+            Dim loResultaat As BRABEVIO_Export.StructureRetourResultaat = loExport.OpdrachtAfwijzen()
+            Assert.Equal({"OKMaarStatusNietSuccesvolVerwerktDoorLAVS", "FOUTIEF"}, {loResultaat.Resultaat.ToString, loResultaat.StatusBericht})
             loExport.ToelichtingAcceptatie = "Geen capaciteit"
-            loExport.OpdrachtAfwijzen()
-            Assert.Equal("AFGEWEZEN", mOmgeving.Portaal.ZaakStatus(lsZaak))
+            loResultaat = loExport.OpdrachtAfwijzen()
+            Assert.Equal({"OK", "VERWERKT"}, {loResultaat.Resultaat.ToString, loResultaat.StatusBericht})
         End Sub
 
         <Fact>

@@ -64,25 +64,31 @@ Namespace LAVS
         End Function
 
         ''' <summary>
-        ''' Creates a project through the library and returns it with its case number.
+        ''' Creates a project through the library and, as the program does, reads its case number
+        ''' from the project downloaded through the library.
         ''' </summary>
-        Public Function NieuwProject(ByRef psZaak As String) As String
-            Dim loResultaat As BRABEVIO_Export.StructureRetourResultaat = Export.CreateVelsaviaProject()
+        Public Function NieuwProject(ByRef psZaak As String, Optional ByRef poProject As DataSet = Nothing) As String
+            Dim loExport As BRABEVIO_Export = Export()
+            Dim loResultaat As BRABEVIO_Export.StructureRetourResultaat = loExport.CreateVelsaviaProject()
             Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loResultaat.Resultaat)
-            psZaak = Portaal.ZaakVanProject(loResultaat.StatusBericht)
+            loExport.ZaaknummerOpdracht = loResultaat.StatusBericht
+            Dim lsMap As String = ""
+            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loExport.DownloadVelsaviaProject(lsMap, Map & "LAVSDownload/").Resultaat)
+            poProject = New DataSet
+            poProject.ReadXml(Path.Combine(lsMap, loResultaat.StatusBericht & ".xml"))
+            psZaak = CStr(poProject.Tables("subZaken").Rows(0)("id"))
             Return loResultaat.StatusBericht
         End Function
 
         ''' <summary>
-        ''' A new case that the library has accepted.
+        ''' A new case that the library has accepted, as the portal answered it.
         ''' </summary>
         Public Function AangenomenZaak() As String
             Dim lsZaak As String = ""
             NieuwProject(lsZaak)
             Dim loExport As BRABEVIO_Export = Export()
             loExport.ZaaknummerOpdracht = lsZaak
-            loExport.OpdrachtAannemen("1")
-            Assert.Equal("AANGENOMEN", Portaal.ZaakStatus(lsZaak))
+            Assert.Equal("VERWERKT", loExport.OpdrachtAannemen("1").StatusBericht)
             Return lsZaak
         End Function
 

@@ -14,6 +14,21 @@ Namespace LAVSReference
             MyBase.New(binding, remoteAddress)
         End Sub
 
+        ''' <summary>
+        ''' Runs a call without the caller's synchronization context. Under Mono the HTTP work of
+        ''' a call at times resumes on it; a window's context, whose thread waits in the call, runs
+        ''' that only after the call has timed out (after a minute).
+        ''' </summary>
+        Private Function ZonderContext(Of T)(ByVal poAanroep As Func(Of T)) As T
+            Dim loContext As System.Threading.SynchronizationContext = System.Threading.SynchronizationContext.Current
+            System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                Return poAanroep()
+            Finally
+                System.Threading.SynchronizationContext.SetSynchronizationContext(loContext)
+            End Try
+        End Function
+
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function LAVSReference_PortalServicePort_toevoegenMelding(ByVal request As LAVSReference.toevoegenMeldingRequest1) As LAVSReference.toevoegenMeldingResponse1 Implements LAVSReference.PortalServicePort.toevoegenMelding
             Return MyBase.Channel.toevoegenMelding(request)
@@ -22,7 +37,7 @@ Namespace LAVSReference
         Public Function toevoegenMelding(ByVal request As LAVSReference.ToevoegenMeldingRequest) As LAVSReference.ToevoegenMeldingResponse
             Dim inValue As LAVSReference.toevoegenMeldingRequest1 = New LAVSReference.toevoegenMeldingRequest1()
             inValue.ToevoegenMeldingRequest = request
-            Dim retVal As LAVSReference.toevoegenMeldingResponse1 = CType(Me, LAVSReference.PortalServicePort).toevoegenMelding(inValue)
+            Dim retVal As LAVSReference.toevoegenMeldingResponse1 = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).toevoegenMelding(inValue))
             Return retVal.ToevoegenMeldingResponse
         End Function
 
@@ -34,7 +49,7 @@ Namespace LAVSReference
         Public Function bijwerkenInventarisatieZaak(ByVal request As LAVSReference.BijwerkenInventarisatieZaakRequest) As LAVSReference.LAVSResponse
             Dim inValue As LAVSReference.bijwerkenInventarisatieZaakRequest1 = New LAVSReference.bijwerkenInventarisatieZaakRequest1()
             inValue.BijwerkenInventarisatieZaakRequest = request
-            Dim retVal As LAVSReference.bijwerkenInventarisatieZaakResponse = CType(Me, LAVSReference.PortalServicePort).bijwerkenInventarisatieZaak(inValue)
+            Dim retVal As LAVSReference.bijwerkenInventarisatieZaakResponse = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).bijwerkenInventarisatieZaak(inValue))
             Return retVal.LAVSResponse
         End Function
 
@@ -46,7 +61,7 @@ Namespace LAVSReference
         Public Function toevoegenBijlage(ByVal request As LAVSReference.ToevoegenBijlageRequest) As LAVSReference.LAVSResponse
             Dim inValue As LAVSReference.toevoegenBijlageRequest1 = New LAVSReference.toevoegenBijlageRequest1()
             inValue.ToevoegenBijlageRequest = request
-            Dim retVal As LAVSReference.toevoegenBijlageResponse = CType(Me, LAVSReference.PortalServicePort).toevoegenBijlage(inValue)
+            Dim retVal As LAVSReference.toevoegenBijlageResponse = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).toevoegenBijlage(inValue))
             Return retVal.LAVSResponse
         End Function
 
@@ -58,7 +73,7 @@ Namespace LAVSReference
         Public Function statusOpvraging(ByVal request As LAVSReference.StatusOpvragingRequest) As LAVSReference.StatusOpvragingResponse
             Dim inValue As LAVSReference.statusOpvragingRequest1 = New LAVSReference.statusOpvragingRequest1()
             inValue.StatusOpvragingRequest = request
-            Dim retVal As LAVSReference.statusOpvragingResponse1 = CType(Me, LAVSReference.PortalServicePort).statusOpvraging(inValue)
+            Dim retVal As LAVSReference.statusOpvragingResponse1 = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).statusOpvraging(inValue))
             Return retVal.StatusOpvragingResponse
         End Function
 
@@ -70,7 +85,7 @@ Namespace LAVSReference
         Public Function opdrachtActie(ByVal request As LAVSReference.OpdrachtActieRequest) As LAVSReference.OpdrachtActieResponse
             Dim inValue As LAVSReference.opdrachtActieRequest1 = New LAVSReference.opdrachtActieRequest1()
             inValue.OpdrachtActieRequest = request
-            Dim retVal As LAVSReference.opdrachtActieResponse1 = CType(Me, LAVSReference.PortalServicePort).opdrachtActie(inValue)
+            Dim retVal As LAVSReference.opdrachtActieResponse1 = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).opdrachtActie(inValue))
             Return retVal.OpdrachtActieResponse
         End Function
 
@@ -92,7 +107,7 @@ Namespace LAVSReference
         Public Function aanmakenAsbestproject(ByVal request As LAVSReference.AanmakenAsbestprojectRequest) As LAVSReference.AanmakenAsbestprojectResponse
             Dim inValue As LAVSReference.aanmakenAsbestprojectRequest1 = New LAVSReference.aanmakenAsbestprojectRequest1()
             inValue.AanmakenAsbestprojectRequest = request
-            Dim retVal As LAVSReference.aanmakenAsbestprojectResponse1 = CType(Me, LAVSReference.PortalServicePort).aanmakenAsbestproject(inValue)
+            Dim retVal As LAVSReference.aanmakenAsbestprojectResponse1 = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).aanmakenAsbestproject(inValue))
             Return retVal.AanmakenAsbestprojectResponse
         End Function
 
@@ -104,7 +119,7 @@ Namespace LAVSReference
         Public Function downloadAsbestproject(ByVal request As LAVSReference.DownloadAsbestprojectRequest) As LAVSReference.DownloadAsbestprojectResponse
             Dim inValue As LAVSReference.downloadAsbestprojectRequest1 = New LAVSReference.downloadAsbestprojectRequest1()
             inValue.DownloadAsbestprojectRequest = request
-            Dim retVal As LAVSReference.downloadAsbestprojectResponse1 = CType(Me, LAVSReference.PortalServicePort).downloadAsbestproject(inValue)
+            Dim retVal As LAVSReference.downloadAsbestprojectResponse1 = ZonderContext(Function() CType(Me, LAVSReference.PortalServicePort).downloadAsbestproject(inValue))
             Return retVal.DownloadAsbestprojectResponse
         End Function
     End Class
