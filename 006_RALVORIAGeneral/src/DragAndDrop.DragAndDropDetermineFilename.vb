@@ -160,8 +160,9 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsSuffix As String
         Dim lsPrefix As String
         Try
-            lsName = FileName.Substring(FileName.LastIndexOf(StringResources.GetString(8612)) + 1)
-            lsName = lsName.Substring(0, lsName.LastIndexOf(StringResources.GetString(8618)))
+            ' Name, extension (with its dot) and folder through the Path functions, which split on
+            ' "\" and "/" alike: "/tmp/fotos/gevel.jpg" gives gevel, .jpg and /tmp/fotos.
+            lsName = Path.GetFileNameWithoutExtension(FileName)
             Do While lsName.ToLower.EndsWith(StringResources.GetString(8624))
                 Try
                     lsName = lsName.Substring(0, lsName.Length - 6)
@@ -175,8 +176,8 @@ Partial Public Class RALVORIA_General_Functions
                 Catch ex As Exception
                 End Try
             End If
-            lsExtension = FileName.Substring(FileName.LastIndexOf(StringResources.GetString(8646)) + 1)
-            lsDirFile = ProperPath(FileName.Substring(0, FileName.LastIndexOf(StringResources.GetString(8652))))
+            lsExtension = Path.GetExtension(FileName)
+            lsDirFile = ProperPath(Path.GetDirectoryName(FileName))
         Catch ex As Exception
         End Try
         If Projectcode <> "" Then
@@ -186,10 +187,10 @@ Partial Public Class RALVORIA_General_Functions
         ' separator.
         If (lsName <> "" And lsExtension <> "") AndAlso Not IsNothing(DirProjectActual) Then
             If lsDirFile.ToLower = DirProjectActual.ToLower Then
-                lsName = lsName & StringResources.GetString(8670) & lsExtension
+                lsName = lsName & lsExtension
                 Return lsName
             End If
-            If File.Exists(DirProjectActual & lsName & StringResources.GetString(8676) & lsExtension) Then
+            If File.Exists(DirProjectActual & lsName & lsExtension) Then
                 liChar = 96
                 liPrefixChar = 96
                 lsPrefix = ""
@@ -202,13 +203,13 @@ Partial Public Class RALVORIA_General_Functions
                         liChar = 97
                         lsSuffix = lsPrefix & Chr(liChar)
                     End If
-                    If Not File.Exists(DirProjectActual & lsName & lsSuffix & StringResources.GetString(8682) & lsExtension) Then
+                    If Not File.Exists(DirProjectActual & lsName & lsSuffix & lsExtension) Then
                         lsName &= lsSuffix
                         Exit Do
                     End If
                 Loop
             End If
-            lsName = lsName & StringResources.GetString(8688) & lsExtension
+            lsName = lsName & lsExtension
             Try
                 CopyFileInFotoFormaat(FileName, DirProjectActual & lsName)
                 Return lsName

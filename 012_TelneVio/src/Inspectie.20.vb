@@ -301,7 +301,7 @@ Partial Public Class Inspectie
 
 
                             Else
-                                sBestand = sfile
+                                sBestand = Path.GetFileName(sfile)
                                 If (sBestand.LastIndexOf("\") > 0) Then
                                     sBestand = sBestand.Substring(sBestand.LastIndexOf("\") + 1)
                                 End If
@@ -313,7 +313,7 @@ Partial Public Class Inspectie
                                 Else
                                     sBestand = sBestand.Substring(0, sBestand.Length - 4)
                                 End If
-                                sProjectfoutFileName = gsProjnaam & "_" & sfile.Substring(sfile.LastIndexOf("\") + 1)
+                                sProjectfoutFileName = gsProjnaam & "_" & Path.GetFileName(sfile)
                                 sProjectfoutFileName = sProjectfoutFileName.Substring(0, sProjectfoutFileName.LastIndexOf("."))
                                 Dim strExtension As String = sfile.Substring(sfile.LastIndexOf("."))
                                 Dim x As Integer = 0
@@ -323,7 +323,7 @@ Partial Public Class Inspectie
                                 ' one is free.
                                 While (IO.File.Exists(gsDirProjectAktueel & sProjectfoutFileName & strExtension))
                                     x += 1
-                                    sProjectfoutFileName = gsProjnaam & "_" & sfile.Substring(sfile.LastIndexOf("\") + 1)
+                                    sProjectfoutFileName = gsProjnaam & "_" & Path.GetFileName(sfile)
                                     sProjectfoutFileName = sProjectfoutFileName.Substring(0, sProjectfoutFileName.LastIndexOf(".")) & "_" & x.ToString
                                 End While
                                 Try

@@ -66,17 +66,19 @@ Partial Public Class Inspectie
                     lsRuimte = lsRuimte.Substring(0, lsRuimte.IndexOf("B"))
                 End If
                 ' Een ruimte toont haar gegevens en uitsluitingen, een bron haar ruimte en zichzelf;
-                ' de ruimte blijft het eerste tabblad.
+                ' de ruimte blijft het eerste tabblad. Het nieuwe tabblad wordt gekozen voor het oude
+                ' weggaat: Mono zoekt bij het weghalen van het gekozen tabblad met de focus erin nog
+                ' naar zijn index.
                 FillRuimtegegevens(lsRuimte)
                 If lsBron = "" Then
-                    If TabRuimteBronnen.TabPages.Contains(TabPageBronnen) Then TabRuimteBronnen.TabPages.Remove(TabPageBronnen)
                     If Not TabRuimteBronnen.TabPages.Contains(TabPageRuimteUitslBep) Then TabRuimteBronnen.TabPages.Add(TabPageRuimteUitslBep)
                     ToonTabblad(TabRuimteBronnen, TabPageRuimte)
+                    If TabRuimteBronnen.TabPages.Contains(TabPageBronnen) Then TabRuimteBronnen.TabPages.Remove(TabPageBronnen)
                     StartTimerFotoMapUitlezen("Ruimte")
                 Else
-                    If TabRuimteBronnen.TabPages.Contains(TabPageRuimteUitslBep) Then TabRuimteBronnen.TabPages.Remove(TabPageRuimteUitslBep)
                     If Not TabRuimteBronnen.TabPages.Contains(TabPageBronnen) Then TabRuimteBronnen.TabPages.Add(TabPageBronnen)
                     ToonTabblad(TabRuimteBronnen, TabPageBronnen)
+                    If TabRuimteBronnen.TabPages.Contains(TabPageRuimteUitslBep) Then TabRuimteBronnen.TabPages.Remove(TabPageRuimteUitslBep)
                     FillBrongegevens(lsBron)
                     If tabBronnenSub.SelectedTab Is tabpageBronAlgemeen Then StartTimerFotoMapUitlezen("Bron")
                 End If
@@ -355,7 +357,6 @@ Partial Public Class Inspectie
     ''' <summary>Vult de lijst notities en afspraken met de titels (veld 2).</summary>
     Public Sub FillNotitiesAfspraken()
         VulLijst(lstNotitiesAfspraken, lstNotitiesAfsprakenSchaduw, gsNotitiesAfspraken, giNrNotitiesAfspraken, AddressOf Veld2)
-        btnNotitiesAfsprakenEdit.Enabled = lstNotitiesAfspraken.Items.Count > 0
     End Sub
 
     ''' <summary>Vult de bronnen van het deskresearch (titel, veld 2).</summary>
@@ -405,7 +406,7 @@ Partial Public Class Inspectie
 
     ''' <summary>
     ''' Vult de analyseopdrachten (records 17): regel i hoort bij record i + 1, zoals de handlers
-    ''' van de lijst lezen. Kolommen: datum (2), status (3), laboratorium (6), opdracht (4).
+    ''' van de lijst lezen. Kolommen: datum (2), status (3), laboratorium (10), opdracht (4).
     ''' </summary>
     Public Sub FillAnalyseOpdrachten(ByVal lsModus As String)
         With lstAnalyseopdrachten
@@ -421,7 +422,7 @@ Partial Public Class Inspectie
             For liIndex As Integer = 1 To giNr17Records
                 Dim loItem As New ListViewItem(GetField(gs17Records(liIndex), 2))
                 loItem.SubItems.Add(GetField(gs17Records(liIndex), 3))
-                loItem.SubItems.Add(GetField(gs17Records(liIndex), 6))
+                loItem.SubItems.Add(GetField(gs17Records(liIndex), 10))
                 loItem.SubItems.Add(GetField(gs17Records(liIndex), 4))
                 .Items.Add(loItem)
             Next
@@ -518,11 +519,15 @@ Partial Public Class Inspectie
 
     ''' <summary>
     ''' Code (veld 4) en toelichting (veld 5) van de gekozen tekening bewerken, de velden die de
-    ''' validatie (ValidateControlsTekeningenProject) vraagt.
+    ''' validatie (ValidateControlsTekeningenProject) vraagt. Zonder gekozen tekening worden
+    ''' tekeningen van schijf toegevoegd, zoals een bestand dat op de lijst gesleept wordt.
     ''' </summary>
     Public Sub btnTekeningenProject_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnTekeningenProject.Click, lstTekeningenProject.DoubleClick
         Dim liTekening As Integer = GekozenTekening()
-        If liTekening < 1 Then Exit Sub
+        If liTekening < 1 Then
+            BestandenVanSchijf(lstTekeningenProject, "Tekeningen|*.jpg;*.jpeg;*.png;*.bmp;*.wmf;*.eps;*.tif;*.gif;*.pdf|Alle bestanden|*.*")
+            Exit Sub
+        End If
         Dim lsCode As String = RALVORIAInputbox(TEKST(3995), "Code", GetField(gsTekeningenProject(liTekening), 4))
         Dim lsToelichting As String = RALVORIAInputboxMultiline(TEKST(3995), "Toelichting", GetField(gsTekeningenProject(liTekening), 5).Replace("##", vbCrLf))
         If lsCode.IndexOf("|") > -1 Or lsToelichting.IndexOf("|") > -1 Then Exit Sub
@@ -598,15 +603,22 @@ Partial Public Class Inspectie
     ''' een bestand dat op het fotopaneel gesleept wordt.
     ''' </summary>
     Private Sub btnSelectFoto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnProjectSelectFoto.Click, btnRuimteSelectFoto.Click, btnBronSelectFoto.Click
-        OpenFileDialog1.Multiselect = True
-        OpenFileDialog1.Filter = "Afbeeldingen|*.jpg;*.jpeg;*.png;*.bmp|Alle bestanden|*.*"
-        OpenFileDialog1.FileName = ""
-        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
-        Dim loData As New DataObject(DataFormats.FileDrop, OpenFileDialog1.FileNames)
         Dim loPanel As FlowLayoutPanel = flowpanelProject
         If sender Is btnRuimteSelectFoto Then loPanel = flowpanelRuimte
         If sender Is btnBronSelectFoto Then loPanel = flowpanelBron
-        ListboxDragDrop(loPanel, New DragEventArgs(loData, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        BestandenVanSchijf(loPanel, "Afbeeldingen|*.jpg;*.jpeg;*.png;*.bmp|Alle bestanden|*.*")
+    End Sub
+
+    ' Kiest bestanden van schijf, vanuit de projectenmap zoals SelectFotoAll, en geeft ze aan
+    ' ListboxDragDrop, als waren ze op loDoel gesleept.
+    Private Sub BestandenVanSchijf(ByVal loDoel As Control, ByVal lsFilter As String)
+        OpenFileDialog1.InitialDirectory = gsDirProject
+        OpenFileDialog1.Multiselect = True
+        OpenFileDialog1.Filter = lsFilter
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim loData As New DataObject(DataFormats.FileDrop, OpenFileDialog1.FileNames)
+        ListboxDragDrop(loDoel, New DragEventArgs(loData, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
 #End Region

@@ -189,7 +189,6 @@ Partial Public Class Inspectie
 
     Private Sub lstTekeningenProject_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTekeningenProject.SelectedIndexChanged, lstTekeningenProject.SelectedValueChanged
         Dim lbGekozen As Boolean = lstTekeningenProject.SelectedIndex > -1
-        btnTekeningenProject.Enabled = lbGekozen
         btnTekeningenProjectOpen.Enabled = lbGekozen
         btnTekeningenProjectOpenJHT.Enabled = lbGekozen
         btnTekeningenProjectGraphicsMarker.Enabled = lbGekozen
@@ -224,7 +223,11 @@ Partial Public Class Inspectie
 
     ''' <summary>
     ''' Een nieuwe analyseopdracht voor het laboratorium, in het opdrachtscherm van de
-    ''' laboratoriumcommunicatie.
+    ''' laboratoriumcommunicatie. Het scherm krijgt het project, de laboratoriuminformatie
+    ''' (LaboConfig.xml, de lokale boven de centrale, zoals Validatie die zoekt) met haar
+    ''' contactpersoon en de monsters (records 14) met hun bronnen ("MNSTR" en het bronrecord: veld
+    ''' 38 is de index die veld 2 van een monster noemt). De opdracht die het teruggeeft komt als
+    ''' record 17 in het project, met de velden zoals mod_VelsaviaProjectenDB ze leest.
     ''' </summary>
     Private Sub btnAnalyseopdrachtAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnalyseopdrachtAdd.Click
         If Not ProjectValideerEnSlaOp("OPSLAANDOORGAAN") Then Exit Sub
@@ -235,9 +238,42 @@ Partial Public Class Inspectie
             lForm.Dispose()
             Exit Sub
         End If
+        Dim lsLaboConfig As String = If(IO.File.Exists(gsDirConfig & "LaboConfig.xml"), gsDirConfig, gsDirConfigCentraal) & "LaboConfig.xml"
+        Dim loLaboConfig As New RALVORIA.General.iniFile(lsLaboConfig)
+        IO.Directory.CreateDirectory(gsDirProjectAktueel & "Analyseopdrachten\")
+        With lForm
+            .SoftwareNaam = gsSoftwareNaam
+            .ConfigCentraal = gsDirConfigCentraal
+            .ProjectCode = gsProjnaam
+            .ProjectNaam = PROJOMSCH
+            .DirProjectAktueel = gsDirProjectAktueel
+            .DirProjectWerk = gsDirProjectAktueel & "Analyseopdrachten\"
+            .BestandLaboratoriumInformatie = lsLaboConfig
+            .ContactpersoonNaam = loLaboConfig.GetString("Contact", "NaamCollega", "")
+            .ContactpersoonFunctie = loLaboConfig.GetString("Contact", "FunctieCollega", "")
+            .ContactpersoonEmail = loLaboConfig.GetString("Contact", "EmailadresCollega", "")
+            .ContactpersoonTelefoon = loLaboConfig.GetString("Contact", "TelefoonnummerCollega", "")
+            ' De status die een opnieuw verzonden opdracht krijgt (btnAnalyseopdrachtReSend_Click).
+            .StatusCorrectVerzonden = TEKST(2307)
+            For liIndex As Integer = 1 To giNr14Records
+                If gs14Records(liIndex) <> "" Then .BeschikbareMonsters = gs14Records(liIndex)
+            Next
+            For liFld As Integer = 1 To NFLDS
+                If KEYFLD(liFld) = "2" Then .RuimteBronnen = "MNSTR|" & FLDS(liFld)
+            Next
+        End With
         lForm.ShowDialog(Me)
+        With lForm.GetResult
+            If Not String.IsNullOrEmpty(.IDOpdracht) Then
+                giNr17Records += 1
+                ReDim Preserve gs17Records(giNr17Records)
+                gs17Records(giNr17Records) = "17|" & .DatumOpdracht & "|" & .Status & "|" & .IDOpdracht & "|" & .Klantcode & "|" & .Monsters & "|" & .MonstersIndexen & "|" &
+                                             .Bestandsnaam & "||" & .Laboratorium & "|" & If(.Status = TEKST(2307), "1", "0") & "|" & .MonstersRuw & "|"
+            End If
+        End With
         lForm.Dispose()
         FillAnalyseOpdrachten("")
+        ProjectValideerEnSlaOp("OPSLAANDOORGAAN")
     End Sub
 
     ' Een tik in een veld dat de focus al heeft geeft geen GotFocus: het toetsenbord komt dan

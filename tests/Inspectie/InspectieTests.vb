@@ -49,6 +49,99 @@ Namespace TelneVioTests
                                             Kies(f, "N2R1B2")
                                             Assert.Same(f.TabPageBronnen, f.TabRuimteBronnen.SelectedTab)
                                             Assert.Equal("Vloerzeil", f.txtBronNaam.Text)
+                                            ' From a source back to its room with the focus inside the source page.
+                                            f.txtBronNaam.Focus()
+                                            Kies(f, "N2R1")
+                                            Assert.Same(f.TabPageRuimte, f.TabRuimteBronnen.SelectedTab)
+                                            Kies(f, "N2R1B2")
+                                            Assert.Same(f.TabPageBronnen, f.TabRuimteBronnen.SelectedTab)
+                                        End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub PhotoPickedFromDiskIsCopiedIntoTheProjectAndShown()
+            Dim lsFoto As String = msRoot & "fotos/gevel_noord.jpg"
+            Directory.CreateDirectory(msRoot & "fotos")
+            Using loBeeld As New Drawing.Bitmap(40, 30)
+                loBeeld.Save(lsFoto, Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
+            Dim lsAsb As String = MaakProject("FOTO1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T1")
+                              Dim liVoor As Integer = f.flowpanelProject.Controls.Count
+                              Beantwoord(lsFoto)
+                              f.btnProjectSelectFoto.PerformClick()
+                              Assert.True(f.flowpanelProject.Controls.Count > liVoor)
+                          End Sub)
+            Assert.Single(Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*gevel_noord.jpg"))
+        End Sub
+
+        <Fact>
+        Public Sub DrawingAddedFromDiskIsListedAndKept()
+            Dim lsTekening As String = msRoot & "plattegrond.png"
+            Using loBeeld As New Drawing.Bitmap(40, 30)
+                loBeeld.Save(lsTekening, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            Dim lsAsb As String = MaakProject("TEK1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T23")
+                              Assert.Same(f.tabpageTekeningenProject, f.tabProjectgegevens.SelectedTab)
+                              Beantwoord(lsTekening)
+                              f.btnTekeningenProject.PerformClick()
+                              Assert.Equal({"plattegrond"}, f.lstTekeningenProject.Items.Cast(Of String))
+                              Assert.True(f.tstrProjectTekeningenShowOnScreen.Enabled)
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.Contains("54|plattegrond|TEK1_plattegrond.png|", File.ReadAllText(lsAsb))
+            Assert.True(File.Exists(Path.GetDirectoryName(lsAsb) & "/TEK1_plattegrond.png"))
+        End Sub
+
+        <Fact>
+        Public Sub DeskResearchSourcesSavedInTheDialogAreListed()
+            Dim lsAsb As String = MaakProject("DESK1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T2AS1")
+                              WhenShown(Of Deskresearchbronnen)(Sub(d)
+                                                                    For Each lsTitel As String In {"Bouwtekening 1965", "Interview beheerder"}
+                                                                        d.btnAdd.PerformClick()
+                                                                        d.txtTitel.Text = lsTitel
+                                                                        d.cmbType.SelectedIndex = 0
+                                                                        d.btnOpslaan.PerformClick()
+                                                                    Next
+                                                                    d.Close()
+                                                                End Sub)
+                              f.btnDeskresearchbronEdit.PerformClick()
+                              Assert.Equal({"Bouwtekening 1965", "Interview beheerder"}, f.lstDeskresearchbron.Items.Cast(Of String))
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T2AS1")
+                              Assert.Equal({"Bouwtekening 1965", "Interview beheerder"}, f.lstDeskresearchbron.Items.Cast(Of String))
+                          End Sub)
+        End Sub
+
+        ''' <summary>
+        ''' Sub-forms open one after another, each closed with its own close button: the notes of a
+        ''' project that has none yet, then the earlier investigations.
+        ''' </summary>
+        <Fact>
+        Public Sub SubFormsOpenOneAfterAnother()
+            Bewerk(MaakProject("SUB1"), Sub(f)
+                                            Dim loGeopend As New List(Of String)
+                                            WhenShown(Of Deskresearchbronnen)(Sub(d)
+                                                                                  loGeopend.Add(d.lblAanroepModus.Text)
+                                                                                  d.tstrpClose.PerformClick()
+                                                                              End Sub)
+                                            Kies(f, "N1T6")
+                                            f.btnNotitiesAfsprakenEdit.PerformClick()
+                                            WhenShown(Of EerderUitgevoerdOnderzoek)(Sub(d)
+                                                                                        loGeopend.Add("EerderUitgevoerdOnderzoek")
+                                                                                        d.tstrpClose.PerformClick()
+                                                                                    End Sub)
+                                            Kies(f, "N2T2AS4")
+                                            f.btnEerderUitgevoerdOnderzoek.PerformClick()
+                                            Assert.Equal({"NOTITIES", "EerderUitgevoerdOnderzoek"}, loGeopend)
+                                            Assert.True(f.Enabled)
                                         End Sub)
         End Sub
 
@@ -271,8 +364,8 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
-        ''' Answers the next dialog that opens (an input box): lsTekst goes into its first text or
-        ''' combo box, then its accept button is clicked.
+        ''' Answers the next dialog that opens (an input box, a file dialog): lsTekst goes into its
+        ''' first text or editable combo box, then its accept button is clicked.
         ''' </summary>
         Private Shared Sub Beantwoord(ByVal lsTekst As String)
             Dim loBestaand As New List(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -281,7 +374,7 @@ Namespace TelneVioTests
                                          Dim loForm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not loBestaand.Contains(f) AndAlso f.Visible AndAlso f.GetType.Name <> "MessageBoxForm")
                                          If IsNothing(loForm) Then Exit Sub
                                          loTimer.Dispose()
-                                         Dim loVeld As Control = AlleControls(loForm).FirstOrDefault(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Visible AndAlso c.Enabled)
+                                         Dim loVeld As Control = AlleControls(loForm).FirstOrDefault(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList) AndAlso c.Visible AndAlso c.Enabled)
                                          If Not IsNothing(loVeld) AndAlso lsTekst <> "" Then loVeld.Text = lsTekst
                                          If Not IsNothing(loForm.AcceptButton) Then
                                              loForm.AcceptButton.PerformClick()
