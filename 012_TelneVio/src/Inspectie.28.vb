@@ -599,17 +599,14 @@ Partial Public Class Inspectie
     End Sub
 
     ''' <summary>
-    ''' Kiest foto's van schijf voor het project, de ruimte of de bron; ze gaan dezelfde weg als
-    ''' een bestand dat op het fotopaneel gesleept wordt.
+    ''' Kiest een foto van schijf voor het project, de ruimte of de bron: SelectFotoAll kopieert
+    ''' haar in de projectmap en legt haar vast.
     ''' </summary>
     Private Sub btnSelectFoto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnProjectSelectFoto.Click, btnRuimteSelectFoto.Click, btnBronSelectFoto.Click
-        Dim loPanel As FlowLayoutPanel = flowpanelProject
-        If sender Is btnRuimteSelectFoto Then loPanel = flowpanelRuimte
-        If sender Is btnBronSelectFoto Then loPanel = flowpanelBron
-        BestandenVanSchijf(loPanel, "Afbeeldingen|*.jpg;*.jpeg;*.png;*.bmp|Alle bestanden|*.*")
+        SelectFotoAll(sender, "")
     End Sub
 
-    ' Kiest bestanden van schijf, vanuit de projectenmap zoals SelectFotoAll, en geeft ze aan
+    ' Kiest bestanden van schijf, vanuit de projectenmap, en geeft ze aan
     ' ListboxDragDrop, als waren ze op loDoel gesleept.
     Private Sub BestandenVanSchijf(ByVal loDoel As Control, ByVal lsFilter As String)
         OpenFileDialog1.InitialDirectory = gsDirProject

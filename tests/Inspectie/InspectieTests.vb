@@ -73,7 +73,7 @@ Namespace TelneVioTests
                               f.btnProjectSelectFoto.PerformClick()
                               Assert.True(f.flowpanelProject.Controls.Count > liVoor)
                           End Sub)
-            Assert.Single(Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*gevel_noord.jpg"))
+            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(lsAsb), "FOTO1_PHOTO_0.jpg")))
         End Sub
 
         <Fact>
