@@ -224,8 +224,9 @@ Partial Public Class Inspectie
     ''' <summary>
     ''' Een nieuwe analyseopdracht voor het laboratorium, in het opdrachtscherm van de
     ''' laboratoriumcommunicatie. Het scherm krijgt het project, de laboratoriuminformatie
-    ''' (LaboConfig.xml, de lokale boven de centrale, zoals Validatie die zoekt) met haar
-    ''' contactpersoon en de monsters (records 14) met hun bronnen ("MNSTR" en het bronrecord: veld
+    ''' (LaboratoriumLogin.ini), de contactpersoon (LaboratoriumAlgemeen.ini [General]), elk de
+    ''' lokale boven de centrale zoals Configuratie ze schrijft, de map van de niet verzonden
+    ''' opdrachten en de monsters (records 14) met hun bronnen ("MNSTR" en het bronrecord: veld
     ''' 38 is de index die veld 2 van een monster noemt). De opdracht die het teruggeeft komt als
     ''' record 17 in het project, met de velden zoals mod_VelsaviaProjectenDB ze leest.
     ''' </summary>
@@ -238,8 +239,8 @@ Partial Public Class Inspectie
             lForm.Dispose()
             Exit Sub
         End If
-        Dim lsLaboConfig As String = If(IO.File.Exists(gsDirConfig & "LaboConfig.xml"), gsDirConfig, gsDirConfigCentraal) & "LaboConfig.xml"
-        Dim loLaboConfig As New RALVORIA.General.iniFile(lsLaboConfig)
+        Dim lsLaboConfig As String = If(IO.File.Exists(gsDirConfig & "LaboratoriumLogin.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumLogin.ini"
+        Dim loLaboConfig As New RALVORIA.General.iniFile(If(IO.File.Exists(gsDirConfig & "LaboratoriumAlgemeen.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumAlgemeen.ini")
         IO.Directory.CreateDirectory(gsDirProjectAktueel & "Analyseopdrachten\")
         With lForm
             .SoftwareNaam = gsSoftwareNaam
@@ -249,10 +250,11 @@ Partial Public Class Inspectie
             .DirProjectAktueel = gsDirProjectAktueel
             .DirProjectWerk = gsDirProjectAktueel & "Analyseopdrachten\"
             .BestandLaboratoriumInformatie = lsLaboConfig
-            .ContactpersoonNaam = loLaboConfig.GetString("Contact", "NaamCollega", "")
-            .ContactpersoonFunctie = loLaboConfig.GetString("Contact", "FunctieCollega", "")
-            .ContactpersoonEmail = loLaboConfig.GetString("Contact", "EmailadresCollega", "")
-            .ContactpersoonTelefoon = loLaboConfig.GetString("Contact", "TelefoonnummerCollega", "")
+            .OpslaanNietVerzondenOpdrachten = gsDirConfigCentraal & "Niet verzonden opdrachten\"
+            .ContactpersoonNaam = loLaboConfig.GetString("General", "ContactpersoonNaam", "")
+            .ContactpersoonFunctie = loLaboConfig.GetString("General", "ContactpersoonFunctie", "")
+            .ContactpersoonEmail = loLaboConfig.GetString("General", "ContactpersoonEmail", "")
+            .ContactpersoonTelefoon = loLaboConfig.GetString("General", "ContactpersoonTelefoon", "")
             ' De status die een opnieuw verzonden opdracht krijgt (btnAnalyseopdrachtReSend_Click).
             .StatusCorrectVerzonden = TEKST(2307)
             For liIndex As Integer = 1 To giNr14Records
