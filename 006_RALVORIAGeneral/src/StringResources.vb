@@ -22,6 +22,7 @@ Friend Module StringResources
             Case 5188 : Return "[CRLF]" ' (012 Opstarten.6.vb:39)
             Case 5204 : Return "[SPACE]" ' (012 Opstarten.6.vb:49)
             Case 5222 : Return " " ' (012 Opstarten.6.vb:52)
+            Case 8140 : Return "  " ' time and text of a log line, as the log's start line (RALVORIA_General_Functions.vb:18)
             Case 8148, 8160, 8172, 8184, 8196 : Return "|" ' CheckPipeAndHash (007 Algemeen.11.vb:300-303; 012 Inspectie.31.vb:114)
             Case 8154, 8166, 8178, 8190, 8202 : Return "#" ' CheckPipeAndHash (007 Algemeen.11.vb:300-303; 012 Inspectie.31.vb:114)
             Case 8962 : Return "0" ' translation numbers off (012 Opstarten.3.vb:116)

@@ -495,7 +495,7 @@ Partial Public Class Configuratie
             If Opstarten.giNrInspecteurs > 0 Then
                 k = Opstarten.giNrInspecteurs
                 For j = 1 To k
-                    If Opstarten.gsInspecteursUitDienst(j) = "" Then 'NIET uit dienst
+                    If Opstarten.gsInspecteursUitDienst(j) <> "1" Then 'NIET uit dienst
                         .Items.Add(Opstarten.gsInspecteurs(j))
                     End If
                 Next

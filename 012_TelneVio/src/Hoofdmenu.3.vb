@@ -222,7 +222,7 @@ Partial Public Class Hoofdmenu
         Dim lsDir As String = "", lsFile As String = "", lsNaam As String = "", lsArchief As String = ""
         If Not CheckAndGetProjectInfoSelectedRow(lsDir, lsFile, lsNaam, -1, grdvProjects, "DELETE", lsArchief) Then Exit Sub
         If grdvProjects.SelectedRows.Count > 1 Then
-            If MsgBox(TEKST(4215), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
+            If MsgBox(TEKST(4214), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
         ElseIf MsgBox(TEKST(214) & " '" & lsNaam & "' " & TEKST(215), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gsSoftwareNaam) = MsgBoxResult.No Then
             Exit Sub
         End If

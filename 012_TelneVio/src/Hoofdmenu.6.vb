@@ -602,7 +602,7 @@ ErrHandler:
                 If gsLAVSExportFlag <> "1" Then
                     ' The report-form menus are only shown here, never hidden. Without LAVS export
                     ' off and the ini setting at "1", they keep their previous visibility.
-                    If IniFileShowHide.GetString("ShowMenu", "MeldingsformulierAanmaken", gsShowHideMenusDefault(1)) = "1" Then
+                    If IniFileShowHide.GetString("MENUS", "MeldingsformulierAanmaken", gsShowHideMenusDefault(1)) = "1" Then
                         mnMelding.Visible = True
                         tstrpMnMeldingsformulier.Visible = True
                     End If

@@ -56,6 +56,20 @@ Namespace TelneVioTests
             Assert.Equal("P. Jansen", frmHoofdmenu.mnConfiguratieKlaarzettenVoorVerzending.DropDownItems("mnKlaarzettenConfig2").Text)
         End Sub
 
+        ''' <summary>The Default DIA list offers the inspectors of INSPECTEURS.DAT in service ("0"), not those out ("1").</summary>
+        <Fact>
+        Public Sub DefaultDiaListsTheInspectorsInService()
+            File.AppendAllText(msRoot & "INSPECTEURS.DAT", "K. Smit|2|k.smit@example.org|1" & vbCrLf & "P. Jansen|3|p.jansen@example.org|0" & vbCrLf)
+            ReadLijsten()
+            Dim lsLijst() As String = Nothing
+            WhenShown(Of Configuratie)(Sub(loForm)
+                                           lsLijst = loForm.chlbInspecteurDefault.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
+                                           loForm.btnOK.PerformClick()
+                                       End Sub)
+            Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            Assert.Equal({"J. de Vries", "P. Jansen"}, lsLijst)
+        End Sub
+
         ''' <summary>
         ''' The client register opens from the configuration; clients added there are listed, and
         ''' the one chosen is selected when it opens again.

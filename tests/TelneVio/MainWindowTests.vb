@@ -107,6 +107,18 @@ Namespace TelneVioTests
             Assert.True(File.Exists(CStr(loRij.Cells("AsbFileLocation").Value) & CStr(loRij.Cells("AsbFile").Value)))
         End Sub
 
+        ''' <summary>The notification menu follows ShowHide.ini [MENUS] at the start and after the archive tab.</summary>
+        <Fact>
+        Public Sub ShowHideMenuHoldsAcrossATabSwitch()
+            For Each lsWaarde As String In {"0", "1"}
+                IniFileShowHide.WriteString("MENUS", "MeldingsformulierAanmaken", lsWaarde)
+                Hoofdmenu().tabSelectieProjecten.SelectedTab = frmHoofdmenu.tabpageProjectenArchief
+                frmHoofdmenu.tabSelectieProjecten.SelectedTab = frmHoofdmenu.tabpageProjectenActief
+                Assert.Equal(lsWaarde = "1", frmHoofdmenu.mnMelding.Available)
+                Assert.Equal(lsWaarde = "1", frmHoofdmenu.tstrpMnMeldingsformulier.Available)
+            Next
+        End Sub
+
         <Fact>
         Public Sub DeleteFromTheArchiveRemovesTheProject()
             NieuwProject("P-2024-050")
