@@ -61,11 +61,13 @@ Partial Public Class BRABEVIO_Export
             ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksGebruikVoorMaatregelen, lsGebruikVoorMaatregelen)
             ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksExporteerAnalyseResultatenVoorVM, lsExporteerAnalyseResultatenVoorVM)
 
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateStorelocation, lsCertificateStorelocation)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateStoreName, lsCertificateStoreName)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateFindTypeSubjectName, lsCertificateFindTypeSubjectName)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksCertificateFindValue, lsCertificateFindValue)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksTypeVerbindingMaken, lsTypeVerbindingMaken)
+            ' Certificate and connection settings go to the section named after the software,
+            ' where ReadIniLAVS reads them.
+            ObjIniFile.VrijeInstellingenSchrijven(lsSoftwareName, My.Resources.ksCertificateStorelocation, lsCertificateStorelocation)
+            ObjIniFile.VrijeInstellingenSchrijven(lsSoftwareName, My.Resources.ksCertificateStoreName, lsCertificateStoreName)
+            ObjIniFile.VrijeInstellingenSchrijven(lsSoftwareName, My.Resources.ksCertificateFindTypeSubjectName, lsCertificateFindTypeSubjectName)
+            ObjIniFile.VrijeInstellingenSchrijven(lsSoftwareName, My.Resources.ksCertificateFindValue, lsCertificateFindValue)
+            ObjIniFile.VrijeInstellingenSchrijven(lsSoftwareName, My.Resources.ksTypeVerbindingMaken, lsTypeVerbindingMaken)
 
         Catch Ex As Exception
         End Try
@@ -79,7 +81,7 @@ Partial Public Class BRABEVIO_Export
 
         Try
             ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSExportGebruiker, lsLAVSExportGebruiker)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSMeldingContactpersoon, lsLAVSMeldingContactpersoon)
+            ObjIniFile.VrijeInstellingenSchrijven("aankoppelingen", My.Resources.ksLAVSMeldingContactpersoon, lsLAVSMeldingContactpersoon)
         Catch Ex As Exception
         End Try
 

@@ -124,8 +124,8 @@ Public Class LAVSExportConfiguratie
                 ' Load and btnOK_Click both treat index 1 as "CurrentUser" and every other index
                 ' as "LocalMachine". Change all three places together.
                 .Clear()
-                .Add("CurrentUser")
                 .Add("LocalMachine")
+                .Add("CurrentUser")
             End With
             lblCertificateStore.Text = GetTaalTekst(118)
             ' CertificateStoreName
@@ -228,7 +228,7 @@ Public Class LAVSExportConfiguratie
                 cmbCertificateStore.SelectedIndex = 0
             End If
 
-            lsWaarde = mLAVSExport.lsCertificateFindValue
+            lsWaarde = mLAVSExport.lsCertificateFindTypeSubjectName
             If lsWaarde = "CertificateSha1Hash" Or lsWaarde.Replace(" ", "").ToLower() = "CERTIFICATESHA1HASH".ToLower() Then
                 cmbFindTypeSubject.SelectedIndex = 1
             ElseIf lsWaarde = "FindByExtendedKeyUsage" Or lsWaarde.Replace(" ", "").ToLower() = "FINDBYEXTENDEDKEYUSAGE".ToLower() Then
@@ -323,27 +323,27 @@ Public Class LAVSExportConfiguratie
                 mLAVSExport.lsCertificateStoreName = "TrustedPublisher"
             End If
             If cmbFindTypeSubject.SelectedIndex = 1 Then
-                mLAVSExport.lsCertificateFindValue = "CertificateSha1Hash"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "CertificateSha1Hash"
             ElseIf cmbFindTypeSubject.SelectedIndex = 2 Then
-                mLAVSExport.lsCertificateFindValue = "FindByExtendedKeyUsage"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByExtendedKeyUsage"
             ElseIf cmbFindTypeSubject.SelectedIndex = 3 Then
-                mLAVSExport.lsCertificateFindValue = "FindByIssuerDistinguishedName"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByIssuerDistinguishedName"
             ElseIf cmbFindTypeSubject.SelectedIndex = 4 Then
-                mLAVSExport.lsCertificateFindValue = "FindByIssuerName"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByIssuerName"
             ElseIf cmbFindTypeSubject.SelectedIndex = 5 Then
-                mLAVSExport.lsCertificateFindValue = "FindByKeyUsage"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByKeyUsage"
             ElseIf cmbFindTypeSubject.SelectedIndex = 6 Then
-                mLAVSExport.lsCertificateFindValue = "FindBySerialNumber"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindBySerialNumber"
             ElseIf cmbFindTypeSubject.SelectedIndex = 7 Then
-                mLAVSExport.lsCertificateFindValue = "FindBySubjectDistinguishedName"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindBySubjectDistinguishedName"
             ElseIf cmbFindTypeSubject.SelectedIndex = 8 Then
-                mLAVSExport.lsCertificateFindValue = "FindBySubjectName"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindBySubjectName"
             ElseIf cmbFindTypeSubject.SelectedIndex = 9 Then
-                mLAVSExport.lsCertificateFindValue = "FindBySubjectKeyIdentifier"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindBySubjectKeyIdentifier"
             ElseIf cmbFindTypeSubject.SelectedIndex = 10 Then
-                mLAVSExport.lsCertificateFindValue = "FindByTemplateName"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByTemplateName"
             Else
-                mLAVSExport.lsCertificateFindValue = "FindByThumbprint"
+                mLAVSExport.lsCertificateFindTypeSubjectName = "FindByThumbprint"
             End If
             mLAVSExport.lsCertificateFindValue = txtSubject.Text
             mLAVSExport.lsLAVSExportGebruiker = txtGebruiker.Text

@@ -505,7 +505,7 @@ Metertellen:
 
 		If frmInspectie.txtLAVSProjectnummer.Text <> "" Then
 			' A project number is usable only at exactly 19 characters with the "LAVS-VELSAVIA-"
-			' prefix (12 characters plus 7). FillProjectGegevensLAVS pre-fills just the prefix, so
+			' prefix (14 characters plus 5). FillProjectGegevensLAVS pre-fills just the prefix, so
 			' the import stays disabled until the number is complete.
 			If frmInspectie.txtLAVSProjectnummer.Text.Length = 19 Then
 				If frmInspectie.txtLAVSProjectnummer.Text.ToUpper.StartsWith("LAVS-VELSAVIA-") Then

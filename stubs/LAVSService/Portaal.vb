@@ -151,7 +151,7 @@ Public Class Portaal
                 Dim loProject As XElement = Nothing
                 If lbGelukt Then
                     Dim loNieuw As New Project
-                    loNieuw.Id = "LAVS-VELSAVIA-" & Volgnummer().ToString("0000000")
+                    loNieuw.Id = "LAVS-VELSAVIA-" & Volgnummer().ToString("00000")
                     loNieuw.Zaak = New Zaak
                     loNieuw.Zaak.Id = "INVENTARISATIE-" & Volgnummer().ToString("0000000")
                     loNieuw.Gegevens = Kinderen(poVraag, "projectGegevens").First

@@ -256,15 +256,7 @@ Namespace TelneVioTests
         Public Sub LAVSNotificationGoesThroughTheLAVSLibraryWhichRefusesTheProgramsPlaceholderKey()
             Using loLAVS As New LAVS.LAVSOmgeving
                 Dim lsZaak As String = loLAVS.AangenomenZaak()
-                ' The program's own configuration points the library at the stand-in, under the
-                ' program's name.
-                For Each lsMap As String In {loLAVS.DirCentraal, loLAVS.DirConfig}
-                    Dim loConfig As XElement = XElement.Load(lsMap & "\Config.xml")
-                    For Each loSectie As XElement In loConfig.Elements("Sectie").Where(Function(x) x.@Naam = LAVS.LAVSOmgeving.Software)
-                        loSectie.@Naam = gsSoftwareNaam
-                    Next
-                    LAVS.LAVSOmgeving.SchrijfConfig(If(lsMap = loLAVS.DirCentraal, gsDirConfigCentraal, gsDirConfig), loConfig)
-                Next
+                loLAVS.VoorProgramma()
                 ' Behind a licence with the LAVS link; the project holds the accepted case.
                 gsLAVSExportFlag = "1"
                 Dim liNotities As Integer = -1

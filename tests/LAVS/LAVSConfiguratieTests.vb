@@ -7,8 +7,9 @@ Namespace LAVS
     Public Class LAVSConfiguratieTests
 
         ''' <summary>
-        ''' What the LAVS settings form saves when OK is clicked (company data in the central
-        ''' folder, the user in the user's folder) is what the library's next call uses.
+        ''' What the LAVS settings form saves when OK is clicked (company data and certificate in the
+        ''' central folder, user and contact person in the user's folder) is what the library's next
+        ''' call uses.
         ''' </summary>
         <Fact>
         Public Sub SettingsSavedInTheFormAreUsedByTheNextCall()
@@ -27,6 +28,9 @@ Namespace LAVS
                 loForm.Show()
                 loForm.txtKVKNummer.Text = "87654321"
                 loForm.txtOrgtxtNaamOrganisatie.Text = "Asbestinventarisatie Noord BV"
+                loForm.cmbLocatieCertificaat.SelectedItem = "CurrentUser"
+                loForm.cmbCertificateStore.SelectedItem = "Root"
+                loForm.cmbFindTypeSubject.SelectedItem = "FindBySubjectName"
                 loForm.txtSubject.Text = "CN=Asbestinventarisatie Noord"
                 loForm.txtGebruiker.Text = "P. Bakker"
                 loForm.txtMeldingContactpersoon.Text = "A. Smit"
@@ -34,7 +38,8 @@ Namespace LAVS
                 Assert.True(loForm.IsDisposed)
 
                 Dim loExport As BRABEVIO_Export = loOmgeving.Export()
-                Assert.Equal({"87654321", "P. Bakker"}, {loExport.lsEntityConcernedId, loExport.lsLAVSExportGebruiker})
+                Assert.Equal({"87654321", "P. Bakker", "A. Smit"}, {loExport.lsEntityConcernedId, loExport.lsLAVSExportGebruiker, loExport.lsLAVSMeldingContactpersoon})
+                Assert.Equal({"CurrentUser", "Root", "FindBySubjectName", "CN=Asbestinventarisatie Noord"}, {loExport.lsCertificateStorelocation, loExport.lsCertificateStoreName, loExport.lsCertificateFindTypeSubjectName, loExport.lsCertificateFindValue})
                 Dim loProject As DataSet = Nothing
                 loOmgeving.NieuwProject("", loProject)
                 Assert.Equal("Asbestinventarisatie Noord BV", loProject.Tables("Opdrachtgever").Rows(0)("naam"))
@@ -56,6 +61,32 @@ Namespace LAVS
             gsLAVSExportFlag = "1"
             Kies(Hoofdmenu(), "mnLAVSConfiguratie")
             Assert.Equal({"GebruikDLLNietToegestaan"}, Meldingen)
+        End Sub
+
+        ''' <summary>
+        ''' A project code that the portal handed out enables the new-project dialog's read button;
+        ''' the read goes to the library with the program's key, which it refuses: the program shows
+        ''' the refusal and the case box keeps only its prefix.
+        ''' </summary>
+        <Fact>
+        Public Sub PortalProjectCodeEnablesTheDialogsReadWhichTheLibraryRefuses()
+            Using loLAVS As New LAVSOmgeving
+                Dim lsProject As String = loLAVS.NieuwProject("")
+                loLAVS.VoorProgramma()
+                gsLAVSExportFlag = "1"
+                Dim lbLezen As Boolean, lsZaak As String = Nothing
+                WhenShown(Of InputbNewProject)(Sub(loForm)
+                                                   loForm.txtLAVSProjectcode.Text = lsProject
+                                                   lbLezen = loForm.btnLAVSGegevensInlezen.Enabled
+                                                   loForm.btnLAVSGegevensInlezen.PerformClick()
+                                                   lsZaak = loForm.txtLAVSZaaknummer.Text
+                                                   loForm.btnCancel.PerformClick()
+                                               End Sub)
+                Hoofdmenu().btnNieuw.PerformClick()
+                Assert.True(lbLezen)
+                Assert.Equal({TEKST(4175) & " " & TEKST(4177)}, Meldingen)
+                Assert.Equal("INVENTARISATIE-", lsZaak)
+            End Using
         End Sub
 
     End Class

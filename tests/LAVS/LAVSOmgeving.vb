@@ -53,6 +53,19 @@ Namespace LAVS
         End Sub
 
         ''' <summary>
+        ''' Points the program's own configuration (its folders, its name as section) at the stand-in.
+        ''' </summary>
+        Public Sub VoorProgramma()
+            For Each lsMap As String In {DirCentraal, DirConfig}
+                Dim loConfig As XElement = XElement.Load(lsMap & "\Config.xml")
+                For Each loSectie As XElement In loConfig.Elements("Sectie").Where(Function(x) x.@Naam = Software)
+                    loSectie.@Naam = TelneVio.gsSoftwareNaam
+                Next
+                SchrijfConfig(If(lsMap = DirCentraal, TelneVio.gsDirConfigCentraal, TelneVio.gsDirConfig), loConfig)
+            Next
+        End Sub
+
+        ''' <summary>
         ''' An export set up as the program does it, with the test's own activation code; messages
         ''' go to the result only.
         ''' </summary>
