@@ -60,9 +60,9 @@ Partial Public Class RALVORIA_Reporting_Functions
 
     ''' <summary>
     ''' Checks and reads the project file, writes its report data file and takes the report type
-    ''' from the first row of ListFile (in the central config folder: name Chr(16) script), whose
-    ''' script lies in that folder too. The report module then works in DirConfig with IniFile as
-    ''' its settings. FontList is not used: the list's first row is taken without a choice.
+    ''' from the first row of ListFile (in the central config folder: name Chr(16) template), whose
+    ''' template the report module finds itself. The report module then works in DirConfig with
+    ''' IniFile as its settings. FontList is not used: the list's first row is taken without a choice.
     ''' </summary>
     Public Function CreateReportASBFile(ByVal ASBFile As String, ByVal DirProgram As String, ByVal DirConfig As String, ByVal IniFile As String, ByVal ListFile As String, ByVal Mode As CreateReportASBFile_Mode, ByVal FontList As Font, ByVal Owner As Form) As ASB2APRFile_Result
         If Not mbActivated Then Return Result(ASB2APRFile_ResultCode.NOTACTIVATED, "", Owner)
@@ -88,8 +88,6 @@ Partial Public Class RALVORIA_Reporting_Functions
         For Each lsRow As String In lsRows
             If ZalroRel.General.GetField(lsRow, 1) = "" OrElse ZalroRel.General.GetField(lsRow, 2) = "" Then Return Result(ASB2APRFile_ResultCode.ScriptRowNotCorrect, lsRow, Owner)
         Next
-        Dim lsScript As String = ZalroRel.General.ProperPath(msDirConfigCentral) & ZalroRel.General.GetField(lsRows(0), 2)
-        If Not File.Exists(lsScript) Then Return Result(ASB2APRFile_ResultCode.ScriptFileCannotBeOpened, lsScript, Owner)
 
         ' The data file in the [SPEC] form that the module's loader ProcessModeSix reads (the form
         ' ConfigFileReader.MSOWP0iVC writes), one value a line: line 46 holds the report type, lines
@@ -150,10 +148,11 @@ Partial Public Class RALVORIA_Reporting_Functions
         ToLog("Created " & lsAPRFile)
 
         ' The module takes its folder, data file, type list and settings file as one field list,
-        ' under the mode (its own text 49220) in which LoadReport reads such a list.
+        ' under the mode (its own text 49220) in which LoadReport reads such a list, and the report
+        ' it makes of them (its own text ralvoriaASB.Report).
         Dim lsReport As String = DirConfig & Chr(16) & lsAPRFile & Chr(16) & lsList & Chr(16) & Path.GetFileName(IniFile)
         Try
-            Dim lReport As ZalroRel.ZalroRel_Functions.result = moReportModule.VerwerkRapport(lsReport, 0, ZalroRel.General.GetField(lsRows(0), 1), "", StringTable.StringTable.VertaalTekst(49220))
+            Dim lReport As ZalroRel.ZalroRel_Functions.result = moReportModule.VerwerkRapport(lsReport, 0, ZalroRel.ralvoriaASB.Report, "", StringTable.StringTable.VertaalTekst(49220))
             If Not String.IsNullOrEmpty(lReport.Header) OrElse Not String.IsNullOrEmpty(lReport.Message) Then Return Result(ASB2APRFile_ResultCode.NOTOK, lReport.Header & " " & lReport.Message, Owner)
         Catch ex As Exception
             Return Result(ASB2APRFile_ResultCode.NOTOK, ex.Message, Owner)

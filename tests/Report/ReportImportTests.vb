@@ -8,7 +8,7 @@ Namespace Report
 
     ''' <summary>
     ''' RunImport picks the loader from the header on the data file's first line (the text after the
-    ''' marker TextValueN; the header texts are hidden strings, so here their numbers).
+    ''' marker TextValueN): the [SPEC] file that MSOWP0iVC writes is read again by ProcessModeSix.
     ''' </summary>
     Public Class ReportImportTests
         Implements IDisposable
@@ -30,32 +30,24 @@ Namespace Report
         End Sub
 
         <Fact>
-        Public Sub SpecFileKindsReadBackWhatMSOWP0iVCWrote()
-            For Each header As String In {"2082", "2092"}
-                ReportHelpers.GroupCount = 1
-                ReportHelpers.ResizeStringArrays()
-                ReportHelpers.ColumnCounts(1) = 1
-                ReportHelpers.ResizeGridArrays(1)
-                ReportHelpers.Labels(1) = "Kelder"
-                ReportHelpers.Suffixes(1, 1) = "K1"
-                StaticTables.TextValueBX = "Rapport"
-                StaticTables.ShortSlotU = 0
-                File.WriteAllText(msData, "")
-                ConfigFileReader.MSOWP0iVC()
-                File.SetAttributes(msData, FileAttributes.Normal)
-                Dim lines() As String = File.ReadAllLines(msData)
-                lines(0) = "0" & header
-                File.WriteAllLines(msData, lines)
-                ReportHelpers.GroupCount = 0
-                StaticTables.TextValueBX = ""
-                ConfigFileReader.RunImport()
-                Assert.Equal(1, CInt(ReportHelpers.GroupCount))
-                Assert.Equal("Kelder", ReportHelpers.Labels(1))
-                Assert.Equal("K1", ReportHelpers.Suffixes(1, 1))
-                Assert.Equal("Rapport", StaticTables.TextValueBX)
-                Assert.Equal("0[SPEC]", File.ReadAllLines(msData)(0))
-                File.SetAttributes(msData, FileAttributes.Normal)
-            Next
+        Public Sub ASpecFileThatMSOWP0iVCRewroteIsReadBack()
+            ReportHelpers.GroupCount = 1
+            ReportHelpers.ResizeStringArrays()
+            ReportHelpers.ColumnCounts(1) = 1
+            ReportHelpers.ResizeGridArrays(1)
+            ReportHelpers.Labels(1) = "Kelder"
+            ReportHelpers.Suffixes(1, 1) = "K1"
+            StaticTables.TextValueBX = "Rapport"
+            StaticTables.ShortSlotU = 0
+            File.WriteAllText(msData, "")
+            ConfigFileReader.MSOWP0iVC()
+            ReportHelpers.GroupCount = 0
+            StaticTables.TextValueBX = ""
+            ConfigFileReader.RunImport()
+            Assert.Equal(1, CInt(ReportHelpers.GroupCount))
+            Assert.Equal("Kelder", ReportHelpers.Labels(1))
+            Assert.Equal("K1", ReportHelpers.Suffixes(1, 1))
+            Assert.Equal("Rapport", StaticTables.TextValueBX)
         End Sub
 
     End Class

@@ -4,16 +4,17 @@ Imports RALVORIA.Reporting
 Imports TelneVio
 Imports ResultCode = RALVORIA.Reporting.RALVORIA_Reporting_Functions.ASB2APRFile_ResultCode
 Imports Mode = RALVORIA.Reporting.RALVORIA_Reporting_Functions.CreateReportASBFile_Mode
-Imports StaticTables = LookupTables.StaticTables
-Imports ReportHelpers = AsbestosReportTools.ReportHelpers
+Imports FolderPaths = App.Folders.FolderPaths
 Imports Plans = RALVORIA.Asbestos.Investigation.AsbestosFunctionsHelper
 
 Namespace Reporting
 
     ''' <summary>
     ''' A project saved by the program (RAPLINDE: rooms Stookruimte and Zolder, with the sources
-    ''' Ketelisolatie, sampled as M1, and Golfplaten dak) made into a report through 003 as
-    ''' Inspectie calls it, with the report module's activation code passed by the test itself.
+    ''' Ketelisolatie, sampled as M1, and Golfplaten dak) in the projects folder as the program names
+    ''' it, made into a report through 003 as Inspectie calls it, on a copy of sample-config run from
+    ''' its config folder (the central folder "..\", as Velsavia.ini names it). The test passes the
+    ''' report module's activation code itself.
     ''' </summary>
     Public Class ReportingFunctionsTests
         Implements IDisposable
@@ -21,22 +22,19 @@ Namespace Reporting
         Private Const ReportModuleCode As String = "LIU04MN.7JK,-23K.-P(*?++1=-6I89J"
         Private Const ListName As String = "Velsavia Rapporttype Inventarisatie.lst"
 
-        Private ReadOnly msTemp As String = Path.Combine(Path.GetTempPath, "reporting_" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
-        Private ReadOnly msConfig As String = msTemp & "config" & Path.DirectorySeparatorChar
-        Private ReadOnly msCentral As String = msTemp & "central" & Path.DirectorySeparatorChar
-        Private ReadOnly msASB As String = msTemp & "RAPLINDE.ASB"
+        Private ReadOnly msRoot As String = Path.Combine(Path.GetTempPath, "reporting_" & Guid.NewGuid.ToString("N")) & "/"
+        Private ReadOnly msConfig As String = msRoot & "config\"
+        Private ReadOnly msProject As String = msRoot & "projecten\RAPLINDE\"
+        Private ReadOnly msASB As String = msProject & "RAPLINDE.ASB"
+        Private ReadOnly msCurrentDirectory As String = Directory.GetCurrentDirectory
 
         Public Sub New()
-            Directory.CreateDirectory(msConfig)
-            Directory.CreateDirectory(msCentral)
-            File.Copy(TelneVioTests.ProgramBase.RepoFile("sample-config/OnderzoeksOpzet.ini"), msCentral & "OnderzoeksOpzet.ini")
-            File.WriteAllLines(msConfig & "Reporting.ini", {"[Bedrijf]", "Naam=Inspecties BV"})
-            File.WriteAllText(msCentral & ListName, "Inventarisatierapport" & Chr(16) & "Inventarisatie.dot" & vbCrLf)
-            File.WriteAllLines(msCentral & "Inventarisatie.dot", {"Inventarisatierapport", "AsbestosReport.BuildReport", "BuildReport5" & Chr(16) & "Projectgegevens",
-                               String.Join(Chr(16), {"ReportGeneration.BuildReport/12", "N", "", "", "", "", "", "", "Sampdescs"}), "BuildReportPage" & Chr(16) & "Ruimten"})
+            TelneVioTests.ProgramBase.CopyFolder(TelneVioTests.ProgramBase.RepoFile("sample-config"), msRoot)
+            Directory.CreateDirectory(msProject)
+            Directory.SetCurrentDirectory(msRoot & "config")
             ' The plans as the program reads them (behind the asbestos library's activation).
             Dim lbOK As Boolean
-            gsRALVORIAAsbestos = New RALVORIA.Asbestos.RALVORIA_Asbestos_Functions("RALVORIA-ASBESTOS-5K8W-Q2T7-N4R9", lbOK, msCentral)
+            gsRALVORIAAsbestos = New RALVORIA.Asbestos.RALVORIA_Asbestos_Functions("RALVORIA-ASBESTOS-5K8W-Q2T7-N4R9", lbOK, "..\")
             Assert.True(gsRALVORIAAsbestos.ReadInvestigationPlans(General_2017.giNrInvestigationPlans, General_2017.gsInvestigationPlan))
             StelDefaultsIn()
             gsProjnaam = "RAPLINDE" : PROJOMSCH = "Inventarisatie Linde" : INSPECTEUR = "J. Jansen" : DATUMINS = "01-02-2024"
@@ -51,8 +49,7 @@ Namespace Reporting
             giNr14Records = 1
             ReDim gs14Records(1)
             gs14Records(1) = "14|1|1|M1|1||J. Jansen|"
-            SchrijfASB(msASB, "")
-            LockAsbFile("UNLOCK", msASB)
+            Opslaan()
         End Sub
 
         Private Shared Function Bron(ByVal lsNaam As String, ByVal lsIndex As String) As String
@@ -61,75 +58,87 @@ Namespace Reporting
             Return lsBron
         End Function
 
+        Private Sub Opslaan()
+            SchrijfASB(msASB, "")
+            LockAsbFile("UNLOCK", msASB)
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each lsFile As String In Directory.GetFiles(msTemp, "*", SearchOption.AllDirectories)
+            Directory.SetCurrentDirectory(msCurrentDirectory)
+            For Each lsFile As String In Directory.GetFiles(msRoot, "*", SearchOption.AllDirectories)
                 File.SetAttributes(lsFile, FileAttributes.Normal)
             Next
-            Directory.Delete(msTemp, True)
+            Directory.Delete(msRoot, True)
         End Sub
 
         Private Function CreateReport(ByVal Code As String) As RALVORIA_Reporting_Functions.ASB2APRFile_Result
             Dim lbOK As Boolean
-            Using loReporting As New RALVORIA_Reporting_Functions(Code, lbOK, msCentral)
+            Using loReporting As New RALVORIA_Reporting_Functions(Code, lbOK, "..\")
                 Return loReporting.CreateReportASBFile(msASB, AppDomain.CurrentDomain.BaseDirectory, msConfig, msConfig & "Reporting.ini", ListName, Mode.Inventarisatie, Nothing, Nothing)
             End Using
         End Function
 
         ''' <summary>
-        ''' 003 writes the data file and hands it to the report module, whose run stops at its own
-        ''' checks (copy protection, library codes); the run goes on behind them as LoadReport would:
-        ''' its texts and the investigation plans, then RunImport reads the data file (the rooms as
-        ''' its groups, their sources and samples) and WWGO runs the script into the document.
+        ''' 003 writes the data file and hands it to the report module, whose run stops in its
+        ''' copy-protection probe; the run goes on behind it with LoadReport's own steps (the lists,
+        ''' the investigation plans with the asbestos library's code, the report). The document, if
+        ''' any, is the report type's, in the output folder: the project's folder.
         ''' </summary>
+        Private Function MaakRapport() As String
+            Assert.Equal(ResultCode.NOTOK, CreateReport(ReportModuleCode).Result)
+            FolderPaths.ReadReportLists()
+            Plans.Functions = gsRALVORIAAsbestos
+            Assert.True(Plans.Functions.ReadInvestigationPlans(Plans.PlanCount, Plans.InvestigationPlans))
+            FolderPaths.RunReport()
+            Dim lsDocument As String = msProject & "Inventarisatierapport.doc"
+            Return If(File.Exists(lsDocument), File.ReadAllText(lsDocument), Nothing)
+        End Function
+
         <Fact>
         Public Sub ReportIsMadeFromAProjectFile()
-            Assert.Equal(ResultCode.NOTOK, CreateReport(ReportModuleCode).Result)
-
-            App.Folders.FolderPaths.ApplyDefaults()
-            App.Folders.FolderPaths.LastError = msConfig
-            App.Folders.FolderPaths.PendingStatus = msConfig
-            App.Dialogs.MessageBuilder.SyncStringTable(0)
-            Plans.Functions = gsRALVORIAAsbestos
-            Plans.Functions.ReadInvestigationPlans(Plans.PlanCount, Plans.InvestigationPlans)
-            StaticTables.TextValueAG = msTemp & "RAPLINDE.APR"
-            StaticTables.TextValueHH = ""
-            App.Configuration.ConfigFileReader.RunImport()
-            Assert.Equal(2, CInt(ReportHelpers.GroupCount))
-            Assert.Equal({"Stookruimte", "Zolder"}, {ReportHelpers.Labels(1), ReportHelpers.Labels(2)})
-            Assert.Equal({"Ketelisolatie", "Golfplaten dak"}, {ReportHelpers.Suffixes(1, 1), ReportHelpers.Suffixes(2, 1)})
-            Assert.Equal({"M1", "M1", ""}, {StaticTables.TextSlotsBT(1), StaticTables.TextSlotsBT(2), StaticTables.TextSlotsBT(3)})
-            Assert.Equal("NEN2991-2015", Plans.InvestigationPlans(App.Configuration.ConfigFileReader.CurrentIndex).UniqueID)
-
-            StaticTables.TemplatePath = msCentral & "Inventarisatie.dot"
-            StaticTables.ReportKind = "29184"
-            ReportHelpers.DefaultOutputPath = msTemp
-            Dim liFout As Integer
-            ZalroRel.STARTRAP.WWGO(liFout, True)
-
-            Assert.Equal(0, liFout)
-            Dim lsDocument As String = File.ReadAllText(msTemp & "Inventarisatierapport.doc")
+            Dim lsDocument As String = MaakRapport()
             For Each lsField As String In {"Projectgegevens", "Inventarisatie Linde", "Lindelaan 4", "1234 AB", "Utrecht", "J. Jansen", "01-02-2024", "Stookruimte", "Zolder", "Ketelisolatie", "Golfplaten dak", "M1", "Ruimten"}
                 Assert.Contains(lsField, lsDocument)
             Next
+        End Sub
+
+        <Fact>
+        Public Sub AProjectWithoutRoomsGivesADocumentWithoutRoomTable()
+            NFLDS = 0
+            giNr14Records = 0
+            Opslaan()
+            Dim lsDocument As String = MaakRapport()
+            Assert.Contains("Inventarisatie Linde", lsDocument)
+            Assert.DoesNotContain("Ruimten", lsDocument)
+        End Sub
+
+        ''' <summary>
+        ''' A failing check of the template (code 11 without the owner's phone number) ends the run,
+        ''' and the document holds what was sent before it.
+        ''' </summary>
+        <Fact>
+        Public Sub ACheckThatFailsEndsTheDocument()
+            File.WriteAllLines(msConfig & "InventarisatieTextLeav", {"Hello", "11", "After"})
+            Dim lsDocument As String = MaakRapport()
+            Assert.Contains("Hello", lsDocument)
+            Assert.DoesNotContain("After", lsDocument)
         End Sub
 
         ''' <summary>Inspectie's own code is not the report module's: it refuses, and nothing is read.</summary>
         <Fact>
         Public Sub WithoutTheReportModulesCodeNothingIsMade()
             Assert.Equal(ResultCode.NOTACTIVATED, CreateReport("REPORTING-LICENSE-KEY").Result)
-            Assert.False(File.Exists(msTemp & "RAPLINDE.APR"))
+            Assert.False(File.Exists(msProject & "RAPLINDE.APR"))
         End Sub
 
         <Theory>
         <InlineData("missing file", ResultCode.ASBFileCannotBeOpened)>
         <InlineData("empty file", ResultCode.ASBFileContainsNoData)>
-        <InlineData("missing script", ResultCode.ScriptFileCannotBeOpened)>
         Public Sub ErrorsAreReported(ByVal Fault As String, ByVal Expected As ResultCode)
             If Fault = "missing file" Then File.Delete(msASB)
             If Fault = "empty file" Then File.WriteAllText(msASB, "")
-            If Fault = "missing script" Then File.Delete(msCentral & "Inventarisatie.dot")
             Assert.Equal(Expected, CreateReport(ReportModuleCode).Result)
-            Assert.False(File.Exists(msTemp & "RAPLINDE.APR"))
+            Assert.False(File.Exists(msProject & "RAPLINDE.APR"))
         End Sub
 
     End Class

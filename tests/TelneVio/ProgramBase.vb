@@ -245,7 +245,7 @@ Namespace TelneVioTests
             Return loGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ProjectCode").Value)).ToArray
         End Function
 
-        Protected Shared Sub CopyFolder(ByVal lsFrom As String, ByVal lsTo As String)
+        Friend Shared Sub CopyFolder(ByVal lsFrom As String, ByVal lsTo As String)
             Directory.CreateDirectory(lsTo)
             For Each lsFile As String In Directory.GetFiles(lsFrom)
                 File.Copy(lsFile, Path.Combine(lsTo, Path.GetFileName(lsFile)))

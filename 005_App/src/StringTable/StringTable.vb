@@ -1,9 +1,13 @@
 ' The part's hidden-string tables. Their texts are not in the project: each accessor returns the
-' number it is given, as text.
+' number it is given, as text; only a number whose value the part's own plain code pins answers
+' that value (the pin named beside it).
 Namespace StringTable
 Public Module StringTable
 
     Public Function GetString(ByVal id As Integer) As String
+        Select Case id
+            Case 2082, 2092 : Return "[SPEC]" ' the header MSOWP0iVC writes (App/Configuration/ConfigFileReader.4.vb:35)
+        End Select
         Return CStr(id)
     End Function
 
@@ -20,6 +24,9 @@ Public Module StringTable
     End Function
 
     Public Function VertaalTekst(ByVal id As Integer) As String
+        Select Case id
+            Case 50754, 50784 : Return "\" ' the path separator ProperPath ends with (ZalroRel/General.vb:19)
+        End Select
         Return CStr(id)
     End Function
 

@@ -1,10 +1,11 @@
 Namespace ZalroRel
 ''' <summary>
 ''' The named texts of the report run (languages, report kinds, template and message texts). Their
-''' wording is not in the project: each holds its own name as text. SeparationCode is the field
-''' separator that General.GetField splits on.
+''' wording is not in the project: each holds its own name as text, but for a value the module's
+''' plain code pins (named beside it). SeparationCode is the field separator that General.GetField
+''' splits on.
 ''' </summary>
-Friend Module ralvoriaASB
+Public Module ralvoriaASB
     Public Const ASBFIBER As String = "ASBFIBER"
     Public Const AirVelocity As String = "AirVelocity"
     Public Const AppTitle As String = "AppTitle"
@@ -47,7 +48,7 @@ Friend Module ralvoriaASB
     Public Const REPORTOLE As String = "REPORTOLE"
     Public Const RecCodeSubstance As String = "RecCodeSubstance"
     Public Const Report As String = "Report"
-    Public Const Reportallo As String = "Reportallo"
+    Public Const Reportallo As String = "Controles testen" ' the run's TextValueL that STARTVALIDATIE compares with it (STARTRAP.vb:438)
     Public Const STAALALLOG As String = "STAALALLOG"
     Public Const STAALNAMEREPORT As String = "STAALNAMEREPORT"
     Public Const STAALOLE As String = "STAALOLE"

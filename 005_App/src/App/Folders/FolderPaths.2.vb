@@ -18,13 +18,17 @@ Partial Module FolderPaths
     Function LoadReport(ByRef DATABASEfile As String, ByVal ReportDetail As Integer, ByVal UseTranslations As String, ByVal ExportAll As String, ByVal ExportSelected As String) As result
 
         Dim J As Short
-        Dim K As Integer
         Dim Result2 As result
         Result2.Header = ""
         Result2.Message = ""
 
 
         ReportFormatter.Detail = ReportDetail
+        ' UseTranslations is the caller's Rapport (VerwerkRapport): the report it asks for, which
+        ' AANMAAKRAPPORT makes for ralvoriaASB.Report and REPORTOLE, its text written into the
+        ' document as lines (ProcessInputText's report kind 29184).
+        StaticTables.ReportType = UseTranslations
+        StaticTables.ReportKind = StringTable.StringTable.GetString(29184)
         ' The module-level LastError holds the incoming database argument; the branches below
         ' split it and leave only the folder part in it.
         LastError = DATABASEfile
@@ -245,116 +249,7 @@ Partial Module FolderPaths
                 End If
             End If
 
-            On Error Resume Next
-            ChDrive(LastError)
-            ChDir(LastError)
-            On Error GoTo 0
-
-
-            StaticTables.ObjectSlotBK = 2
-            ReportHelpers.CurrentValue = True
-
-            If StaticTables.ObjectSlotBK = 1 Then
-                ReportHelpers.DurationLabel = StringTable.StringTable.VertaalTekst(50310)
-                ReportHelpers.DurationUnit = StringTable.StringTable.VertaalTekst(50318)
-            ElseIf StaticTables.ObjectSlotBK = 2 Then
-                ReportHelpers.DurationLabel = StringTable.StringTable.VertaalTekst(50326)
-                ReportHelpers.DurationUnit = StringTable.StringTable.VertaalTekst(50334)
-            End If
-
-            ReportHelpers.StartTime = Now
-
-            System.Windows.Forms.Application.DoEvents()
-
-            ReportHelpers.SourceFile = StringTable.StringTable.VertaalTekst(50374)
-
-            ' If the first line fails to parse as a number, SourceFile keeps the default set
-            ' above.
-            If ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50382)) Then
-                On Error Resume Next
-                FileOpen(1, ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50400), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-                TempText = LineInput(1)
-                FileClose(1)
-                If TempText <> "" Then
-                    On Error Resume Next
-                    ReportHelpers.SourceFile = CStr(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(TempText)))
-                    On Error GoTo 0
-                End If
-                On Error GoTo 0
-            End If
-
-            ' ErrorCode and ItemCount are counts; both arrays are sized count + 1 and filled from
-            ' index 1, so index 0 is never used.
-            ErrorCode = 0
-            ReDim FolderNames(ErrorCode)
-            ItemCount = 0
-            ReDim ValueList(ItemCount)
-            With ReportHelpers.SystemHelper
-                If .FileExists(ResolveFilePath(StringTable.StringTable.VertaalTekst(50418))) Then
-                    ' The current INI path is saved so that it can be put back at the end;
-                    ' otherwise later reads through IniFile2 would go to this file.
-                    MainDir = IniFile2.GetFilePath()
-                    Call IniFile2.SetFilePath(ResolveFilePath(StringTable.StringTable.VertaalTekst(50458)))
-                    Counter = 0
-                    ' Keys are read with suffixes 1, 2, 3 and so on until a value is empty. If
-                    ' suffixes 1 to 3 exist and 4 does not, ErrorCode is 3, and any key after a
-                    ' gap is never read.
-                    Do
-                        Counter = Counter + 1
-                        TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50498), StringTable.StringTable.VertaalTekst(50526) & Counter, "")
-                        If TempText = "" Then Exit Do
-                        ErrorCode = ErrorCode + 1
-                        ReDim Preserve FolderNames(ErrorCode)
-                        FolderNames(ErrorCode) = TempText
-                    Loop
-                    Counter = 0
-                    Do
-                        Counter = Counter + 1
-                        TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50542), StringTable.StringTable.VertaalTekst(50570) & Counter, "")
-                        If TempText = "" Then Exit Do
-                        ItemCount = ItemCount + 1
-                        ReDim Preserve ValueList(ItemCount)
-                        ValueList(ItemCount) = TempText
-                    Loop
-                    Call IniFile2.SetFilePath(MainDir)
-                End If
-            End With
-
-            J = 0
-            ' J is cleared just above, so here it only reports whether this FileOpen failed.
-            On Error GoTo L0
-            FileOpen(1, ResolveFilePath(InstallPath), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            On Error GoTo 0
-            If J = 1 Then
-                MessageBuilder.ShowSoftwareError(262, InstallPath, "", "")
-                ReportHelpers.ExitApplication()
-            End If
-
-
-            StaticTables.RowCount = 0
-            Do While EOF(1) = False
-                DataLine = LineInput(1)
-                DataLine = Trim(DataLine)
-                ' Rows are stored at indexes 1 to 20; a 21st line shows an error and the rest of
-                ' the file is skipped.
-                If StaticTables.RowCount >= 20 Then
-                    MessageBuilder.ShowSoftwareError(151, Str(CShort(20)), "", "")
-                    Exit Do
-                End If
-                StaticTables.RowCount = StaticTables.RowCount + 1
-                StaticTables.TextSlotsB(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(1))
-                StaticTables.TextSlotsC(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(2))
-                StaticTables.RowLines(StaticTables.RowCount) = DataLine
-                ' These slots are cleared for each row so that values from an earlier load do not
-                ' remain.
-                StaticTables.TextSlotsD(StaticTables.RowCount) = ""
-                StaticTables.TextSlotsE(StaticTables.RowCount) = ""
-                StaticTables.TextSlotsF(StaticTables.RowCount) = ""
-            Loop
-            FileClose(1)
-
-
-            MessageBuilder.InitializeTables()
+            ReadReportLists()
 
             ' On failure a message box is shown, and the function returns the cleared result set
             ' at the start.
@@ -379,37 +274,7 @@ Partial Module FolderPaths
                 Exit Function
             End If
 
-
-            StaticTables.TextValueAG = StaticTables.TextValueHG
-            StaticTables.TextValueBA = StaticTables.TextValueHG
-            ' Pos is the position of the last separator; Mid with length Pos - 1 keeps only the
-            ' text before it.
-            Pos = InStrRev(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50754))
-            StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, 1, Pos - 1)
-
-            StaticTables.TextValueBA = Replace(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50760), StringTable.StringTable.VertaalTekst(50766), 1, -1)
-
-            ' If Pos is 0 here, Mid from 1 with the full length keeps the whole text. With length
-            ' 12 and the separator at 5, characters 6 to 12 remain.
-            Pos = InStrRev(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50772))
-            StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, Pos + 1, Len(StaticTables.TextValueBA) - Pos)
-
-
-            If Not IsEnabled Then
-
-                ' The derived name is appended to DefaultOutputPath; when that folder does not
-                ' exist, the folder part of TextValueHG, including its trailing separator, is used
-                ' instead.
-                ReportHelpers.DefaultOutputPath = ReportHelpers.DefaultOutputPath & StaticTables.TextValueBA.Trim & StringTable.StringTable.VertaalTekst(50778)
-
-                If System.IO.Directory.Exists(ReportHelpers.DefaultOutputPath) = False Then
-                    ReportHelpers.DefaultOutputPath = ZalroRel.General.ProperPath(Left(StaticTables.TextValueHG, InStrRev(StaticTables.TextValueHG, StringTable.StringTable.VertaalTekst(50784))))
-                End If
-            End If
-
-            ConfigFileReader.RunImport()
-
-            ZalroRel.STARTRAP.AANMAAKRAPPORT(K)
+            RunReport()
         End If
 
         ' Problems raised during report creation come back through ReportHelpers.LastResult.
@@ -424,6 +289,175 @@ L0:
         Resume Next
 
     End Function
+
+    ''' <summary>
+    ''' LoadReport's steps behind the licence check that read the lists: the settings file's
+    ''' folder lists and the report type list (InstallPath), one row a report type.
+    ''' </summary>
+    Friend Sub ReadReportLists()
+        Dim J As Short
+        Dim Counter As Short
+        Dim MainDir, TempText, DataLine As String
+
+        On Error Resume Next
+        ChDrive(LastError)
+        ChDir(LastError)
+        On Error GoTo 0
+
+
+        StaticTables.ObjectSlotBK = 2
+        ReportHelpers.CurrentValue = True
+
+        If StaticTables.ObjectSlotBK = 1 Then
+            ReportHelpers.DurationLabel = StringTable.StringTable.VertaalTekst(50310)
+            ReportHelpers.DurationUnit = StringTable.StringTable.VertaalTekst(50318)
+        ElseIf StaticTables.ObjectSlotBK = 2 Then
+            ReportHelpers.DurationLabel = StringTable.StringTable.VertaalTekst(50326)
+            ReportHelpers.DurationUnit = StringTable.StringTable.VertaalTekst(50334)
+        End If
+
+        ReportHelpers.StartTime = Now
+
+        System.Windows.Forms.Application.DoEvents()
+
+        ReportHelpers.SourceFile = StringTable.StringTable.VertaalTekst(50374)
+
+        ' If the first line fails to parse as a number, SourceFile keeps the default set
+        ' above.
+        If ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50382)) Then
+            On Error Resume Next
+            FileOpen(1, ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50400), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            TempText = LineInput(1)
+            FileClose(1)
+            If TempText <> "" Then
+                On Error Resume Next
+                ReportHelpers.SourceFile = CStr(CDbl(AsbestosReportTools.ReportHelpers.ParseLeadingNumber(TempText)))
+                On Error GoTo 0
+            End If
+            On Error GoTo 0
+        End If
+
+        ' ErrorCode and ItemCount are counts; both arrays are sized count + 1 and filled from
+        ' index 1, so index 0 is never used.
+        ErrorCode = 0
+        ReDim FolderNames(ErrorCode)
+        ItemCount = 0
+        ReDim ValueList(ItemCount)
+        With ReportHelpers.SystemHelper
+            If .FileExists(ResolveFilePath(StringTable.StringTable.VertaalTekst(50418))) Then
+                ' The current INI path is saved so that it can be put back at the end;
+                ' otherwise later reads through IniFile2 would go to this file.
+                MainDir = IniFile2.GetFilePath()
+                Call IniFile2.SetFilePath(ResolveFilePath(StringTable.StringTable.VertaalTekst(50458)))
+                Counter = 0
+                ' Keys are read with suffixes 1, 2, 3 and so on until a value is empty. If
+                ' suffixes 1 to 3 exist and 4 does not, ErrorCode is 3, and any key after a
+                ' gap is never read.
+                Do
+                    Counter = Counter + 1
+                    TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50498), StringTable.StringTable.VertaalTekst(50526) & Counter, "")
+                    If TempText = "" Then Exit Do
+                    ErrorCode = ErrorCode + 1
+                    ReDim Preserve FolderNames(ErrorCode)
+                    FolderNames(ErrorCode) = TempText
+                Loop
+                Counter = 0
+                Do
+                    Counter = Counter + 1
+                    TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50542), StringTable.StringTable.VertaalTekst(50570) & Counter, "")
+                    If TempText = "" Then Exit Do
+                    ItemCount = ItemCount + 1
+                    ReDim Preserve ValueList(ItemCount)
+                    ValueList(ItemCount) = TempText
+                Loop
+                Call IniFile2.SetFilePath(MainDir)
+            End If
+        End With
+
+        J = 0
+        ' J is cleared just above, so here it only reports whether this FileOpen failed.
+        On Error GoTo L0
+        FileOpen(1, ResolveFilePath(InstallPath), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        On Error GoTo 0
+        If J = 1 Then
+            MessageBuilder.ShowSoftwareError(262, InstallPath, "", "")
+            ReportHelpers.ExitApplication()
+        End If
+
+
+        StaticTables.RowCount = 0
+        Do While EOF(1) = False
+            DataLine = LineInput(1)
+            DataLine = Trim(DataLine)
+            ' Rows are stored at indexes 1 to 20; a 21st line shows an error and the rest of
+            ' the file is skipped.
+            If StaticTables.RowCount >= 20 Then
+                MessageBuilder.ShowSoftwareError(151, Str(CShort(20)), "", "")
+                Exit Do
+            End If
+            StaticTables.RowCount = StaticTables.RowCount + 1
+            StaticTables.TextSlotsB(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(1))
+            StaticTables.TextSlotsC(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(2))
+            StaticTables.RowLines(StaticTables.RowCount) = DataLine
+            ' These slots are cleared for each row so that values from an earlier load do not
+            ' remain.
+            StaticTables.TextSlotsD(StaticTables.RowCount) = ""
+            StaticTables.TextSlotsE(StaticTables.RowCount) = ""
+            StaticTables.TextSlotsF(StaticTables.RowCount) = ""
+        Loop
+        FileClose(1)
+
+
+        MessageBuilder.InitializeTables()
+
+        Exit Sub
+
+' The handler of the On Error GoTo L0 block: it flags the failure in J and continues with the
+' next statement.
+L0:
+        J = 1
+        Resume Next
+    End Sub
+
+    ''' <summary>
+    ''' LoadReport's last steps, once the investigation plans are read: the output folder from the
+    ''' data file's path, the data file read (RunImport) and the report made (AANMAAKRAPPORT).
+    ''' </summary>
+    Friend Sub RunReport()
+        Dim Pos As Short
+        Dim K As Integer
+
+        StaticTables.TextValueAG = StaticTables.TextValueHG
+        StaticTables.TextValueBA = StaticTables.TextValueHG
+        ' Pos is the position of the last separator; Mid with length Pos - 1 keeps only the
+        ' text before it.
+        Pos = InStrRev(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50754))
+        StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, 1, Pos - 1)
+
+        StaticTables.TextValueBA = Replace(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50760), StringTable.StringTable.VertaalTekst(50766), 1, -1)
+
+        ' If Pos is 0 here, Mid from 1 with the full length keeps the whole text. With length
+        ' 12 and the separator at 5, characters 6 to 12 remain.
+        Pos = InStrRev(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50772))
+        StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, Pos + 1, Len(StaticTables.TextValueBA) - Pos)
+
+
+        If Not IsEnabled Then
+
+            ' The derived name is appended to DefaultOutputPath; when that folder does not
+            ' exist, the folder part of TextValueHG, including its trailing separator, is used
+            ' instead.
+            ReportHelpers.DefaultOutputPath = ReportHelpers.DefaultOutputPath & StaticTables.TextValueBA.Trim & StringTable.StringTable.VertaalTekst(50778)
+
+            If System.IO.Directory.Exists(ReportHelpers.DefaultOutputPath) = False Then
+                ReportHelpers.DefaultOutputPath = ZalroRel.General.ProperPath(Left(StaticTables.TextValueHG, InStrRev(StaticTables.TextValueHG, StringTable.StringTable.VertaalTekst(50784))))
+            End If
+        End If
+
+        ConfigFileReader.RunImport()
+
+        ZalroRel.STARTRAP.AANMAAKRAPPORT(K)
+    End Sub
 
 End Module
 End Namespace
