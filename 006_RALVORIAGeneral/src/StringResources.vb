@@ -24,6 +24,7 @@ Friend Module StringResources
             Case 5222 : Return " " ' (012 Opstarten.6.vb:52)
             Case 8148, 8160, 8172, 8184, 8196 : Return "|" ' CheckPipeAndHash (007 Algemeen.11.vb:300-303; 012 Inspectie.31.vb:114)
             Case 8154, 8166, 8178, 8190, 8202 : Return "#" ' CheckPipeAndHash (007 Algemeen.11.vb:300-303; 012 Inspectie.31.vb:114)
+            Case 8658, 8664 : Return "_" ' the join of project code and name of a dropped file (012 Inspectie.20.vb:316)
             Case 8962 : Return "0" ' translation numbers off (012 Opstarten.3.vb:116)
             Case 8968 : Return "-NR " ' the four-character switch of translation numbers (012 Opstarten.3.vb:117-119)
             Case 8978 : Return "1" ' (012 Opstarten.3.vb:118)

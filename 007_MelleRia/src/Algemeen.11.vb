@@ -1,19 +1,18 @@
 Partial Public Class Algemeen
 
     ''' <summary>
-    ''' Returns True when the part before the last "_" ends in "thumb_". The basename drops that
-    ''' suffix plus the character before it: "foto_thumb_1.jpg" gives "foto" and "jpg". lsExtensie
-    ''' is set even when the result is False, but lsBasisnaam is set only on True.
+    ''' Returns True when the name before the extension ends in "_Thumb", as CreateThumbOfPicture
+    ''' names thumbnails: "foto_Thumb.jpg" gives "foto" and "jpg". lsExtensie is set even when the
+    ''' result is False, but lsBasisnaam is set only on True.
     ''' </summary>
     Public Function FilenameIsThumb(lsFile As String, ByRef lsBasisnaam As String, ByRef lsExtensie As String) As Boolean
         Dim lsNaam As String = lsFile
 
         If lsNaam.LastIndexOf(".") = -1 Then Return False
         lsExtensie = lsNaam.Substring(lsNaam.LastIndexOf(".") + 1)
-        ' With no "_" this yields an empty string, so the name is treated as not a thumb.
-        lsNaam = lsNaam.Substring(0, lsNaam.LastIndexOf("_") + 1)
-        If lsNaam.ToLower.EndsWith("thumb_") Then
-            lsBasisnaam = lsNaam.Substring(0, lsNaam.Length - 7)
+        lsNaam = lsNaam.Substring(0, lsNaam.LastIndexOf("."))
+        If lsNaam.ToLower.EndsWith("_thumb") Then
+            lsBasisnaam = lsNaam.Substring(0, lsNaam.Length - 6)
             Return True
         Else
             Return False

@@ -440,8 +440,9 @@ Partial Public Class Algemeen
     End Function
 
     ''' <summary>
-    ''' Without Option Strict the result is typed Object. The record starts with an empty line, and
-    ''' each of its five fields ends with CR LF. Only the document is trimmed.
+    ''' Without Option Strict the result is typed Object. The record is "12|" and its five fields,
+    ''' each ending with "|": the readers take the title, date, document, remark and save date from
+    ''' fields 2 to 6 (Deskresearchbronnen.4.vb, ShowHide.6.vb). Only the document is trimmed.
     ''' </summary>
     Public Function Maak12Record(ByVal lsTitel As String, ByVal lsDatum As String, ByVal lsDocument As String, ByVal lsOpmerking As String, ByVal lsDatumOpslag As String)
 
@@ -452,16 +453,16 @@ Partial Public Class Algemeen
             Exit Function
         End If
 
-        lsTempRecord = vbCr & vbLf
-        lsTempRecord = lsTempRecord & lsTitel & vbCr & vbLf 'Titel
+        lsTempRecord = "12|"
+        lsTempRecord = lsTempRecord & lsTitel & "|" 'Titel
 
-        lsTempRecord = lsTempRecord & lsDatum & vbCr & vbLf 'Datum
+        lsTempRecord = lsTempRecord & lsDatum & "|" 'Datum
 
-        lsTempRecord = lsTempRecord & lsDocument.Trim & vbCr & vbLf 'Document
+        lsTempRecord = lsTempRecord & lsDocument.Trim & "|" 'Document
 
-        lsTempRecord = lsTempRecord & lsOpmerking & vbCr & vbLf 'Opmerking
+        lsTempRecord = lsTempRecord & lsOpmerking & "|" 'Opmerking
 
-        lsTempRecord = lsTempRecord & lsDatumOpslag & vbCr & vbLf 'Datum opslag
+        lsTempRecord = lsTempRecord & lsDatumOpslag & "|" 'Datum opslag
 
         Maak12Record = lsTempRecord
 

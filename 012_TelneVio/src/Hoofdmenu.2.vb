@@ -156,9 +156,10 @@ Partial Public Class Hoofdmenu
                 .Height = frmInspectie.btnOpslaan.Top - 48
                 ' The splitter width is set to 1355 before Panel2's width is read.
                 ' tabProjectgegevens therefore becomes Panel2 width minus 20, and every later tab
-                ' copies that width.
+                ' copies that width. Panel2.Size: Mono's SplitterPanel.Width reads 0 while the form
+                ' is not shown yet.
                 frmInspectie.SplitContainer1.Width = 1355
-                .Width = frmInspectie.SplitContainer1.Panel2.Width - 20
+                .Width = frmInspectie.SplitContainer1.Panel2.Size.Width - 20
                 .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
             End With
 

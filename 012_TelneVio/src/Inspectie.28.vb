@@ -19,6 +19,9 @@ Partial Public Class Inspectie
     ''' Toont van de zes tabcontrols alleen lTab, met lPage als actief tabblad.
     ''' </summary>
     Private Sub ToonTabblad(ByVal lTab As TabControl, ByVal lPage As TabPage)
+        ' De maat die de ankers van FillInspectieForm (Hoofdmenu.2.vb) het tabblad geven: Mono legt
+        ' verborgen controls niet op hun ankers.
+        lTab.Size = New Size(SplitContainer1.Panel2.Size.Width - 20, btnOpslaan.Top - If(lTab Is TabComplex, 4, 48))
         For Each lControl As TabControl In New TabControl() {tabProjectgegevens, tabInventarisatie, tabEigenFormulieren, tabDeskresearch, TabRuimteBronnen, TabComplex}
             lControl.Visible = lControl Is lTab
         Next

@@ -44,6 +44,8 @@ Namespace TelneVioTests
                                             Assert.Equal("Proefproject NAV1", f.txtProjectnaam.Text)
                                             Kies(f, "N2R1")
                                             Assert.True(f.TabRuimteBronnen.Visible)
+                                            ' Each page fills the panel, 20 px short, as the window now is.
+                                            Assert.Equal(f.SplitContainer1.Panel2.Width - 20, f.TabRuimteBronnen.Width)
                                             Assert.Same(f.TabPageRuimte, f.TabRuimteBronnen.SelectedTab)
                                             Assert.Equal("Kelder", f.txtRuimteNaam.Text)
                                             Kies(f, "N2R1B2")
@@ -167,6 +169,68 @@ Namespace TelneVioTests
             Assert.Contains("0|Gewijzigd project|", lsInhoud)
             Assert.Contains("1|Kelder|Kruipruimte|", lsInhoud)
             Assert.Contains("2|Vloerzeil|Zeil op de vloer|", lsInhoud)
+        End Sub
+
+        ''' <summary>
+        ''' Notes made in the notes dialog are saved as 12-records; reopened, the project lists them
+        ''' again and still holds the sample that the file keeps after them.
+        ''' </summary>
+        <Fact>
+        Public Sub NotesAreSavedAndReadBackWithTheRecordsAfterThem()
+            ' MelleRia, which makes the note records, behind its code: the program passes it a
+            ' placeholder (opstarten.2.vb), which it refuses.
+            gsRALVORIAAlgemeen.Activation = "Mimer"
+            Dim lsAsb As String = MaakProject("NOTE1")
+            Dim lsTitels() As String = {"Sleutel bij beheerder", "Asbestkaart ontvangen"}
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1B2")
+                              f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
+                              Application.DoEvents()
+                              Beantwoord("")
+                              f.btnBronMonstersAdd.PerformClick()
+                              f.btnOpslaan.PerformClick()
+                              Kies(f, "N1T6")
+                              WhenShown(Of Deskresearchbronnen)(Sub(d)
+                                                                    For Each lsTitel As String In lsTitels
+                                                                        d.btnAdd.PerformClick()
+                                                                        d.txtTitel.Text = lsTitel
+                                                                        d.btnOpslaan.PerformClick()
+                                                                    Next
+                                                                    d.tstrpClose.PerformClick()
+                                                                End Sub)
+                              f.btnNotitiesAfsprakenEdit.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.Equal(2, File.ReadAllLines(lsAsb).Count(Function(r) r.StartsWith("12|")))
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T6")
+                              Assert.Equal(lsTitels, f.lstNotitiesAfspraken.Items.Cast(Of String))
+                              Kies(f, "N2R1B2")
+                              Assert.Equal(1, f.dgvBronMonsters.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                          End Sub)
+        End Sub
+
+        ''' <summary>
+        ''' A photo dropped on a room is copied into the project as &lt;project&gt;_&lt;name&gt; and shown as
+        ''' a thumbnail; saved, its 10-record names the photo, not the thumbnail.
+        ''' </summary>
+        <Fact>
+        Public Sub PhotoDroppedOnARoomIsNamedAfterTheProjectAndSavedUnderThatName()
+            Dim lsFoto As String = msRoot & "plafond_gym.jpg"
+            Using loBeeld As New Drawing.Bitmap(40, 30)
+                loBeeld.Save(lsFoto, Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
+            Dim lsAsb As String = MaakProject("DROP1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1")
+                              Dim loOnDragDrop As MethodInfo = GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
+                              loOnDragDrop.Invoke(f.TabPageRuimte, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {lsFoto}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                              Assert.Equal(1, f.flowpanelRuimte.Controls.Count)
+                              f.btnOpslaan.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.True(File.Exists(Path.GetDirectoryName(lsAsb) & "/DROP1_plafond_gym.jpg"))
+            Assert.Equal("DROP1_plafond_gym.jpg", GetField(File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("10|")), 3))
         End Sub
 
         <Fact>
