@@ -816,6 +816,7 @@ Partial Public Class Hoofdmenu
             .txtBronECRemediationExplanation.Width = maxCtrlWidthRuimteBron - 80
             .btnStandaardtekstenBronECRemediationExplanation.Left = .txtBronECRemediationExplanation.Left + .txtBronECRemediationExplanation.Width + 15
             'tabpageMonsters
+            .dgvBronMonsters.Visible = True
             If gsMonsterinvoerMethode <> "0" Then
                 ' With sample entry enabled, the grid is 148 px wider than the field width and the
                 ' add button sits 15 px to its right. Without it, the grid gets 218 px extra and

@@ -188,6 +188,7 @@ Namespace TelneVioTests
                               Application.DoEvents()
                               Beantwoord("")
                               f.btnBronMonstersAdd.PerformClick()
+                              Assert.True(f.dgvBronMonsters.Visible)
                               f.btnOpslaan.PerformClick()
                               Kies(f, "N1T6")
                               WhenShown(Of Deskresearchbronnen)(Sub(d)
