@@ -364,8 +364,11 @@ Partial Module ShowHide
             For Each loControl As Control In frmInspectie.Controls.Find(laVelden(i, 2), True)
                 loControl.Visible = lbShow
             Next
-            For Each loControl As Control In frmInspectie.Controls.Find("lbl" & laVelden(i, 2).Substring(3), True)
-                loControl.Visible = lbShow
+            ' The field's label and its standard-texts button go with it.
+            For Each lsPrefix As String In {"lbl", "btnStandaardteksten"}
+                For Each loControl As Control In frmInspectie.Controls.Find(lsPrefix & laVelden(i, 2).Substring(3), True)
+                    loControl.Visible = lbShow
+                Next
             Next
         Next
         If Not gbModusVoorbereiding And gbSetAlternativeFontInventarisatie Then
