@@ -17,7 +17,7 @@ Partial Public Class frmLabOpdracht
         Dim samples As String, samplesRaw As String, orderFileName As String
 
         ' The form stays disabled for the whole run. Every early exit re-enables it before Exit
-        ' Sub. The success path closes the form instead.
+        ' Sub. The success path enables it again and closes it: Mono does not close a disabled form.
         Me.Enabled = False
         Application.DoEvents()
 
@@ -492,6 +492,7 @@ Partial Public Class frmLabOpdracht
         oldGegevens.Dispose()
         oldGegevens = Nothing
 
+        Me.Enabled = True
         Me.Close()
     End Sub
 

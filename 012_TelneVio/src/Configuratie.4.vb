@@ -745,7 +745,7 @@ Laboratoriatopvullen:
                 ' "ERROR".
                 sDatum = oIniFile.GetString("Laboratorium" & k.ToString, "FTPPassword", "")
                 sSave = sDatum
-                Opstarten.InitialiseerKeyEnIV("<ENCRYPTION_KEY>")
+                Opstarten.InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
                 sDatum = Trim(Opstarten.OntsleutelTekst(sDatum))
                 If sDatum = "ERROR" Then sDatum = sSave
                 lsLaboratoria(liNrLaboratoria).FTPPassword = sDatum

@@ -781,15 +781,20 @@ Partial Public Class Configuratie
 
         'Weg schrijven LaboratoriumLogin.ini
         lsFilePath = gsDirConfig & "LaboratoriumLogin.ini"
-        ' Local first, then central. The file is deleted and rebuilt from lsLaboratoria, so a
-        ' laboratory removed in the dialog disappears from it. With zero laboratories, nothing is
-        ' written.
+        ' Local first, then central. The [LaboratoriumN] sections are removed and rebuilt from
+        ' lsLaboratoria, so a laboratory removed in the dialog disappears from it. With zero
+        ' laboratories, none is written. The other sections (the packages, code lists and schemas
+        ' that the lab order form reads from this file) stay.
         If Not System.IO.File.Exists(lsFilePath) Then
             lsFilePath = gsDirConfigCentraal & "LaboratoriumLogin.ini"
         End If
         'Eerst weghalen!
-        System.IO.File.Delete(lsFilePath)
         lIniFile = New iniFile(lsFilePath)
+        liIndex = 1
+        Do While lIniFile.GetString("Laboratorium" & liIndex.ToString, "Naam", "") <> ""
+            lIniFile.INIDelete("Laboratorium" & liIndex.ToString, Nothing)
+            liIndex += 1
+        Loop
         ' Normalises the default-laboratory flags to one entry. If none is flagged, laboratory 1
         ' becomes the default. If several are flagged and liOnthoudDefaultLabo is -1, the first
         ' flagged one keeps the flag. Otherwise only the remembered index keeps it.
@@ -862,7 +867,7 @@ Partial Public Class Configuratie
                 ' "ERROR", the value typed in the dialog is written unchanged.
                 Dim lsBuf As String = lsLaboratoria(liIndex).FTPPassword
                 Dim lsBuf_Save As String = lsBuf
-                InitialiseerKeyEnIV("<ENCRYPTION_KEY>")
+                InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
                 lsBuf = Trim(VersleutelTekst(lsBuf))
                 If lsBuf = "ERROR" Then
                     lsBuf = lsBuf_Save

@@ -280,7 +280,7 @@ Partial Public Class Configuratie
                 Dim frmL As IxdeRa.frmConfiguratieLaboratorium
                 Dim isActivated As Boolean
 
-                frmL = New IxdeRa.frmConfiguratieLaboratorium("LICENSE_KEY_PLACEHOLDER", isActivated, gsDirConfigCentraal, gsDirConfig & gsNameLogFile, gsLogPermission)
+                frmL = New IxdeRa.frmConfiguratieLaboratorium(gsActivatieLaboratoriumConfiguratie, isActivated, gsDirConfigCentraal, gsDirConfig & gsNameLogFile, gsLogPermission)
 
                 ' When isActivated is False after the dialog is constructed, the user sees
                 ' TEKST(3410) and nothing in the list changes.

@@ -229,17 +229,31 @@ Partial Public Class Inspectie
     ''' opdrachten en de monsters (records 14) met hun bronnen ("MNSTR" en het bronrecord: veld
     ''' 38 is de index die veld 2 van een monster noemt). De opdracht die het teruggeeft komt als
     ''' record 17 in het project, met de velden zoals mod_VelsaviaProjectenDB ze leest.
+    ''' Configuratie slaat de wachtwoorden van de laboratoria versleuteld op met de sleutel van het
+    ''' programma, die het scherm niet kent: het krijgt een kopie van de laboratoriuminformatie met
+    ''' de wachtwoorden zoals ze getypt zijn, die na het scherm weer vervalt.
     ''' </summary>
     Private Sub btnAnalyseopdrachtAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnalyseopdrachtAdd.Click
         If Not ProjectValideerEnSlaOp("OPSLAANDOORGAAN") Then Exit Sub
         Dim lbOk As Boolean = False
-        Dim lForm As New IxdeRa.frmLabOpdracht("LABOPDRACHT_LICENSE_KEY_PLACEHOLDER", lbOk, gsDirConfigCentraal, gsRALVORIAAlgemeen.GetLaboratoryCommunicationFolder("", gsDirConfigCentraal))
+        Dim lForm As New IxdeRa.frmLabOpdracht(gsActivatieLaboratoriumOpdracht, lbOk, gsDirConfigCentraal, gsDirCommunicatie)
         If Not lbOk Then
             MsgBox("De laboratoriumcommunicatie is niet geactiveerd", MsgBoxStyle.Information, gsSoftwareNaam)
             lForm.Dispose()
             Exit Sub
         End If
         Dim lsLaboConfig As String = If(IO.File.Exists(gsDirConfig & "LaboratoriumLogin.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumLogin.ini"
+        Dim lsLaboInformatie As String = IO.Path.GetTempFileName()
+        If IO.File.Exists(lsLaboConfig) Then IO.File.Copy(lsLaboConfig, lsLaboInformatie, True)
+        Dim loLaboInformatie As New RALVORIA.General.iniFile(lsLaboInformatie)
+        Dim liLab As Integer = 1
+        Do While loLaboInformatie.GetString("Laboratorium" & liLab, "Naam", "") <> ""
+            Dim lsWachtwoord As String = loLaboInformatie.GetString("Laboratorium" & liLab, "FTPPassword", "")
+            InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
+            Dim lsOntsleuteld As String = Trim(OntsleutelTekst(lsWachtwoord))
+            If lsWachtwoord <> "" And lsOntsleuteld <> "ERROR" Then loLaboInformatie.WriteString("Laboratorium" & liLab, "FTPPassword", lsOntsleuteld)
+            liLab += 1
+        Loop
         Dim loLaboConfig As New RALVORIA.General.iniFile(If(IO.File.Exists(gsDirConfig & "LaboratoriumAlgemeen.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumAlgemeen.ini")
         IO.Directory.CreateDirectory(gsDirProjectAktueel & "Analyseopdrachten\")
         With lForm
@@ -249,7 +263,7 @@ Partial Public Class Inspectie
             .ProjectNaam = PROJOMSCH
             .DirProjectAktueel = gsDirProjectAktueel
             .DirProjectWerk = gsDirProjectAktueel & "Analyseopdrachten\"
-            .BestandLaboratoriumInformatie = lsLaboConfig
+            .BestandLaboratoriumInformatie = If(IO.File.Exists(lsLaboConfig), lsLaboInformatie, lsLaboConfig)
             .OpslaanNietVerzondenOpdrachten = gsDirConfigCentraal & "Niet verzonden opdrachten\"
             .ContactpersoonNaam = loLaboConfig.GetString("General", "ContactpersoonNaam", "")
             .ContactpersoonFunctie = loLaboConfig.GetString("General", "ContactpersoonFunctie", "")
@@ -257,6 +271,7 @@ Partial Public Class Inspectie
             .ContactpersoonTelefoon = loLaboConfig.GetString("General", "ContactpersoonTelefoon", "")
             ' De status die een opnieuw verzonden opdracht krijgt (btnAnalyseopdrachtReSend_Click).
             .StatusCorrectVerzonden = TEKST(2307)
+            .StatusWelAangemaaktNietVeronden = TEKST(2306)
             For liIndex As Integer = 1 To giNr14Records
                 If gs14Records(liIndex) <> "" Then .BeschikbareMonsters = gs14Records(liIndex)
             Next
@@ -265,6 +280,7 @@ Partial Public Class Inspectie
             Next
         End With
         lForm.ShowDialog(Me)
+        IO.File.Delete(lsLaboInformatie)
         With lForm.GetResult
             If Not String.IsNullOrEmpty(.IDOpdracht) Then
                 giNr17Records += 1

@@ -586,6 +586,10 @@ Partial Module Opstarten
     ''' </summary>
     Public gsDetectAanmeldingFlag As String = "0"
     Public gsRemoteAddressActive As String = ""
+    ' De activatiecodes die het programma het configuratiescherm van een laboratorium en het
+    ' opdrachtscherm van de laboratoriumcommunicatie (IxdeRa) geeft.
+    Friend gsActivatieLaboratoriumConfiguratie As String = "LICENSE_KEY_PLACEHOLDER"
+    Friend gsActivatieLaboratoriumOpdracht As String = "LABOPDRACHT_LICENSE_KEY_PLACEHOLDER"
     Public giNrTussentijdsOpslaan As Integer = 0
     Public gsVistaSafeLicensePath As String = ""
     Public gsFlagLicentieAanpassen As String = "0"

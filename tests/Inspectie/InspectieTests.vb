@@ -17,6 +17,7 @@ Namespace TelneVioTests
         Inherits ProgramBase
 
         Private ReadOnly moFouten As New List(Of Exception)
+        Private ReadOnly msActivaties() As String = {gsActivatieLaboratoriumConfiguratie, gsActivatieLaboratoriumOpdracht}
 
         Public Sub New()
             AddHandler Application.ThreadException, AddressOf Fout
@@ -28,6 +29,8 @@ Namespace TelneVioTests
 
         Public Overrides Sub Dispose()
             RemoveHandler Application.ThreadException, AddressOf Fout
+            gsActivatieLaboratoriumConfiguratie = msActivaties(0)
+            gsActivatieLaboratoriumOpdracht = msActivaties(1)
             MyBase.Dispose()
         End Sub
 
@@ -322,6 +325,123 @@ Namespace TelneVioTests
             Assert.Empty(Directory.GetFiles(lsOntvanger))
             Assert.Equal(1, giNrMileStonesExported)
         End Sub
+
+        ''' <summary>
+        ''' A lab set up in Configuratie (SFTP, password, customer code, offer file) beside the
+        ''' packages the lab supplies in LaboratoriumLogin.ini; klaarzetten then fetches the lab's
+        ''' newer offer file with the saved password. The project's lab-order button opens the
+        ''' order form with the package and the two samples of its source; the order reaches the
+        ''' lab's SFTP server, the form closes and the project keeps it as sent.
+        ''' </summary>
+        <Fact>
+        Public Sub LabOrderOfALabSetUpInConfiguratieReachesItsSftpServer()
+            Dim lsAsb As String = MaakProject("LAB1")
+            Dim lsAanbod As String = ConfigureerLab(Lab.LabTestBase.LabPassword)
+            Lab.LabTestBase.PutOnServer("Aanbod/" & lsAanbod, "<aanbod>nieuw</aanbod>", Date.UtcNow)
+            ProgramBase.Kies(Hoofdmenu(), "mnKlaarzettenConfig1")
+            File.Delete(Lab.LabTestBase.LabFolder & "Aanbod/" & lsAanbod)
+            Assert.Equal("<aanbod>nieuw</aanbod>", File.ReadAllText(gsDirConfigCentraal & lsAanbod))
+
+            Lab.LabTestBase.PutOnServer("Requests/" & Lab.LabTestBase.LabUser & "/.keep", "", Date.UtcNow)
+            Dim lsOpdracht As String = Bestel(lsAsb)
+            Dim lsOrder As String = Lab.LabTestBase.LabFolder & "Requests/" & Lab.LabTestBase.LabUser & "/" & GetField(lsOpdracht, 8)
+            Assert.True(File.Exists(lsOrder))
+            File.Delete(lsOrder)
+            Assert.Equal({TEKST(2307), "1"}, {GetField(lsOpdracht, 3), GetField(lsOpdracht, 11)})
+        End Sub
+
+        ''' <summary>
+        ''' With a password the lab's server refuses, the order waits in the central folder for the
+        ''' resend, and the project keeps it as made but not sent.
+        ''' </summary>
+        <Fact>
+        Public Sub LabOrderThatCannotBeSentWaitsForTheResend()
+            Dim lsAsb As String = MaakProject("LAB2")
+            File.Delete(Lab.LabTestBase.LabFolder & "Aanbod/" & ConfigureerLab("verkeerd"))
+            Dim lsOpdracht As String = Bestel(lsAsb)
+            Assert.Equal({TEKST(2306), "0"}, {GetField(lsOpdracht, 3), GetField(lsOpdracht, 11)})
+            Assert.True(File.Exists(gsDirConfigCentraal & "Niet verzonden opdrachten/O_LAB2_" & GetField(lsOpdracht, 4) & "_K42.OINF"))
+        End Sub
+
+        ''' <summary>
+        ''' The lab as the user adds it in Configuratie, with the lab's packages, code list and order
+        ''' schema already in the central LaboratoriumLogin.ini: its server fields, its offer file
+        ''' fetched from its SFTP server with the test button, then the password to keep (lsWachtwoord)
+        ''' and OK. Only the test gives the lab forms their activation codes. Returns the name of
+        ''' the offer file.
+        ''' </summary>
+        Private Function ConfigureerLab(ByVal lsWachtwoord As String) As String
+            Lab.LabTestBase.StartServers()
+            gsActivatieLaboratoriumConfiguratie = "1"
+            gsActivatieLaboratoriumOpdracht = "X21MV9878Y9E12346821321385491359V8  Valdato Opdrachtverlening"
+            gsDirRALVORIAServerInspectors = ProperPath(msRoot & "inspecteurs")
+            File.WriteAllText(msRoot & "LaboratoriumLogin.ini", Lab.LabTestBase.LabPakket(msRoot))
+            ' The lab's offer file on its server is named after the lab.
+            Dim lsLab As String = "Lab" & Guid.NewGuid.ToString("N").Substring(0, 8)
+            Dim lsAanbod As String = "AanbodBestand" & lsLab & ".xml"
+            Lab.LabTestBase.PutOnServer("Aanbod/" & lsAanbod, "<aanbod>oud</aanbod>", Date.UtcNow.AddHours(-1))
+
+            WhenShown(Of Configuratie)(Sub(loConfig)
+                                           loConfig.TabControl1.SelectedTab = loConfig.tabpageLaboratorium
+                                           loConfig.txtLaboratoriumContactpersoonNaam.Text = "A. de Boer"
+                                           WhenShown(Of IxdeRa.frmConfiguratieLaboratorium)(Sub(loLab)
+                                                                                               loLab.NaamTextBox.Text = lsLab
+                                                                                               loLab.NaamRapportTextBox.Text = "Laboratorium A"
+                                                                                               loLab.AdresTextBox.Text = "Markt 1"
+                                                                                               loLab.PlaatsnaamTextBox.Text = "Ede"
+                                                                                               loLab.KlantcodeTextBox.Text = "4200"
+                                                                                               loLab.SftpTechniqueRadio.Checked = True
+                                                                                               loLab.FtpPathTextBox.Text = Lab.LabTestBase.SftpServer
+                                                                                               loLab.FtpUserTextBox.Text = Lab.LabTestBase.LabUser
+                                                                                               loLab.FtpPasswordTextBox.Text = Lab.LabTestBase.LabPassword
+                                                                                               loLab.FtpFingerprintTextBox.Text = Lab.LabTestBase.SftpFingerprint().Split(" "c).Last()
+                                                                                               loLab.TestFtpButton.PerformClick()
+                                                                                               loLab.FtpPasswordTextBox.Text = lsWachtwoord
+                                                                                               loLab.OkButton.PerformClick()
+                                                                                               If loLab.Visible Then loLab.Close()
+                                                                                           End Sub)
+                                           loConfig.btnLaboratoriaAdd.PerformClick()
+                                           loConfig.btnOK.PerformClick()
+                                       End Sub)
+            ProgramBase.Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            Assert.Equal({"Het aanbodbestand is opgehaald."}, Meldingen)
+            Meldingen.Clear()
+            Return lsAanbod
+        End Function
+
+        ''' <summary>
+        ''' Two samples added to the project's source, then a lab order from the lab-order button:
+        ''' the order form is checked for its package and samples and sent. Returns the project's
+        ''' 17-record of the order as saved.
+        ''' </summary>
+        Private Function Bestel(ByVal lsAsb As String) As String
+            Dim lsGezien() As String = Nothing
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1B2")
+                              f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
+                              Application.DoEvents()
+                              For liMonster As Integer = 1 To 2
+                                  Beantwoord("")
+                                  f.btnBronMonstersAdd.PerformClick()
+                              Next
+                              f.btnOpslaan.PerformClick()
+                              Kies(f, "N2T6")
+                              WhenShown(Of IxdeRa.frmLabOpdracht)(Sub(o)
+                                                                     lsGezien = {o.GetCategoryComboBox().Text}.Concat(o.GetResultsGrid().Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("ParCodeMarketingOorsprong").Value))).ToArray
+                                                                     o.GetSaveButton().PerformClick()
+                                                                     If o.Visible Then
+                                                                         lsGezien = {"open na verzenden"}
+                                                                         o.Enabled = True
+                                                                         o.Close()
+                                                                     End If
+                                                                 End Sub)
+                              f.btnAnalyseopdrachtAdd.PerformClick()
+                          End Sub)
+            Dim lsMonsters() As String = File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("14|")).Select(Function(r) GetField(r, 4)).ToArray
+            Assert.Equal(2, lsMonsters.Length)
+            Assert.Equal({"LabA"}.Concat(lsMonsters), lsGezien)
+            Return File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("17|"))
+        End Function
 
         ''' <summary>
         ''' A new project written by the program (SchrijfASB) in the projects folder and listed in

@@ -21,19 +21,7 @@ Namespace Lab
         ''' </summary>
         Private Function LoadedForm(ByVal lsServer As String) As frmLabOpdracht
             Dim lsConfig As String = Folder("config")
-            File.Copy(Asbestos.AsbestosFunctionsTests.SampleConfig("LaboratoriumCommunicatie_1.schema"), lsConfig & "LaboratoriumCommunicatie_1.schema", True)
-            ' The lab's code list and its template: a registration and the code it takes.
-            Dim loCodes As New DataSet("LabCode")
-            loCodes.ReadXml(New StringReader("<LabCode><ConfigWaarden><Registratie>Asbest</Registratie><Zendcode>A</Zendcode></ConfigWaarden>" &
-                "<Code><Code_ID>1</Code_ID><Code_Code>ASB</Code_Code><Code_Zendcode>A1</Code_Zendcode></Code>" &
-                "<RegistratieCode><RegistratieCode_Id>1</RegistratieCode_Id><Registratie_ID>1</Registratie_ID></RegistratieCode>" &
-                "<RegistratieCodeItem><RegistratieCode_Id>1</RegistratieCode_Id><RegistratieCode_Code>NEN5896</RegistratieCode_Code></RegistratieCodeItem></LabCode>"))
-            loCodes.WriteXml(lsConfig & "LabCode.Config")
-            loCodes.WriteXmlSchema(lsConfig & "LabCode.xsd")
-            File.WriteAllText(lsConfig & "LaboratoriumLogin.ini", "[Pakket1]" & vbLf & "Naam=LabA" & vbLf & "[LabCodeConfigCode1]" & vbLf & "Code=LabA" & vbLf &
-                "[LabCodeConfigRegistratieCodeList1]" & vbLf & "Value=K42" & vbLf & "[LabCodeConfigLabCode1]" & vbLf & "Value=LabCode.Config" & vbLf &
-                "[LabCodeConfigTemplate1]" & vbLf & "Value=" & lsConfig & "LabCode.xsd" & vbLf & "[LabCodeConfigTransfer_Type1]" & vbLf & "Value=Asbest" & vbLf &
-                "[LabCodeConfigZendcodeLab1]" & vbLf & "Value=ASB" & vbLf & "[\LaboratoriumCommunicatie_1]" & vbLf & "#01.schema=" & lsConfig & "LaboratoriumCommunicatie_1.schema" & vbLf &
+            File.WriteAllText(lsConfig & "LaboratoriumLogin.ini", LabPakket(lsConfig) &
                 "[Laboratorium1]" & vbLf & lsServer & vbLf & "FTPUser=" & LabUser & vbLf & "FTPPassword=" & LabPassword & vbLf)
 
             Dim lbActivated As Boolean

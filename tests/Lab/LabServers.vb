@@ -88,6 +88,26 @@ Namespace Lab
         End Sub
 
         ''' <summary>
+        ''' What a lab supplies for its orders, in lsMap: its code list (a registration and the code
+        ''' it takes) with its template, the order schema, and the package, code-list and schema
+        ''' sections of its information file (returned).
+        ''' </summary>
+        Friend Shared Function LabPakket(ByVal lsMap As String) As String
+            File.Copy(Asbestos.AsbestosFunctionsTests.SampleConfig("LaboratoriumCommunicatie_1.schema"), lsMap & "LaboratoriumCommunicatie_1.schema", True)
+            Dim loCodes As New DataSet("LabCode")
+            loCodes.ReadXml(New StringReader("<LabCode><ConfigWaarden><Registratie>Asbest</Registratie><Zendcode>A</Zendcode></ConfigWaarden>" &
+                "<Code><Code_ID>1</Code_ID><Code_Code>ASB</Code_Code><Code_Zendcode>A1</Code_Zendcode></Code>" &
+                "<RegistratieCode><RegistratieCode_Id>1</RegistratieCode_Id><Registratie_ID>1</Registratie_ID></RegistratieCode>" &
+                "<RegistratieCodeItem><RegistratieCode_Id>1</RegistratieCode_Id><RegistratieCode_Code>NEN5896</RegistratieCode_Code></RegistratieCodeItem></LabCode>"))
+            loCodes.WriteXml(lsMap & "LabCode.Config")
+            loCodes.WriteXmlSchema(lsMap & "LabCode.xsd")
+            Return "[Pakket1]" & vbLf & "Naam=LabA" & vbLf & "[LabCodeConfigCode1]" & vbLf & "Code=LabA" & vbLf &
+                "[LabCodeConfigRegistratieCodeList1]" & vbLf & "Value=K42" & vbLf & "[LabCodeConfigLabCode1]" & vbLf & "Value=LabCode.Config" & vbLf &
+                "[LabCodeConfigTemplate1]" & vbLf & "Value=" & lsMap & "LabCode.xsd" & vbLf & "[LabCodeConfigTransfer_Type1]" & vbLf & "Value=Asbest" & vbLf &
+                "[LabCodeConfigZendcodeLab1]" & vbLf & "Value=ASB" & vbLf & "[\LaboratoriumCommunicatie_1]" & vbLf & "#01.schema=" & lsMap & "LaboratoriumCommunicatie_1.schema" & vbLf
+        End Function
+
+        ''' <summary>
         ''' The server's host key fingerprint as ssh-keygen -l shows it, from its public key.
         ''' </summary>
         Friend Shared Function SftpFingerprint() As String
