@@ -247,9 +247,9 @@ Partial Public Class Inspectie
         If IO.File.Exists(lsLaboConfig) Then IO.File.Copy(lsLaboConfig, lsLaboInformatie, True)
         Dim loLaboInformatie As New RALVORIA.General.iniFile(lsLaboInformatie)
         Dim liLab As Integer = 1
+        InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
         Do While loLaboInformatie.GetString("Laboratorium" & liLab, "Naam", "") <> ""
             Dim lsWachtwoord As String = loLaboInformatie.GetString("Laboratorium" & liLab, "FTPPassword", "")
-            InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
             Dim lsOntsleuteld As String = Trim(OntsleutelTekst(lsWachtwoord))
             If lsWachtwoord <> "" And lsOntsleuteld <> "ERROR" Then loLaboInformatie.WriteString("Laboratorium" & liLab, "FTPPassword", lsOntsleuteld)
             liLab += 1
