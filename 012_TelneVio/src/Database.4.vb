@@ -193,6 +193,7 @@ Partial Module Database
                 ' from this path.
                 toFileStream = New FileStream(lsFilenaam, FileMode.Create)
                 toFile = New StreamWriter(toFileStream, System.Text.Encoding.Default)
+                toFile.NewLine = vbCrLf
                 ' Bestand aangemaakt in ANSI File format , WAARSCHUWING voor ISO-8859-1 file format nodig.
                 Exit For
             Catch ex As Exception
@@ -233,6 +234,7 @@ Partial Module Database
                                 Try
                                     toFileStream = New FileStream(lsFilenaam, FileMode.Create)
                                     toFile = New StreamWriter(toFileStream, System.Text.Encoding.Default)
+                                    toFile.NewLine = vbCrLf
                                     ' Bestand aangemaakt in ANSI File format , WAARSCHUWING voor ISO-8859-1 file format nodig.
 
                                     Exit Do
