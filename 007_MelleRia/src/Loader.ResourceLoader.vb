@@ -13,6 +13,7 @@ Namespace Global.Loader
                 Case 5756 : Return "nobatch" ' the fibre count modes of the same filter (008 Validatie.vb:517)
                 Case 5762 : Return "if_submitted" ' (008 Validatie.vb:517)
                 Case 5768 : Return "fibrecount" ' (008 Validatie.vb:517)
+                Case 5834, 5850, 5866, 6094, 6228, 6354 : Return "-10281" ' the required-field colours and their default (012 Deskresearchbronnen.2.vb:250-259, Configuratie.5.vb:580, ShowHide.3.vb:137)
                 Case 22218 : Return "OK|001" ' no samples: the caller's TEKST 2879 (012 Inspectie.19.vb:497,502)
                 Case 22240 : Return "OK|002" ' no exposure times configured: TEKST 2880 (012 Inspectie.19.vb:506)
                 Case 22256 : Return "|" ' key and data of a project line (012 Database.4.vb:279)

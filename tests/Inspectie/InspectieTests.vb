@@ -21,10 +21,6 @@ Namespace TelneVioTests
 
         Public Sub New()
             AddHandler Application.ThreadException, AddressOf Fout
-            ' The colour of required fields, as the configuration window stores it (its default):
-            ' 007's own default is one of its hidden strings, which the placeholder loader returns
-            ' as its number, a transparent colour that no text box takes.
-            gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "-10281"
         End Sub
 
         Public Overrides Sub Dispose()
