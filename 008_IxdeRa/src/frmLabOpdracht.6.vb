@@ -10,8 +10,6 @@ Partial Public Class frmLabOpdracht
 
     Private Sub SendLabOrderClick(ByVal e As Object, ByVal o As System.EventArgs) Handles saveButton.Click, helpButton.Click
 
-        Dim entryCount As Integer
-        Dim directoryList As String()
         Dim ftpPassword As String, ftpUser As String, ftpFolder As String, senderId As String
         Dim virtualSender As String, orderId As String, sampleIndexes As String
         Dim samples As String, samplesRaw As String, orderFileName As String
@@ -172,88 +170,9 @@ Partial Public Class frmLabOpdracht
 
         If (communicationType = StringResources.LookupTable.GetString(49518)) Or (communicationType = StringResources.LookupTable.GetString(49524)) Then
 
-            senderId = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49530) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49558), "")
-            virtualSender = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49576) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49604), "")
-            ftpFolder = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49622) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49650), "")
-            ' The stored method ("2" SFTP) is handed to Communicatie as its technique.
-            connectionType = If(communicationType = StringResources.LookupTable.GetString(49524), "winscp", "FTP")
-            ftpUser = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49676) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49704), "")
-            ftpPassword = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49736) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49764), StringResources.LookupTable.GetString(49800))
             Dim ftpHost As String = _configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49806) & _selectedIndex.ToString, StringResources.LookupTable.GetString(49834), "")
-
-            Dim cleanedFolder As String = ftpFolder
-            Dim ftpFolderBackup As String = cleanedFolder
-
-            FtpSessions.AppHelpers.WriteActivityLog(StringResources.LookupTable.GetString(49846))
-            cleanedFolder = Trim(FtpSessions.AppHelpers.CleanDirectory(cleanedFolder))
-
-            ' When cleaning yields this value, the folder as read from the settings is used
-            ' instead.
-            If cleanedFolder = StringResources.LookupTable.GetString(49908) Then
-                cleanedFolder = ftpFolderBackup
-            End If
-
-            ftpFolder = cleanedFolder
-
-            Dim ftpCommand As String = StringResources.LookupTable.GetString(49922)
+            uploadPath = LabUploadPath(_contactEmail, _selectedIndex, orderFileName, senderId, virtualSender, ftpFolder, connectionType, ftpUser, ftpPassword)
             Dim com As New Communicatie
-
-            ' For this connection type, the path prefix in ftpCommand gets the virtualSender part
-            ' only when the password has this value.
-            If connectionType = StringResources.LookupTable.GetString(49928) Then
-                If ftpPassword = StringResources.LookupTable.GetString(49934) Then
-                    ftpCommand += virtualSender + StringResources.LookupTable.GetString(49940)
-                End If
-                ftpCommand += StringResources.LookupTable.GetString(49946)
-            End If
-
-            Dim searchString As String
-            searchString = ""
-            Dim fileFoundYesNo As Boolean = False
-            Dim entryIndex As Integer
-            ' Walk down the remote folder tree one level per pass. An entry equal to virtualSender
-            ' is a subfolder to enter next. An entry matching either target name ends the search,
-            ' and its name is appended to the path. The path builds up in ftpCommand for one
-            ' communication type and in senderId for the other.
-            Do
-                resultText = com.FTPGetDirectoryList(senderId, senderId, virtualSender, ftpFolder, connectionType, ftpUser, entryCount, directoryList, ftpCommand)
-                If resultText = StringResources.LookupTable.GetString(49968) Then
-                    If entryCount > 0 Then
-                        For entryIndex = 1 To entryCount
-                            ' directoryList is read from index 1 to entryCount, so element 0 is
-                            ' never looked at.
-                            If directoryList(entryIndex).ToLower = virtualSender.ToLower Then
-                                'dit betekend: dit is de map
-                                searchString = directoryList(entryIndex).ToLower
-                            ElseIf directoryList(entryIndex).ToLower = StringResources.LookupTable.GetString(49976) Or directoryList(entryIndex).ToLower = StringResources.LookupTable.GetString(49996) Then
-                                fileFoundYesNo = True
-                                If communicationType = StringResources.LookupTable.GetString(50020) Then
-                                    ftpCommand += directoryList(entryIndex) & StringResources.LookupTable.GetString(50026)
-                                Else
-                                    senderId += directoryList(entryIndex) & StringResources.LookupTable.GetString(50032)
-                                End If
-                                Exit For
-                            End If
-                        Next
-                    End If
-                End If
-
-                ' Go round again only when no target was found and a subfolder matched on this
-                ' level. If neither matches, the path stays as it is and the upload goes to the
-                ' current level.
-                If Not (Not fileFoundYesNo And Not searchString = "") Then
-                    Exit Do
-                End If
-                If communicationType = StringResources.LookupTable.GetString(50038) Then
-                    ftpCommand += searchString + StringResources.LookupTable.GetString(50044)
-                Else
-                    senderId += searchString + StringResources.LookupTable.GetString(50050)
-                End If
-                searchString = ""
-                entryCount = 0
-                ' Reset the count and list so the next pass starts with an empty listing.
-                ReDim directoryList(entryCount)
-            Loop
 
             gsRALVORIAAlgemeen.ToDumpLaboVerzonden(StringResources.LookupTable.GetString(50056) & ftpHost & StringResources.LookupTable.GetString(50066) & _laboratoryName & StringResources.LookupTable.GetString(50072) & _remark & orderFileName & StringResources.LookupTable.GetString(50078) & senderId & orderFileName)
 
@@ -261,13 +180,7 @@ Partial Public Class frmLabOpdracht
 
             'Monsterbestand verzenden naar laboratorium-- OK - UPLOADEN NAAR DIRECTORY WAAR LABOBESTANDEN NAAR TOE MOETEN
 
-            ' The order's name holds "#", which a URI would take as its fragment.
-            uploadPath = If(communicationType = StringResources.LookupTable.GetString(50084), ftpCommand, senderId & Uri.EscapeDataString(orderFileName))
-            If communicationType = StringResources.LookupTable.GetString(50084) Then
-                uploadResult = com.FTPUploadFile(_remark & orderFileName, ftpCommand, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
-            Else
-                uploadResult = com.FTPUploadFile(_remark & orderFileName, uploadPath, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
-            End If
+            uploadResult = com.FTPUploadFile(_remark & orderFileName, uploadPath, senderId, virtualSender, ftpFolder, connectionType, ftpUser, _statusMessage)
 
             ' A result without the success prefix marks the order as not sent (_monsterSpace). The
             ' progress window is hidden while the message shows. The two success forms differ only
@@ -452,14 +365,6 @@ Partial Public Class frmLabOpdracht
                 statusWriter.WriteLine(ftpPassword)
                 statusWriter.Close()
                 statusStream.Close()
-                ' Where the resend sends it: the upload as made above.
-                Dim resendInfo As New Configuration2.IniFile(_monsterType & statusFileName)
-                resendInfo.WriteString("Verzenden", "UploadPath", uploadPath)
-                resendInfo.WriteString("Verzenden", "FTPPath", senderId)
-                resendInfo.WriteString("Verzenden", "FTPUser", virtualSender)
-                resendInfo.WriteString("Verzenden", "FTPPass", ftpFolder)
-                resendInfo.WriteString("Verzenden", "FTPType", connectionType)
-                resendInfo.WriteString("Verzenden", "FTPFingerprint", ftpUser)
             End If
         End If
 
@@ -495,5 +400,104 @@ Partial Public Class frmLabOpdracht
         Me.Enabled = True
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' Where an order file goes on the server of lab labIndex of the lab information file
+    ''' labInformation, for the send button and for the resend of a waiting order (012
+    ''' OpnieuwVerzendenLabopdracht): the lab's connection is read from its section into the ByRef
+    ''' arguments, then the folders on its server are walked down. Returns the upload path of
+    ''' orderFileName.
+    ''' </summary>
+    Public Shared Function LabUploadPath(ByVal labInformation As String, ByVal labIndex As Integer, ByVal orderFileName As String, ByRef senderId As String, ByRef virtualSender As String, ByRef ftpFolder As String, ByRef connectionType As String, ByRef ftpUser As String, ByRef ftpPassword As String) As String
+        Dim configReader As New Configuration2.IniFile(labInformation)
+        Dim communicationType As String = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49422) & labIndex.ToString, StringResources.LookupTable.GetString(49450), StringResources.LookupTable.GetString(49492))
+        Dim entryCount As Integer
+        Dim directoryList As String()
+        Dim resultText As String
+        senderId = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49530) & labIndex.ToString, StringResources.LookupTable.GetString(49558), "")
+        virtualSender = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49576) & labIndex.ToString, StringResources.LookupTable.GetString(49604), "")
+        ftpFolder = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49622) & labIndex.ToString, StringResources.LookupTable.GetString(49650), "")
+        ' The stored method ("2" SFTP) is handed to Communicatie as its technique.
+        connectionType = If(communicationType = StringResources.LookupTable.GetString(49524), "winscp", "FTP")
+        ftpUser = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49676) & labIndex.ToString, StringResources.LookupTable.GetString(49704), "")
+        ftpPassword = configReader.ExtractVarFromIniFileSimple(StringResources.LookupTable.GetString(49736) & labIndex.ToString, StringResources.LookupTable.GetString(49764), StringResources.LookupTable.GetString(49800))
+
+        Dim cleanedFolder As String = ftpFolder
+        Dim ftpFolderBackup As String = cleanedFolder
+
+        FtpSessions.AppHelpers.WriteActivityLog(StringResources.LookupTable.GetString(49846))
+        cleanedFolder = Trim(FtpSessions.AppHelpers.CleanDirectory(cleanedFolder))
+
+        ' When cleaning yields this value, the folder as read from the settings is used
+        ' instead.
+        If cleanedFolder = StringResources.LookupTable.GetString(49908) Then
+            cleanedFolder = ftpFolderBackup
+        End If
+
+        ftpFolder = cleanedFolder
+
+        Dim ftpCommand As String = StringResources.LookupTable.GetString(49922)
+        Dim com As New Communicatie
+
+        ' For this connection type, the path prefix in ftpCommand gets the virtualSender part
+        ' only when the password has this value.
+        If connectionType = StringResources.LookupTable.GetString(49928) Then
+            If ftpPassword = StringResources.LookupTable.GetString(49934) Then
+                ftpCommand += virtualSender + StringResources.LookupTable.GetString(49940)
+            End If
+            ftpCommand += StringResources.LookupTable.GetString(49946)
+        End If
+
+        Dim searchString As String
+        searchString = ""
+        Dim fileFoundYesNo As Boolean = False
+        Dim entryIndex As Integer
+        ' Walk down the remote folder tree one level per pass. An entry equal to virtualSender
+        ' is a subfolder to enter next. An entry matching either target name ends the search,
+        ' and its name is appended to the path. The path builds up in ftpCommand for one
+        ' communication type and in senderId for the other.
+        Do
+            resultText = com.FTPGetDirectoryList(senderId, senderId, virtualSender, ftpFolder, connectionType, ftpUser, entryCount, directoryList, ftpCommand)
+            If resultText = StringResources.LookupTable.GetString(49968) Then
+                If entryCount > 0 Then
+                    For entryIndex = 1 To entryCount
+                        ' directoryList is read from index 1 to entryCount, so element 0 is
+                        ' never looked at.
+                        If directoryList(entryIndex).ToLower = virtualSender.ToLower Then
+                            'dit betekend: dit is de map
+                            searchString = directoryList(entryIndex).ToLower
+                        ElseIf directoryList(entryIndex).ToLower = StringResources.LookupTable.GetString(49976) Or directoryList(entryIndex).ToLower = StringResources.LookupTable.GetString(49996) Then
+                            fileFoundYesNo = True
+                            If communicationType = StringResources.LookupTable.GetString(50020) Then
+                                ftpCommand += directoryList(entryIndex) & StringResources.LookupTable.GetString(50026)
+                            Else
+                                senderId += directoryList(entryIndex) & StringResources.LookupTable.GetString(50032)
+                            End If
+                            Exit For
+                        End If
+                    Next
+                End If
+            End If
+
+            ' Go round again only when no target was found and a subfolder matched on this
+            ' level. If neither matches, the path stays as it is and the upload goes to the
+            ' current level.
+            If Not (Not fileFoundYesNo And Not searchString = "") Then
+                Exit Do
+            End If
+            If communicationType = StringResources.LookupTable.GetString(50038) Then
+                ftpCommand += searchString + StringResources.LookupTable.GetString(50044)
+            Else
+                senderId += searchString + StringResources.LookupTable.GetString(50050)
+            End If
+            searchString = ""
+            entryCount = 0
+            ' Reset the count and list so the next pass starts with an empty listing.
+            ReDim directoryList(entryCount)
+        Loop
+
+        ' The order's name holds "#", which a URI would take as its fragment.
+        Return If(communicationType = StringResources.LookupTable.GetString(50084), ftpCommand, senderId & Uri.EscapeDataString(orderFileName))
+    End Function
 
 End Class

@@ -368,8 +368,9 @@ Public Module Labopdrachten
 
     ''' <summary>
     ''' Verzendt een wachtende opdracht (record 17: opdracht veld 4, volgnummer veld 5) opnieuw
-    ''' naar het laboratorium. Het .OINF (ini, [Verzenden]: UploadPath, FTPPath, FTPUser, FTPPass,
-    ''' FTPType, FTPFingerprint) zegt waarheen. "OK" als het gelukt is; de wachtende bestanden
+    ''' naar het laboratorium dat regel 4 van het .OINF noemt, met de verbinding die de huidige
+    ''' laboratoriuminformatie voor dat laboratorium geeft, zoals het opdrachtscherm verzendt
+    ''' (IxdeRa.frmLabOpdracht.LabUploadPath). "OK" als het gelukt is; de wachtende bestanden
     ''' vervallen dan.
     ''' </summary>
     Public Function OpnieuwVerzendenLabopdracht(ByVal lsRecord As String, ByVal lsProjectcode As String) As String
@@ -379,11 +380,12 @@ Public Module Labopdrachten
             MsgBox(TEKST(2328), MsgBoxStyle.Information, gsSoftwareNaam)
             Return "NOTFOUND"
         End If
-        Dim loInfo As New iniFile(lsMap & lsNaam & ".OINF")
-        Dim lsResultaat As String = New IxdeRa.Communicatie().FTPUploadFile(lsMap & lsNaam & ".XML",
-            loInfo.GetString("Verzenden", "UploadPath", ""), loInfo.GetString("Verzenden", "FTPPath", ""),
-            loInfo.GetString("Verzenden", "FTPUser", ""), loInfo.GetString("Verzenden", "FTPPass", ""),
-            loInfo.GetString("Verzenden", "FTPType", ""), loInfo.GetString("Verzenden", "FTPFingerprint", ""), gsDirConfigCentraal)
+        Dim lsPad As String = "", lsGebruiker As String = "", lsWachtwoord As String = "", lsTechniek As String = "", lsFingerprint As String = "", lsGebruikerInPad As String = ""
+        Dim lsLaboInformatie As String = Path.GetTempFileName()
+        Dim lsUploadPad As String = IxdeRa.frmLabOpdracht.LabUploadPath(LaboratoriumInformatie(lsLaboInformatie), CInt(File.ReadAllLines(lsMap & lsNaam & ".OINF")(3)), lsNaam & ".XML",
+            lsPad, lsGebruiker, lsWachtwoord, lsTechniek, lsFingerprint, lsGebruikerInPad)
+        File.Delete(lsLaboInformatie)
+        Dim lsResultaat As String = New IxdeRa.Communicatie().FTPUploadFile(lsMap & lsNaam & ".XML", lsUploadPad, lsPad, lsGebruiker, lsWachtwoord, lsTechniek, lsFingerprint, gsDirConfigCentraal)
         If Not lsResultaat.StartsWith("Controle: geslaagd") Then
             gsRALVORIAAlgemeen.ToDumpLaboVerzonden("OpnieuwVerzendenLabopdracht " & lsNaam & ": " & lsResultaat)
             MsgBox(lsResultaat, MsgBoxStyle.Information, gsSoftwareNaam)
@@ -392,6 +394,29 @@ Public Module Labopdrachten
         File.Delete(lsMap & lsNaam & ".XML")
         File.Delete(lsMap & lsNaam & ".OINF")
         Return "OK"
+    End Function
+
+    ''' <summary>
+    ''' De laboratoriuminformatie (LaboratoriumLogin.ini), de lokale boven de centrale zoals
+    ''' Configuratie ze schrijft. Configuratie slaat de wachtwoorden van de laboratoria versleuteld
+    ''' op met de sleutel van het programma, die de laboratoriumcommunicatie niet kent: bestaat het
+    ''' bestand, dan komt een kopie met de wachtwoorden zoals ze getypt zijn in lsKopie, en is dat
+    ''' het antwoord; anders het ontbrekende bestand zelf.
+    ''' </summary>
+    Public Function LaboratoriumInformatie(ByVal lsKopie As String) As String
+        Dim lsLaboConfig As String = If(File.Exists(gsDirConfig & "LaboratoriumLogin.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumLogin.ini"
+        If Not File.Exists(lsLaboConfig) Then Return lsLaboConfig
+        File.Copy(lsLaboConfig, lsKopie, True)
+        Dim loLaboInformatie As New RALVORIA.General.iniFile(lsKopie)
+        Dim liLab As Integer = 1
+        InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
+        Do While loLaboInformatie.GetString("Laboratorium" & liLab, "Naam", "") <> ""
+            Dim lsWachtwoord As String = loLaboInformatie.GetString("Laboratorium" & liLab, "FTPPassword", "")
+            Dim lsOntsleuteld As String = Trim(OntsleutelTekst(lsWachtwoord))
+            If lsWachtwoord <> "" And lsOntsleuteld <> "ERROR" Then loLaboInformatie.WriteString("Laboratorium" & liLab, "FTPPassword", lsOntsleuteld)
+            liLab += 1
+        Loop
+        Return lsKopie
     End Function
 
 End Module

@@ -229,9 +229,8 @@ Partial Public Class Inspectie
     ''' opdrachten en de monsters (records 14) met hun bronnen ("MNSTR" en het bronrecord: veld
     ''' 38 is de index die veld 2 van een monster noemt). De opdracht die het teruggeeft komt als
     ''' record 17 in het project, met de velden zoals mod_VelsaviaProjectenDB ze leest.
-    ''' Configuratie slaat de wachtwoorden van de laboratoria versleuteld op met de sleutel van het
-    ''' programma, die het scherm niet kent: het krijgt een kopie van de laboratoriuminformatie met
-    ''' de wachtwoorden zoals ze getypt zijn, die na het scherm weer vervalt.
+    ''' Het scherm krijgt een kopie van de laboratoriuminformatie met de wachtwoorden zoals ze getypt
+    ''' zijn (LaboratoriumInformatie), die na het scherm weer vervalt.
     ''' </summary>
     Private Sub btnAnalyseopdrachtAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnalyseopdrachtAdd.Click
         If Not ProjectValideerEnSlaOp("OPSLAANDOORGAAN") Then Exit Sub
@@ -242,18 +241,7 @@ Partial Public Class Inspectie
             lForm.Dispose()
             Exit Sub
         End If
-        Dim lsLaboConfig As String = If(IO.File.Exists(gsDirConfig & "LaboratoriumLogin.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumLogin.ini"
         Dim lsLaboInformatie As String = IO.Path.GetTempFileName()
-        If IO.File.Exists(lsLaboConfig) Then IO.File.Copy(lsLaboConfig, lsLaboInformatie, True)
-        Dim loLaboInformatie As New RALVORIA.General.iniFile(lsLaboInformatie)
-        Dim liLab As Integer = 1
-        InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
-        Do While loLaboInformatie.GetString("Laboratorium" & liLab, "Naam", "") <> ""
-            Dim lsWachtwoord As String = loLaboInformatie.GetString("Laboratorium" & liLab, "FTPPassword", "")
-            Dim lsOntsleuteld As String = Trim(OntsleutelTekst(lsWachtwoord))
-            If lsWachtwoord <> "" And lsOntsleuteld <> "ERROR" Then loLaboInformatie.WriteString("Laboratorium" & liLab, "FTPPassword", lsOntsleuteld)
-            liLab += 1
-        Loop
         Dim loLaboConfig As New RALVORIA.General.iniFile(If(IO.File.Exists(gsDirConfig & "LaboratoriumAlgemeen.ini"), gsDirConfig, gsDirConfigCentraal) & "LaboratoriumAlgemeen.ini")
         IO.Directory.CreateDirectory(gsDirProjectAktueel & "Analyseopdrachten\")
         With lForm
@@ -263,7 +251,7 @@ Partial Public Class Inspectie
             .ProjectNaam = PROJOMSCH
             .DirProjectAktueel = gsDirProjectAktueel
             .DirProjectWerk = gsDirProjectAktueel & "Analyseopdrachten\"
-            .BestandLaboratoriumInformatie = If(IO.File.Exists(lsLaboConfig), lsLaboInformatie, lsLaboConfig)
+            .BestandLaboratoriumInformatie = LaboratoriumInformatie(lsLaboInformatie)
             .OpslaanNietVerzondenOpdrachten = gsDirConfigCentraal & "Niet verzonden opdrachten\"
             .ContactpersoonNaam = loLaboConfig.GetString("General", "ContactpersoonNaam", "")
             .ContactpersoonFunctie = loLaboConfig.GetString("General", "ContactpersoonFunctie", "")

@@ -405,15 +405,31 @@ Namespace TelneVioTests
 
         ''' <summary>
         ''' With a password the lab's server refuses, the order waits in the central folder for the
-        ''' resend, and the project keeps it as made but not sent.
+        ''' resend, and the project keeps it as made but not sent. With the password corrected in
+        ''' Configuratie, the project's resend button sends it to the lab's folder on its server and
+        ''' the project keeps it as sent.
         ''' </summary>
         <Fact>
-        Public Sub LabOrderThatCannotBeSentWaitsForTheResend()
+        Public Sub LabOrderThatCannotBeSentWaitsAndIsResentWithTheCorrectedPassword()
             Dim lsAsb As String = MaakProject("LAB2")
             File.Delete(Lab.LabTestBase.LabFolder & "Aanbod/" & ConfigureerLab("verkeerd"))
+            Lab.LabTestBase.PutOnServer("Requests/" & Lab.LabTestBase.LabUser & "/.keep", "", Date.UtcNow)
             Dim lsOpdracht As String = Bestel(lsAsb)
             Assert.Equal({TEKST(2306), "0"}, {GetField(lsOpdracht, 3), GetField(lsOpdracht, 11)})
-            Assert.True(File.Exists(gsDirConfigCentraal & "Niet verzonden opdrachten/O_LAB2_" & GetField(lsOpdracht, 4) & "_K42.OINF"))
+            Dim lsNaam As String = "O_LAB2_" & GetField(lsOpdracht, 4) & "_K42"
+            Assert.True(File.Exists(gsDirConfigCentraal & "Niet verzonden opdrachten/" & lsNaam & ".OINF"))
+
+            Laboratorium(False, Sub(loLab) loLab.FtpPasswordTextBox.Text = Lab.LabTestBase.LabPassword)
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T6")
+                              f.lstAnalyseopdrachten.Items(0).Selected = True
+                              f.btnAnalyseopdrachtReSend.PerformClick()
+                          End Sub)
+            Dim lsOrder As String = Lab.LabTestBase.LabFolder & "Requests/" & Lab.LabTestBase.LabUser & "/" & lsNaam & ".XML"
+            Assert.True(File.Exists(lsOrder))
+            File.Delete(lsOrder)
+            lsOpdracht = File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("17|"))
+            Assert.Equal({TEKST(2307), "1"}, {GetField(lsOpdracht, 3), GetField(lsOpdracht, 11)})
         End Sub
 
         ''' <summary>
@@ -434,33 +450,49 @@ Namespace TelneVioTests
             Dim lsAanbod As String = "AanbodBestand" & lsLab & ".xml"
             Lab.LabTestBase.PutOnServer("Aanbod/" & lsAanbod, "<aanbod>oud</aanbod>", Date.UtcNow.AddHours(-1))
 
-            WhenShown(Of Configuratie)(Sub(loConfig)
-                                           loConfig.TabControl1.SelectedTab = loConfig.tabpageLaboratorium
-                                           loConfig.txtLaboratoriumContactpersoonNaam.Text = "A. de Boer"
-                                           WhenShown(Of IxdeRa.frmConfiguratieLaboratorium)(Sub(loLab)
-                                                                                               loLab.NaamTextBox.Text = lsLab
-                                                                                               loLab.NaamRapportTextBox.Text = "Laboratorium A"
-                                                                                               loLab.AdresTextBox.Text = "Markt 1"
-                                                                                               loLab.PlaatsnaamTextBox.Text = "Ede"
-                                                                                               loLab.KlantcodeTextBox.Text = "4200"
-                                                                                               loLab.SftpTechniqueRadio.Checked = True
-                                                                                               loLab.FtpPathTextBox.Text = Lab.LabTestBase.SftpServer
-                                                                                               loLab.FtpUserTextBox.Text = Lab.LabTestBase.LabUser
-                                                                                               loLab.FtpPasswordTextBox.Text = Lab.LabTestBase.LabPassword
-                                                                                               loLab.FtpFingerprintTextBox.Text = Lab.LabTestBase.SftpFingerprint().Split(" "c).Last()
-                                                                                               loLab.TestFtpButton.PerformClick()
-                                                                                               loLab.FtpPasswordTextBox.Text = lsWachtwoord
-                                                                                               loLab.OkButton.PerformClick()
-                                                                                               If loLab.Visible Then loLab.Close()
-                                                                                           End Sub)
-                                           loConfig.btnLaboratoriaAdd.PerformClick()
-                                           loConfig.btnOK.PerformClick()
-                                       End Sub)
-            ProgramBase.Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            Laboratorium(True, Sub(loLab)
+                                   loLab.NaamTextBox.Text = lsLab
+                                   loLab.NaamRapportTextBox.Text = "Laboratorium A"
+                                   loLab.AdresTextBox.Text = "Markt 1"
+                                   loLab.PlaatsnaamTextBox.Text = "Ede"
+                                   loLab.KlantcodeTextBox.Text = "4200"
+                                   loLab.SftpTechniqueRadio.Checked = True
+                                   loLab.FtpPathTextBox.Text = Lab.LabTestBase.SftpServer
+                                   loLab.FtpUserTextBox.Text = Lab.LabTestBase.LabUser
+                                   loLab.FtpPasswordTextBox.Text = Lab.LabTestBase.LabPassword
+                                   loLab.FtpFingerprintTextBox.Text = Lab.LabTestBase.SftpFingerprint().Split(" "c).Last()
+                                   loLab.TestFtpButton.PerformClick()
+                                   loLab.FtpPasswordTextBox.Text = lsWachtwoord
+                               End Sub)
             Assert.Equal({"Het aanbodbestand is opgehaald."}, Meldingen)
             Meldingen.Clear()
             Return lsAanbod
         End Function
+
+        ''' <summary>
+        ''' Configuratie from the main window's menu, on its lab page with its contact person: the lab
+        ''' dialog of its add button (lbNieuw) or of its edit button for the first lab, lVelden, OK
+        ''' there and in Configuratie.
+        ''' </summary>
+        Private Sub Laboratorium(ByVal lbNieuw As Boolean, ByVal lVelden As Action(Of IxdeRa.frmConfiguratieLaboratorium))
+            WhenShown(Of Configuratie)(Sub(loConfig)
+                                           loConfig.TabControl1.SelectedTab = loConfig.tabpageLaboratorium
+                                           loConfig.txtLaboratoriumContactpersoonNaam.Text = "A. de Boer"
+                                           WhenShown(Of IxdeRa.frmConfiguratieLaboratorium)(Sub(loLab)
+                                                                                               lVelden(loLab)
+                                                                                               loLab.OkButton.PerformClick()
+                                                                                               If loLab.Visible Then loLab.Close()
+                                                                                           End Sub)
+                                           If lbNieuw Then
+                                               loConfig.btnLaboratoriaAdd.PerformClick()
+                                           Else
+                                               loConfig.lstLaboratoria.SelectedIndex = 0
+                                               loConfig.btnLaboratoriaEdit.PerformClick()
+                                           End If
+                                           loConfig.btnOK.PerformClick()
+                                       End Sub)
+            ProgramBase.Kies(Hoofdmenu(), "mnConfigConfiguratie")
+        End Sub
 
         ''' <summary>
         ''' Two samples added to the project's source, then a lab order from the lab-order button:

@@ -79,11 +79,13 @@ Namespace Lab
             Dim lsWacht As String = msTemp & "Niet verzonden opdrachten/O_P1_" & loForm.GetResult.IDOpdracht & "_K42"
             Assert.True(File.Exists(lsWacht & ".OINF"))
 
-            ' Resent from the list of waiting orders once the folder is there.
+            ' Resent from the list of waiting orders once the folder is there, as the program's
+            ' lab information file says.
             PutOnServer("Opdrachten/" & msId & "/.keep", "", Date.UtcNow)
             TelneVio.gsDirConfigCentraal = msTemp
+            TelneVio.gsDirConfig = Folder("config")
             Assert.Equal("OK", TelneVio.OpnieuwVerzendenLabopdracht("17|||" & loForm.GetResult.IDOpdracht & "|K42", "P1"))
-            Assert.Equal(File.ReadAllText(loForm.GetResult.BestandsLocatie & loForm.GetResult.Bestandsnaam), File.ReadAllText(LabFolder & "Opdrachten/" & msId & "/" & loForm.GetResult.Bestandsnaam))
+            Assert.Equal(File.ReadAllText(loForm.GetResult.BestandsLocatie & loForm.GetResult.Bestandsnaam), File.ReadAllText(LabFolder & "Opdrachten/" & msId & "/O_P1_" & loForm.GetResult.IDOpdracht & "_K42.XML"))
             Assert.False(File.Exists(lsWacht & ".OINF"))
         End Sub
 
