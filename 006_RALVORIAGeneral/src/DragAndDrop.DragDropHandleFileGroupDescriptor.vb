@@ -67,7 +67,11 @@ Partial Public Class RALVORIA_General_Functions
                 Using g As Graphics = Graphics.FromImage(lNewImage)
                     g.DrawImage(lImage, 0, 0, lNewImage.Width, lNewImage.Height)
                 End Using
-                lNewImage.Save(Target, Imaging.ImageFormat.Jpeg)
+                ' Through a file stream, which takes the program's "\" path as the other file
+                ' calls do: GDI+ under Mono would take it as a name.
+                Using fsOutput As New FileStream(Target, FileMode.Create)
+                    lNewImage.Save(fsOutput, Imaging.ImageFormat.Jpeg)
+                End Using
             End Using
         End Using
     End Sub

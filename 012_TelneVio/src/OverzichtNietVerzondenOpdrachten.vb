@@ -323,6 +323,7 @@ Public Class OverzichtNietVerzondenOpdrachten
                     ' remain.
                     Dim my_FileStream As New FileStream(lsProjectmap + lsProjectcode + "." + gsASBExtension, FileMode.Create)
                     my_StreamWriter = New StreamWriter(my_FileStream, System.Text.Encoding.Default)
+                    my_StreamWriter.NewLine = vbCrLf
                     For lsMeter = 1 To lsRecords.Length
                         ' Blank and whitespace-only lines are dropped. This includes blanked
                         ' records and the empty item Split leaves after a trailing CrLf.

@@ -40,7 +40,10 @@ Module modGraphics
         Dim newImage As New Bitmap(width, height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         Dim go As Graphics = Graphics.FromImage(newImage)
         go.DrawImage(image, 0, 0, width, height)
-        newImage.Save(NewFile, Imaging.ImageFormat.Jpeg)
+        ' Saved through a file stream, which takes the program's "\" path as the other file calls do.
+        Dim fs As New System.IO.FileStream(NewFile, IO.FileMode.Create)
+        newImage.Save(fs, Imaging.ImageFormat.Jpeg)
+        fs.Close()
         ' New Bitmap(file) keeps the file locked until it is disposed, so this must come before
         ' the Delete.
         image.Dispose()

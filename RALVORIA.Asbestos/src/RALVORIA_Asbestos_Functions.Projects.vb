@@ -39,7 +39,8 @@ Partial Public Class RALVORIA_Asbestos_Functions
         End While
         Dim lsPages() As String = {}
         Try
-            Dim lStart As New ProcessStartInfo("pdftoppm", "-png -r 150 """ & PdfFile & """ """ & Path.Combine(DirProject, lsBase) & """") With {.UseShellExecute = False, .CreateNoWindow = True}
+            ' pdftoppm gets this machine's paths: the program's "\" is no separator to it under Mono.
+            Dim lStart As New ProcessStartInfo("pdftoppm", ("-png -r 150 """ & PdfFile & """ """ & Path.Combine(DirProject, lsBase) & """").Replace("\", Path.DirectorySeparatorChar)) With {.UseShellExecute = False, .CreateNoWindow = True}
             Using lProcess As Process = Process.Start(lStart)
                 lProcess.WaitForExit()
             End Using
