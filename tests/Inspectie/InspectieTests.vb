@@ -101,6 +101,23 @@ Namespace TelneVioTests
             Assert.True(File.Exists(Path.GetDirectoryName(lsAsb) & "/TEK1_plattegrond.png"))
         End Sub
 
+        ''' <summary>A two-page PDF drawing picked from disk becomes two PNG pages in the project folder, listed and kept.</summary>
+        <Fact>
+        Public Sub PdfDrawingBecomesAPngPageEachInTheProject()
+            Dim lsAsb As String = MaakProject("TEK2")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T23")
+                              Beantwoord(RepoFile("tests/Inspectie/plattegrond.pdf"))
+                              f.btnTekeningenProject.PerformClick()
+                              Assert.Equal({"plattegrond (1)", "plattegrond (2)"}, f.lstTekeningenProject.Items.Cast(Of String))
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            For Each lsPagina As String In {"1", "2"}
+                Assert.Contains("54|plattegrond (" & lsPagina & ")|TEK2_plattegrond-" & lsPagina & ".png|", File.ReadAllText(lsAsb))
+                Assert.True(File.Exists(Path.GetDirectoryName(lsAsb) & "/TEK2_plattegrond-" & lsPagina & ".png"))
+            Next
+        End Sub
+
         <Fact>
         Public Sub DeskResearchSourcesSavedInTheDialogAreListed()
             Dim lsAsb As String = MaakProject("DESK1")
@@ -421,13 +438,51 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' Two orders to an FTP lab whose orders folder is not on its server wait; with the folder
+        ''' there, the main window's overview of unsent orders sends them again one after the other
+        ''' (the second read from the project file as the first resend rewrote it), and the
+        ''' project's 17-records get the sent status.
+        ''' </summary>
+        <Fact>
+        Public Sub WaitingLabOrdersResentFromTheOverviewAreSentInTheProject()
+            Dim lsAsb As String = MaakProject("LAB3")
+            Dim lsMap As String = "Opdrachten/" & Guid.NewGuid.ToString("N") & "/"
+            ConfigureerLab(Lab.LabTestBase.LabPassword, lsMap)
+            Directory.Delete(Lab.LabTestBase.LabFolder & lsMap, True)
+            Bestel(lsAsb)
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T6")
+                              WhenShown(Of IxdeRa.frmLabOpdracht)(Sub(o) o.GetSaveButton().PerformClick())
+                              f.btnAnalyseopdrachtAdd.PerformClick()
+                          End Sub)
+            Dim lsOpdrachten() As String = File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("17|")).ToArray
+            Assert.Equal({TEKST(2306), TEKST(2306)}, lsOpdrachten.Select(Function(r) GetField(r, 3)))
+
+            Lab.LabTestBase.PutOnServer(lsMap & ".keep", "", Date.UtcNow)
+            WhenShown(Of OverzichtNietVerzondenOpdrachten)(Sub(o)
+                                                               Dim loKlik As MethodInfo = GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                                               For Each lsOpdracht As String In lsOpdrachten
+                                                                   loKlik.Invoke(o.dgvNietVerzondenOpdrachten, {New DataGridViewCellEventArgs(o.btnVerzenden.Index, 0)})
+                                                               Next
+                                                               o.Close()
+                                                           End Sub)
+            ProgramBase.Kies(Hoofdmenu(), "mnLabopdrachtenOverzichtNietVerzonden")
+            Dim lsVerzonden() As String = File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("17|")).ToArray
+            Assert.Equal({TEKST(2307), "1", TEKST(2307), "1"}, lsVerzonden.SelectMany(Function(r) {GetField(r, 3), GetField(r, 11)}))
+            For Each lsOpdracht As String In lsOpdrachten
+                Assert.True(File.Exists(Lab.LabTestBase.LabFolder & lsMap & GetField(lsOpdracht, 8)))
+            Next
+            Directory.Delete(Lab.LabTestBase.LabFolder & lsMap, True)
+        End Sub
+
+        ''' <summary>
         ''' The lab as the user adds it in Configuratie, with the lab's packages, code list and order
         ''' schema already in the central LaboratoriumLogin.ini: its server fields, its offer file
-        ''' fetched from its SFTP server with the test button, then the password to keep (lsWachtwoord)
-        ''' and OK. Only the test gives the lab forms their activation codes. Returns the name of
-        ''' the offer file.
+        ''' fetched from its SFTP server (or, given lsFtpMap, from that folder of its FTP server) with
+        ''' the test button, then the password to keep (lsWachtwoord) and OK. Only the test gives the
+        ''' lab forms their activation codes. Returns the name of the offer file.
         ''' </summary>
-        Private Function ConfigureerLab(ByVal lsWachtwoord As String) As String
+        Private Function ConfigureerLab(ByVal lsWachtwoord As String, Optional ByVal lsFtpMap As String = "") As String
             Lab.LabTestBase.StartServers()
             gsActivatieLaboratoriumConfiguratie = "1"
             gsActivatieLaboratoriumOpdracht = "X21MV9878Y9E12346821321385491359V8  Valdato Opdrachtverlening"
@@ -436,7 +491,7 @@ Namespace TelneVioTests
             ' The lab's offer file on its server is named after the lab.
             Dim lsLab As String = "Lab" & Guid.NewGuid.ToString("N").Substring(0, 8)
             Dim lsAanbod As String = "AanbodBestand" & lsLab & ".xml"
-            Lab.LabTestBase.PutOnServer("Aanbod/" & lsAanbod, "<aanbod>oud</aanbod>", Date.UtcNow.AddHours(-1))
+            Lab.LabTestBase.PutOnServer(If(lsFtpMap = "", "Aanbod/", lsFtpMap) & lsAanbod, "<aanbod>oud</aanbod>", Date.UtcNow.AddHours(-1))
 
             WhenShown(Of Configuratie)(Sub(loConfig)
                                            loConfig.TabControl1.SelectedTab = loConfig.tabpageLaboratorium
@@ -447,8 +502,9 @@ Namespace TelneVioTests
                                                                                                loLab.AdresTextBox.Text = "Markt 1"
                                                                                                loLab.PlaatsnaamTextBox.Text = "Ede"
                                                                                                loLab.KlantcodeTextBox.Text = "4200"
-                                                                                               loLab.SftpTechniqueRadio.Checked = True
-                                                                                               loLab.FtpPathTextBox.Text = Lab.LabTestBase.SftpServer
+                                                                                               loLab.SftpTechniqueRadio.Checked = lsFtpMap = ""
+                                                                                               loLab.FtpTechniqueRadio.Checked = lsFtpMap <> ""
+                                                                                               loLab.FtpPathTextBox.Text = If(lsFtpMap = "", Lab.LabTestBase.SftpServer, Lab.LabTestBase.FtpRoot & lsFtpMap)
                                                                                                loLab.FtpUserTextBox.Text = Lab.LabTestBase.LabUser
                                                                                                loLab.FtpPasswordTextBox.Text = Lab.LabTestBase.LabPassword
                                                                                                loLab.FtpFingerprintTextBox.Text = Lab.LabTestBase.SftpFingerprint().Split(" "c).Last()

@@ -199,7 +199,7 @@ Namespace TelneVioTests
                                            loForm.btnOK.PerformClick()
                                        End Sub)
             Kies(Hoofdmenu(), "LicentieToolStripMenuItem")
-            Assert.Equal({gsSoftwareNaam & " - " & gsVersieFull, TEKST(1721)}, lsLicentie)
+            Assert.Equal({gsSoftwareNaam & " - 1.0.0", TEKST(1721)}, lsLicentie)
 
             Dim lsAbout As String = Nothing
             WhenShown(Of About)(Sub(loForm)
@@ -207,7 +207,7 @@ Namespace TelneVioTests
                                     loForm.btnOK.PerformClick()
                                 End Sub)
             Kies(frmHoofdmenu, "InformatieToolStripMenuItem")
-            Assert.Equal(gsSoftwareNaam & " - " & TEKST(191) & " " & gsVersieFull, lsAbout)
+            Assert.Equal(gsSoftwareNaam & " - " & TEKST(191) & " 1.0.0", lsAbout)
             Assert.Empty(Meldingen)
         End Sub
 
