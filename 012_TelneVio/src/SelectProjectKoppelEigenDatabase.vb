@@ -8,6 +8,9 @@ Public Class SelectProjectKoppelEigenDatabase
         'Let op: eerste regel hoogte ZONDER GROOTSTE RESOLUTIE == 448 (400 breed) met grootste resolutie 404 (700 breed)
         Me.Height = 404
         Me.Width = 700
+        ' The grid ends above the buttons as designed: Mono anchors it to the form's size estimated
+        ' before its window exists, which leaves it over the buttons.
+        Me.grdSelectieProject.Height = Me.btnOK.Top - Me.grdSelectieProject.Top - 6
 
         Me.Icon = Opstarten.frmHoofdmenu.Icon
 
