@@ -378,7 +378,7 @@ Partial Public Class BRABEVIO_Export
                 If File.Exists(DownloadFolder + lfileName + lsTemp + "") Then
                     ' The project arrives as an archive of <project>.xml and its attachments, unpacked
                     ' into a folder named after the project.
-                    ResultFolder = DownloadFolder + lsZaaknummerOpdracht
+                    ResultFolder = DownloadFolder + lsZaaknummerOpdracht + "\"
                     If Directory.Exists(ResultFolder) Then Directory.Delete(ResultFolder, True)
                     Compression.ZipFile.ExtractToDirectory(DownloadFolder + lfileName + lsTemp + "", ResultFolder)
                 End If

@@ -560,7 +560,7 @@ Metertellen:
 		' structure instead of text.
 		If Not loBRABEVIOExport.LAVSSetBerichtAlgemeen1(loBRABEVIOExport, lvVoortgang, TEKST(4176),
 													   gsSoftwareNaam, gsDirConfigCentraal, gsDirConfig, gbOntwikkelomgeving,
-													   "YOUR_LAVS_LICENSE_KEY",
+													   gsActivatieLAVSDownload,
 													   gsLAVSEndPointProdFromURL, gsLAVSEndPointInrFromURL) Then
 			loResult.Resultaat = BRABEVIO.BRABEVIO_Export.EnumResultaatBerichten.FoutKoppeling
 			loResult.Bericht = TEKST(4177)

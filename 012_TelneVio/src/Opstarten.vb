@@ -590,6 +590,9 @@ Partial Module Opstarten
     ' opdrachtscherm van de laboratoriumcommunicatie (IxdeRa) geeft.
     Friend gsActivatieLaboratoriumConfiguratie As String = "LICENSE_KEY_PLACEHOLDER"
     Friend gsActivatieLaboratoriumOpdracht As String = "LABOPDRACHT_LICENSE_KEY_PLACEHOLDER"
+    ' De activatiecode die het programma de LAVS-koppeling (BRABEVIO) geeft bij het ophalen
+    ' van een LAVS-project.
+    Friend gsActivatieLAVSDownload As String = "YOUR_LAVS_LICENSE_KEY"
     Public giNrTussentijdsOpslaan As Integer = 0
     Public gsVistaSafeLicensePath As String = ""
     Public gsFlagLicentieAanpassen As String = "0"

@@ -64,9 +64,9 @@ Namespace LAVS
         End Sub
 
         ''' <summary>
-        ''' A project code that the portal handed out enables the new-project dialog's read button;
-        ''' the read goes to the library with the program's key, which it refuses: the program shows
-        ''' the refusal and the case box keeps only its prefix.
+        ''' A project code that the portal handed out enables the new-project dialog's read button (the
+        ''' code with a digit more does not); the read goes to the library with the program's key,
+        ''' which it refuses: the program shows the refusal and the case box keeps only its prefix.
         ''' </summary>
         <Fact>
         Public Sub PortalProjectCodeEnablesTheDialogsReadWhichTheLibraryRefuses()
@@ -74,8 +74,10 @@ Namespace LAVS
                 Dim lsProject As String = loLAVS.NieuwProject("")
                 loLAVS.VoorProgramma()
                 gsLAVSExportFlag = "1"
-                Dim lbLezen As Boolean, lsZaak As String = Nothing
+                Dim lbLezen As Boolean, lbTeLang As Boolean = True, lsZaak As String = Nothing
                 WhenShown(Of InputbNewProject)(Sub(loForm)
+                                                   loForm.txtLAVSProjectcode.Text = lsProject & "1"
+                                                   lbTeLang = loForm.btnLAVSGegevensInlezen.Enabled
                                                    loForm.txtLAVSProjectcode.Text = lsProject
                                                    lbLezen = loForm.btnLAVSGegevensInlezen.Enabled
                                                    loForm.btnLAVSGegevensInlezen.PerformClick()
@@ -83,9 +85,57 @@ Namespace LAVS
                                                    loForm.btnCancel.PerformClick()
                                                End Sub)
                 Hoofdmenu().btnNieuw.PerformClick()
+                Assert.False(lbTeLang)
                 Assert.True(lbLezen)
                 Assert.Equal({TEKST(4175) & " " & TEKST(4177)}, Meldingen)
                 Assert.Equal("INVENTARISATIE-", lsZaak)
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' A project code that the portal handed out, read in the new-project dialog with the LAVS
+        ''' library's own code (only a test passes it), gives the new project the portal's data: after
+        ''' OK the inspection form shows the case and the client, the project's LAVS_Data holds the
+        ''' project's XML and the communication list the import.
+        ''' </summary>
+        <Fact>
+        Public Sub PortalProjectReadInTheDialogGivesTheNewProjectItsData()
+            Dim lsSleutel As String = gsActivatieLAVSDownload
+            Using loLAVS As New LAVSOmgeving
+                Dim lsProject As String = loLAVS.NieuwProject("")
+                loLAVS.VoorProgramma()
+                gsLAVSExportFlag = "1"
+                gsActivatieLAVSDownload = "Activation"
+                Dim lsZaak As String = Nothing, lsOpdrachtgever As String = Nothing, lsImport() As String = Nothing
+                Try
+                    WhenShown(Of InputbNewProject)(Sub(loForm)
+                                                       loForm.txtLAVSProjectcode.Text = lsProject
+                                                       loForm.btnLAVSGegevensInlezen.PerformClick()
+                                                       loForm.txtNaamproject.Text = "P-LAVS-1"
+                                                       loForm.cmbOnderzoekOpzet.Text = "Asbestinventarisatie"
+                                                       loForm.btnOK.PerformClick()
+                                                   End Sub)
+                    WhenShown(Of Inspectie)(Sub(loForm)
+                                                lsZaak = loForm.txtLAVSZaaknummerProject.Text
+                                                lsOpdrachtgever = loForm.txtOpdrachtgeverNaam.Text
+                                                lsImport = loForm.lstLAVSCommunicatie.Items.Cast(Of Windows.Forms.ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray
+                                                ' The portal's project has no address: typed, as a client would be
+                                                ' were it missing, so that the form saves and closes.
+                                                loForm.txtLocatieStreet.Text = "Dorpsstraat"
+                                                loForm.txtNumber.Text = "12"
+                                                loForm.txtLocatiePlaats.Text = "Ede"
+                                                If lsOpdrachtgever = "" Then loForm.txtOpdrachtgeverNaam.Text = "Gemeente Ede"
+                                                loForm.Close()
+                                            End Sub)
+                    Hoofdmenu().btnNieuw.PerformClick()
+                Finally
+                    gsActivatieLAVSDownload = lsSleutel
+                End Try
+                Assert.Equal(loLAVS.Portaal.ZaakVanProject(lsProject), lsZaak)
+                Assert.Equal("Asbestinventarisatie Zuid BV", lsOpdrachtgever)
+                Assert.Equal({TEKST(4208) & "|OK"}, lsImport)
+                Dim loRij As Windows.Forms.DataGridViewRow = frmHoofdmenu.grdvProjects.Rows(0)
+                Assert.True(IO.File.Exists(CStr(loRij.Cells("AsbFileLocation").Value) & "LAVS_Data/" & lsProject & ".xml"))
             End Using
         End Sub
 
