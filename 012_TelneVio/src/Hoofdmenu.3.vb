@@ -106,6 +106,8 @@ Partial Public Class Hoofdmenu
             LockAsbFile("UNLOCK", lsDir & lsFile)
         End If
         Me.Enabled = True
+        ' An order that Inspectie could not send waits now: its menu shows, as LoadASBFromDB ends.
+        SetButtonMenuNogNietVerzondenOpdrachten()
         Call grdvInventarisaties_Click(Me, EventArgs.Empty)
     End Sub
 
@@ -347,6 +349,7 @@ Partial Public Class Hoofdmenu
     Private Sub mnLabopdrachtenOverzichtNietVerzonden_Click(sender As Object, e As EventArgs) Handles mnLabopdrachtenOverzichtNietVerzonden.Click, tstrpLabopdrachtenOverzichtNietVerzonden.Click
         Dim lsMap As String = gsDirConfigCentraal & "Niet verzonden opdrachten\"
         Using lvForm As New OverzichtNietVerzondenOpdrachten
+            lvForm.dgvNietVerzondenOpdrachten.AllowUserToAddRows = False
             If Directory.Exists(lsMap) Then
                 For Each lvFile As FileInfo In New DirectoryInfo(lsMap).GetFiles("O_*.OINF")
                     Dim lsVelden As String = Path.GetFileNameWithoutExtension(lvFile.Name).Replace("_", "|")
@@ -358,11 +361,13 @@ Partial Public Class Hoofdmenu
                             lsLocatie = CStr(lvRow.Cells("Locatie").Value)
                         End If
                     Next
-                    lvForm.dgvNietVerzondenOpdrachten.Rows.Add(lvFile.LastWriteTime.ToString, lsProject, lsLocatie, GetField(lsVelden, 4), "", TEKST(2372), TEKST(2353), lvFile.Name, lsProjectmap)
+                    ' The lab and the samples as 008 wrote them (frmLabOpdracht.6.vb): line 5 and line 11.
+                    Dim lsInfo() As String = File.ReadAllLines(lvFile.FullName, System.Text.Encoding.Default)
+                    lvForm.dgvNietVerzondenOpdrachten.Rows.Add(lvFile.LastWriteTime.ToString, lsProject, lsLocatie, lsInfo(4), lsInfo(10), TEKST(2371), TEKST(2372), lvFile.Name, lsProjectmap)
                 Next
             End If
             lvForm.dgvNietVerzondenOpdrachten.Visible = lvForm.dgvNietVerzondenOpdrachten.Rows.Count > 0
-            If lvForm.dgvNietVerzondenOpdrachten.Rows.Count = 0 Then lvForm.lblQuestion.Text = TEKST(2312)
+            lvForm.lblQuestion.Text = If(lvForm.dgvNietVerzondenOpdrachten.Rows.Count = 0, TEKST(2312), TEKST(2332))
             lvForm.ShowDialog()
         End Using
         SetButtonMenuNogNietVerzondenOpdrachten()

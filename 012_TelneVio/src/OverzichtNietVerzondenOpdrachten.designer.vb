@@ -42,7 +42,7 @@ Partial Class OverzichtNietVerzondenOpdrachten
         Me.lblQuestion.Font = New System.Drawing.Font("Microsoft Sans Serif", 13.0!)
         Me.lblQuestion.Location = New System.Drawing.Point(7, 8)
         Me.lblQuestion.Name = "lblQuestion"
-        Me.lblQuestion.Size = New System.Drawing.Size(675, 22)
+        Me.lblQuestion.Size = New System.Drawing.Size(895, 22)
         Me.lblQuestion.TabIndex = 0
         Me.lblQuestion.Text = "Selecteer Laboratorium waarvoor u de opdracht wilt aanmaken"
         '

@@ -450,10 +450,11 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
-        ''' Two orders to an FTP lab whose orders folder is not on its server wait; with the folder
-        ''' there, the main window's overview of unsent orders sends them again one after the other
-        ''' (the second read from the project file as the first resend rewrote it), and the
-        ''' project's 17-records get the sent status.
+        ''' Two orders to an FTP lab whose orders folder is not on its server wait, and the main
+        ''' window's menu of unsent orders shows; with the folder there, its overview lists each with
+        ''' its lab, samples and the buttons its instruction names, sends them again one after the
+        ''' other (the second read from the project file as the first resend rewrote it) and then
+        ''' says that nothing waits; the project's 17-records get the sent status.
         ''' </summary>
         <Fact>
         Public Sub WaitingLabOrdersResentFromTheOverviewAreSentInTheProject()
@@ -471,14 +472,20 @@ Namespace TelneVioTests
             Assert.Equal({TEKST(2306), TEKST(2306)}, lsOpdrachten.Select(Function(r) GetField(r, 3)))
 
             Lab.LabTestBase.PutOnServer(lsMap & ".keep", "", Date.UtcNow)
+            Assert.True(Hoofdmenu().MenuStrip1.Items("mnLabopdrachten").Visible)
+            Dim lsRijen() As String = Nothing, lsLeeg As String = ""
             WhenShown(Of OverzichtNietVerzondenOpdrachten)(Sub(o)
+                                                               lsRijen = o.dgvNietVerzondenOpdrachten.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", o.lblQuestion.Text, r.Cells(o.Laboratorium.Index).Value, r.Cells(o.Monsters.Index).Value, r.Cells(o.btnVerzenden.Index).Value, r.Cells(o.btnVerwijderen.Index).Value)).ToArray
                                                                Dim loKlik As MethodInfo = GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
                                                                For Each lsOpdracht As String In lsOpdrachten
                                                                    loKlik.Invoke(o.dgvNietVerzondenOpdrachten, {New DataGridViewCellEventArgs(o.btnVerzenden.Index, 0)})
                                                                Next
+                                                               lsLeeg = o.lblQuestion.Text
                                                                o.Close()
                                                            End Sub)
             ProgramBase.Kies(Hoofdmenu(), "mnLabopdrachtenOverzichtNietVerzonden")
+            Assert.Equal(lsOpdrachten.Select(Function(r) String.Join("|", TEKST(2332), GetField(r, 10), GetField(r, 6), TEKST(2371), TEKST(2372))).OrderBy(Function(r) r), lsRijen.OrderBy(Function(r) r))
+            Assert.Equal(TEKST(2312), lsLeeg)
             Dim lsVerzonden() As String = File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("17|")).ToArray
             Assert.Equal({TEKST(2307), "1", TEKST(2307), "1"}, lsVerzonden.SelectMany(Function(r) {GetField(r, 3), GetField(r, 11)}))
             For Each lsOpdracht As String In lsOpdrachten
