@@ -246,7 +246,7 @@ Partial Class MonstersAanmaken
         'MonstersAanmaken
         '
         Me.AcceptButton = Me.btnOK
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnAnnuleren
         Me.ClientSize = New System.Drawing.Size(614, 560)

@@ -7,15 +7,24 @@ Imports System.IO
 ''' </summary>
 Public Class MonstersAanmaken
 
+    ' The reference and material rows that the configuration shows and the layout lays the air
+    ' rows on (outside an NEN2991 air source): label, field, and the air row's label.
+    Private moRijenOnderLucht()() As Control = {}
+
     Private Sub MonstersAanmaken_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = frmHoofdmenu.Icon
+        ' The layout (Inspectie.btnBronMonstersAdd_Click) sizes the dialog to the top panel and the
+        ' rows down to the barcode; Mono answers 0 for the top panel's height until it is on screen.
+        Me.Height = Math.Max(Me.Height, SplitContainer1.Panel1.Height + txtBarcode.Top + txtBarcode.Height + 45)
+        moRijenOnderLucht = {New Control() {lblReferentieVM, cmbReferentieVM, lblStartTijdDebiet}, New Control() {lblMateriaal, cmbMateriaal, lblBemonsterdVolume}}.Where(Function(r) r(0).Visible AndAlso r(0).Top = r(2).Top).ToArray
         ZetVeldenVoorType()
     End Sub
 
     ''' <summary>
     ''' The code is typed only while one sample is made (no auto-numbering, or a count of 1 with
     ''' the count locked); a visual sample needs its reference sample, a material sample its
-    ''' material, and the barcode only applies with the barcode flag on.
+    ''' material, and the barcode only applies with the barcode flag on. Only an air sample shows
+    ''' its time and sampled volume.
     ''' </summary>
     Private Sub ZetVeldenVoorType()
         Dim lsType As String = cmbTypeMonster.Text.ToLower
@@ -28,6 +37,15 @@ Public Class MonstersAanmaken
         lblMateriaal.Enabled = cmbMateriaal.Enabled
         txtBarcode.Enabled = (gsFlagBarcode = "1")
         lblBarcode.Enabled = txtBarcode.Enabled
+        ' The time and sampled-volume rows belong to an air sample; the rows they lie on give way.
+        Dim lbLucht As Boolean = (lsType = "luchtmonster")
+        For Each loVeld As Control In {lblStartTijdDebiet, dtpStarttijd, dtpEindtijd, lblBemonsterdVolume, lblBemonsterdVolumeExt}
+            loVeld.Visible = lbLucht
+        Next
+        For Each loRij As Control() In moRijenOnderLucht
+            loRij(0).Visible = Not lbLucht
+            loRij(1).Visible = Not lbLucht
+        Next
     End Sub
 
     Private Sub cmbTypeMonster_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTypeMonster.SelectedIndexChanged, updownAantalAanmaken.EnabledChanged

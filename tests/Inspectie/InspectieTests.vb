@@ -285,9 +285,19 @@ Namespace TelneVioTests
                                          End Sub)
         End Sub
 
+        ''' <summary>
+        ''' A source added to a room, and a sample to it in "Monsters toevoegen" with the sample
+        ''' configuration: auto-numbering turned off in Configuratie, the type chosen (an air sample
+        ''' shows its time and volume rows where the material row was) and the code typed.
+        ''' </summary>
         <Fact>
         Public Sub SourceWithSampleIsAdded()
             Dim lsAsb As String = MaakProject("BRON1")
+            WhenShown(Of Configuratie)(Sub(c)
+                                           c.chkMonsterInvoerAutoNrActief.Checked = False
+                                           c.btnOK.PerformClick()
+                                       End Sub)
+            ProgramBase.Kies(Hoofdmenu(), "mnConfigConfiguratie")
             Bewerk(lsAsb, Sub(f)
                               Kies(f, "N2R1")
                               Beantwoord("Kit")
@@ -298,8 +308,24 @@ Namespace TelneVioTests
                               Assert.True(f.btnOpslaan.Enabled)
                               f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
                               Application.DoEvents()
-                              Beantwoord("")
+                              ' The buttons, and the rows by their labels from the top, shown inside the dialog: for
+                              ' the first type and for an air sample.
+                              Dim lsGezien As New List(Of String)
+                              WhenShown(Of MonstersAanmaken)(Sub(d)
+                                                                 Dim lBinnen As Func(Of Control, Boolean) = Function(c) c.Visible AndAlso d.ClientRectangle.Contains(d.RectangleToClient(c.RectangleToScreen(c.ClientRectangle)))
+                                                                 Dim lRijen As Func(Of String) = Function() String.Join("|", d.SplitContainer1.Panel2.Controls.OfType(Of Label).Where(Function(l) lBinnen(l) AndAlso l.Text <> "").OrderBy(Function(l) l.Top).Select(Function(l) l.Text))
+                                                                 lsGezien.Add(String.Join("|", {d.btnOK, d.btnAnnuleren}.Where(lBinnen).Select(Function(b) b.Text)))
+                                                                 lsGezien.Add(d.cmbTypeMonster.Text & ": " & lRijen())
+                                                                 d.cmbTypeMonster.SelectedItem = "Luchtmonster"
+                                                                 lsGezien.Add(d.cmbTypeMonster.Text & ": " & lRijen())
+                                                                 If d.txtNaamMonster.Enabled Then d.txtNaamMonster.Text = "L-01"
+                                                                 d.btnOK.PerformClick()
+                                                                 If d.Visible Then d.Close()
+                                                             End Sub)
                               f.btnBronMonstersAdd.PerformClick()
+                              Assert.Equal({"OK|Annuleren",
+                                            "Materiaalmonster: Aantal aanmaken:|Type monster:|Monstercode:|Referentiemonster:|Materiaal:|Barcode:",
+                                            "Luchtmonster: Aantal aanmaken:|Type monster:|Monstercode:|Starttijd / debiet:|Bemonsterd volume:|Barcode:"}, lsGezien)
                               Assert.Equal(1, f.dgvBronMonsters.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
                               f.btnOpslaan.PerformClick()
                               Assert.False(f.btnOpslaan.Enabled)
@@ -308,8 +334,7 @@ Namespace TelneVioTests
             Dim lsRegels() As String = File.ReadAllLines(lsAsb)
             Dim lsBron As String = lsRegels.Single(Function(r) r.StartsWith("2|Kit|"))
             Dim lsMonster As String = lsRegels.Single(Function(r) r.StartsWith("14|" & GetField(lsBron, 38) & "|"))
-            Assert.Equal("1", GetField(lsMonster, 3))
-            Assert.NotEqual("", GetField(lsMonster, 4))
+            Assert.Equal({"2", "L-01"}, {GetField(lsMonster, 3), GetField(lsMonster, 4)})
         End Sub
 
         ''' <summary>
