@@ -415,6 +415,7 @@ Partial Public Class Hoofdmenu
         SearchWindowCheckAndClose()
         Dim lvForm As New SelectProjectKoppelEigenDatabase
         lvForm.ShowDialog()
+        lvForm.Dispose()
     End Sub
 
     ''' <summary>

@@ -14,6 +14,7 @@ Partial Public Class Hoofdmenu
         With frm
             .ShowDialog()
             gbNietReageren = False
+            .Dispose()
         End With
     End Sub
 

@@ -47,7 +47,7 @@ Partial Public Class Hoofdmenu
       sNewProjectName = gsyriLinrProjectName
       sNewProjectName = Trim(sNewProjectName)
     Else
-      Dim WindowNieuwProject As New InputbNewProject
+      Using WindowNieuwProject As New InputbNewProject
       With WindowNieuwProject
         .Text = TEKST(111)        'Nieuw Project
         .txtNaamproject.Text = ""
@@ -142,6 +142,7 @@ Partial Public Class Hoofdmenu
           End If
         Loop
       End With
+      End Using
     End If
 
     ' Globals are cleared first, because the project values set below would otherwise be wiped.

@@ -714,7 +714,7 @@ Afronden:
             .ShowDialog()
         End With
         If gsWizardAnswerSub = "ANNULEREN" Then
-            frmKMod = Nothing
+            frmKMod.Dispose()
             Exit Sub
         End If
         Dim cnKIS As New OleDbConnection
@@ -844,7 +844,7 @@ Afronden:
             dataadap.Dispose()
         End SyncLock  'threadsave
         Cursor.Current = Cursors.Default : Application.DoEvents()
-        frmKMod = Nothing
+        frmKMod.Dispose()
         If lbReload = True Then
             LoadDbKIS(gsKISDatabase, "", lerr)
         End If
@@ -1011,7 +1011,7 @@ Afronden:
             gbNietReageren = False
         End With
         If gsWizardAnswerSub = "ANNULEREN" Then
-            frmKMod = Nothing
+            frmKMod.Dispose()
             Exit Sub
         End If
 
@@ -1135,7 +1135,7 @@ Afronden:
             dataadap.Dispose()
         End SyncLock  'thread safe
         Cursor.Current = Cursors.Default : Application.DoEvents()
-        frmKMod = Nothing
+        frmKMod.Dispose()
 
     End Sub
 

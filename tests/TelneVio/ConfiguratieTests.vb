@@ -72,16 +72,22 @@ Namespace TelneVioTests
 
         ''' <summary>
         ''' The client register opens from the configuration; clients added there are listed, and
-        ''' the one chosen is selected when it opens again.
+        ''' the one chosen is selected when it opens again. A client without a name is refused
+        ''' with a message over the dialog; once the closed dialogs are collected, no finalizer
+        ''' lays a dialog out (under Mono, its fonts already freed, that is a fatal GDI+
+        ''' exception, which the test host's legacy exception policy keeps silent).
         ''' </summary>
         <Fact>
         Public Sub ClientsAddedInTheRegisterAreOffered()
             Dim lsKlanten() As String = Nothing, lsGekozen As String = Nothing
+            Dim liTest As Integer = Threading.Thread.CurrentThread.ManagedThreadId, liFinalizerLayouts As Integer
             WhenShown(Of Configuratie)(Sub(loConfig)
                                            loConfig.TabControl1.SelectedTab = loConfig.TabDiversen
                                            WhenShown(Of KisForm)(Sub(loKis)
                                                                      For Each lsBedrijf As String In {"Bouwbedrijf De Wit", "Sloopbedrijf Ede"}
                                                                          WhenShown(Of KisModify)(Sub(loForm)
+                                                                                                     AddHandler loForm.Layout, Sub() If Threading.Thread.CurrentThread.ManagedThreadId <> liTest Then liFinalizerLayouts += 1
+                                                                                                     loForm.btnOK.PerformClick()
                                                                                                      loForm.BedrijfTextBox.Text = lsBedrijf
                                                                                                      loForm.Correspondentie_adresTextBox.Text = "Markt 1"
                                                                                                      loForm.PlaatsTextBox.Text = "Ede"
@@ -105,7 +111,10 @@ Namespace TelneVioTests
 
             Assert.Equal({"Bouwbedrijf De Wit", "Sloopbedrijf Ede"}, lsKlanten)
             Assert.Equal("Sloopbedrijf Ede", lsGekozen)
-            Assert.Empty(Meldingen)
+            Assert.Equal({"Bedrijfsnaam moet ingevuld zijn!", "Bedrijfsnaam moet ingevuld zijn!"}, Meldingen)
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+            Assert.Equal(0, liFinalizerLayouts)
         End Sub
 
     End Class
