@@ -64,7 +64,7 @@ Partial Class LicentieInfo
         Me.OkButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.OkButton.Location = New System.Drawing.Point(430, 249)
         Me.OkButton.Name = "btnOK"
-        Me.OkButton.Size = New System.Drawing.Size(70, 25)
+        Me.OkButton.Size = New System.Drawing.Size(70, 28)
         Me.OkButton.TabIndex = 7
         Me.OkButton.Text = "OK"
         Me.OkButton.UseVisualStyleBackColor = True
@@ -129,7 +129,7 @@ Partial Class LicentieInfo
         Me.ChangeLicenseButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ChangeLicenseButton.Location = New System.Drawing.Point(250, 249)
         Me.ChangeLicenseButton.Name = "btnLicentieAanpassen"
-        Me.ChangeLicenseButton.Size = New System.Drawing.Size(167, 25)
+        Me.ChangeLicenseButton.Size = New System.Drawing.Size(167, 28)
         Me.ChangeLicenseButton.TabIndex = 6
         Me.ChangeLicenseButton.Text = "licentie aanpassen"
         Me.ChangeLicenseButton.UseVisualStyleBackColor = True

@@ -57,7 +57,7 @@ Partial Public Class LicentieInfo
         Me.btnOK.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnOK.Location = New System.Drawing.Point(430, 249)
         Me.btnOK.Name = "btnOK"
-        Me.btnOK.Size = New System.Drawing.Size(70, 25)
+        Me.btnOK.Size = New System.Drawing.Size(70, 28)
         Me.btnOK.TabIndex = 9
         Me.btnOK.Text = "OK"
         Me.btnOK.UseVisualStyleBackColor = True
@@ -113,7 +113,7 @@ Partial Public Class LicentieInfo
         Me.btnLicentieAanpassen.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnLicentieAanpassen.Location = New System.Drawing.Point(250, 249)
         Me.btnLicentieAanpassen.Name = "btnLicentieAanpassen"
-        Me.btnLicentieAanpassen.Size = New System.Drawing.Size(167, 25)
+        Me.btnLicentieAanpassen.Size = New System.Drawing.Size(167, 28)
         Me.btnLicentieAanpassen.TabIndex = 8
         Me.btnLicentieAanpassen.Text = "Licentie aanpassen"
         Me.btnLicentieAanpassen.UseVisualStyleBackColor = True
