@@ -183,10 +183,10 @@ Partial Public Class RALVORIA_General_Functions
         If Projectcode <> "" Then
             If Not lsName.StartsWith(Projectcode & StringResources.GetString(8658)) Then lsName = Projectcode & StringResources.GetString(8664) & lsName
         End If
-        ' DirProjectActual is compared and joined as given, so it must already end with a
-        ' separator.
+        ' DirProjectActual is compared ("\" and "/" alike) and joined as given, so it must already
+        ' end with a separator.
         If (lsName <> "" And lsExtension <> "") AndAlso Not IsNothing(DirProjectActual) Then
-            If lsDirFile.ToLower = DirProjectActual.ToLower Then
+            If lsDirFile.ToLower.Replace("/", "\") = DirProjectActual.ToLower.Replace("/", "\") Then
                 lsName = lsName & lsExtension
                 Return lsName
             End If

@@ -229,7 +229,8 @@ Namespace TelneVioTests
 
         ''' <summary>
         ''' A photo dropped on a room is copied into the project as &lt;project&gt;_&lt;name&gt; and shown as
-        ''' a thumbnail; saved, its 10-record names the photo, not the thumbnail.
+        ''' a thumbnail; saved, its 10-record names the photo, not the thumbnail. A photo dropped
+        ''' from the project folder itself is kept there as it is, not copied again.
         ''' </summary>
         <Fact>
         Public Sub PhotoDroppedOnARoomIsNamedAfterTheProjectAndSavedUnderThatName()
@@ -238,16 +239,20 @@ Namespace TelneVioTests
                 loBeeld.Save(lsFoto, Drawing.Imaging.ImageFormat.Jpeg)
             End Using
             Dim lsAsb As String = MaakProject("DROP1")
+            Dim lsEigen As String = Path.GetDirectoryName(lsAsb) & "/DROP1_kozijn.jpg"
+            File.Copy(lsFoto, lsEigen)
             Bewerk(lsAsb, Sub(f)
                               Kies(f, "N2R1")
                               Dim loOnDragDrop As MethodInfo = GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
-                              loOnDragDrop.Invoke(f.TabPageRuimte, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {lsFoto}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
-                              Assert.Equal(1, f.flowpanelRuimte.Controls.Count)
+                              For Each lsBestand As String In {lsFoto, lsEigen}
+                                  loOnDragDrop.Invoke(f.TabPageRuimte, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {lsBestand}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                              Next
+                              Assert.Equal(2, f.flowpanelRuimte.Controls.Count)
                               f.btnOpslaan.PerformClick()
                               f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
                           End Sub)
-            Assert.True(File.Exists(Path.GetDirectoryName(lsAsb) & "/DROP1_plafond_gym.jpg"))
-            Assert.Equal("DROP1_plafond_gym.jpg", GetField(File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("10|")), 3))
+            Assert.Equal({"DROP1_kozijn.jpg", "DROP1_plafond_gym.jpg"}, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)).OrderBy(Function(b) b))
+            Assert.Equal({"DROP1_plafond_gym.jpg", "DROP1_kozijn.jpg"}, File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("10|")).Select(Function(r) GetField(r, 3)))
         End Sub
 
         <Fact>
