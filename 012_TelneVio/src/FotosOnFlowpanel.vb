@@ -2931,7 +2931,7 @@ L0:
                                           ByVal SingleShot As Boolean) As String
         If gbMakeDataDump Then ToDump("MakeFotoCallCameraApp Start")
         Dim myresult As RALVORIA.Camera.RALVORIA_Camera_Functions.initresult_Enum
-        Dim myCamera As New RALVORIA.Camera.RALVORIA_Camera_Functions("YOUR_CAMERA_ACTIVATION_CODE", myresult)
+        Dim myCamera As New RALVORIA.Camera.RALVORIA_Camera_Functions(gsActivatieCamera, myresult)
         If gbMakeDataDump Then ToDump("MakeFotoCallCameraApp initieren gedaan")
         Dim lsReturn As String
         If myresult = RALVORIA.Camera.RALVORIA_Camera_Functions.initresult_Enum.ralvoriaInitOK Then

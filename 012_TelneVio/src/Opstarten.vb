@@ -593,6 +593,8 @@ Partial Module Opstarten
     ' De activatiecode die het programma de LAVS-koppeling (BRABEVIO) geeft bij het ophalen
     ' van een LAVS-project.
     Friend gsActivatieLAVSDownload As String = "YOUR_LAVS_LICENSE_KEY"
+    ' De activatiecode die het programma de camera (RALVORIA.Camera) geeft bij het maken van een foto.
+    Friend gsActivatieCamera As String = "YOUR_CAMERA_ACTIVATION_CODE"
     Public giNrTussentijdsOpslaan As Integer = 0
     Public gsVistaSafeLicensePath As String = ""
     Public gsFlagLicentieAanpassen As String = "0"

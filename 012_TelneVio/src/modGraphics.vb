@@ -36,7 +36,8 @@ Module modGraphics
         Dim height As Integer = 0
         width = Convert.ToInt32(pars(0))
         height = Convert.ToInt32(pars(1))
-        Dim image As Bitmap = New Bitmap(PhotoFile)
+        Dim fsPhoto As New System.IO.FileStream(PhotoFile, IO.FileMode.Open, IO.FileAccess.Read)
+        Dim image As Bitmap = New Bitmap(fsPhoto)
         Dim newImage As New Bitmap(width, height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         Dim go As Graphics = Graphics.FromImage(newImage)
         go.DrawImage(image, 0, 0, width, height)
@@ -44,9 +45,9 @@ Module modGraphics
         Dim fs As New System.IO.FileStream(NewFile, IO.FileMode.Create)
         newImage.Save(fs, Imaging.ImageFormat.Jpeg)
         fs.Close()
-        ' New Bitmap(file) keeps the file locked until it is disposed, so this must come before
-        ' the Delete.
+        ' The bitmap keeps its file open until it is disposed, so this must come before the Delete.
         image.Dispose()
+        fsPhoto.Close()
         If RemoveOriginal Then
             System.IO.File.Delete(PhotoFile)
         End If

@@ -1,5 +1,6 @@
 // Stand-in for the AForge.NET camera library (AForge.Video.DirectShow), whose DirectShow device
-// enumeration exists only on Windows. There is no camera device here: every device list is empty.
+// enumeration exists only on Windows. It lists one video input device, the stand-in camera of
+// stubs/Camera_NET (which takes the pictures); other categories have no device.
 using System;
 using System.Collections;
 
@@ -16,6 +17,7 @@ namespace AForge.Video.DirectShow
     {
         public FilterInfoCollection(Guid category)
         {
+            if (category == FilterCategory.VideoInputDevice) InnerList.Add("Stand-in camera");
         }
     }
 }

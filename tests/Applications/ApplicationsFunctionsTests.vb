@@ -171,8 +171,8 @@ Namespace Applications
         End Sub
 
         <Fact>
-        Public Sub CameraCheckFindsNone()
-            Assert.False(Activated().IsCameraAvailable())
+        Public Sub CameraCheckFindsTheCamera()
+            Assert.True(Activated().IsCameraAvailable())
         End Sub
 
         <Fact>

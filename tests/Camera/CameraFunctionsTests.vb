@@ -26,15 +26,6 @@ Namespace Camera
         End Function
 
         <Fact>
-        Public Sub WithoutACameraDeviceNoPhotoIsTaken()
-            Dim lCamera As RALVORIA_Camera_Functions = Activated()
-            lCamera.PhotoFilePath = msTemp
-            lCamera.PhotoFileName = "P1_PHOTO_3.jpg"
-            Assert.Equal("NODEVICE", lCamera.ShowCamera())
-            Assert.Empty(Directory.GetFiles(msTemp))
-        End Sub
-
-        <Fact>
         Public Sub PicturesAreTakenOverUnderTheNamesTheProgramLooksFor()
             Dim lCamera As RALVORIA_Camera_Functions = Activated()
             lCamera.PhotoFilePath = msTemp & "Project" & Path.DirectorySeparatorChar

@@ -17,7 +17,7 @@ Namespace TelneVioTests
         Inherits ProgramBase
 
         Private ReadOnly moFouten As New List(Of Exception)
-        Private ReadOnly msActivaties() As String = {gsActivatieLaboratoriumConfiguratie, gsActivatieLaboratoriumOpdracht}
+        Private ReadOnly msActivaties() As String = {gsActivatieLaboratoriumConfiguratie, gsActivatieLaboratoriumOpdracht, gsActivatieCamera}
 
         Public Sub New()
             AddHandler Application.ThreadException, AddressOf Fout
@@ -27,6 +27,7 @@ Namespace TelneVioTests
             RemoveHandler Application.ThreadException, AddressOf Fout
             gsActivatieLaboratoriumConfiguratie = msActivaties(0)
             gsActivatieLaboratoriumOpdracht = msActivaties(1)
+            gsActivatieCamera = msActivaties(2)
             MyBase.Dispose()
         End Sub
 
@@ -253,6 +254,42 @@ Namespace TelneVioTests
                           End Sub)
             Assert.Equal({"DROP1_kozijn.jpg", "DROP1_plafond_gym.jpg"}, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)).OrderBy(Function(b) b))
             Assert.Equal({"DROP1_plafond_gym.jpg", "DROP1_kozijn.jpg"}, File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("10|")).Select(Function(r) GetField(r, 3)))
+        End Sub
+
+        ''' <summary>
+        ''' Behind the camera library's code (the test passes it), with Opslagformaat "640,480" in
+        ''' Velsavia.ini: a room photo taken in the camera window is a 640x480 photo in the project
+        ''' folder, and its 10-record names it.
+        ''' </summary>
+        <Fact>
+        Public Sub CameraPhotoIsStoredInTheOpslagformaat()
+            gsActivatieCamera = "RALVORIA-CAMERA-6N4B-R8F1-Z2L5"
+            Dim loIni As New RALVORIA.General.iniFile(gsDirConfig & "Velsavia.ini")
+            loIni.WriteString("FotoFiles", "Opslagformaat", "640,480")
+            ReadIni("")
+            Dim lsAsb As String = MaakProject("CAM1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1")
+                              Dim loTimer As New Timer With {.Interval = 150}
+                              AddHandler loTimer.Tick, Sub()
+                                                           Dim loCamera As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(c) c.Text.StartsWith("Camera - "))
+                                                           If IsNothing(loCamera) Then Exit Sub
+                                                           loTimer.Dispose()
+                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
+                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Gereed").PerformClick()
+                                                       End Sub
+                              loTimer.Start()
+                              f.btnRuimteMaakFoto.PerformClick()
+                              Assert.Equal(1, f.flowpanelRuimte.Controls.Count)
+                              f.btnOpslaan.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Dim lsFoto As String = GetField(File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("10|")), 3)
+            Assert.Equal("CAM1_PHOTO_1.jpg", lsFoto)
+            Assert.Equal({lsFoto}, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)))
+            Using loFoto As Drawing.Image = Drawing.Image.FromFile(Path.GetDirectoryName(lsAsb) & "/" & lsFoto)
+                Assert.Equal(New Drawing.Size(640, 480), loFoto.Size)
+            End Using
         End Sub
 
         <Fact>
