@@ -420,6 +420,7 @@ Partial Public Class Hoofdmenu
         SearchWindowCheckAndClose()
         Dim lvForm As New SelectProjectKoppelEigenDatabase
         lvForm.ShowDialog()
+        lvForm.Dispose()
     End Sub
 
     ''' <summary>
