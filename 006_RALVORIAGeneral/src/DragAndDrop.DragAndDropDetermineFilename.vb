@@ -183,10 +183,12 @@ Partial Public Class RALVORIA_General_Functions
         If Projectcode <> "" Then
             If Not lsName.StartsWith(Projectcode & StringResources.GetString(8658)) Then lsName = Projectcode & StringResources.GetString(8664) & lsName
         End If
-        ' DirProjectActual is compared ("\" and "/" alike) and joined as given, so it must already
-        ' end with a separator.
+        ' The file's folder and DirProjectActual are compared as full paths ("\" and "/" alike, a
+        ' relative folder taken from the current folder, as the file calls take it), so a file
+        ' dropped from the project folder itself is kept. DirProjectActual is joined as given, so
+        ' it must already end with a separator.
         If (lsName <> "" And lsExtension <> "") AndAlso Not IsNothing(DirProjectActual) Then
-            If lsDirFile.ToLower.Replace("/", "\") = DirProjectActual.ToLower.Replace("/", "\") Then
+            If Path.GetFullPath(lsDirFile.Replace("\", "/")).ToLower = Path.GetFullPath(DirProjectActual.Replace("\", "/")).ToLower Then
                 lsName = lsName & lsExtension
                 Return lsName
             End If

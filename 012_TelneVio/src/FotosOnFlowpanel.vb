@@ -665,8 +665,9 @@ Module FotosOnFlowpanel
                                                 lbIsNotitieResearchPhoto)
         Else
             ' With a target size set, the camera writes under a name with "_PHOTOTEMP_" in place
-            ' of "_PHOTO_". CopyAndResize then writes the scaled copy under the real name, which
-            ' is the name the record stores.
+            ' of "_PHOTO_", extra shots of the session numbered "_0001" and up after it.
+            ' CopyAndResize writes each scaled copy under its real name, which the loop below
+            ' finds and records, and deletes the temporary file.
             Dim lsFileNaamTemp As String = lsFileName
             Dim lsFileNaamEchtePhoto As String = lsFileName
             lsFileNaamTemp = lsFileNaamEchtePhoto.Replace("_PHOTO_", "_PHOTOTEMP_")
@@ -675,7 +676,13 @@ Module FotosOnFlowpanel
                                                 Form, _
                                                 TEKST(3601), _
                                                 lbIsNotitieResearchPhoto)
-            modGraphics.CopyAndResize(gsDirProjectAktueel & lsFileNaamTemp, gsDirProjectAktueel & lsFileNaamEchtePhoto, True)
+            Dim liShot As Integer = 0
+            Do
+                modGraphics.CopyAndResize(gsDirProjectAktueel & lsFileNaamTemp, gsDirProjectAktueel & lsFileNaamEchtePhoto, True)
+                liShot = liShot + 1
+                lsFileNaamEchtePhoto = lsFileName.Substring(0, lsFileName.Length - 4) & "_" & Format(liShot, "0000") & ".jpg"
+                lsFileNaamTemp = lsFileNaamEchtePhoto.Replace("_PHOTO_", "_PHOTOTEMP_")
+            Loop While File.Exists(gsDirProjectAktueel & lsFileNaamTemp)
 
         End If
 

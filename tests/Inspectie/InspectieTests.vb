@@ -231,7 +231,8 @@ Namespace TelneVioTests
         ''' <summary>
         ''' A photo dropped on a room is copied into the project as &lt;project&gt;_&lt;name&gt; and shown as
         ''' a thumbnail; saved, its 10-record names the photo, not the thumbnail. A photo dropped
-        ''' from the project folder itself is kept there as it is, not copied again.
+        ''' from the project folder itself (its full path, as a file manager hands it, with the
+        ''' sample configuration's relative project folder) is kept there as it is, not copied again.
         ''' </summary>
         <Fact>
         Public Sub PhotoDroppedOnARoomIsNamedAfterTheProjectAndSavedUnderThatName()
@@ -240,7 +241,7 @@ Namespace TelneVioTests
                 loBeeld.Save(lsFoto, Drawing.Imaging.ImageFormat.Jpeg)
             End Using
             Dim lsAsb As String = MaakProject("DROP1")
-            Dim lsEigen As String = Path.GetDirectoryName(lsAsb) & "/DROP1_kozijn.jpg"
+            Dim lsEigen As String = msRoot & "projecten/DROP1/DROP1_kozijn.jpg"
             File.Copy(lsFoto, lsEigen)
             Bewerk(lsAsb, Sub(f)
                               Kies(f, "N2R1")
@@ -258,8 +259,8 @@ Namespace TelneVioTests
 
         ''' <summary>
         ''' Behind the camera library's code (the test passes it), with Opslagformaat "640,480" in
-        ''' Velsavia.ini: a room photo taken in the camera window is a 640x480 photo in the project
-        ''' folder, and its 10-record names it.
+        ''' Velsavia.ini: two room photos taken in one session of the camera window are 640x480
+        ''' photos in the project folder, each named by its 10-record, and no temporary file stays.
         ''' </summary>
         <Fact>
         Public Sub CameraPhotoIsStoredInTheOpslagformaat()
@@ -276,20 +277,23 @@ Namespace TelneVioTests
                                                            If IsNothing(loCamera) Then Exit Sub
                                                            loTimer.Dispose()
                                                            loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
+                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
                                                            loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Gereed").PerformClick()
                                                        End Sub
                               loTimer.Start()
                               f.btnRuimteMaakFoto.PerformClick()
-                              Assert.Equal(1, f.flowpanelRuimte.Controls.Count)
+                              Assert.Equal(2, f.flowpanelRuimte.Controls.Count)
                               f.btnOpslaan.PerformClick()
                               f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
                           End Sub)
-            Dim lsFoto As String = GetField(File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("10|")), 3)
-            Assert.Equal("CAM1_PHOTO_1.jpg", lsFoto)
-            Assert.Equal({lsFoto}, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)))
-            Using loFoto As Drawing.Image = Drawing.Image.FromFile(Path.GetDirectoryName(lsAsb) & "/" & lsFoto)
-                Assert.Equal(New Drawing.Size(640, 480), loFoto.Size)
-            End Using
+            Dim lsFotos() As String = File.ReadAllLines(lsAsb).Where(Function(r) r.StartsWith("10|")).Select(Function(r) GetField(r, 3)).ToArray
+            Assert.Equal({"CAM1_PHOTO_1.jpg", "CAM1_PHOTO_1_0001.jpg"}, lsFotos)
+            Assert.Equal(lsFotos, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)).OrderBy(Function(b) b))
+            For Each lsFoto As String In lsFotos
+                Using loFoto As Drawing.Image = Drawing.Image.FromFile(Path.GetDirectoryName(lsAsb) & "/" & lsFoto)
+                    Assert.Equal(New Drawing.Size(640, 480), loFoto.Size)
+                End Using
+            Next
         End Sub
 
         <Fact>
