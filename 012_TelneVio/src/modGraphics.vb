@@ -41,14 +41,17 @@ Module modGraphics
         Dim newImage As New Bitmap(width, height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         Dim go As Graphics = Graphics.FromImage(newImage)
         go.DrawImage(image, 0, 0, width, height)
+        ' The bitmap keeps its file open until it is disposed, so this must come before NewFile,
+        ' which may be PhotoFile itself (a photo scaled in place), is written or PhotoFile deleted.
+        image.Dispose()
+        fsPhoto.Close()
         ' Saved through a file stream, which takes the program's "\" path as the other file calls do.
         Dim fs As New System.IO.FileStream(NewFile, IO.FileMode.Create)
         newImage.Save(fs, Imaging.ImageFormat.Jpeg)
         fs.Close()
-        ' The bitmap keeps its file open until it is disposed, so this must come before the Delete.
-        image.Dispose()
-        fsPhoto.Close()
-        If RemoveOriginal Then
+        ' The original goes only when it is another file than NewFile, both compared as full paths
+        ' ("\" and "/" alike, as the file calls take them).
+        If RemoveOriginal AndAlso IO.Path.GetFullPath(PhotoFile.Replace("\", "/")).ToLower <> IO.Path.GetFullPath(NewFile.Replace("\", "/")).ToLower Then
             System.IO.File.Delete(PhotoFile)
         End If
     End Sub

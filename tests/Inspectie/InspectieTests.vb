@@ -271,16 +271,7 @@ Namespace TelneVioTests
             Dim lsAsb As String = MaakProject("CAM1")
             Bewerk(lsAsb, Sub(f)
                               Kies(f, "N2R1")
-                              Dim loTimer As New Timer With {.Interval = 150}
-                              AddHandler loTimer.Tick, Sub()
-                                                           Dim loCamera As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(c) c.Text.StartsWith("Camera - "))
-                                                           If IsNothing(loCamera) Then Exit Sub
-                                                           loTimer.Dispose()
-                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
-                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
-                                                           loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Gereed").PerformClick()
-                                                       End Sub
-                              loTimer.Start()
+                              Fotografeer(2)
                               f.btnRuimteMaakFoto.PerformClick()
                               Assert.Equal(2, f.flowpanelRuimte.Controls.Count)
                               f.btnOpslaan.PerformClick()
@@ -294,6 +285,41 @@ Namespace TelneVioTests
                     Assert.Equal(New Drawing.Size(640, 480), loFoto.Size)
                 End Using
             Next
+        End Sub
+
+        ''' <summary>
+        ''' The same for a sample, from its details ("Foto"): the shot, whose name holds no _PHOTO_, is
+        ''' one 640x480 photo in the project folder, listed in the details with its 18-record.
+        ''' </summary>
+        <Fact>
+        Public Sub CameraPhotoOfASampleIsStoredInTheOpslagformaat()
+            gsActivatieCamera = "RALVORIA-CAMERA-6N4B-R8F1-Z2L5"
+            Dim loIni As New RALVORIA.General.iniFile(gsDirConfig & "Velsavia.ini")
+            loIni.WriteString("FotoFiles", "Opslagformaat", "640,480")
+            ReadIni("")
+            Dim lsAsb As String = MaakProject("CAM2")
+            Dim lsGelijst() As String = Nothing
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2R1B2")
+                              f.tabBronnenSub.SelectedTab = f.tabpageBronMonsters
+                              Application.DoEvents()
+                              Beantwoord("")
+                              f.btnBronMonstersAdd.PerformClick()
+                              WhenShown(Of MonstersExtraInfoClass)(Sub(d)
+                                                                       Fotografeer(1)
+                                                                       d.btnMaakFoto.PerformClick()
+                                                                       lsGelijst = d.lstMonsterFotos.Items.Cast(Of String).ToArray
+                                                                       d.Close()
+                                                                   End Sub)
+                              GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgvBronMonsters, {New DataGridViewCellEventArgs(f.ButtonMeerInfo.Index, 0)})
+                              f.btnOpslaan.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.Equal({"18|1|CAM2_PHOTOMONSTER_1.jpg|Monster 1|0|1||NEW|"}, lsGelijst)
+            Assert.Equal({"CAM2_PHOTOMONSTER_1.jpg"}, Directory.GetFiles(Path.GetDirectoryName(lsAsb), "*.jpg").Select(Function(b) Path.GetFileName(b)))
+            Using loFoto As Drawing.Image = Drawing.Image.FromFile(Path.GetDirectoryName(lsAsb) & "/CAM2_PHOTOMONSTER_1.jpg")
+                Assert.Equal(New Drawing.Size(640, 480), loFoto.Size)
+            End Using
         End Sub
 
         <Fact>
@@ -753,6 +779,21 @@ Namespace TelneVioTests
                                          Else
                                              loForm.DialogResult = DialogResult.OK
                                          End If
+                                     End Sub
+            loTimer.Start()
+        End Sub
+
+        ''' <summary>Takes liOpnamen shots in the camera window that opens next, then "Gereed".</summary>
+        Private Shared Sub Fotografeer(ByVal liOpnamen As Integer)
+            Dim loTimer As New Timer With {.Interval = 150}
+            AddHandler loTimer.Tick, Sub()
+                                         Dim loCamera As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(c) c.Text.StartsWith("Camera - "))
+                                         If IsNothing(loCamera) Then Exit Sub
+                                         loTimer.Dispose()
+                                         For liOpname As Integer = 1 To liOpnamen
+                                             loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Foto maken").PerformClick()
+                                         Next
+                                         loCamera.Controls.OfType(Of Button).Single(Function(b) b.Text = "Gereed").PerformClick()
                                      End Sub
             loTimer.Start()
         End Sub
