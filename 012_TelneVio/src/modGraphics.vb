@@ -49,9 +49,9 @@ Module modGraphics
         Dim fs As New System.IO.FileStream(NewFile, IO.FileMode.Create)
         newImage.Save(fs, Imaging.ImageFormat.Jpeg)
         fs.Close()
-        ' The original goes only when it is another file than NewFile, both compared as full paths
-        ' ("\" and "/" alike, as the file calls take them).
-        If RemoveOriginal AndAlso IO.Path.GetFullPath(PhotoFile.Replace("\", "/")).ToLower <> IO.Path.GetFullPath(NewFile.Replace("\", "/")).ToLower Then
+        ' The original goes only when it is another file than NewFile (the caller builds both
+        ' names alike, from the project folder).
+        If RemoveOriginal AndAlso PhotoFile <> NewFile Then
             System.IO.File.Delete(PhotoFile)
         End If
     End Sub
