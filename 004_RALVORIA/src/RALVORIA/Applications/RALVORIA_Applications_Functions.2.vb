@@ -57,9 +57,9 @@ Partial Public Class RALVORIA_Applications_Functions
 
             End Try
             URL = URL & ConfigStrings.StringTable.GetString(1344) & Info & ConfigStrings.StringTable.GetString(1366)
-            URL = URL & ConfigStrings.StringTable.GetString(1372) & Title & ConfigStrings.StringTable.GetString(1396)
+            URL = URL & ConfigStrings.StringTable.GetString(1372) & Uri.EscapeDataString(If(Title, "")) & ConfigStrings.StringTable.GetString(1396)
             ' A Nothing Remarks throws here, so the whole entry is skipped.
-            URL = URL & ConfigStrings.StringTable.GetString(1402) & Remarks.Replace(ConfigStrings.StringTable.GetString(1430), ConfigStrings.StringTable.GetString(1442))
+            URL = URL & ConfigStrings.StringTable.GetString(1402) & Uri.EscapeDataString(Remarks.Replace(ConfigStrings.StringTable.GetString(1430), ConfigStrings.StringTable.GetString(1442)))
 
             WB = New System.Windows.Forms.WebBrowser
             Try
@@ -72,6 +72,7 @@ Partial Public Class RALVORIA_Applications_Functions
 
             End Try
             Try
+                WB.Dispose()
                 WB = Nothing
             Catch ex As Exception
 
