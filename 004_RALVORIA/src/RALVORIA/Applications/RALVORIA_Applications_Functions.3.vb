@@ -215,19 +215,19 @@ Namespace RALVORIA.Applications
                     Dim FunctionLevel_Name As String = ""
                     Dim FunctionLevel_ID As String = ""
 
-                    ' Each right starts as "FB". An XML value of exactly "FB" turns it into "R",
-                    ' and any other value, including empty or missing, leaves "FB". For example,
-                    ' Scoping="FB" in the XML gives Scoping="R" here.
-                    Dim ConfigurationManager As String = "FB"
-                    Dim ProgressControl As String = "FB"
-                    Dim BusinessReports As String = "FB"
-                    Dim Scoping As String = "FB"
-                    Dim Inspector As String = "FB"
-                    Dim SeniorInspector As String = "FB"
-                    Dim Workload As String = "FB"
-                    Dim AKI As String = "FB"
+                    ' Each right starts as "R". An XML value of exactly "FB" turns it into "FB",
+                    ' and any other value, including empty or missing, leaves "R". For example,
+                    ' Scoping="FB" in the XML gives Scoping="FB" here.
+                    Dim ConfigurationManager As String = "R"
+                    Dim ProgressControl As String = "R"
+                    Dim BusinessReports As String = "R"
+                    Dim Scoping As String = "R"
+                    Dim Inspector As String = "R"
+                    Dim SeniorInspector As String = "R"
+                    Dim Workload As String = "R"
+                    Dim AKI As String = "R"
                     ' One Try covers all reads of the row. If a read throws midway, the remaining
-                    ' rights stay "FB", yet the row is still stored when the name was already
+                    ' rights stay "R", yet the row is still stored when the name was already
                     ' read.
                     Try
                         FunctionLevel_Name = Activation.AppState.DataFieldReader.GetDataField("Name", r)
@@ -235,35 +235,35 @@ Namespace RALVORIA.Applications
 
                         tString = Activation.AppState.DataFieldReader.GetDataField("ConfigurationManager", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            ConfigurationManager = "R"
+                            ConfigurationManager = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("ProgressControl", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            ProgressControl = "R"
+                            ProgressControl = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("BusinessReports", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            BusinessReports = "R"
+                            BusinessReports = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("Scoping", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            Scoping = "R"
+                            Scoping = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("Workload", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            Workload = "R"
+                            Workload = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("Inspector", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            Inspector = "R"
+                            Inspector = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("SeniorInspector", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            SeniorInspector = "R"
+                            SeniorInspector = "FB"
                         End If
                         tString = Activation.AppState.DataFieldReader.GetDataField("Aki", r)
                         If Not IsNothing(tString) AndAlso tString = "FB" Then
-                            AKI = "R"
+                            AKI = "FB"
                         End If
                     Catch ex As Exception
 
@@ -667,10 +667,10 @@ Namespace RALVORIA.Applications
                             For Each r2 In tDataTable5.Rows
                                 Try
                                     tString = Activation.AppState.DataFieldReader.GetDataField("UserLogin", r2)
-                                    ' The table's UserLogin is trimmed and lowered but the user's
-                                    ' IDDatabaseConnection value is compared as read. So "anna" in
-                                    ' the table matches "anna" on the user but not "Anna".
-                                    If tString <> "" AndAlso tString.Trim.ToLower = tIDDatabaseConnection Then
+                                    ' The table's UserLogin and the user's login are both trimmed
+                                    ' and lowered. So "anna" in the table matches "anna" or "Anna"
+                                    ' on the user.
+                                    If tString <> "" AndAlso tString.Trim.ToLower = tLogin.Trim.ToLower Then
                                         'Check if the connection is used
                                         tString = Activation.AppState.DataFieldReader.GetDataField("IDDatabaseConnection", r2)
                                         If tString <> "" Then
