@@ -129,6 +129,7 @@ Partial Public Class RALVORIA_Applications_Functions
             FileClose(77)
             File.Delete(DirConfig + "\Test.ini")
         Catch ex As Exception
+            FileClose(77)
             MessageBox.Show(AppState.DataFieldReader.SetText(19, AppState.DefaultTexts(19), AppState.CurrentLanguage) + vbCrLf + "DirConfig = " + DirConfig, AppState.AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End Try
