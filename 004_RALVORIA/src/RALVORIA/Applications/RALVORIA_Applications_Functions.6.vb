@@ -164,9 +164,9 @@ Afsluiten:
             Dim Zoeknaam As String = lsFile
             If Zoeknaam.LastIndexOf("_THUMB") = -1 Then Return False
             lsExtensie = Zoeknaam.Substring(Zoeknaam.LastIndexOf(".") + 1)
-            Zoeknaam = Zoeknaam.Substring(0, Zoeknaam.LastIndexOf("_TH") + 1)
+            Zoeknaam = Zoeknaam.Substring(0, Zoeknaam.LastIndexOf("_THUMB") + 6)
             If Zoeknaam.ToLower.EndsWith("_thumb") Then
-                lsBasisnaam = Zoeknaam.Substring(0, Zoeknaam.Length - 7)
+                lsBasisnaam = Zoeknaam.Substring(0, Zoeknaam.Length - 6)
                 Return True
             Else
                 Return False
@@ -207,6 +207,7 @@ Afsluiten:
             If File.Exists(lsFotonaamThumb) = False Then
                 Try
                     Dim loImage As Image = Image.FromFile(lsFile)
+                    Try
                     Dim ratio As Double = 1
                     Dim lwImage As Integer = loImage.Width
                     Dim lhImage As Integer = loImage.Height
@@ -220,7 +221,7 @@ Afsluiten:
                             ratio = lwImage / liThumbSize
                             lhThumb = lhImage / ratio
                             lwThumb = lwImage / ratio
-                        ElseIf lhImage > lwImage Then
+                        Else
                             ratio = lhImage / liThumbSize
                             lhThumb = lhImage / ratio
                             lwThumb = lwImage / ratio
@@ -232,6 +233,9 @@ Afsluiten:
                     loResized.Dispose()
                     loImage = Nothing
                     loResized = Nothing
+                    Finally
+                        If loImage IsNot Nothing Then loImage.Dispose()
+                    End Try
                 Catch ex As Exception
                     ' Als de transformatie mislukt, kan er een toevallige gelijktijdigheid zijn, dit negeren.
                 End Try
