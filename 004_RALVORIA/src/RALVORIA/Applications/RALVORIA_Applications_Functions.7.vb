@@ -364,33 +364,39 @@ Public Class HMergedCell : Inherits DataGridViewTextBoxCell
 
             Dim columnDisp As Integer = ColumnIndex - _leftColumn
 
-            Dim borderPen As New Pen(Brushes.Black)
+            Using borderPen As New Pen(Brushes.Black)
 
             ' Draw the entire cell from scratch. 
-            graphics.FillRectangle( _
-                New SolidBrush(SystemColors.ControlLightLight), cellBounds)
+            Using fillBrush As New SolidBrush(SystemColors.ControlLightLight)
+                graphics.FillRectangle( _
+                    fillBrush, cellBounds)
+            End Using
             ' Draw a line separating the message cells from one 
             ' another. 
-            graphics.DrawLine( _
-                New Pen(New SolidBrush(SystemColors.ControlDark)), _
-                 cellBounds.Left, cellBounds.Bottom - 1, _
-                cellBounds.Right, cellBounds.Bottom - 1)
+            Using linePen As New Pen(SystemColors.ControlDark)
+                graphics.DrawLine( _
+                    linePen, _
+                     cellBounds.Left, cellBounds.Bottom - 1, _
+                    cellBounds.Right, cellBounds.Bottom - 1)
+            End Using
 
             ' If this cell is the last cell in the merged series, 
             ' then draw a line separating this set of merged cells 
             ' from the next set. 
             If ColumnIndex = _rightColumn Then
                 ' Right is exclusive, so the last pixel column inside the cell is Right - 1.
-                graphics.DrawLine( _
-                    New Pen(New SolidBrush(SystemColors.ControlDark)), _
-                     cellBounds.Right - 1, cellBounds.Top, _
-                    cellBounds.Right - 1, cellBounds.Bottom)
+                Using edgePen As New Pen(SystemColors.ControlDark)
+                    graphics.DrawLine( _
+                        edgePen, _
+                         cellBounds.Right - 1, cellBounds.Top, _
+                        cellBounds.Right - 1, cellBounds.Bottom)
+                End Using
             End If
 
             ' The text will be aligned with the top-left corner 
             ' of the first cell in the series. 
             Dim alignmentArea As RectangleF = RectangleF.Empty
-            Dim format As New StringFormat()
+            Using format As New StringFormat()
             format.Alignment = StringAlignment.Near
             format.LineAlignment = StringAlignment.Near
             ' Text longer than the merged width ends in an ellipsis.
@@ -430,14 +436,19 @@ Public Class HMergedCell : Inherits DataGridViewTextBoxCell
                                             cellBounds.Top + 2, _
                                             mergedCellWidth, cellBounds.Height)
 
-            ' Text comes only from the cell just before RightColumn. A series whose left edge is
-            ' at or past x = 0 shows no text.
-            If alignmentArea.X > 0 AndAlso ColumnIndex = _rightColumn - 1 Then
+            ' Each cell of the series draws the text at the series origin, clipped to its own
+            ' bounds, so together the cells show it across the merged range.
+            If ColumnIndex >= _leftColumn AndAlso ColumnIndex <= _rightColumn Then
+                Dim state As System.Drawing.Drawing2D.GraphicsState = graphics.Save()
+                graphics.SetClip(cellBounds, System.Drawing.Drawing2D.CombineMode.Intersect)
 
                 ' Draw the text of the first cell. 
                 graphics.DrawString( _
                     first, _font, _brush, alignmentArea, format)
+                graphics.Restore(state)
             End If
+            End Using
+            End Using
 
         Catch exc As Exception
 
