@@ -144,6 +144,7 @@ Partial Public Class RALVORIA_Applications_Functions
                         Dim resized As Bitmap = New Bitmap(CType(bimgTmp, Image), bimgTmp.Width, bimgTmp.Height)
                         pb.Width = bimgTmp.Width
                         pb.Height = bimgTmp.Height
+                        bimgTmp.Dispose()
                         pb.BackgroundImageLayout = ImageLayout.Stretch
                         pb.BackgroundImage = resized
                         pb.Left = 23
@@ -199,6 +200,7 @@ Partial Public Class RALVORIA_Applications_Functions
             MsgBox(reason.Message)
         End Try
         AppState.CurrentSplashForm.Hide()
+        AppState.CurrentSplashForm.Dispose()
         ' Clearing the reference makes later progress and hide calls return without doing
         ' anything.
         AppState.CurrentSplashForm = Nothing
