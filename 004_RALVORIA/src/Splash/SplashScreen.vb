@@ -9,8 +9,8 @@ Friend NotInheritable Class SplashScreen
         Else
             ProgressLabel.Text = [text]
             ProgressLabel.Update()
+            ProgressLabel.Visible = True
         End If
-        ProgressLabel.Visible = True
     End Sub
 
     Public Delegate Sub SetTextCallback(ByVal text As String)
