@@ -19,6 +19,7 @@ Partial Module ConfigFileReader
       ' below must stay in the same order as the file was written; one extra or missing read
       ' shifts every later field.
       FileOpen(t, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared) ' Open file.
+      On Error GoTo ReadError
 
 
       Dim originalName, errorFlag, checkFile, filNam
@@ -131,7 +132,7 @@ Partial Module ConfigFileReader
          ' The file is opened only to prove that it exists and can be read. It is closed again
          ' right away and nothing is read from it.
          FileOpen(checkFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
-         On Error GoTo 0
+         On Error GoTo ReadError
          If errorFlag = 1 Then
             originalName = StaticTables.TextValueCW
             ' On the second attempt the stored name is prefixed with DefaultOutputPath, so a bare
@@ -142,7 +143,7 @@ Partial Module ConfigFileReader
             On Error GoTo FileOpenError
             checkFile = FreeFile()
             FileOpen(checkFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
-            On Error GoTo 0
+            On Error GoTo ReadError
             If errorFlag = 1 Then
                ' The warning shows the name as it was stored in the job file, not the prefixed
                ' path. Clearing TextValueCW means later steps treat the file as not given.
@@ -613,6 +614,7 @@ Partial Module ConfigFileReader
 
       ' The job file is closed before the report is started, so MSOWP0iVC never runs while this
       ' handle is still in use.
+      On Error GoTo 0
       FileClose(t) ' close file
 
       ' Report output starts only after every field has been loaded into shared state. If a read
@@ -624,6 +626,11 @@ Partial Module ConfigFileReader
 FileOpenError:
       errorFlag = 1
       Resume Next
+
+ReadError:
+      Dim readException As Exception = Err.GetException()
+      FileClose(t)
+      Throw readException
 
    End Sub
 
