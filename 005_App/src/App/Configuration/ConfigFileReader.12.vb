@@ -16,11 +16,11 @@ Partial Module ConfigFileReader
         pos = InStr(1, work, "and")
         If (pos > 0) Then
             prefix = Mid(work, 1, pos - 1)
-            ' The keyword is cut from here, so it still begins with the "and" text.
-            work = Trim(Mid(work, pos))
+            ' The keyword is cut from here, after the "and" text.
+            work = Trim(Mid(work, pos + 3))
             pos = InStr(1, work, "#")
             If (pos > 0) Then
-                keyword = Mid(work, 1, pos - 1)
+                keyword = Trim(Mid(work, 1, pos - 1))
                 ' The "#" and everything after it stay in rest and go back into the line.
                 rest = Trim(Mid(work, pos))
                 If (InStr(1, rest, "then") < 1) Then
