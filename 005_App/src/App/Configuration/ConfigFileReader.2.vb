@@ -104,6 +104,11 @@ Partial Module ConfigFileReader
 
         output = ""
 
+        ' The shared date list is cleared, so only this call's dates are listed.
+        ReDim StaticTables.TextSlotsEA(0)
+
+        StaticTables.CodeCount = 0
+
         ' Splits the input at each separator, trimming each remainder. Lines is 1-based and slot 0
         ' is unused. At least one entry is always added; with no separator the whole trimmed input
         ' becomes that entry.
@@ -153,8 +158,8 @@ Partial Module ConfigFileReader
 
             iNeedToAdd = True
 
-            ' TextSlotsEA is shared and is not cleared by this routine, so dates from earlier
-            ' calls also count as duplicates. CodeCount is the number of used slots, from 1.
+            ' A date already in TextSlotsEA is not added again. CodeCount is the number of used
+            ' slots, from 1.
             If StaticTables.CodeCount > 0 Then
 
                 For i = 1 To StaticTables.CodeCount
@@ -253,7 +258,17 @@ Partial Module ConfigFileReader
 
             Else
 
-                spaces = Lines(n)
+                For i = 1 To UBound(Lines)
+
+                    If DateKey(Lines(i)) = tempstring Then
+
+                        spaces = Lines(i)
+
+                        Exit For
+
+                    End If
+
+                Next
 
             End If
 
@@ -275,10 +290,19 @@ Partial Module ConfigFileReader
         ' added before the first entry.
         output = Mid(Trim(output), 3)
 
-        ' Only Lines is reset. The shared date list keeps growing across calls.
         ReDim Lines(0)
 
     End Sub
+
+    Private Function DateKey(ByVal sDate As String) As String
+
+        Dim sKey As String = CStr(Year(CDate(sDate))) & Format(Month(CDate(sDate)), StringTable.StringTable.GetString(632)) & Format(DateAndTime.Day(CDate(sDate)), StringTable.StringTable.GetString(640))
+
+        If CShort(Left(sKey, 4)) < 1970 Then sKey = StringTable.StringTable.GetString(648) & Mid(sKey, 3)
+
+        Return sKey
+
+    End Function
 
     ''' <summary>
     ''' Joins the day text, a separator and the month text. The month is mapped to text only when
