@@ -13,8 +13,11 @@ Partial Module ConfigFileReader
         Dim itemName, itemCode, itemType As Object
         fileNumber = FreeFile()
         FileOpen(fileNumber, LookupTables.StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-        firstLine = LineInput(fileNumber)
-        FileClose(fileNumber)
+        Try
+            firstLine = LineInput(fileNumber)
+        Finally
+            FileClose(fileNumber)
+        End Try
         ' Drops as many leading characters as the trimmed TextValueN is long. For example, with a
         ' 4-character prefix, "ABCDxyz" yields "xyz".
         textValue = Mid(Trim(firstLine), Len(Trim(LookupTables.StaticTables.TextValueN)) + 1)
