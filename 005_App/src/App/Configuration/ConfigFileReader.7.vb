@@ -21,9 +21,11 @@ Partial Module ConfigFileReader
         Dim ZE As Object
         Dim WQ As Object
         Dim ZT As Object
+        Dim LoadError As Exception
 
         FileNo = FreeFile()
         FileOpen(FileNo, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        On Error GoTo L1
         ' The first two lines are read and discarded. They must still be present in the file.
         Temp = LineInput(FileNo)
         Temp = LineInput(FileNo)
@@ -86,9 +88,9 @@ Partial Module ConfigFileReader
             On Error GoTo L0
             ZE = FreeFile()
             FileOpen(ZE, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            ' Restores normal error handling, so later read errors are not mistaken for a missing
+            ' Returns to the settings-file handler, so later read errors are not mistaken for a missing
             ' document.
-            On Error GoTo 0
+            On Error GoTo L1
             If X = 1 Then
                 ' Keeps the name as written so the warning shows it rather than the prefixed path.
                 WQ = StaticTables.TextValueCW
@@ -99,7 +101,7 @@ Partial Module ConfigFileReader
                 On Error GoTo L0
                 ZE = FreeFile()
                 FileOpen(ZE, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-                On Error GoTo 0
+                On Error GoTo L1
                 If X = 1 Then
                     ' Both attempts failed. The user is warned, and the name is cleared so later
                     ' code sees no document.
@@ -325,6 +327,7 @@ Partial Module ConfigFileReader
         End If
         ' All reads are done at this point, and the rest only sets working values in memory.
         FileClose(FileNo)
+        On Error GoTo 0
         ReportHelpers.ConfigText27 = StringTable.StringTable.GetString(4298)
         ' These per-group and per-item values are not stored in the file. They are reset on every
         ' load.
@@ -352,6 +355,12 @@ L0:
         ' with the statement after it, which then checks X.
         X = 1
         Resume Next
+L1:
+        ' Reached when reading the settings file fails. The file is closed before the error is
+        ' passed on to the caller.
+        LoadError = Err.GetException()
+        FileClose(FileNo)
+        Throw LoadError
     End Sub
 
 End Module
