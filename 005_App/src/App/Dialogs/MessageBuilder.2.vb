@@ -355,7 +355,7 @@ Partial Module MessageBuilder
                 ReturnData.Description = Texts.GetString(135550) & ReportHelpers.LastError & Texts.GetString(135720)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(135882)
-            ElseIf ReportHelpers.ReportLanguage = Texts.GetString(135900) Then
+            ElseIf ReportHelpers.Language = Texts.GetString(135900) Then
                 ReturnData.Description = Texts.GetString(135908)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(136238)
@@ -366,7 +366,7 @@ Partial Module MessageBuilder
                 ReturnData.Description = Texts.GetString(136264) & ReportHelpers.LastError & Texts.GetString(136314)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(136418)
-            ElseIf ReportHelpers.ReportLanguage = Texts.GetString(136436) Then
+            ElseIf ReportHelpers.Language = Texts.GetString(136436) Then
                 ReturnData.Description = Texts.GetString(136444)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(136592)
@@ -379,7 +379,7 @@ Partial Module MessageBuilder
                 ReturnData.Description = Texts.GetString(136618) & ReportHelpers.LastError & Texts.GetString(136630) & ReportHelpers.LastError & Texts.GetString(136780)
                 ReturnData.Order = 48
                 ReturnData.Name = Texts.GetString(136804)
-            ElseIf ReportHelpers.ReportLanguage = Texts.GetString(136822) Then
+            ElseIf ReportHelpers.Language = Texts.GetString(136822) Then
                 ReturnData.Description = Texts.GetString(136830)
                 ReturnData.Order = 48
                 ReturnData.Name = Texts.GetString(137054)
