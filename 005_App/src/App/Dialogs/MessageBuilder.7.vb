@@ -1099,10 +1099,10 @@ Partial Module MessageBuilder
         ReportHelpers.pTemplateLengths(332) = 10
         ReportHelpers.pTemplateLengths(333) = 15
         ReportHelpers.pTemplateLengths(334) = 10
-        ' The width is kept one more than index 184 and is read from the table, so it must run
-        ' after 184 is assigned; moved earlier, it would read the slot's prior value. With 184 set
+        ' The width is kept one more than index 185 and is read from the table, so it must run
+        ' after 185 is assigned; moved earlier, it would read the slot's prior value. With 185 set
         ' to 4 above, this gives 4 + 1 = 5.
-        ReportHelpers.pTemplateLengths(335) = ReportHelpers.pTemplateLengths(184) + 1
+        ReportHelpers.pTemplateLengths(335) = ReportHelpers.pTemplateLengths(185) + 1
         ReportHelpers.pTemplateLengths(336) = 20
         ReportHelpers.pTemplateLengths(337) = 10
         ReportHelpers.pTemplateLengths(338) = 10
