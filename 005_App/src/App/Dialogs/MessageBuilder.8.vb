@@ -708,6 +708,7 @@ Partial Module MessageBuilder
 				' Empty lines and lines that begin with the marker character are passed over.
 				If entry <> "" And Left(entry, 1) <> StringTable.StringTable.GetString(266948) Then
 					' The first four characters are the key, in the form the write loops produce.
+					entryIndex = MaxIndex + 1
 					entryIndex = CShort(Left(entry, 4))
 					' Character 5 is the separator, and the text is everything from character 6
 					' on. A line of five characters or fewer yields an empty text.
