@@ -21,7 +21,7 @@ Partial Module MessageBuilder
 			' Day 7 of month 3 gives "0703" followed by the year's last two digits.
 			o = "" : o = Format(Now.Day, "00") : o = o & "" & s & "" & Format(Now, "yy")
 		ElseIf AsbestosReportTools.ReportHelpers.StampMode = "need" Then
-			date0 = Format(Now, "mmmm")
+			date0 = Format(Now, "MMMM")
 			Select Case date0
 				Case "January" : s = "Jan" : Case "February" : s = "Feb" : Case "March" : s = "Mar" : Case "April" : s = "Apr"
 				Case "May" : s = "May" : Case "June" : s = "Jun" : Case "July" : s = "Jul" : Case "August" : s = "Aug"
