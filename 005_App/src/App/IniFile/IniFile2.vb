@@ -67,6 +67,7 @@ Module IniFile2
             ' Opening for Output creates an empty file, which is closed at once.
             FileOpen(f, varf, OpenMode.Output)
             FileClose(f)
+            On Error GoTo 0
 
             If Len(Dir(varf, vbNormal)) = 0 Then
                 Err.Raise(2002, , "Unable to create and use '" & varf & "'.")
