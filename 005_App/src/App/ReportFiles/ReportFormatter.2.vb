@@ -166,7 +166,7 @@ Partial Module ReportFormatter
 				Dim part As String = ""
 				If pos > 1 Then part = part + Left(s, pos - 1)
 				part = part + ">>"
-				If pos < Len(s) - 2 Then part = part + Mid(s, pos + 2)
+				If pos < Len(s) - 1 Then part = part + Mid(s, pos + 2)
 				s = part
 			Loop
 			' Each pass turns the ">" of one "><" into a space, so "a><b" becomes "a <b".
@@ -176,7 +176,7 @@ Partial Module ReportFormatter
 				Dim part As String = ""
 				If pos > 1 Then part = part + Left(s, pos - 1)
 				part = part + " "
-				If pos < Len(s) - 1 Then part = part + Mid(s, pos + 1)
+				If pos < Len(s) Then part = part + Mid(s, pos + 1)
 				s = part
 			Loop
 		End If
