@@ -144,6 +144,7 @@ Namespace App.ReportFiles
             Address = Address & Trim(AsbestosReportTools.ReportHelpers.AddressLine1) & StringTable.StringTable.GetString(272640) & Trim(AsbestosReportTools.ReportHelpers.AddressLine2) & StringTable.StringTable.GetString(272646) & Trim(AsbestosReportTools.ReportHelpers.AddressLine3) & StringTable.StringTable.GetString(272652)
             Address = Address & Trim(AsbestosReportTools.ReportHelpers.AddressLine4) & StringTable.StringTable.GetString(272660)
             Address &= Trim(AsbestosReportTools.ReportHelpers.AddressLine5)
+            AsbestosReportTools.ReportHelpers.ProcessInputText(Address, LastCount)
             ShowNotice()
 
             If Part1k <> "" Then
