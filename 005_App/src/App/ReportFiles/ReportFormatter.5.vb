@@ -131,7 +131,10 @@ Partial Module ReportFormatter
 			gsString2 = "TypeIdr"
 			clsDebug = ""
 			gs_Type_Idr = IniFile2.ReadValueChecked(gsString, gsString2, clsDebug)
-			' Nothing here creates the work folder. When it is absent, no item is processed.
+			' The work folder is created here. When it cannot be created, no item is processed.
+			On Error Resume Next
+			MkDir(sPath)
+			On Error GoTo 0
 			If ReportHelpers.SystemHelper.ExistsDirectory(sPath) Then
 				If ReportHelpers.IsProcessing Then
 					gsString = "pad bestaat"
@@ -163,7 +166,7 @@ Partial Module ReportFormatter
 					' A failing ChDrive jumps to Fout0_Tip, which sets lFout and resumes at the
 					' next line.
 					On Error GoTo Fout0_Tip
-					ChDrive(UCase(Left(sPath, 1)) & ":")
+					If Mid(sPath, 2, 1) = ":" Then ChDrive(UCase(Left(sPath, 1)) & ":")
 					On Error GoTo 0
 					If lFout = 1 Then
 						sString = "Station van de werkmap is niet bereikbaar"
@@ -373,8 +376,8 @@ Partial Module ReportFormatter
 												gsString = "xmlcopy= " & Trim(sString) & " (niet gestart)"
 												LKE(gsString)
 											End If
-											' A bgSer(7) of "TRUE" alone also reaches the position
-											' branch, which then sends empty fields.
+											' A bgSer(7) of "TRUE" alone also enters this block; a
+											' position command is sent only for filled fields.
 											If bgSer(7) = "TRUE" Or (bgSer(8) <> "" And bgSer(9) <> "") Then
 												gsString = "Alias"
 												LKE(gsString)
@@ -385,7 +388,7 @@ Partial Module ReportFormatter
 												If bgSer(8) <> "" And bgSer(9) <> "" And bgSer(10) = "" Then
 													gsString = "testhoe " & bgSer(9) & " / " & bgSer(8) & ";"
 													LKE(gsString)
-												Else
+												ElseIf bgSer(10) <> "" Then
 													' The order is 10/11/12/13, then 9 before 8,
 													' matching the "testhoe" order of 9 / 8.
 													gsString = "apartePositiesVast " & bgSer(10) & "/" & bgSer(11) & "/" & bgSer(12) & "/" & bgSer(13) & "/" & bgSer(9) & "/" & bgSer(8) & ";"
@@ -433,9 +436,9 @@ Partial Module ReportFormatter
 						DiagnosticLog.WriteLogEntry(gsString)
 					End If
 					On Error Resume Next
-					' Only *.csv files are deleted. RmDir fails silently while the sample file,
-					' variable files or generated documents are still in the folder.
-					gsZoek = Dir(sPath & "*.csv", vbNormal)
+					' All files in the folder are deleted first, so RmDir can remove the
+					' empty work folder.
+					gsZoek = Dir(sPath & "*.*", vbNormal)
 					Do While gsZoek <> ""
 						Kill(sPath & gsZoek)
 						gsZoek = Dir()
