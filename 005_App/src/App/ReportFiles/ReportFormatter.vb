@@ -53,15 +53,15 @@ Partial Module ReportFormatter
                 ' the sentinel is set instead.
                 If Right(Trim(ReportHelpers.ValueMtx(o, v)), 1) = "?" Then
                     tmes2 = Trim(ReportHelpers.ValueMtx(o, v))
-                    If Mid(tmes2, Len(tmes2) - 1, 1) = "." Then
+                    If Len(tmes2) > 1 AndAlso Mid(tmes2, Len(tmes2) - 1, 1) = "." Then
                         x = Left(tmes2, Len(tmes2) - 2)
                         ai = ""
                         ah = 1000
-                    ElseIf Mid(tmes2, Len(tmes2) - 2, 1) = "." Then
+                    ElseIf Len(tmes2) > 2 AndAlso Mid(tmes2, Len(tmes2) - 2, 1) = "." Then
                         x = Left(tmes2, Len(tmes2) - 3)
                         ai = Mid(tmes2, Len(tmes2) - 1, 1)
                         ah = ah + Val(ai)
-                    ElseIf Mid(tmes2, Len(tmes2) - 3, 1) = "." Then
+                    ElseIf Len(tmes2) > 3 AndAlso Mid(tmes2, Len(tmes2) - 3, 1) = "." Then
                         x = Left(tmes2, Len(tmes2) - 4)
                         ai = Mid(tmes2, Len(tmes2) - 2, 2)
                         ah = ah + Val(ai)
@@ -98,10 +98,10 @@ Partial Module ReportFormatter
                     tmes2 = Trim(Right(Trim(ReportHelpers.ValueMtx(o, v)), 4))
                     tmes2 = Left(tmes2, 3)
                     If Left(tmes2, 1) = "." Then
-                        x = Left(Trim(ReportHelpers.ValueMtx(o, v)), Len(Trim(ReportHelpers.ValueMtx(o, v))) - 4)
+                        x = Left(Trim(ReportHelpers.ValueMtx(o, v)), Math.Max(0, Len(Trim(ReportHelpers.ValueMtx(o, v))) - 4))
                         ai = Mid(tmes2, 2)
                     Else
-                        x = Left(Trim(ReportHelpers.ValueMtx(o, v)), Len(Trim(ReportHelpers.ValueMtx(o, v))) - 3)
+                        x = Left(Trim(ReportHelpers.ValueMtx(o, v)), Math.Max(0, Len(Trim(ReportHelpers.ValueMtx(o, v))) - 3))
                         ai = Mid(tmes2, 3)
                     End If
                     ah = ah + Val(ai)
@@ -288,7 +288,7 @@ Partial Module ReportFormatter
                 tmes2 = Trim(ReportHelpers.WeatheringMtx(o, v))
                 ' Free text of the form "text [12]" gives aj = "text " (with its trailing space),
                 ' ak = "12" and adds 12. The check needs text before "[" and at least one
-                ' character between the brackets. CShort needs that content to be numeric.
+                ' character between the brackets. Content that is not numeric sets the sentinel.
                 If Trim(tmes2) <> "" Then
                     If Right(tmes2, 1) = "]" Then
                         t = Len(Trim(tmes2))
@@ -305,7 +305,7 @@ Partial Module ReportFormatter
                         s = 0
                         t = 0
                     End If
-                    If s > 1 And t > 0 And t = Len(Trim(tmes2)) And t - s > 1 Then
+                    If s > 1 And t > 0 And t = Len(Trim(tmes2)) And t - s > 1 AndAlso IsNumeric(Mid(tmes2, s + 1, t - s - 1)) Then
                         tmes = Mid(tmes2, s + 1, t - s - 1)
                         aj = Mid(tmes2, 1, s - 1)
                         ak = tmes
