@@ -390,6 +390,7 @@ Namespace App.Reporting
                         ' field 4. Value 2 falls back to field 4 and value 1 to field 3.
                         If StaticTables.ObjectSlotCF > 0 Then
                             line &= Texts.GetString(69624)
+                            methods = ""
                             If ReportHelpers.ItemCount > 0 Then
                                 For copyIndex = 1 To ReportHelpers.ItemCount
                                     ' Only items whose field 6 equals this value or is empty are
@@ -456,6 +457,7 @@ Namespace App.Reporting
                             End If
                             line &= Texts.GetString(69852)
                         End If
+                        ReportHelpers.FlushLineBuffer(line)
                     Else
                         ' A blank paragraph goes before every item except the first one written in
                         ' this call.
