@@ -909,6 +909,7 @@ Namespace AsbestosReport
                                                     End If
                                                 End If
                                             Next
+                                            If found Then Exit For
                                         Next
                                     Else
                                         If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
@@ -932,6 +933,7 @@ Namespace AsbestosReport
                                                         End If
                                                     End If
                                                 Next
+                                                If found Then Exit For
                                             Next
                                         Else
                                             If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
