@@ -730,10 +730,9 @@ Partial Module ReportBuilder
                     Next
                 End If
                 ' Writes the last row that the loop leaves buffered, whether one or two cells are
-                ' filled. It runs only when the first slot has text. If text1 is empty, the row is
-                ' only closed and its captions are not written. This happens for a missing file,
-                ' or for a caption mode that yields no text.
-                If Not (text1 = "") And Not (BP_MemoReplace = StringTable.StringTable.GetString(520536)) Then
+                ' filled. It runs whenever the first slot is taken, also when text1 is empty,
+                ' as for a missing file or a caption mode that yields no text.
+                If position > 1 And Not (BP_MemoReplace = StringTable.StringTable.GetString(520536)) Then
                     ReportFormatter.ShowNotice()
                     LKE(StringTable.StringTable.GetString(520542))
                     LKE(StringTable.StringTable.GetString(520578))
