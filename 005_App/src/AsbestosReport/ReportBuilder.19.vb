@@ -225,7 +225,7 @@ Namespace AsbestosReport
             '--- Rounding errors correction code ---
             If remainder <> 0 Then
                 'If any additional adjustment is needed (+ or - fraction) add it to the first fraction that is > 0
-                If remainder > 0 And share1 > 0 Then
+                If remainder <> 0 And share1 > 0 Then
                     share1 += remainder
                     remainder = 0
                 End If
