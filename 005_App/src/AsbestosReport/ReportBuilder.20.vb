@@ -119,7 +119,7 @@ Namespace AsbestosReport
                 ' and a trailing Chr(11) is added so the last line is closed as well.
                 Reporttype = Replace(o(6), CStr(Chr(13) & Chr(10)), Chr(11))
                 If Right(Reporttype, 1) <> CStr(Chr(11)) Then Reporttype = Reporttype & Chr(11)
-                If Left(Reporttype, 1) <> " " Then Reporttype = " " & Reporttype
+                If Left(Reporttype, 1) <> CStr(Chr(11)) Then Reporttype = Chr(11) & Reporttype
             End If
 
             Dim Agency As String
@@ -129,7 +129,7 @@ Namespace AsbestosReport
             If o(7) <> "" Then
                 Agency = Replace(o(7), CStr(Chr(13) & Chr(10)), Chr(11))
                 If Right(Agency, 1) <> CStr(Chr(11)) Then Agency = Agency & Chr(11)
-                If Left(Agency, 1) <> " " Then Agency = " " & Agency
+                If Left(Agency, 1) <> CStr(Chr(11)) Then Agency = Chr(11) & Agency
             End If
 
 
@@ -187,9 +187,9 @@ Namespace AsbestosReport
                     If LSTitle <> "" And LSTitle <> "0" And LSTitle <> "1" Then CheckInstance = CheckInstance + 1
                     If RSTitle <> "" And RSTitle <> "0" Then CheckInstance = CheckInstance + 1
                     If SBTitle <> "" And SBTitle <> "0" Then CheckInstance = CheckInstance + 1
-                    If MSSub <> Chr(65) Then CheckInstance = CheckInstance + 1
-                    If BSTitle <> Chr(65) Then CheckInstance = CheckInstance + 1
-                    If TSTitle <> Chr(65) Then CheckInstance = CheckInstance + 1
+                    If MSSub <> "0" Then CheckInstance = CheckInstance + 1
+                    If BSTitle <> "0" Then CheckInstance = CheckInstance + 1
+                    If TSTitle <> "0" Then CheckInstance = CheckInstance + 1
                 End If
             Next h
 
