@@ -51,7 +51,7 @@ Namespace AsbestosReport
 				End If
 			End If
 
-			If strRptLevel = StringTable.StringTable.GetString(548286) Or strRptLevel = StringTable.StringTable.GetString(548292) And strChartName <> "" Then
+			If (strRptLevel = StringTable.StringTable.GetString(548286) Or strRptLevel = StringTable.StringTable.GetString(548292)) And strChartName <> "" Then
 				blnOption = False
 				strGraphName = ""
 				strSamplePath = ReportGeneration.ReportBuilder.FindMatchingCode(udtParticles, k, j)
