@@ -115,14 +115,14 @@ Partial Module ReportBuilder
         Dif = 0
         If Asb <> StringTable.StringTable.GetString(555334) Then Dif = Dif + Photo
         If Sca <> StringTable.StringTable.GetString(555340) Then Dif = Dif + Ratio
-        If Gls = StringTable.StringTable.GetString(555346) Then Dif = Dif + Misc
+        If Gls <> StringTable.StringTable.GetString(555346) Then Dif = Dif + Misc
 
         asbestos_ratio = 0 : scale_ratio = 0 : glass_ratio = 0
         ' A width is computed only when its weight was added to Dif, so Dif is never zero at these
         ' divisions.
         If Asb <> StringTable.StringTable.GetString(555352) Then asbestos_ratio = CDbl(Format(Total_ratio / Dif * Photo, StringTable.StringTable.GetString(555358)))
         If Sca <> StringTable.StringTable.GetString(555368) Then scale_ratio = CDbl(Format(Total_ratio / Dif * Ratio, StringTable.StringTable.GetString(555374)))
-        If Gls = StringTable.StringTable.GetString(555384) Then glass_ratio = CDbl(Format(Total_ratio / Dif * Misc, StringTable.StringTable.GetString(555390)))
+        If Gls <> StringTable.StringTable.GetString(555384) Then glass_ratio = CDbl(Format(Total_ratio / Dif * Misc, StringTable.StringTable.GetString(555390)))
 
         ' Rounding can leave the widths short of or over 16.3. The remainder is added to the first
         ' column that has a width.
