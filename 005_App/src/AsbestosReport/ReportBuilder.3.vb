@@ -232,7 +232,7 @@ Partial Module ReportBuilder
                 ' For "Prosulti", the three spacer rows are replaced by a Title row showing x and
                 ' a repeat of the For row. This repeat sets no font size, unlike the first For
                 ' row.
-                General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Title" & Chr(34) & "/></w:pPr><w:r><w:t>" & Str(x) & "</w:t></w:r></w:p>")
+                General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Title" & Chr(34) & "/></w:pPr><w:r><w:t>" & Str(x) & "</w:t></w:r></w:p></w:tc></w:tr>")
                 If ab <> "" Then
                     General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "General" & Chr(34) & "/></w:pPr><w:r><w:rPr><w:b/></w:rPr><w:t>For: " & ab & "</w:t></w:r></w:p></w:tc></w:tr>")
                 End If
@@ -279,7 +279,7 @@ Partial Module ReportBuilder
                 General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Left" & Chr(34) & "/></w:pPr></w:p></w:tc></w:tr>")
             End If
             If o(10) = "ADept" Then
-                General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "General" & Chr(34) & "/></w:pPr><w:r><w:t>" & Str(x) & " Hours by the method" & "(")
+                General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "General" & Chr(34) & "/></w:pPr><w:r><w:t>" & Str(x) & " Hours by the method" & "(" & "</w:t></w:r></w:p></w:tc></w:tr>")
                 If ab <> "" Then
                     General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "General" & Chr(34) & "/></w:pPr><w:r><w:rPr><w:b/></w:rPr><w:t>For: " & ab & "</w:t></w:r></w:p></w:tc></w:tr>")
                 End If
@@ -371,7 +371,7 @@ Partial Module ReportBuilder
         ReportFormatter.ShowNotice()
         If (o(10) <> "Beta") And (o(10) <> "Alpha") Then General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "General" & Chr(34) & "/></w:pPr></w:p></w:tc></w:tr>")
         ai = "an"
-        If Mid(ReportHelpers.OfficeLatestSchemeGroup, 1, 1) = "HERRO" Then ai = "in"
+        If Mid(ReportHelpers.OfficeLatestSchemeGroup, 1, 5) = "HERRO" Then ai = "in"
         WriteSection(ai, ak, aj, al, am)
         ReportFormatter.ShowNotice()
         If o(10) = "Beta" Then
