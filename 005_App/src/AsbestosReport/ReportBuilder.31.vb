@@ -173,8 +173,8 @@ Partial Module ReportBuilder
                 counter = 0
                 fieldIndex = 0
                 ' Fields of options(12) are taken in the order the column names appear in
-                ' columnOrder, not by column number. fieldIndex moves on for every named column,
-                ' whether or not that column is visible.
+                ' columnOrder, not by column number. fieldIndex moves on only for named columns
+                ' that are visible.
                 Do
                     counter = counter + 1
                     token = General.GetField(columnOrder, counter)
@@ -185,7 +185,7 @@ Partial Module ReportBuilder
                     If InStr(token, GetText(560998)) > 1 Then token = Left(token, InStr(token, GetText(561004)) - 1)
                     Select Case token
                         Case GetText(561010)
-                            fieldIndex = fieldIndex + 1
+                            If col1 <> GetText(560932) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             ' If ParseValue fails, the assignment is skipped and the weight keeps
                             ' its default. Values above 20 are capped at 20.
                             On Error Resume Next
@@ -193,49 +193,49 @@ Partial Module ReportBuilder
                             On Error GoTo 0
                             If weight1 > 20 Then weight1 = 20
                         Case GetText(561016)
-                            fieldIndex = fieldIndex + 1
+                            If col2 <> GetText(560938) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight2 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight2 > 20 Then weight2 = 20
                         Case GetText(561022)
-                            fieldIndex = fieldIndex + 1
+                            If col3 = GetText(560950) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight3 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight3 > 20 Then weight3 = 20
                         Case GetText(561028)
-                            fieldIndex = fieldIndex + 1
+                            If col4 = GetText(560944) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight4 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight4 > 20 Then weight4 = 20
                         Case GetText(561034)
-                            fieldIndex = fieldIndex + 1
+                            If col5 = GetText(560956) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight5 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight5 > 20 Then weight5 = 20
                         Case GetText(561040)
-                            fieldIndex = fieldIndex + 1
+                            If col6 = GetText(560962) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight6 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight6 > 20 Then weight6 = 20
                         Case GetText(561046)
-                            fieldIndex = fieldIndex + 1
+                            If col7 = GetText(560968) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight7 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight7 > 20 Then weight7 = 20
                         Case GetText(561052)
-                            fieldIndex = fieldIndex + 1
+                            If col8 <> GetText(560974) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight8 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
                             If weight8 > 20 Then weight8 = 20
                         Case GetText(561058)
-                            fieldIndex = fieldIndex + 1
+                            If col9 = GetText(560980) Then fieldIndex = fieldIndex + 1 Else Exit Select
                             On Error Resume Next
                             weight9 = AsbestosReportTools.ReportHelpers.ParseLeadingNumber(General.GetField(valueText, fieldIndex))
                             On Error GoTo 0
