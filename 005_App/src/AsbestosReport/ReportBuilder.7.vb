@@ -93,7 +93,7 @@ Partial Module ReportBuilder
                             If StaticTables.ExtendedRowsA(j).DropDownCode1 <> "" Then
                                 ' Each code is appended with a trailing "|" unless "|code|"
                                 ' already appears. The comparison ignores case.
-                                If InStr(UCase(TempFieldName), "|" & UCase(StaticTables.ExtendedRowsA(j).DropDownCode1) & "|") = 0 Then
+                                If InStr("|" & UCase(Replace(TempFieldName, vbLf, "|")), "|" & UCase(StaticTables.ExtendedRowsA(j).DropDownCode1) & "|") = 0 Then
                                     TempFieldName = TempFieldName & StaticTables.ExtendedRowsA(j).DropDownCode1 & "|"
                                 End If
                             End If
@@ -107,7 +107,7 @@ Partial Module ReportBuilder
                                 For k = 1 To StaticTables.ShortSlotAO
                                     If StaticTables.ProfileRowsA(k).DropDown1Id = ColumnNo Then
                                         If StaticTables.ProfileRowsA(k).DropDown1Answer <> "" Then
-                                            If InStr(UCase(TempAns), vbTab & UCase(StaticTables.ProfileRowsA(k).DropDown1Answer) & vbCrLf) = 0 Then
+                                            If InStr(UCase(TempAns), vbLf & UCase(StaticTables.ProfileRowsA(k).DropDown1Answer) & vbCrLf) = 0 Then
                                                 TempAns = TempAns & StaticTables.ProfileRowsA(k).DropDown1Answer & vbCrLf
                                             End If
                                         End If
@@ -431,7 +431,7 @@ Partial Module ReportBuilder
                                 ItemCount = ItemCount + 1
 
                                 If FromFollowingCode = "1" Then
-                                    UserDefinedSort = TempAns
+                                    If ItemCount > 1 Then UserDefinedSort = UserDefinedSort & TempAns Else UserDefinedSort = TempAns
                                 Else
                                     ReportHelpers.ProcessInputText(TempAns, StaticTables.NewLinesFlag)
                                 End If
@@ -462,7 +462,7 @@ Partial Module ReportBuilder
                                 ItemCount = ItemCount + 1
 
                                 If FromFollowingCode = "1" Then
-                                    UserDefinedSort = TempAns
+                                    If ItemCount > 1 Then UserDefinedSort = UserDefinedSort & TempAns Else UserDefinedSort = TempAns
                                 Else
                                     ReportHelpers.ProcessInputText(TempAns, StaticTables.NewLinesFlag)
                                 End If
