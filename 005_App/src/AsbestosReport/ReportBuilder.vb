@@ -636,7 +636,7 @@ Partial Module ReportBuilder
                         ' The last separator is swapped before the Replace on the next line,
                         ' because after Replace InStrRev would find no separator left.
                         If wa > 0 Then strconcat = Left(strconcat, wa - 1) & "" & MessageBuilder.GetDisplayName(5) & "" & Mid(strconcat, wa + 1)
-                        strconcat = Replace(strconcat, "", "Z")
+                        strconcat = Replace(strconcat, "", "")
                         strconcat = c1 & "" & strconcat & ""
                         ReportHelpers.ProcessInputText(strconcat, pFirst)
                         If Not l3 = "" Then ReportHelpers.ProcessInputText("", pFirst)
