@@ -451,7 +451,6 @@ Module ReportBuilder
                     Else
                         lineText = lineText & ","
                     End If
-                    lineText = lineText & "."
                     ReportHelpers.ProcessInputText(lineText, StaticTables.EmphasisFlag)
                 End If
             Next
@@ -920,13 +919,13 @@ Module ReportBuilder
                 result = MessageBuilder.GetDisplayName(15)
             Else
                 ' The keyword tests run in order and the first hit wins. A text containing
-                ' "gedelegeerde bevindingen" already matches "bevindingen" here and gets display
-                ' name 16.
-                If InStr(LCase(sourceText), "bevindingen") > 0 Or InStr(LCase(sourceText), "vermeld") > 0 Or InStr(LCase(sourceText), "aangegeven in gedele") > 0 Then
-                    result = MessageBuilder.GetDisplayName(16)
+                ' "gedelegeerde bevindingen" is tested before "bevindingen" and gets display
+                ' name 17.
+                If InStr(LCase(sourceText), "gedelegeerde bevindingen") > 0 Or InStr(LCase(sourceText), TextTable.GetString(577018)) > 0 Then
+                    result = MessageBuilder.GetDisplayName(17)
                 Else
-                    If InStr(LCase(sourceText), "gedelegeerde bevindingen") > 0 Or InStr(LCase(sourceText), TextTable.GetString(577018)) > 0 Then
-                        result = MessageBuilder.GetDisplayName(17)
+                    If InStr(LCase(sourceText), "bevindingen") > 0 Or InStr(LCase(sourceText), "vermeld") > 0 Or InStr(LCase(sourceText), "aangegeven in gedele") > 0 Then
+                        result = MessageBuilder.GetDisplayName(16)
                     End If
                 End If
             End If
