@@ -44,7 +44,7 @@ Public Module Global4
         Tekst = ""
 
         ' Repeats until a folder is accepted; an empty choice or missing temp and report
-        ' directories leave the loop instead.
+        ' directories end the setup instead.
         Do
             q = ReportHelpers.ReportTitle
 
@@ -68,7 +68,7 @@ Public Module Global4
                 StaticTables.TextValueY = ""
                 StaticTables.TextValueEB = ""
 
-                Exit Do
+                Exit Sub
             End If
 
             If Right$(Trim$(Tekst), 1) = "\" Then
@@ -107,7 +107,7 @@ Public Module Global4
                     StaticTables.TextValueY = ""
                     StaticTables.TextValueEB = ""
 
-                    Exit Do
+                    Exit Sub
                 End If
 
                 ' These are exact string comparisons, so a differently cased path takes the other
@@ -194,15 +194,18 @@ Public Module Global4
             C1 = True
         End If
 
-        ' Every step below reports failures only through iError and continues. A missing Omega.bak
-        ' on the first run does not stop the copy.
+        ' Every step below reports failures through iError and continues, except a failed backup
+        ' of an existing Omega.dat, which stops before Omega.dat is deleted. A missing Omega.bak on
+        ' the first run does not stop the copy.
         iError = 0
         On Error GoTo Err_Intern
         ' Works in PendingStatus when Omega.dat exists there, otherwise in LastError. The existing
         ' Omega.dat is backed up before it is deleted and replaced by the template.
         If Dir$(FolderPaths.PendingStatus & "Omega.dat", vbNormal) <> "" Then
             Kill(FolderPaths.PendingStatus & "Omega.bak")
+            iError = 0
             FileCopy(FolderPaths.PendingStatus & "Omega.dat", FolderPaths.PendingStatus & "Omega.bak")
+            If iError <> 0 Then Exit Sub
             Kill(FolderPaths.PendingStatus & "Omega.dat")
             If C1 Then
                 FileCopy(FolderPaths.PendingStatus & "B92.dat", FolderPaths.PendingStatus & "Omega.dat")
@@ -211,7 +214,9 @@ Public Module Global4
             End If
         Else
             Kill(FolderPaths.LastError & "Omega.bak")
+            iError = 0
             FileCopy(FolderPaths.LastError & "Omega.dat", FolderPaths.LastError & "Omega.bak")
+            If iError <> 0 And Dir$(FolderPaths.LastError & "Omega.dat", vbNormal) <> "" Then Exit Sub
             Kill(FolderPaths.LastError & "Omega.dat")
             If C1 Then
                 FileCopy(FolderPaths.LastError & "B92.dat", FolderPaths.LastError & "Omega.dat")
