@@ -81,7 +81,7 @@ Partial Module ReportBuilder
 								' Under a printed group line, items omit the label. Otherwise each
 								' item carries it, e.g. "a - Roof - Tiles".
 								If groupWritten = -1 Then
-									text = "<w:t xml:space=""preserve"">"
+									text = "</w:t><w:t xml:space=""preserve"">"
 									AsbestosReportTools.ReportHelpers.ProcessInputText(text, paragraphFlag)
 									text = AsbestosReportTools.ReportHelpers.Suffixes(groupIndex, itemIndex) & " - " & Trim(AsbestosReportTools.ReportHelpers.ItemText(groupIndex, itemIndex))
 									AsbestosReportTools.ReportHelpers.ProcessInputText(text, paragraphFlag)
@@ -107,7 +107,7 @@ Partial Module ReportBuilder
 						End If
 					Else
 						If groupWritten = -1 Then
-							text = "<w:br/>"
+							text = "</w:t><w:br/>"
 							AsbestosReportTools.ReportHelpers.ProcessInputText(text, paragraphFlag)
 						End If
 					End If
