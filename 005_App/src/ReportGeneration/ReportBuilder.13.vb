@@ -141,9 +141,9 @@ Partial Module ReportBuilder
                             End If
                         End If
                         ' Group locations are merged for every locationSource other than
-                        ' Template143. Item locations are merged only in the Else branch, and only
+                        ' Template142. Item locations are merged only in the Else branch, and only
                         ' when locationSource equals Template142.
-                        If locationSource <> My.Resources.DOC_Info_Template143 Then
+                        If locationSource <> My.Resources.DOC_Info_Template142 Then
                             If ReportHelpers.GroupLocations(groupNr) <> "" Then
                                 If InStr(UCase(locationText) & My.Resources.Asbestos_Report_RALVORIA53, My.Resources.Asbestos_Report_RALVORIA52 & UCase(ReportHelpers.GroupLocations(groupNr)) & My.Resources.Asbestos_Report_RALVORIA54) = 0 Then
                                     locationText = locationText & My.Resources.Asbestos_Report_RALVORIA55 & ReportHelpers.GroupLocations(groupNr)
