@@ -206,7 +206,7 @@ Partial Module ReportBuilder
         FF = Format(MaxVal - FF, wrapWord(442620))
         ' The leftover is handed to only one share. A shortfall (FF > 0) goes to the first nonzero
         ' share in the order RMul2, RMul3, RMul4, RMul5, RMul1, RMul6, RMul7. An excess (FF < 0)
-        ' can only be taken off RMul3 or RMul4, because only those two tests use <>. Example:
+        ' skips RMul2, the only test that uses > 0, and goes to the next nonzero share. Example:
         ' types 1 to 5 and 6 with MaxVal 16.3 give about 2.33 + 4 × 3.33 + 0.9 = 16.53, so FF is
         ' about -0.23 and comes off RMul3.
         If FF <> 0 Then
@@ -222,19 +222,19 @@ Partial Module ReportBuilder
                 RMul4 = RMul4 + FF
                 FF = 0
             End If
-            If FF > 0 And RMul5 > 0 Then
+            If FF <> 0 And RMul5 > 0 Then
                 RMul5 = RMul5 + FF
                 FF = 0
             End If
-            If FF > 0 And RMul1 > 0 Then
+            If FF <> 0 And RMul1 > 0 Then
                 RMul1 = RMul1 + FF
                 FF = 0
             End If
-            If FF > 0 And RMul6 > 0 Then
+            If FF <> 0 And RMul6 > 0 Then
                 RMul6 = RMul6 + FF
                 FF = 0
             End If
-            If FF > 0 And RMul7 > 0 Then
+            If FF <> 0 And RMul7 > 0 Then
                 RMul7 = RMul7 + FF
                 FF = 0
             End If
