@@ -26,8 +26,8 @@ Partial Module ReportBuilder
         On Error GoTo ER
         t3 = t5
 
-        t3 = Replace(t3, Chr(10), "<BR>")
         t3 = Replace(t3, vbNewLine, "<BR>")
+        t3 = Replace(t3, Chr(10), "<BR>")
 
         ReDim StaticTables.TextSlotsEA(0)
         StaticTables.CodeCount = 0
@@ -108,7 +108,7 @@ Final:
                         s = ZalroRel.General.GetField(s, CStr(2))
                         If s = dor Then
                             ff = s
-                            If StaticTables.CodeCount > 2 Then
+                            If StaticTables.CodeCount > 1 Then
                                 For csx = 1 To StaticTables.CodeCount - 1
                                     StaticTables.TextSlotsEA(csx) = StaticTables.TextSlotsEA(csx + 1)
                                     StaticTables.TextSlotsEA(csx + 1) = ""
