@@ -125,7 +125,7 @@ Namespace ReportGeneration
                 Loop Until InStr(fields(9), "\par") = 0 '20071128
                 ' Only one leading space is removed.
                 If Left(fields(9), 1) = " " Then fields(9) = Mid(fields(9), 2)
-                If Right(fields(9), 1) <> vbCrLf Then fields(9) = fields(9) & vbCrLf
+                If Right(fields(9), 2) <> vbCrLf Then fields(9) = fields(9) & vbCrLf
             End If
             descriptionText = fields(9)
             'asbestosrisk
@@ -192,7 +192,7 @@ Namespace ReportGeneration
                 ' assignment.
                 share1 = Format(totalScore / totalWeight * weight1, StringTable.StringTable.GetString(448676))
             End If
-            If category2 = "11 Sealing A Source" Then
+            If category2 = "11 Sealing A Source" Or category2 = "11a Sealing" Then
                 share2 = Format(totalScore / totalWeight * weight2, StringTable.StringTable.GetString(448692))
             End If
             If category3 = "9 Sealing In" Then
