@@ -363,6 +363,7 @@ Partial Module ReportBuilder
                                 Next matchIndex
                                 If lineIndex = 1 Then
                                     If Trim(siteReference) <> "" Then
+                                        Call ReportHelpers.ProcessInputText(siteReference, outputFlag)
                                     Else
                                         Call ReportHelpers.ProcessInputText("", outputFlag)
                                     End If
