@@ -46,7 +46,7 @@ Namespace ReportGeneration
             If ItemI <> "Short" Then
                 ' The modifier letter suppresses only the heading; the category, marker, mode and
                 ' fragment sentences are still written.
-                If direcn <> "B" And direcn <> "M2" Then
+                If direcn <> "B" And direcn <> "M" Then
                     ' The heading lines sit between two ProcessRecord calls that take the same
                     ' direction sequence and report state.
                     ReportFormatter.ProcessRecord("<fgcolor=ff0000><ext=17><ext=3><size=16>", disdirecn, rprtType, SortDone, point)
