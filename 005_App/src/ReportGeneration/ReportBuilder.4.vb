@@ -84,7 +84,8 @@ Partial Module ReportBuilder
         ' second, so later comparisons only need to handle those two cases.
         If delimiter <> StringTable.StringTable.GetString(347972) Then delimiter = StringTable.StringTable.GetString(347978)
         ' The raw sizes are kept because widthText may be replaced below. The find branch restores
-        ' both before each picture so every image is scaled from the template values.
+        ' them before each picture so every image is scaled from the template values; a replaced
+        ' widthText stays.
         originalWidth = widthText : originalHeight = heightText
         sizeValid = True
 
@@ -199,7 +200,7 @@ Partial Module ReportBuilder
                             FileClose(fileNumber)
 
                             On Error Resume Next
-                            widthText = originalWidth
+                            If sizeValid Then widthText = originalWidth
                             heightText = originalHeight
                             If Trim(widthText) <> StringTable.StringTable.GetString(348198) Then
                                 ' -1 marks a size that failed to parse, since ParseSize runs under
@@ -233,6 +234,7 @@ Partial Module ReportBuilder
                                     If heightText = "" And widthText <> "" Then
                                         heightText = CStr(requestedWidth / imageWidth * imageHeight)
                                     End If
+                                    picture.Dispose()
                                 End If
                             End If
                             ' No separator comes before the first picture. Once breakAfter
@@ -365,6 +367,7 @@ Partial Module ReportBuilder
                             imageWidth = orderPicture.Width : imageHeight = orderPicture.Height
                             If widthText = "" And heightText <> "" Then widthText = CStr(requestedHeight / imageHeight * imageWidth)
                             If heightText = "" And widthText <> "" Then heightText = CStr(requestedWidth / imageWidth * imageHeight)
+                            orderPicture.Dispose()
                         End If
                     End If
                     If ReportHelpers.CopyOutputEnabled Then
