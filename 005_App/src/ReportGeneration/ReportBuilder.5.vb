@@ -1,3 +1,4 @@
+Imports System.Collections.Generic
 Imports ZalroRel
 Imports LookupTables
 Imports AsbestosReportTools
@@ -102,6 +103,8 @@ Partial Module ReportBuilder
         Dim printGroup As Integer
         Dim groupName As String
         Dim printQuotient As Double
+        Dim seenCodeList As New List(Of String)
+        Dim itemUsed() As Boolean
 
         entryAmount = ""
         entryKind = ""
@@ -344,18 +347,20 @@ Partial Module ReportBuilder
                 lastGroup = ConfigFileReader.LineCount
             End If
             For groupNo = firstGroup To lastGroup
+                seenCodeList.Clear()
                 For itemIndex = 1 To itemTotal
                     include = True
                     Dim itemCode As String = General.GetField(items(itemIndex), 2)
 
                     If include And uniqueMode = GetString(350022) Then
-                        If InStr(seenCodes, itemCode) > 0 Then include = False
+                        If itemCode <> "" AndAlso seenCodeList.Contains(itemCode) Then include = False
                     End If
                     If include Then
                         ' Only items whose field 6 is empty or equals the accepted value are
                         ' counted. The print pass applies the same rule.
                         If General.GetField(items(itemIndex), 6) = GetString(350028) Or General.GetField(items(itemIndex), 6) = "" Then
                             If reportKind = GetString(350034) Then
+                                includeItem = False
                                 If filterMode = GetString(350054) Then
                                     code = General.GetField(items(itemIndex), 2)
                                     For extraIndex = 1 To StaticTables.ShortSlotC
@@ -366,8 +371,7 @@ Partial Module ReportBuilder
                                                 For columnIndex = 1 To ReportHelpers.ColumnCounts(groupIndex)
                                                     If ReportHelpers.SubKeys(groupIndex, columnIndex) = code Then
                                                         If ReportHelpers.Modes(groupIndex, columnIndex) = GetString(350060) Then
-                                                            photoCount = photoCount + 1
-                                                            seenCodes = seenCodes & itemCode & GetString(350066)
+                                                            includeItem = True
                                                         End If
                                                     End If
                                                 Next
@@ -375,8 +379,14 @@ Partial Module ReportBuilder
                                         End If
                                     Next
                                 Else
+                                    includeItem = True
+                                End If
+                                ' Counted once, and only when the printing pass will find the code
+                                ' among the group keys or sub-keys.
+                                If includeItem AndAlso (itemCode = GetString(351622) OrElse IsMappedCodeListed(itemCode)) Then
                                     photoCount = photoCount + 1
                                     seenCodes = seenCodes & itemCode & GetString(350072)
+                                    seenCodeList.Add(itemCode)
                                 End If
                             Else
                                 includeItem = True
@@ -435,6 +445,7 @@ Partial Module ReportBuilder
                                         End If
                                     End If
                                     If countBefore <> photoCount Then
+                                        seenCodeList.Add(itemCode)
                                         ' Only in grouped mode. groupNo is 1 in the single pass of
                                         ' other modes, so the groupNo > 0 test alone would not
                                         ' exclude them.
@@ -538,20 +549,23 @@ Partial Module ReportBuilder
                 ' duplicates are suppressed only within a single group in this pass.
                 sequenceNo = 0
                 seenCodes = GetString(351392)
+                seenCodeList.Clear()
+                ReDim itemUsed(itemTotal)
 
                 For itemNo = 1 To itemTotal
                     include = False
                     ' Photos are printed in number order. For each number from 1 to itemTotal, the
-                    ' search finds the item carrying that number; when none does, the item at the
-                    ' same position is used. This search costs itemTotal squared lookups per
-                    ' group.
+                    ' search finds the unused item carrying that number; when none does, the first
+                    ' unused item whose number no later photo carries is used, else the first
+                    ' unused item, so each item comes once. This search costs itemTotal squared
+                    ' lookups per group.
                     sequenceNo = sequenceNo + 1
 
                     found = False
                     If reportKind = GetString(351398) Then
                         For searchIndex = 1 To itemTotal
                             sequenceText = General.GetField(items(searchIndex), 5)
-                            If sequenceText = CStr(sequenceNo) Then
+                            If sequenceText = CStr(sequenceNo) And Not itemUsed(searchIndex) Then
                                 found = True
                                 itemIndex = searchIndex
                                 Exit For
@@ -560,14 +574,35 @@ Partial Module ReportBuilder
                     Else
                         For searchIndex = 1 To itemTotal
                             sequenceText = GetOrAssignPhotoNumber(searchIndex)
-                            If sequenceText = CStr(sequenceNo) Then
+                            If sequenceText = CStr(sequenceNo) And Not itemUsed(searchIndex) Then
                                 found = True
                                 itemIndex = searchIndex
                                 Exit For
                             End If
                         Next
                     End If
-                    If Not found Then itemIndex = itemNo
+                    If Not found Then
+                        For searchIndex = 1 To itemTotal
+                            If Not itemUsed(searchIndex) Then
+                                If reportKind = GetString(351398) Then
+                                    sequenceText = General.GetField(items(searchIndex), 5)
+                                Else
+                                    sequenceText = GetOrAssignPhotoNumber(searchIndex)
+                                End If
+                                If Not (CStr(Val(sequenceText)) = sequenceText AndAlso Val(sequenceText) > sequenceNo AndAlso Val(sequenceText) <= itemTotal) Then
+                                    found = True
+                                    itemIndex = searchIndex
+                                    Exit For
+                                End If
+                            End If
+                        Next
+                    End If
+                    If Not found Then
+                        For searchIndex = 1 To itemTotal
+                            If Not itemUsed(searchIndex) Then itemIndex = searchIndex : Exit For
+                        Next
+                    End If
+                    itemUsed(itemIndex) = True
 
                     If reportKind = GetString(351418) Then
                         If filterMode = GetString(351438) Then
@@ -719,10 +754,11 @@ Partial Module ReportBuilder
                     ' pass it comes before them.
                     If include And uniqueMode = GetString(351682) Then
                         code = General.GetField(items(itemIndex), 2)
-                        If InStr(seenCodes, code) > 0 Then
+                        If code <> "" AndAlso seenCodeList.Contains(code) Then
                             include = False
                         Else
                             seenCodes = seenCodes & code & GetString(351688)
+                            seenCodeList.Add(code)
                         End If
                     End If
                     If include Then
@@ -1241,12 +1277,12 @@ Partial Module ReportBuilder
                                         End If
                                     Else
                                         ' This mode builds a sentence from the field entry instead
-                                        ' of a description. Items with this prefix show field 4 of
-                                        ' their entry in ItemsCopy.
+                                        ' of a description. Items with this prefix show their own
+                                        ' field 4.
                                         If captionMode = GetString(354356) Then
                                             If Left(items(itemIndex), 5) = GetString(354362) Then
                                                 textValue = textValue & GetString(354376)
-                                                textValue = textValue & General.GetField(ReportHelpers.ItemsCopy(itemIndex), 4)
+                                                textValue = textValue & General.GetField(items(itemIndex), 4)
                                             Else
                                                 matchResult = FindFieldEntry(itemIndex, entryKind, entryAmount, entryLabel)
                                                 textValue = textValue & GetString(354386)
@@ -1301,10 +1337,9 @@ Partial Module ReportBuilder
                                                         If Trim(description) <> "" Then
                                                             textValue = textValue & GetString(354500) & ReportHelpers.Suffixes(groupIndex, columnIndex) & GetString(354508)
                                                         Else
-                                                            ' When there is no description, matchResult is
-                                                            ' whatever the last FindMatchingCode or
-                                                            ' FindFieldEntry call left in it.
-                                                            textValue = textValue & GetString(354514) & matchResult
+                                                            ' When there is no description, the sub-key
+                                                            ' suffix follows the separator.
+                                                            textValue = textValue & GetString(354514) & ReportHelpers.Suffixes(groupIndex, columnIndex)
                                                         End If
                                                         found = True
                                                         Exit For
@@ -1386,6 +1421,24 @@ L1:
         Resume Next
         'Einde foutafhandeling-------------------------
     End Sub
+
+    Private Function IsMappedCodeListed(ByVal textValue As String) As Boolean
+        Dim extraIndex As Short
+        Dim groupIndex As Short
+        Dim columnIndex As Short
+        For extraIndex = 1 To StaticTables.ShortSlotC
+            If General.GetField(StaticTables.StringSlotB(extraIndex), 19) = textValue Then
+                textValue = General.GetField(StaticTables.StringSlotB(extraIndex), 2)
+                For groupIndex = 1 To ReportHelpers.GroupCount
+                    If ReportHelpers.Keys(groupIndex) = textValue Then Return True
+                    For columnIndex = 1 To ReportHelpers.ColumnCounts(groupIndex)
+                        If ReportHelpers.SubKeys(groupIndex, columnIndex) = textValue Then Return True
+                    Next
+                Next
+            End If
+        Next
+        Return False
+    End Function
 
 End Module
 End Namespace
