@@ -404,14 +404,14 @@ Namespace ReportGeneration
                                             ' the number stands alone. Other non-blank values
                                             ' become x_Fase + separator + number, and a blank
                                             ' x_Fase gets a default prefix. The number is
-                                            ' requested with the group index x_Count.
+                                            ' requested with the item index x_Index.
                                             If Trim(x_Fase) = StringTable.StringTable.GetString(392176) Then
-                                                x_gebouw = GetOrAssignPhotoNumber(x_Count)
+                                                x_gebouw = GetOrAssignPhotoNumber(x_Index)
                                             Else
                                                 If Trim(x_Fase) <> "" Then
-                                                    x_gebouw = Trim(x_Fase) + StringTable.StringTable.GetString(392182) + GetOrAssignPhotoNumber(x_Count)
+                                                    x_gebouw = Trim(x_Fase) + StringTable.StringTable.GetString(392182) + GetOrAssignPhotoNumber(x_Index)
                                                 Else
-                                                    x_gebouw = StringTable.StringTable.GetString(392188) + GetOrAssignPhotoNumber(x_Count)
+                                                    x_gebouw = StringTable.StringTable.GetString(392188) + GetOrAssignPhotoNumber(x_Index)
                                                 End If
                                             End If
 
