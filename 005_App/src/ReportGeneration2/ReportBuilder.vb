@@ -1491,6 +1491,7 @@ Module ReportBuilder
 
             If displayMode = StringTable.StringTable.GetString(16910) And fieldSet <> "" Then
                 nameIndex = 0
+                fieldText = ""
                 Do
                     nameText = ""
                     nameIndex = nameIndex + 1
@@ -1532,8 +1533,8 @@ Module ReportBuilder
                     End If
                     fieldText = fieldText & nameText
                 Loop
+                fieldSet = fieldText
             End If
-            fieldSet = fieldText
         End If
         ' One leading and one trailing separator character are removed before the list is
         ' formatted.
