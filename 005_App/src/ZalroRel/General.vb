@@ -15,7 +15,7 @@ Public Module General
 
         On Error Resume Next
         If ProperPath <> "" Then
-            Replace(ProperPath, "\\", "\", 2, -1, CompareMethod.Text)
+            ProperPath = Left(ProperPath, 1) & Replace(ProperPath, "\\", "\", 2, -1, CompareMethod.Text)
             If Right(ProperPath, 1) <> "\" Then ProperPath = ProperPath & "\"
         End If
         On Error GoTo 0
