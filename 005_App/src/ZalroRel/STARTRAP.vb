@@ -307,7 +307,7 @@ Partial Module STARTRAP
             End If
         ElseIf ICODE2 = 108 Then '**** ONTRUIMING NIEUWE BEROEPSBEVOEGDIGDE
             If Trim(ReportHelpers.EvacuationDate) = "" Then
-                MessageBuilder.ShowValidationMessage(88, ralvoriaASB.EvacuationDate, "", "")
+                MessageBuilder.ShowValidationMessage(370, ralvoriaASB.EvacuationDate, "", "")
                 GoTo MEF
             End If
         ElseIf ICODE2 = 109 Then '**** Getekend absentieverlof
