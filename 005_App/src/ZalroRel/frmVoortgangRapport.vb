@@ -18,7 +18,10 @@ Public Class frmVoortgangRapport
             Return Me.ProgressBar1
         End Get
         Set(ByVal Value As System.Windows.Forms.ProgressBar)
-            Value = Algemeen2.VoortgangRapportfrm.ProgressBar1
+            If Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum < Value.Value Then
+                Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum = Value.Value
+            End If
+            Algemeen2.VoortgangRapportfrm.ProgressBar1.Value = Value.Value
         End Set
     End Property
     Public Property ProgressBarx2() As System.Windows.Forms.ProgressBar
@@ -33,7 +36,10 @@ Public Class frmVoortgangRapport
             Return Me.ProgressBar1
         End Get
         Set(ByVal Value As System.Windows.Forms.ProgressBar)
-            Value = Algemeen2.VoortgangRapportfrm.ProgressBar2
+            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < Value.Value Then
+                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = Value.Value
+            End If
+            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = Value.Value
         End Set
     End Property
     Private Sub frmVoortgangRapport_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
