@@ -14,6 +14,9 @@ Namespace Global.AnswerPrompt
         Friend WithEvents Button1 As System.Windows.Forms.Button
 
         Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+            If Disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
             MyBase.Dispose(Disposing)
         End Sub
 
