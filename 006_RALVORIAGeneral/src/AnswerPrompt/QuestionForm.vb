@@ -79,6 +79,7 @@ Namespace Global.AnswerPrompt
             ' in multiples of lblQuestion's width estimates how many lines the question wraps to,
             ' and the answer box moves down 20 pixels per extra line, up to four lines.
             If Not lblQuestion.Text = "" Then
+                Label1.Font = lblQuestion.Font
                 Label1.Text = lblQuestion.Text
 
                 If Label1.Width < lblQuestion.Width Then
