@@ -14,7 +14,7 @@ Partial Public Class RALVORIA_General_Functions
         Cursor.Current = Cursors.WaitCursor
         lResult = False
         Dim lsHtml As String = ""
-        Dim fs As FileStream
+        Dim fs As FileStream = Nothing
         Dim lbUseText As Boolean
         Dim sw As StreamWriter
         Dim lsPart As String
@@ -80,6 +80,12 @@ Partial Public Class RALVORIA_General_Functions
             Cursor.Current = Cursors.Default
             lResult = True
         Catch ex As Exception
+            If fs IsNot Nothing Then
+                Try
+                    fs.Close()
+                Catch exClose As Exception
+                End Try
+            End If
             MsgBox(MsgCannotBeCreated, MsgBoxStyle.Information, AppConfig.SoftwareName)
             Cursor.Current = Cursors.Default
             lResult = False
