@@ -19,7 +19,7 @@ Partial Public Class RALVORIA_General_Functions
                 liFile = FreeFile()
                 On Error GoTo ErrorHandler
                 FileOpen(liFile, CheckCfgMap(SelectionFile, DirConfigCentraal, DirConfig), OpenMode.Input)
-                Do While Not EOF(liFile)
+                Do While liError = 0 AndAlso Not EOF(liFile)
                     lsLine = ""
                     On Error Resume Next
                     lsLine = LineInput(liFile)
