@@ -40,6 +40,7 @@ Partial Public Class RALVORIA_General_Functions
             .ShowDialog()
             lsAnswer = .GetAnswerTextBox().Text
         End With
+        lfInput.Dispose()
         lfInput = Nothing
         ' The caller's cursor is restored after the dialog, and DoEvents lets it repaint.
         Cursor.Current = lCursor
