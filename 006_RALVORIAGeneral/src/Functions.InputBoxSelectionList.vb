@@ -13,7 +13,7 @@ Partial Public Class RALVORIA_General_Functions
         Dim lsAnswer As String
         If IsActivated = False Then Return ""
         If OnlySelection AndAlso IsNothing(Selections) = False AndAlso Selections.Length < 2 Then
-            If IsNothing(Selections) = False AndAlso IsNothing(Selections(1)) = False AndAlso Selections(1) <> "" Then
+            If IsNothing(Selections) = False AndAlso Selections.Length > 0 AndAlso IsNothing(Selections(0)) = False AndAlso Selections(0) <> "" Then
                 Return Selections(0)
             Else
                 Return ""
@@ -61,6 +61,7 @@ Partial Public Class RALVORIA_General_Functions
             ' The combo text is returned however the dialog was closed.
             lsAnswer = .GetAnswerComboBox().Text
         End With
+        lfQuestion.Dispose()
         lfQuestion = Nothing
         Cursor.Current = lCursor
         Application.DoEvents()
