@@ -11,7 +11,7 @@ Partial Public Class RALVORIA_General_Functions
         lsPath = Path.Trim
         Try
             If lsPath <> "" Then
-                Replace(lsPath, StringResources.GetString(4998), StringResources.GetString(5006), 2, -1, CompareMethod.Text)
+                lsPath = Left(lsPath, 1) & Replace(lsPath, StringResources.GetString(4998), StringResources.GetString(5006), 2, -1, CompareMethod.Text)
                 If Right(lsPath, 1) <> StringResources.GetString(5012) Then lsPath &= StringResources.GetString(5018)
             End If
         Catch ex As Exception
