@@ -65,6 +65,7 @@ Partial Public Class RALVORIA_General_Functions
                 Next
                 If lbTextFound Then
                     fsWrite = New FileStream(ConfigFolder & TranslationTable, FileMode.Create)
+                    Using fsWrite
                     swWrite = New StreamWriter(fsWrite, System.Text.Encoding.Default)
                     For i As Integer = 0 To gsTranslationTexts.Length - 1
                         If IsNothing(gsTranslationTexts(i)) = False AndAlso Trim(gsTranslationTexts(i)) <> "" Then
@@ -78,6 +79,7 @@ Partial Public Class RALVORIA_General_Functions
                         End If
                     Next
                     swWrite.Close()
+                    End Using
                 End If
             Catch ex As Exception
             End Try
@@ -86,9 +88,11 @@ Partial Public Class RALVORIA_General_Functions
         If File.Exists(ConfigFolder & TranslationTable) Then
             Try
                 fsRead = New FileStream(ConfigFolder & TranslationTable, FileMode.Open, FileAccess.Read)
+                Using fsRead
                 srRead = New StreamReader(fsRead, System.Text.Encoding.Default)
                 lsLines = Split(srRead.ReadToEnd, StringResources.GetString(4950))
                 srRead.Close()
+                End Using
                 If IsNothing(lsLines) = False AndAlso lsLines.Length > 0 Then
                     For i As Integer = 0 To lsLines.Length - 1
                         lsLine = lsLines(i).Trim
@@ -128,6 +132,7 @@ Partial Public Class RALVORIA_General_Functions
             Next
             If lbTextFound Then
                 fsWrite = New FileStream(ConfigFolder & TranslationTable, FileMode.Create)
+                Using fsWrite
                 swWrite = New StreamWriter(fsWrite, System.Text.Encoding.Default)
                 swWrite.WriteLine(StringResources.GetString(4970))
                 For i As Integer = 0 To gsTranslationTexts.Length - 1
@@ -140,6 +145,7 @@ Partial Public Class RALVORIA_General_Functions
                     End If
                 Next
                 swWrite.Close()
+                End Using
             End If
         Catch ex As Exception
         End Try
