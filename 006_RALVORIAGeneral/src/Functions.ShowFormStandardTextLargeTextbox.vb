@@ -88,6 +88,7 @@ Partial Public Class RALVORIA_General_Functions
             If .GetResult() = StringResources.GetString(5258) Then lbChanged = True
             If lbChanged Then Text = .GetTextBox().Text
         End With
+        lfForm.Dispose()
         If lbChanged Then
             Return ShowFormStandardTextLargeTextbox_ResultCode.Changed
         Else
