@@ -19,9 +19,9 @@ Partial Public Class RALVORIA_General_Functions
             lsError(1) = ex.Message
             Return lsError
         End Try
-        xmlDoc.Schemas.Add(Nothing, XsdFile)
         lValidator = New SchemaValidation.ValidationErrorCollector
         Try
+            xmlDoc.Schemas.Add(Nothing, XsdFile)
             xmlDoc.Validate(AddressOf lValidator.HandleValidationEvent)
         Catch ex As Exception
             Dim lsError(1) As String
