@@ -117,6 +117,7 @@ Partial Public Class RALVORIA_General_Functions
             For i As Integer = 1 To NrPictures
                 g = lfForm.CreateGraphics
                 lsTextSize = g.MeasureString(PictureData(i).Description, FontLabels, ThumbWidth)
+                g.Dispose()
                 liHeightText = CInt(Math.Ceiling(lsTextSize.Height))
                 If liHeightText > liMaxHeightLabel Then liMaxHeightLabel = liHeightText
             Next
@@ -126,27 +127,30 @@ Partial Public Class RALVORIA_General_Functions
         ' liHeights is 1-based like PictureData. Each entry is the image height scaled to
         ' ThumbWidth at the same aspect ratio; for example, 900×600 at width 225 gives 150.
         ReDim liHeights(NrPictures)
-        Try
-            For i As Integer = 1 To NrPictures
+        For i As Integer = 1 To NrPictures
+            Try
                 pbPicture = New PictureBox
                 With pbPicture
                     .SizeMode = PictureBoxSizeMode.AutoSize
                     ' The image is loaded here only to read its size.
                     .Image = Image.FromStream(New MemoryStream(PictureData(i).PicData))
                     liHeights(i) = CInt(.Height / (.Width / ThumbWidth))
+                    .Image.Dispose()
                 End With
+                pbPicture.Dispose()
                 g = lfForm.CreateGraphics
                 lsTextSize = g.MeasureString(PictureData(i).Description, FontLabels, ThumbWidth)
+                g.Dispose()
                 liHeightText = CInt(Math.Ceiling(lsTextSize.Height))
                 If liHeightText > liMaxHeightLabel Then liMaxHeightLabel = liHeightText
                 ' liMaxHeightPanel is the tallest picture plus its description, and all panels use
                 ' it.
                 If liHeights(i) + liHeightText > liMaxHeightPanel Then liMaxHeightPanel = liHeights(i) + liHeightText
-            Next
-        Catch ex As Exception
-            ' A failure while measuring is only logged, and building continues.
-            If AppConfig.LogFileName <> "" Then ToLog(StringResources.GetString(6612) & ex.Message)
-        End Try
+            Catch ex As Exception
+                ' A failure while measuring is only logged, and building continues.
+                If AppConfig.LogFileName <> "" Then ToLog(StringResources.GetString(6612) & ex.Message)
+            End Try
+        Next
         With lfForm
             .SetTitleText(FormTitle)
             .SetViewMode(Modus)
@@ -198,6 +202,7 @@ Partial Public Class RALVORIA_General_Functions
                                 .Top = pbPicture.Top + pbPicture.Height + 4
                                 g = lfForm.CreateGraphics
                                 lsTextSize = g.MeasureString(PictureData(i).Description, FontLabels, ThumbWidth)
+                                g.Dispose()
                                 liHeightText = CInt(Math.Ceiling(lsTextSize.Height))
                                 ' The height is the wrapped text height at ThumbWidth plus 8
                                 ' pixels.
@@ -221,6 +226,7 @@ Partial Public Class RALVORIA_General_Functions
                             End With
                             g = lfForm.CreateGraphics
                             lsTextSize = g.MeasureString(PictureData(i).Description, FontLabels, ThumbWidth)
+                            g.Dispose()
                             liMaxHeightLabel = CInt(Math.Ceiling(lsTextSize.Height))
                             pnlPicture = New Panel
                             With pnlPicture
@@ -250,12 +256,14 @@ Partial Public Class RALVORIA_General_Functions
                 lResult.Code = ShowPictureSelectionScreen_ResultCode.ErrorCreatingPanels
                 lResult.Message = ex.Message
                 If AppConfig.LogFileName <> "" Then ToLog(StringResources.GetString(6984) & lResult.Message)
+                lfForm.Dispose()
                 Return lResult
             End Try
             ' If no panel could be built, the form is not shown.
             If liNrAdded < 1 Then
                 lResult.Code = ShowPictureSelectionScreen_ResultCode.NoPicturesCanBeAddedAsAnswer
                 If AppConfig.LogFileName <> "" Then ToLog(StringResources.GetString(7098))
+                lfForm.Dispose()
                 Return lResult
             End If
             ' DefaultPicture must match a Description exactly. The first match is preselected.
@@ -353,6 +361,7 @@ Partial Public Class RALVORIA_General_Functions
 
                 Fnt = New Font("", FontSize)
                 For nFontSize = 50 To 1 Step -1
+                    Fnt.Dispose()
                     Fnt = New Font("", nFontSize)
                     FontSize = nFontSize
                     Dim TextSize As SizeF = g.MeasureString(Text, Fnt, PictureBox.Width)
@@ -361,11 +370,13 @@ Partial Public Class RALVORIA_General_Functions
                         FontSize = nFontSize
                         If nFontSize > 4 Then
                             FontSize = FontSize - 3
+                            Fnt.Dispose()
                             Fnt = New Font("", nFontSize - 3)
                         End If
                         Exit For
                     End If
                 Next
+                g.Dispose()
                 .Font = Fnt
                 If FontSize < 5 Then
                     Label.Text = ""
