@@ -83,7 +83,7 @@ Friend Class PictureSelectionForm
 
     ''' <summary>
     ''' Clears lblLastSelected on every close except one through CloseOK_Click, which sets sSelected
-    ''' to "close".
+    ''' to "close", or through SelectPicture, which sets it to "selected".
     ''' </summary>
     Private Sub Win_ItemPictures_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ''###############################################################################################################
@@ -91,7 +91,7 @@ Friend Class PictureSelectionForm
         ''   Private Sub for Window Closing
         ''
         ''###############################################################################################################
-        If Not sSelected = "close" And Not lblLastSelected.Text = "" Then lblLastSelected.Text = ""
+        If Not sSelected = "close" And Not sSelected = "selected" And Not lblLastSelected.Text = "" Then lblLastSelected.Text = ""
     End Sub
 
     Private Sub Win_ItemPictures_Load(sender As Object, e As EventArgs) Handles Me.Load
