@@ -30,8 +30,8 @@ Partial Public Class RALVORIA_General_Functions
         Dim csCryptoStream As CryptoStream = Nothing
         Dim bytBuffer() As Byte
         Dim cspRijndael As RijndaelManaged
-        Dim fsInput As FileStream
-        Dim fsOutput As FileStream
+        Dim fsInput As FileStream = Nothing
+        Dim fsOutput As FileStream = Nothing
         Dim intBytesInCurrentBlock As Integer
         Dim lngBytesProcessed As Long
         Dim lngFileLength As Long
@@ -64,6 +64,9 @@ Partial Public Class RALVORIA_General_Functions
             fsOutput.Close()
         Catch ex As Exception
             Return False
+        Finally
+            If fsInput IsNot Nothing Then fsInput.Close()
+            If fsOutput IsNot Nothing Then fsOutput.Close()
         End Try
         Return True
     End Function
