@@ -333,7 +333,7 @@ Partial Public Class Algemeen
                         Case 1996, 2000, 2004, 2008, 2012, 2016, 2020, 2024
                             z = 29
                         Case Else
-                            If CDbl(Tfout) > 2024 And CDbl(Tfout) Mod 4 = 0 And (CDbl(Tfout) Mod 100 <> 0 Or CDbl(Tfout) Mod 400 = 0) Then
+                            If CDbl(Tfout) Mod 4 = 0 And (CDbl(Tfout) Mod 100 <> 0 Or CDbl(Tfout) Mod 400 = 0) Then
                                 z = 29
                             Else
                                 z = 28
