@@ -42,8 +42,12 @@ Partial Public Class Algemeen
             ' This is the only point where changes reach the database; a failure here still
             ' returns False even though all rows were edited in memory.
             loAdapter.Update(loDataSet, Loader.ResourceLoader.DecryptString(32002)) : loDataSet.AcceptChanges()
-            UpdateExposureCounts = True : loDataSet.Dispose() : loAdapter.Dispose() : loConnection.Dispose()
+            UpdateExposureCounts = True
         Catch ex As Exception
+        Finally
+            loDataSet.Dispose()
+            If loAdapter IsNot Nothing Then loAdapter.Dispose()
+            loConnection.Dispose()
         End Try
     End Function
 
