@@ -63,7 +63,7 @@ Partial Public Class Algemeen
                 lsSaveFileName = lxList.Items(lxList.Items.Count - 1)
 
                 'save projectinfo for later when we are ready restoring the saves  for timestamp, current) timestamp  is with "day inside"
-                lsTijdStempelSave = lsprojectFileNameZonder_ralvoria + "_" + lsSaveFileName + "." + lsSaveExtensie
+                lsTijdStempelSave = lsSaveFileName + "." + lsSaveExtensie
 
                 lsDirectoryNaam = IO.Path.GetDirectoryName(lsProjectdir)
                 Dim lioCurrentDirectory As New DirectoryInfo(lsDirectoryNaam)
@@ -271,7 +271,7 @@ errortrap2:
 
         lsPath = Trim(sPath)
         If lsPath <> "" Then
-            Replace(lsPath, ":\\", ":\", 2, , CompareMethod.Text)
+            lsPath = Replace(lsPath, ":\\", ":\", 1, , CompareMethod.Text)
             ' A blank input stays "" with no trailing backslash. Any other result ends in "\".
             If Right(lsPath, 1) <> "\" Then lsPath = lsPath & "\"
         End If
@@ -289,7 +289,7 @@ errortrap2:
 
         Try
             ' A missing or locked file makes the function return "".
-            objFileStream = New FileStream(lsXMLBestand, FileMode.Open)
+            objFileStream = New FileStream(lsXMLBestand, FileMode.Open, FileAccess.Read)
             ' Encoding.Default is the system ANSI code page, not UTF-8.
             objStreamReader = New StreamReader(objFileStream, System.Text.Encoding.Default)
             ' Splitting on "<" makes each element begin with a tag name.
@@ -359,7 +359,7 @@ errortrap2:
         Dim Email_Regex As String
         Dim Match_Result As Match
 
-        Email_Regex = "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*"
+        Email_Regex = "^\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*$"
 
         Match_Result = Regex.Match(email, Email_Regex)
 
