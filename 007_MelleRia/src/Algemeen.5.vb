@@ -156,8 +156,8 @@ ErrorFileOpen:
                              ByRef ServerIP As String, ByRef MyIP As String, ByRef PPCPort As Integer, ByRef FTPPortDefault As Integer, ByRef UseTcpClient As Boolean,
                              ByRef NickName As String, ByRef TestWebAvailabilityStart As String,
                              ByRef TCPDelResAfterSend As String, ByRef TCPDelInspAfterSend As String, ByRef TimeOutAccept As Double) As Boolean
-        Dim FileStream As FileStream
-        Dim StreamWriter As StreamWriter
+        Dim FileStream As FileStream = Nothing
+        Dim StreamWriter As StreamWriter = Nothing
         Dim lError As Integer
 
         Try
@@ -190,9 +190,22 @@ ErrorFileOpen:
                 StreamWriter.WriteLine(CStr(TimeOutAccept))
                 StreamWriter.Close()
                 FileStream.Close()
+                SaveTCPConfig = True
             End If
 
         Catch ex As Exception
+            If StreamWriter IsNot Nothing Then
+                Try
+                    StreamWriter.Dispose()
+                Catch
+                End Try
+            End If
+            If FileStream IsNot Nothing Then
+                Try
+                    FileStream.Dispose()
+                Catch
+                End Try
+            End If
         End Try
     End Function
 
