@@ -234,15 +234,15 @@ Partial Public Class Algemeen
                         _proIniFile.WriteString(lsSection, "ControlDefinitie", lsControlDefinitie)
                     End If
                     If lbIsCombobox = False Then
-                        _proIniFile.WriteString(lsSection, "ControlDefinitieRapportage", lsColorDefinitionRapportage)
+                        _proIniFile.WriteString(lsSection, "ColorDefinitionRapportage", lsColorDefinitionRapportage)
                     End If
                 Else
                     If liTop > -99999 And InForced = False Then
                         _showHideIniFile.WriteString(lsSection, "ControlDefinitie", lsControlDefinitie)
                     End If
                     If lbIsCombobox = False Then
-                        _showHideIniFile.WriteString(lsSection, "ControlDefinitieWerkvoorbereiding", lsColorDefinitionWerkvoorbereiding)
-                        _showHideIniFile.WriteString(lsSection, "ControlDefinitieInventarisatie", lsColorDefinitionInventarisatie)
+                        _showHideIniFile.WriteString(lsSection, "ColorDefinitionWerkvoorbereiding", lsColorDefinitionWerkvoorbereiding)
+                        _showHideIniFile.WriteString(lsSection, "ColorDefinitionInventarisatie", lsColorDefinitionInventarisatie)
                     End If
                 End If
             End If
