@@ -118,10 +118,10 @@ Partial Public Class Algemeen
         If pnDetermineMethod <> 0 And pnDetermineMethod <> 1 And pnDetermineMethod <> 2 Then
             pnDetermineMethod = 0
         End If
-        ' With 0, this block sets method "1" and PendingCounter79 to 1, both locally and in the
-        ' shared setting.
+        ' With 0, this block takes PendingCounter79 from the method setting, and falls back to "1",
+        ' both locally and in the shared setting, only when that setting is not "1" or "2".
         If pnDetermineMethod = 0 Then 'Bepaal wat
-            If lsAssessmentmethod <> "Meetwaarden" And lsAssessmentmethod <> "MEETWAARDEN" Then
+            If lsAssessmentmethod <> "1" And lsAssessmentmethod <> "2" Then
                 PendingCounter79 = 1
                 lsBlootstellingMethodeBepalen = "1"
                 lsAssessmentmethod = "1"
@@ -209,6 +209,9 @@ Partial Public Class Algemeen
                 lsError = lsError + vbLf
                 GoTo SLOTVERWERKING
             End Try
+
+            DbCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM [Bloo8];", DbConnection)
+            DataAdapter.SelectCommand = DbCommand
 
             'Bepaal Inspecteurs
             lnInspecteurs = 0
