@@ -304,8 +304,8 @@ Public Class InzienLabOpdracht
                 ' result, jpos holds the description, jpos + 1 the code and jpos + 2 the value.
                 jpos = 30
                 For j As Integer = 1 To lIDomgeving
-                    If lsResultaat.Length < 30 + (lIDomgeving * 5) Then
-                        ReDim Preserve lsResultaat(30 + (lIDomgeving * 5))
+                    If lsResultaat.Length < 30 + (lIDomgeving * 10) Then
+                        ReDim Preserve lsResultaat(30 + (lIDomgeving * 10))
                     End If
                     lbLastField = False
                     If j = lIDomgeving Then
@@ -333,7 +333,7 @@ Public Class InzienLabOpdracht
                     DocumentTextControl.TableCellAttribute(200, j, 1, Tx4oleLib.TableCellAttributeConstants.txTableCellHorizontalExt) = 2600
                     DocumentTextControl.TableCellAttribute(200, j, 2, Tx4oleLib.TableCellAttributeConstants.txTableCellHorizontalExt) = 2600
                     DocumentTextControl.TableCellAttribute(200, j, 3, Tx4oleLib.TableCellAttributeConstants.txTableCellHorizontalExt) = 3300
-                    DocumentTextControl.TableCellAttribute(200, j, 3, Tx4oleLib.TableCellAttributeConstants.txTableCellHorizontalExt) = 2600
+                    DocumentTextControl.TableCellAttribute(200, j, 4, Tx4oleLib.TableCellAttributeConstants.txTableCellHorizontalExt) = 2600
 
                 Next
                 DocumentTextControl.SelStart = 999999999
@@ -376,6 +376,7 @@ Public Class InzienLabOpdracht
                 myFSRESULTAAT = New FileStream(lsBestandsnaamOpdrachtbestand, FileMode.Open)
                 myFSSCHEMA = New FileStream(lsXSDOpdrachtbestandToUse, FileMode.Open)
             Catch exc As Exception
+                If myFSRESULTAAT IsNot Nothing Then myFSRESULTAAT.Close()
                 Return "Onmogelijk om de bestanden te openen."
             End Try
 
@@ -387,6 +388,7 @@ Public Class InzienLabOpdracht
                 myReader1 = New XmlTextReader(myFSSCHEMA)
                 dsLaboratorium.ReadXmlSchema(myReader1)
             Catch exc As Exception
+                myFSRESULTAAT.Close()
                 Return "Fout bij laden van schema."
             Finally
                 myReader1.Close()
@@ -438,6 +440,7 @@ Public Class InzienLabOpdracht
                     myFSAanbod = New FileStream(DirConfigCentraal & lsAanbodbestand, FileMode.Open)
                     myFSAanbodSchema = New FileStream(lsAanbodbestandXSD, FileMode.Open)
                 Catch exc As Exception
+                    If myFSAanbod IsNot Nothing Then myFSAanbod.Close()
                     lbAanbodOK = False
                 End Try
                 If lbAanbodOK Then
@@ -448,6 +451,7 @@ Public Class InzienLabOpdracht
                         myReaderAanbodSchema = New XmlTextReader(myFSAanbodSchema)
                         dsAanbod.ReadXmlSchema(myReaderAanbodSchema)
                     Catch exc As Exception
+                        myFSAanbod.Close()
                         lbAanbodOK = False
                     Finally
                         myReaderAanbodSchema.Close()
@@ -462,7 +466,7 @@ Public Class InzienLabOpdracht
                         Try
                             dsAanbod.ReadXml(myReaderAanbod)
                         Catch exc As Exception
-                            lbAanbodOK = True
+                            lbAanbodOK = False
                         Finally
                             myReaderAanbod.Close()
                             myFSAanbod.Close()
@@ -528,11 +532,11 @@ Public Class InzienLabOpdracht
             ' Only the first ORDER_REF row is shown.
             New_drLoadRow = DataTableReferenties.Rows(0)
             ' This is used as the row count of the patient table: a base of 8 plus one for each
-            ' optional doctor field, and TableInsert adds one more. The rows written below have to
+            ' optional register or insurance number row, and TableInsert adds one more. The rows written below have to
             ' fit within that count.
             piAantalKolommen = 8
-            If GetDataField("AANVR_ARTS", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
-            If GetDataField("AANVR_ARTS_RIZIV", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
+            If GetDataField("PAT_RIJKSREGNR", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
+            If GetDataField("VERZ_VERZ_NR", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
 
             DocumentTextControl.TableInsert(piAantalKolommen + 1, 2, -1, 100)
 
@@ -641,7 +645,7 @@ Public Class InzienLabOpdracht
                     If GetDataField("RES_NORMAAL_AFWIJKEND", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
                     If GetDataField("RES_TEKST", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
                     If GetDataField("RES_FOUTE_EENHEID", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
-                    If GetDataField("RES_CODE", New_drLoadRow) <> "" Or GetDataField("RES_NAAM", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
+                    If GetDataField("RES_NAAM", New_drLoadRow) <> "" Or GetDataField("RES_EENHEID", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
                     If GetDataField("RES_CODE", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
                     If GetDataField("RES_COMMENTAAR", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
                     If GetDataField("RES_VELD_NORMAAL", New_drLoadRow) <> "" Then piAantalKolommen = piAantalKolommen + 1
@@ -800,7 +804,7 @@ Public Class InzienLabOpdracht
                                         Exit Do
                                     End If
                                 End If
-                            Loop
+                            Loop Until liField <= 0
                             If liField > 0 Then
                                 DocumentTextControl.FieldCurrent = liField
                                 ' FieldStart minus one puts the caret just before the marker
