@@ -28,7 +28,7 @@ Partial Class Voortgang
         '
         'lblVoortganghead
         '
-        Me.lblVoortganghead.Font = New System.Drawing.Font("Wingdings", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblVoortganghead.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblVoortganghead.Location = New System.Drawing.Point(12, 8)
         Me.lblVoortganghead.Name = "lblVoortganghead"
         Me.lblVoortganghead.Size = New System.Drawing.Size(482, 21)
