@@ -47,7 +47,7 @@ Public Class Communicatie
                 transferResult = loSession.ListDirectory(lsFTPPathTemp)
             Catch err As Exception
                 FtpSessions.AppHelpers.FTPDisconnect(loSession)
-                FTPGetDirectoryList = ""
+                FTPGetDirectoryList = "Geen verbinding FTP: "
                 Exit Function
             End Try
 
@@ -315,6 +315,7 @@ Public Class Communicatie
                         Dim response2 As System.Net.FtpWebResponse = CType(request3.GetResponse(), System.Net.FtpWebResponse)
 
                         liFileCheckSize = response2.ContentLength
+                        response2.Close()
                         request3 = Nothing
 
                     Catch ex As Exception
