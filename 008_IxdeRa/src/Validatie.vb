@@ -337,7 +337,7 @@ Public Class Validatie
             Dim TempValidationCode As String
             ' On "OK", the third and fifth arguments come back as the schema path and the matching
             ' XML path, saved to the section below.
-            TempValidationCode = ValideerAanbodBestand(lsDirConfigCentraal & s1, lsUncValidatedLaboratoriumAanbodFile, UnvalidatedCompleteLaboratoriumAanbodFile, lsLaboratoriumNaam, lsValidatedCompleteLaboratoriumAanbodFile)
+            TempValidationCode = ValideerAanbodBestand(lsDirConfigCentraal & s1, System.IO.Path.GetDirectoryName(lsUncValidatedLaboratoriumAanbodFile), UnvalidatedCompleteLaboratoriumAanbodFile, lsLaboratoriumNaam, lsValidatedCompleteLaboratoriumAanbodFile)
 
             If Not TempValidationCode = "OK" Then
                 Voortgang.Close()
@@ -608,10 +608,10 @@ VolgendeLaboratoriumnaam:
         Dim laboratoriumAanbodBestandDatum As String
         laboratoriumAanbodBestandDatum = ""
         laboratoriumAanbodBestandDateTimeStamp = ""
-        If laboratoriumAanbodBestandNaam.LastIndexOf("_") > -1 Then
+        If laboratoriumAanbodBestandNaam.LastIndexOf("_") > -1 AndAlso laboratoriumAanbodBestandNaam.Length >= laboratoriumAanbodBestandNaam.LastIndexOf("_") + 9 Then
             ' Skips the last "_" plus the 8 characters after it and stops at the first ".".
-            ' "Schema_12345678901234.xsd" gives "901234". This runs outside any Try: fewer than 8
-            ' characters after the "_" makes Substring throw, and "_" is searched in the full
+            ' "Schema_12345678901234.xsd" gives "901234". With fewer than 8 characters after the
+            ' "_" the tail stays empty, and "_" is searched in the full
             ' path.
             laboratoriumAanbodBestandDatum = laboratoriumAanbodBestandNaam.Substring(laboratoriumAanbodBestandNaam.LastIndexOf("_") + 9)
             If laboratoriumAanbodBestandDatum.IndexOf(".") > -1 Then laboratoriumAanbodBestandDatum = laboratoriumAanbodBestandDatum.Substring(0, laboratoriumAanbodBestandDatum.IndexOf("."))
@@ -641,7 +641,7 @@ VolgendeLaboratoriumnaam:
         End If
 
         'Open XML file
-        Dim fs As FileStream
+        Dim fs As FileStream = Nothing
         Dim fs2 As FileStream
         Try
             ' The offer file is opened again here; the read above only served to find the schema
@@ -649,6 +649,7 @@ VolgendeLaboratoriumnaam:
             fs = New FileStream(XMLFileExportMonster, FileMode.Open)
             fs2 = New FileStream(laboratoriumAanbodBestandNaam, FileMode.Open)
         Catch ex As Exception
+            If Not fs Is Nothing Then fs.Close()
             ValideerAanbodBestand = "Het aanbodbestand kan niet worden geopend. Er is een " & LaboratoriumNaam & "-map gevonden, toch is het bestand ontbreekt. " & ex.Message
             Exit Function
         End Try
@@ -664,6 +665,7 @@ VolgendeLaboratoriumnaam:
             schemaReader.XmlResolver = Nothing
             t2DataSet.ReadXmlSchema(schemaReader)
         Catch ex As Exception
+            fs.Close()
             ValideerAanbodBestand = "Fout bij het lezen van het XML-schema in de " & LaboratoriumNaam & "-map " & laboratoriumAanbodBestandNaam & " : " & ex.Message
             Exit Function
         Finally
