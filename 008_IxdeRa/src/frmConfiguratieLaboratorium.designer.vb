@@ -255,7 +255,7 @@ Partial Class frmConfiguratieLaboratorium
         '
         'SftpTechniqueRadio
         '
-        Me.SftpTechniqueRadio.AutoSize = True
+        Me.SftpTechniqueRadio.AutoSize = False
         Me.SftpTechniqueRadio.Location = New System.Drawing.Point(71, 0)
         Me.SftpTechniqueRadio.Name = "chkTechniekSFTP"
         Me.SftpTechniqueRadio.Size = New System.Drawing.Size(67, 24)
