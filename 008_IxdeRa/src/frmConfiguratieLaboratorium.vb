@@ -73,11 +73,12 @@ Public Class frmConfiguratieLaboratorium
             TranslationHelper.RALVORIATranslationFunctions = New RALVORIA_General_Functions("BedrijfID", lbResult)
         Catch ex As Exception
             ResultActivation = False
+            TranslationHelper.IsTranslationLoaded = False
         End Try
 
         ' The log file is switched only when the given path already exists; an empty or missing
         ' path keeps the current one.
-        If psLogFile <> "" AndAlso System.IO.File.Exists(psLogFile) Then
+        If psLogFile <> "" AndAlso TranslationHelper.RALVORIATranslationFunctions IsNot Nothing AndAlso System.IO.File.Exists(psLogFile) Then
             TranslationHelper.RALVORIATranslationFunctions.LogFile = psLogFile
         End If
 
@@ -722,19 +723,16 @@ Public Class frmConfiguratieLaboratorium
 
 
                     ' A file from outside ReportPath (case-insensitive prefix) is copied into it,
-                    ' replacing any file of the same name. Delete and copy errors are ignored.
+                    ' replacing any file of the same name. A copy error is reported and nothing is
+                    ' reloaded.
                     If ls_bestand.ToLower.Trim.StartsWith(TranslationHelper.ReportPath.ToLower) = False Then
                         Try
-                            If Exists(TranslationHelper.ReportPath & oBestand.RemovePath(ls_bestand)) = True Then
-                                File.Delete(TranslationHelper.ReportPath & oBestand.RemovePath(ls_bestand))
-                            End If
-                        Catch ex As Exception
-                        End Try
-                        Try
 
-                            File.Copy(ls_bestand, TranslationHelper.ReportPath & oBestand.RemovePath(ls_bestand))
+                            File.Copy(ls_bestand, TranslationHelper.ReportPath & oBestand.RemovePath(ls_bestand), True)
 
                         Catch ex As Exception
+                            MsgBox("Aanbodbestand kon niet worden gekopieerd: " & ex.Message, vbInformation, _SoftwareNaam)
+                            Exit Sub
                         End Try
 
                     End If
@@ -888,7 +886,7 @@ Next1:
         Dim ds As DataSet
         Dim dt1 As DataTable
 
-        Dim Fs As FileStream
+        Dim Fs As FileStream = Nothing
 
         ' All errors are swallowed. A missing file leaves both lists as they were. A missing
         ' urgentieCode table empties the urgency list and leaves the analysis list unchanged.
@@ -981,6 +979,10 @@ Next1:
 
         Catch ex As Exception
 
+        Finally
+            If Fs IsNot Nothing Then
+                Fs.Close()
+            End If
         End Try
 
 
