@@ -455,7 +455,7 @@ Partial Public Class frmLabOpdracht
                         .Items.Add(tempNewValue)
                         ' Each value that is added is appended here, so a later equal value is
                         ' tested against it.
-                        ColumnHeader = ColumnHeader & tempNewValue & " "
+                        ColumnHeader = ColumnHeader & "parameter " & tempNewValue & " "
 
                         GetOptionList().Items.Add("Voorkeurparam.  (" & tempNewValue)
 
@@ -475,6 +475,7 @@ Partial Public Class frmLabOpdracht
 
         Dim tempCounter As Integer = 0
         Dim tempValue As String
+        Dim packageFound As Boolean = False
 
         ' Sections Pakket1, Pakket2, ... are read until the first one with an empty or missing
         ' Naam. Numbers in _selectedPackageIds(1.._monsterIndex) are skipped without being read,
@@ -509,12 +510,17 @@ Partial Public Class frmLabOpdracht
                     ' example, package 3 becomes 1 when packages 1 and 2 were skipped. The
                     ' position is never above the counter, so later packages cannot match it
                     ' again.
-                    If tempCounter = _packageIndex Then
+                    If Not packageFound AndAlso tempCounter = _packageIndex Then
                         _packageIndex = GetCategoryComboBox().Items.Count
+                        packageFound = True
                     End If
                 End If
             End If
         Loop
+
+        If Not packageFound AndAlso _packageIndex > 0 Then
+            _packageIndex = -1
+        End If
 
         ' A single package is selected at once. Otherwise the 1-based position found above is
         ' used, where 0 gives SelectedIndex -1 and so no selection. Otherwise the package named in
