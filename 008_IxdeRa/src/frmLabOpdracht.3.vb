@@ -17,6 +17,12 @@ Partial Public Class frmLabOpdracht
         ' Purpose:  selectedIndexChangedEvent toevoegen in gridcontrols (jammer dat er geen factory voorhanden is)
         ' ****************************************************************
 
+        Dim cmbEdit As ComboBox = TryCast(e.Control, ComboBox)
+        If cmbEdit IsNot Nothing Then
+            RemoveHandler cmbEdit.SelectedIndexChanged, AddressOf ForwardPrimaryEvent
+            RemoveHandler cmbEdit.SelectedIndexChanged, AddressOf ForwardSecondaryEvent
+        End If
+
         If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(44572)).Index Then
             ' The editing control of a combo box column is a ComboBox, so the cast holds for this
             ' column.
