@@ -208,15 +208,20 @@ Partial Public Class frmLabOpdracht
         If communicationType = StringResources.LookupTable.GetString(50610) Then
 
             'Monsterbestand verzenden naar laboratorium-- OK - UPLOADEN NAAR DIRECTORY WAAR LABOBESTANDEN NAAR TOE MOETEN
-            If File.Exists(labCommunicationFolder & orderFileName) Then
-                File.Delete(labCommunicationFolder & orderFileName)
-            End If
+            Dim folderCopyOk As Boolean = True
+            Try
+                If File.Exists(labCommunicationFolder & orderFileName) Then
+                    File.Delete(labCommunicationFolder & orderFileName)
+                End If
 
-            File.Copy(_remark & orderFileName, labCommunicationFolder & orderFileName, True)
+                File.Copy(_remark & orderFileName, labCommunicationFolder & orderFileName, True)
+            Catch ex As Exception
+                folderCopyOk = False
+            End Try
             Application.DoEvents()
 
             Thread.Sleep(500)
-            If Not File.Exists(labCommunicationFolder & orderFileName) Then
+            If Not folderCopyOk OrElse Not File.Exists(labCommunicationFolder & orderFileName) Then
                 If File.Exists(_remark & orderFileName) Then
                     Try
                         File.Delete(_remark & orderFileName)
