@@ -27,7 +27,7 @@ Partial Public Class frmLabOpdracht
 
         ' The last grid row is never removed; when the grid allows adding rows, that row is the
         ' uncommitted new row, and RemoveAt on it throws.
-        If e.RowIndex > GetResultsGrid().Rows.Count - 2 Then Exit Sub
+        If e.RowIndex < 0 OrElse e.RowIndex > GetResultsGrid().Rows.Count - 2 Then Exit Sub
 
         strColumnaam = GetResultsGrid().Columns(e.ColumnIndex).Name
 
