@@ -72,9 +72,9 @@ Public Class CommunicatieDetect
             clntNormaal.RegistreerAanvraag(lsAnalyseAanvraagRequest)
             strReturnvalue = "OK"
         Catch ex As Exception
-            ' "0" means no certificate was ever accepted: either the server was not reached or
-            ' its certificate was rejected.
-            If pTerugMeldingLab = "0" Then
+            ' "0" without a fault message means no certificate was accepted and nothing came back:
+            ' either the server was not reached or its certificate was rejected.
+            If pTerugMeldingLab = "0" AndAlso Not TypeOf ex Is FaultException Then
                 Call WriteToDataDumpLSP("Registreer Analyse IN. Aanvraag Id= " & lsAnalyseAanvraagRequest.AanvraagId.ToString)
                 WriteToDataDumpLSP(lsAnalyseAanvraagRequest.ProjectCode.ToString)
                 WriteToDataDumpLSP(ex.Message.ToString)
@@ -96,6 +96,16 @@ Public Class CommunicatieDetect
             WriteToDataDumpLSP(lsAnalyseAanvraagRequest.ProjectCode.ToString)
             WriteToDataDumpLSP(ex.Message.ToString)
             strReturnvalue = "Bij Registreer Analyse heeft zich een onbekende fout voorgedaan."
+        Finally
+            Try
+                If clntNormaal.State = CommunicationState.Faulted Then
+                    clntNormaal.Abort()
+                Else
+                    clntNormaal.Close()
+                End If
+            Catch
+                clntNormaal.Abort()
+            End Try
         End Try
 
         Return strReturnvalue
