@@ -151,11 +151,13 @@ Module FileTransferHelpers
         End Try
 
         Try
-            Using writer = System.IO.File.OpenWrite(tempArchiveDestination)
+            Using writer = System.IO.File.Create(tempArchiveDestination)
                 FtpResponse.GetResponseStream().CopyTo(writer)
             End Using
         Catch ex As Exception
             Return "module = ImportFtpFile. Weggooien Archieven."
+        Finally
+            FtpResponse.Close()
         End Try
 
         If Overschrijven = True Then
