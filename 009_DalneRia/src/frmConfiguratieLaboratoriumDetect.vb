@@ -543,6 +543,16 @@ Public Class frmConfiguratieLaboratoriumDetect
                     MsgBox(mAlgemeen.TEKST(16, Utilities.FileTransferHelpers.Entries, Localization.ModuleLoader.GetStringById(19734)) & Localization.ModuleLoader.GetStringById(19740) & ex.Message.ToString & Localization.ModuleLoader.GetStringById(19746), MsgBoxStyle.Information, mSoftwareNaam)
                 End If
             End If
+        Finally
+            Try
+                If client.State = System.ServiceModel.CommunicationState.Faulted Then
+                    client.Abort()
+                Else
+                    client.Close()
+                End If
+            Catch exClose As Exception
+                client.Abort()
+            End Try
         End Try
 
     End Sub
