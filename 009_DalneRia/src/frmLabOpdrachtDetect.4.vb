@@ -159,10 +159,14 @@ Partial Public Class frmLabOpdrachtDetect
         If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(ModuleLoader.GetStringById(28688)).Index Then
             ' The cast assumes the editing control of this column is a ComboBox.
             Dim Foreground As ComboBox = CType(e.Control, ComboBox)
+            RemoveHandler Foreground.SelectedIndexChanged, AddressOf Me.ForwardEventToHandler
+            RemoveHandler Foreground.SelectedIndexChanged, AddressOf Me.ForwardEventToHandlerAlt
             ' Add the event handler.
             AddHandler Foreground.SelectedIndexChanged, AddressOf Me.ForwardEventToHandler
         ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(ModuleLoader.GetStringById(28714)).Index Then
             Dim ec As ComboBox = CType(e.Control, ComboBox)
+            RemoveHandler ec.SelectedIndexChanged, AddressOf Me.ForwardEventToHandler
+            RemoveHandler ec.SelectedIndexChanged, AddressOf Me.ForwardEventToHandlerAlt
             AddHandler ec.SelectedIndexChanged, AddressOf Me.ForwardEventToHandlerAlt
         ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(GetTextBoxColumn4().Index).Index Then
         End If
