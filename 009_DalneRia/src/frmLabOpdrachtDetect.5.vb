@@ -197,21 +197,21 @@ Partial Public Class frmLabOpdrachtDetect
                             ' liIndex.
                             If _extraRows(j).StartsWith("") AndAlso FileTransferHelpers.ExtractField(_extraRows(j), 38) = liIndex Then
                                 'bron
-                                If (lsBron.ToLower.IndexOf("bron:" & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 2) & vbCrLf) = -1) Then
+                                If ((vbCrLf & lsBron).ToLower.IndexOf(vbCrLf & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 2) & vbCrLf) = -1) Then
                                     lsBron = lsBron & FileTransferHelpers.ExtractField(_extraRows(j), 2) & vbCrLf
                                 End If
 
-                                If (lsMonsternemer.ToLower.IndexOf("monster:" & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 6) & vbCrLf) = -1) Then
+                                If ((vbCrLf & lsMonsternemer).ToLower.IndexOf(vbCrLf & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 6) & vbCrLf) = -1) Then
                                     lsMonsternemer = lsMonsternemer & FileTransferHelpers.ExtractField(_extraRows(j), 6) & vbCrLf
                                 End If
 
                                 ' An empty material field is skipped so no blank line is appended
                                 ' to lsMateriaal.
-                                If (FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 16) <> "") And (lsMateriaal.ToLower.IndexOf("materiaal:" & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 16) & vbCrLf) = -1) Then
+                                If (FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 16) <> "") And ((vbCrLf & lsMateriaal).ToLower.IndexOf(vbCrLf & FileTransferHelpers.ExtractField(_extraRows(j).ToLower, 16) & vbCrLf) = -1) Then
                                     lsMateriaal = lsMateriaal & FileTransferHelpers.ExtractField(_extraRows(j), 16) & vbCrLf
                                 End If
 
-                                If (lsRuimte.ToLower.IndexOf("ruimte:" & lsManifest.ToLower & vbCrLf) = -1) Then
+                                If ((vbCrLf & lsRuimte).ToLower.IndexOf(vbCrLf & lsManifest.ToLower & vbCrLf) = -1) Then
                                     lsRuimte = lsRuimte & lsManifest & vbCrLf
                                 End If
 
