@@ -292,7 +292,7 @@ Partial Public Class frmLabOpdrachtDetect
             Else
                 For j As Integer = 1 To GetResultsGrid().Rows.Count - 1
                     Monstername = GetResultsGrid().Rows(j - 1).Cells(ModuleLoader.GetStringById(30274)).Value
-                    If Monstername.ToLower = labLijst(i).ToLower Then
+                    If Monstername.ToLower.Trim = labLijst(i).ToLower.Trim Then
                         AantalMonsters = AantalMonsters + 1
                         ReDim Preserve MateriaalMonstersArray(AantalMonsters - 1)
                         MateriaalMonstersArray(AantalMonsters - 1) = New Materiaalmonster
@@ -316,11 +316,12 @@ Partial Public Class frmLabOpdrachtDetect
                 Next
             End If
 
-            ' DatumMontername is declared outside the group loop, so if a group's date text does
-            ' not parse, it keeps the previous group's date. For the first group it stays at
-            ' Date.MinValue.
+            ' DatumMontername is declared outside the group loop, so DatumGeldig records whether
+            ' this group's date text parsed. Without a parsed date the request carries no date.
+            Dim DatumGeldig As Boolean = False
             Try
                 DatumMontername = CDate(Bemonsteringsdatum)
+                DatumGeldig = True
             Catch ex As Exception
 
             End Try
@@ -342,9 +343,8 @@ Partial Public Class frmLabOpdrachtDetect
                 Else
                     .Monsters = MateriaalMonstersArray
                 End If
-                ' DatumMontername is a Date, and a Date never boxes to Nothing. This test is
-                ' therefore always true, and every request gets the date, even Date.MinValue.
-                If Not IsNothing(DatumMontername) Then .DatumMonstername = DatumMontername
+                ' Only a date parsed for this group is set on the request.
+                If DatumGeldig Then .DatumMonstername = DatumMontername
                 If Monsternemer <> "" And Monsternemer <> ModuleLoader.GetStringById(30420) Then .Monsternemer = CheckLength(FileTransferHelpers.CleanFileName(Monsternemer), 50)
                 If OpmerkingTekst <> "" Then
                     .Opmerkingen = OpmerkingTekst
@@ -500,7 +500,11 @@ Partial Public Class frmLabOpdrachtDetect
                     schrijver.Close()
                     bestandsstream1_Renamed.Close()
                 Catch ex As Exception
-
+                    Ftest = False
+                    Try
+                        bestandsstream1_Renamed.Close()
+                    Catch exClose As Exception
+                    End Try
                 End Try
             End If
 
@@ -511,11 +515,15 @@ Partial Public Class frmLabOpdrachtDetect
             If Monsters.EndsWith(ModuleLoader.GetStringById(31040)) Then Monsters = Monsters.Substring(0, Monsters.Length - 1)
             Monsters = Monsters.Replace(ModuleLoader.GetStringById(31046), ModuleLoader.GetStringById(31052))
             MonsterLijst = FileTransferHelpers.CleanFileName(MonsterLijst)
-            ' Only package status copies the request file to _analysisCode and writes a companion
-            ' file there.
+            ' Only package status copies a fully written request file to _analysisCode and, once
+            ' copied, writes a companion file there.
             If opdrachtBestandsStatus = _packageCode Then
+                Dim Gekopieerd As Boolean = False
                 Try
-                    File.Copy(_projectDirectory & Opdrachtbestand, _analysisCode & Opdrachtbestand, True)
+                    If Ftest Then
+                        File.Copy(_projectDirectory & Opdrachtbestand, _analysisCode & Opdrachtbestand, True)
+                        Gekopieerd = True
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -529,10 +537,12 @@ Partial Public Class frmLabOpdrachtDetect
                 Catch ex As Exception
 
                 End Try
-                Ftest = True
+                Ftest = Gekopieerd
                 Try
-                    bestandsstream1_Renamed = New FileStream(_analysisCode & Monstername, FileMode.CreateNew)
-                    schrijver = New StreamWriter(bestandsstream1_Renamed, System.Text.Encoding.Default)
+                    If Ftest Then
+                        bestandsstream1_Renamed = New FileStream(_analysisCode & Monstername, FileMode.CreateNew)
+                        schrijver = New StreamWriter(bestandsstream1_Renamed, System.Text.Encoding.Default)
+                    End If
                 Catch ex As Exception
                     Ftest = False
                 End Try
