@@ -124,7 +124,7 @@ Partial Public Class frmLabOpdrachtDetect
     Private Sub HandleGridCellClick(ByVal e As System.Object, ByVal o As System.Windows.Forms.DataGridViewCellEventArgs) Handles ResultsGrid.CellClick
 
         'alleen als een regel niet helemaal leeg is werkt dit
-        If o.RowIndex > (Me.GetResultsGrid().Rows.Count - 2) Then
+        If o.RowIndex < 0 OrElse o.ColumnIndex < 0 OrElse o.RowIndex > (Me.GetResultsGrid().Rows.Count - 2) Then
             ' Rows.Count - 2 is the index just before the final row, so clicks on the final row
             ' never delete anything. With 5 rows, only indexes 0 to 3 can be removed.
             Exit Sub
