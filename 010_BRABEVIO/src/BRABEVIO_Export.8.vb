@@ -260,7 +260,7 @@ Partial Public Class BRABEVIO_Export
         ' The dialog is only offered when the central list was read, because its lines fill the
         ' ListBox.
         If lsLijst = "" AndAlso file_Data.Length > 0 Then
-            Dim fEnumLAVS As New BRABEVIO_checkByList
+            Using fEnumLAVS As New BRABEVIO_checkByList
             With fEnumLAVS
                 .Text = ""
 
@@ -328,6 +328,7 @@ Partial Public Class BRABEVIO_Export
 
                 End If
             End With
+            End Using
 
         End If
 
