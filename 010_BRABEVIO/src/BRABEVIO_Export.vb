@@ -317,7 +317,7 @@ Partial Public Class BRABEVIO_Export
         lsLAVSConfigIncludeBeperkingen = "0"
         lsTypeVerbindingMaken = "NiceID"
 
-        Dim ConfigMarileen As ConfigXml
+        Dim ConfigMarileen As ConfigXml = Nothing
         Try
             ConfigMarileen = New ConfigXml(lsIniFileCentraal & "\Config.xml")
         Catch ex As Exception
@@ -326,7 +326,7 @@ Partial Public Class BRABEVIO_Export
 
         ' The empty Catch keeps whatever was read before an error. Keys read earlier keep their
         ' file values, and later keys keep the defaults set above.
-        If IO.File.Exists(ConfigMarileen.Bestandsnaam()) Then
+        If ConfigMarileen IsNot Nothing AndAlso IO.File.Exists(ConfigMarileen.Bestandsnaam()) Then
             Try
 
                 lsEntityConcernedIdType = ConfigMarileen.VrijeInstellingen("lavs", "EntityConcernedIdType", "UBO")
@@ -386,10 +386,10 @@ Partial Public Class BRABEVIO_Export
             ' the contact person.
             ConfigMarileen = New ConfigXml(lsIniFile & "\Config.xml")
         Catch ex As Exception
-
+            ConfigMarileen = Nothing
         End Try
 
-        If IO.File.Exists(ConfigMarileen.Bestandsnaam()) Then
+        If ConfigMarileen IsNot Nothing AndAlso IO.File.Exists(ConfigMarileen.Bestandsnaam()) Then
             Try
                 lsLAVSExportGebruiker = ConfigMarileen.VrijeInstellingen("lavs", "LAVSExportGebruiker", "")
                 ' When no contact person is configured, the export user just read is used instead.
