@@ -77,6 +77,9 @@ Partial Class LAVSExportConfiguratie
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
