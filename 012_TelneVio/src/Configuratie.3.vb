@@ -38,8 +38,8 @@ Partial Public Class Configuratie
             Me.Close()
             gbNietReageren = False
         End If
-        ' Reached after either answer, so a startup window ends the application even on No.
-        If gbConfigFromStart Then
+        ' Reached after either answer; a startup window ends the application only on Yes.
+        If IERR = 0 AndAlso gbConfigFromStart Then
             End
         End If
     End Sub
