@@ -1002,7 +1002,7 @@ uitLaboratoriatopvullen:
         End If
 
         '----ToolTip's----'
-        Dim buttonstrip As New ToolTip
+        Dim buttonstrip As New ToolTip(Me.components)
 
         buttonstrip.SetToolTip(btnRecycleComm, "Maak de archieffolders leeg.")
     End Sub
