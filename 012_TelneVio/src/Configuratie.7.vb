@@ -409,7 +409,7 @@ Partial Public Class Configuratie
             End If
             ' This keeps the slot of a lab saved as the default. Other labs keep their own
             ' DefaultLabo value here.
-            If lsLaboratoria(i).DefaultLabo = "1" Then
+            If i >= 1 AndAlso i <= liNrLaboratoria AndAlso lsLaboratoria(i).DefaultLabo = "1" Then
                 liOnthoudDefaultLabo = i
             End If
         End If
@@ -527,7 +527,7 @@ Partial Public Class Configuratie
         ' arrays.
         liIndex = cmbMonsterInvoerTypeMonster.SelectedIndex + 1
 
-        If liIndex < 1 And liIndex > 5 Then Exit Sub
+        If liIndex < 1 Or liIndex > 5 Then Exit Sub
         ' Before the text boxes show another type, their current values are written back to the
         ' type that was shown before. When liLastIndexMonsterInvoerAutoNr is 0, no type has been
         ' shown yet, so this call only loads.
