@@ -80,7 +80,10 @@ Partial Public Class Configuratie
             Catch ex As Exception
 
             End Try
-            oTb.Text = nTemp.ToString()
+            If oTb.Text <> nTemp.ToString() Then
+                oTb.Text = nTemp.ToString()
+                oTb.SelectionStart = oTb.Text.Length
+            End If
         End If
 
     End Sub
