@@ -245,8 +245,8 @@ Partial Module Database
                 End Try
                 'als gsDirRALVORIAServerInspectors = "" dan verberg deze kolommen
                 If gsDirRALVORIAServerInspectors = "" Then
-                    lsDatagrid.Columns("VerzondenOp").Visible = False
-                    lsDatagrid.Columns("VerzondenAan").Visible = False
+                    If lsDatagrid.Columns.Contains("VerzondenOp") Then lsDatagrid.Columns("VerzondenOp").Visible = False
+                    If lsDatagrid.Columns.Contains("VerzondenAan") Then lsDatagrid.Columns("VerzondenAan").Visible = False
                 End If
 
                 Try
@@ -451,6 +451,7 @@ Partial Module Database
                                 If GetField(lsAsbRow, 57) = "1" Then
                                     'Dit is een complex
                                     Do
+                                        If EOF(niPos) Then Exit Do
                                         lsTitle2 = ReadAsbRow(niPos)
                                         If lsTitle2.StartsWith("4|") Then Exit Do
                                     Loop
