@@ -676,6 +676,12 @@ Partial Module Database
             toFile.Close()
 
         Catch ex As Exception
+            lsErrorRetour = ex.Message
+            Try
+                If toFile IsNot Nothing Then toFile.Close()
+                If toFileStream IsNot Nothing Then toFileStream.Close()
+            Catch
+            End Try
             Cursor.Current = Cursors.Default
             Application.DoEvents()
             LockAsbFile("LOCK", lsFilenaam)
