@@ -200,7 +200,7 @@ Einde:
                         Dim lsLines As String()
                         lsLines = Nothing
                         Try
-                            Dim objFS As New FileStream(lsPath, FileMode.Open)
+                            Dim objFS As New FileStream(lsPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                             Dim objR As New StreamReader(objFS, System.Text.Encoding.Default)
                             lsLines = Split(objR.ReadToEnd(), vbCrLf)
                             objR.Close()
@@ -246,7 +246,7 @@ Einde:
                             ' When field 57 is "1", rows are read up to the first one starting
                             ' with "4|". That row is passed to GetLocationAddress.
                             If GetField(lsRecordType1, 57) = "1" Then
-                                Do
+                                Do While Not EOF(Fnummer_Out)
                                     lsRecordType3 = ReadAsbRow(Fnummer_Out)
                                     If lsRecordType3.StartsWith("4|") Then Exit Do
                                 Loop
