@@ -238,8 +238,8 @@ Partial Module Database
             Dim maxIndex As Short = 0
             Dim index As Integer
             ' A number that is not an integer makes Integer.Parse throw, and a highest number
-            ' above 32767 overflows the Short; the empty Catch then ends the repair silently,
-            ' without the dump or the log entry.
+            ' above 32767 overflows the Short; the Catch then ends the repair, writing the
+            ' error to the dump but without the log entry.
             For l = 1 To FLDS.Length - 1
                 If Not String.IsNullOrEmpty(FLDS(l)) Then
                     Dim lsStrIndex As String = GetField(FLDS(l), _
@@ -253,16 +253,18 @@ Partial Module Database
                     End If
                 End If
             Next
-            ' Every source without a number gets this same value, one above the highest existing
-            ' number. With numbers 3 and 7 in use, each empty one becomes 8.
+            ' Each source without a number gets its own value, counting up from one above the
+            ' highest existing number. With numbers 3 and 7 in use, the empty ones become 8, 9, ...
             maxIndex = maxIndex + 1S
+            Dim nextIndex As Short = maxIndex
             For l = 1 To FLDS.Length - 1
                 If Not String.IsNullOrEmpty(FLDS(l)) Then
                     Dim lsStrIndex As String = GetField(FLDS(l), _
                                                 37)
                     If lsStrIndex = "" And _
                         KEYFLD(l) = "2" Then
-                        SetField(FLDS(l), 37, maxIndex.ToString())
+                        SetField(FLDS(l), 37, nextIndex.ToString())
+                        nextIndex = nextIndex + 1S
                     End If
                 End If
             Next
@@ -288,7 +290,8 @@ Partial Module Database
                   gsRALVORIAAlgemeen.CompanyName, gsRALVORIAAlgemeen.CompanyGCSID, _
                   gsSoftwareNaam & " BronIndex Error", _
                   lsBericht, 4, 99, gsLogPermission)
-        Catch
+        Catch ex As Exception
+            ToDump("BronIndex reparatie mislukt: " & ex.Message)
         End Try
     End Sub
 
