@@ -602,8 +602,8 @@ Public Class EerderUitgevoerdOnderzoek
             If liScreenIndex > -1 Then
                 'Set afmetingen scherm
                 Dim lSmallestSize As Size = gsRALVORIAGeneral.StartUpPositionFormGetSmallestScreen()
-                Me.Width = lSmallestSize.Width * 0.8
-                Me.Height = lSmallestSize.Height * 0.8
+                .Width = lSmallestSize.Width * 0.8
+                .Height = lSmallestSize.Height * 0.8
                 .StartPosition = FormStartPosition.Manual
                 .Location = Screen.AllScreens(liScreenIndex).Bounds.Location
             End If
