@@ -127,7 +127,8 @@ Public Class EerderUitgevoerdOnderzoekResultaten
             If MsgBox(TEKST(259), MsgBoxStyle.Question + MsgBoxStyle.YesNo, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
         End If
 
-        Dim lsNode As String = treeOverzicht.SelectedNode.Name
+        Dim lsNode As String = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsNode = treeOverzicht.SelectedNode.Name
         Dim liNode As Integer
         ' "N0" is the root. Every other node is named "N1I<index>", so "N1I7" reloads shadow
         ' record 7, and the root reloads an empty form.
@@ -541,7 +542,7 @@ Public Class EerderUitgevoerdOnderzoekResultaten
 
         lblItemName.Enabled = lbModus
         lblHechtgebonden.Enabled = lbModus
-        lblHechtgebonden.Enabled = lbModus
+        optHechtgebondenOnbekend.Enabled = lbModus
         optHechtgebondenNee.Enabled = lbModus
         optHechtgebondenJa.Enabled = lbModus
         lblEUORMaterial.Enabled = lbModus
@@ -635,6 +636,7 @@ Public Class EerderUitgevoerdOnderzoekResultaten
             If .cmdOK.Enabled = False Then ltextbox.Text = Trim(.txtGroot.Text)
             General_2017.SaveSplitterInvoerGroot(lInvoerGroot)
         End With
+        lInvoerGroot.Dispose()
     End Sub
 
     Private Sub lstAsbestos_DoubleClick(sender As Object, e As System.EventArgs) Handles lstAsbestos.DoubleClick
