@@ -422,7 +422,7 @@ Module FotosOnFlowpanel
         lvPictureBox.Location = New System.Drawing.Point((giThumbWidth + 6 - liThumbWidthWerk) / 2, 3)
         lvPictureBox.Name = liVolgnummer
 
-        Dim fs As FileStream
+        Dim fs As FileStream = Nothing
         Try
             ' Reads the image through its own stream, closed straight after. A failure is only
             ' logged, and the box keeps whatever Load put there.
@@ -431,6 +431,7 @@ Module FotosOnFlowpanel
             fs.Close()
         Catch ex As System.Exception
             If gbMakeDataDump Then ToDump("CreatePictureboxAndButtons C: error: " + ex.Message)
+            If fs IsNot Nothing Then fs.Close()
         End Try
         lvPictureBox.Visible = True
         lvPictureBox = Nothing
@@ -628,7 +629,7 @@ Module FotosOnFlowpanel
         Do While File.Exists(gsDirProjectAktueel + lsFileName)
             liNummer = liNummer + 1
             If MyButton.Name = "btnTakePicture" Then
-                If lsModus = "" Then
+                If lsModus = "NOTITIES" Then
                     lsFileName = gsProjnaam + "_Notitie_" + liNummer.ToString + ".jpg"
                 Else
                     lsFileName = gsProjnaam + "_Research_" + liNummer.ToString + ".jpg"
@@ -1089,14 +1090,14 @@ L0:
                 End With
                 strmStart = New FileInfo(savedFileName)
                 dtmIfFileChanged = strmStart.LastWriteTime
-                ' The old PictureBox and its buttons are disposed before editing. The panel,
-                ' checkboxes and legend stay, and get a new picture at the same slot below.
+                If gbMakeDataDump Then ToDump("Start Editor")
+                Dim myProcess2 = Diagnostics.Process.Start(myProcess)
+                ' The old PictureBox and its buttons are disposed once the editor has started. The
+                ' panel, checkboxes and legend stay, and get a new picture at the same slot below.
                 myObject.Dispose()
                 ' The inspection form is hidden, and this thread blocks until the editor process
                 ' ends.
                 frmInspectie.Hide()
-                If gbMakeDataDump Then ToDump("Start Editor")
-                Dim myProcess2 = Diagnostics.Process.Start(myProcess)
                 myProcess2.WaitForExit()
                 If gbMakeDataDump Then ToDump("Vervolg na Editor")
                 frmInspectie.Show()
@@ -2327,7 +2328,7 @@ L0:
         Dim liNrThumbWork As Integer = giNr10Records
         Dim lliteller1 As Integer
         For lliteller1 = 1 To liNrThumbWork
-            If gs10Records(lliteller1).ToLower.StartsWith("10|0|" & SavedObjectIndex.ToLower & "|") Then
+            If gs10Records(lliteller1).ToLower.StartsWith(("10|" & frmInspectie.lblRuimteIndexAlgemeen.Text & "|" & SavedObjectIndex & "|").ToLower) Then
                 gs10Records(lliteller1) = ""
                 Exit For
             End If
@@ -2722,7 +2723,7 @@ L0:
         Dim liNrThumbWork As Integer = giNr10Records
         Dim lliteller1 As Integer
         For lliteller1 = 1 To liNrThumbWork
-            If gs10Records(lliteller1).ToLower.StartsWith("10|0|" & SavedObjectIndex.ToLower & "|") Then
+            If gs10Records(lliteller1).ToLower.StartsWith(("10|" & frmInspectie.lblBronIndexAlgemeen.Text & "|" & SavedObjectIndex & "|").ToLower) Then
                 gs10Records(lliteller1) = ""
                 Exit For
             End If
