@@ -171,7 +171,7 @@ Partial Public Class Hoofdmenu
                                     lsValue = ""
                                     ' Any read or parse error is swallowed, so the globals below
                                     ' keep whatever values they held before. The registration
-                                    ' check after the Try then uses those values.
+                                    ' check after the Try is then skipped for this project.
                                     Try
                                         ' The project file is expected at
                                         ' gsDirProject\<name>\<name>.<gsASBExtension>. Only its
@@ -205,10 +205,10 @@ Partial Public Class Hoofdmenu
                                         gsLocationNumberAddition = GetField(lsValue, 60) 'Huisnummer Toevoeging
 
                                     Catch ex As Exception
-
+                                        Continue For
                                     End Try
-                                    ' Registration depends only on the globals set above, not on
-                                    ' whether this iteration's file was read.
+                                    ' Registration depends on the globals set above and happens
+                                    ' only when this iteration's file was read.
                                     If gsProjnaam <> "" AndAlso gsDirProjectAktueel <> "" Then
                                         AddRecordToProjectDatabase(gsDirDatabase & gsProjectDatabase)
                                     End If
@@ -451,6 +451,7 @@ ExitVerzendenEmails:
                         Dim arr As IO.FileInfo() = di.GetFiles("APEX_*.XSD", System.IO.SearchOption.TopDirectoryOnly)
                         If arr.Length = 0 Then
                             MsgBox(TEKST(3258), vbExclamation, gsSoftwareNaam)
+                            lRALVORIAApeXFunctions.Dispose()
                             Exit Sub
                         End If
 
@@ -639,11 +640,14 @@ ExitVerzendenEmails:
             Dim myHttpWebResponse As HttpWebResponse = myWebRequest.GetResponse()
             myStreamReader = New StreamReader(myHttpWebResponse.GetResponseStream())
             lsResult = myStreamReader.ReadToEnd()
+            myStreamReader.Close()
+            myHttpWebResponse.Close()
             lsResult = lsResult.Trim
             MsgBox(lsResult)
         Catch ex As Exception
             If lsErrorMessage <> "" Then lsErrorMessage &= vbCrLf
             lsErrorMessage &= "PROD: " & ex.Message
+            MsgBox(lsErrorMessage, vbExclamation, gsSoftwareNaam)
         End Try
 
 
