@@ -103,6 +103,7 @@ Partial Public Class Hoofdmenu
                 ' If any one selected project cannot be resolved, the whole run is abandoned and
                 ' nothing is sent.
                 If CheckAndGetProjectInfoSelectedRow(lsDirProjectOud, lsProjectOud, lsProjektNaamAktueel, liSelectedProject, grdvProjects, "OPEN", lsDirArchiefLocatie, "", "", "", "", "", "") = False Then
+                    wizard.Dispose()
                     Me.Enabled = True
                     Application.DoEvents()
                     Exit Sub
@@ -116,6 +117,7 @@ Partial Public Class Hoofdmenu
                 If liAntwoordProject > 0 Then
                     '#### File niet beschikbaar
                     LockAsbFile("UNLOCK", lsDirProjectOud & lsProjectOud)
+                    wizard.Dispose()
                     Me.Enabled = True
                     Application.DoEvents()
                     Exit Sub
@@ -149,6 +151,7 @@ Partial Public Class Hoofdmenu
                     loInspectie = Nothing
                     If ValidateControlsInvoerShowHide(loInspectie) = False Then
                         LockAsbFile("UNLOCK", lsDirProjectOud & lsProjectOud)
+                        wizard.Dispose()
                         Me.Enabled = True
                         Application.DoEvents()
                         Exit Sub
@@ -189,6 +192,7 @@ Partial Public Class Hoofdmenu
                 EmptyGlobalVariables(False)
                 ' Retrieve all very needed variables of from the selected datagridview row.
                 If CheckAndGetProjectInfoSelectedRow(lsDirProjectOud, lsProjectOud, lsProjektNaamAktueel, liSelectedProject, grdvProjects, "OPEN", lsDirArchiefLocatie, "", "", "", "", "", "") = False Then
+                    wizard.Dispose()
                     Me.Enabled = True
                     Application.DoEvents()
                     Exit Sub
@@ -280,6 +284,7 @@ Partial Public Class Hoofdmenu
             For liProject = 1 To grdvProjects.SelectedRows.Count
                 liSelectedProject = grdvProjects.SelectedRows.Item(liProject - 1).Index
                 If CheckAndGetProjectInfoSelectedRow(lsDirProjectOud, lsProjectOud, lsProjektNaamAktueel, liSelectedProject, grdvProjects, "OPEN", lsDirArchiefLocatie, "", "", "", "", "", "") = False Then
+                    wizard.Dispose()
                     Me.Enabled = True
                     Application.DoEvents()
                     Exit Sub
@@ -383,7 +388,13 @@ Partial Public Class Hoofdmenu
 
             ' Searches all subfolders of each location, and the results of all locations are added
             ' to one list.
-            lsAsbBestanden.AddRange(Directory.GetFiles(lsWorkingDir, "*." & gsASBExtension, SearchOption.AllDirectories))
+            Try
+                lsAsbBestanden.AddRange(Directory.GetFiles(lsWorkingDir, "*." & gsASBExtension, SearchOption.AllDirectories))
+            Catch
+                lofrmVoortgang.Close()
+                lofrmVoortgang.Dispose()
+                Throw
+            End Try
         Next
 
         ReDim lasProjecten(0)
