@@ -106,6 +106,7 @@ Partial Public Class Hoofdmenu
             ' all, including the unlock, and the project is not added to the summary.
             If liStatus = 0 Then
 
+                Dim lsArchiefLocatie As String = lsInventarisatieFilenaam
                 Dim lsRet As String = BepaalOntbrekendeBijlageFiles(lsDirProject)
                 If lsRet <> "" Then
                     ' Removes the last four characters, the extension and its dot. For example,
@@ -227,10 +228,11 @@ Partial Public Class Hoofdmenu
                                 If lsFilenaam.LastIndexOf("\") > -1 Then lsTemp = lsFilenaam.Substring(lsFilenaam.LastIndexOf("\") + 1)
                             End If
                             If File.Exists(lsFilenaam) Then
-                                ' This File.Copy is not inside a Try, so a failure ends the
-                                ' handler with an exception, unlike the CopyPhotoToSendFolder2
-                                ' calls.
+                                ' A failure of this File.Copy goes to BijlageFout, unlike the
+                                ' CopyPhotoToSendFolder2 calls.
+                                On Error GoTo BijlageFout
                                 File.Copy(lsFilenaam, lsDirConfigVerzending & lsTemp, True)
+                                On Error GoTo 0
                             End If
                             ' The .GDT and .JHT companions are derived from the field value as
                             ' stored, not from the resolved path.
@@ -323,7 +325,7 @@ Partial Public Class Hoofdmenu
                 ' These records must be set before the save below, otherwise the saved project
                 ' does not carry the location it was dispatched from.
                 gsRALVORIAGeneral.SetField(gs78Record, 2, lsDirProject)
-                gsRALVORIAGeneral.SetField(gs78Record, 3, lsInventarisatieFilenaam)
+                gsRALVORIAGeneral.SetField(gs78Record, 3, lsArchiefLocatie)
                 gs80Record = "80|" & lsDirProject & "|" 'Geeft de laatse opslaglocatie van het project aan
                 If (gbrapportagesFromCloud) Then
                     SaveASBToDB(frmInspectie)
@@ -380,6 +382,12 @@ Partial Public Class Hoofdmenu
             End If
             MsgBox(TEKST(2202) & " " & lsVerzondenAan & " " & TEKST(3928) & " " & myMenuItem.ToString & ". " & TEKST(3929), MsgBoxStyle.Information, gsSoftwareNaam)
         End If
+        Exit Sub
+' A failed attachment copy shows the error, unlocks the project file and ends the run, like the
+' failures above.
+BijlageFout:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, gsSoftwareNaam)
+        LockAsbFile("UNLOCK", lsDirProject & lsProjectnaam)
 ' Reached from inside the row loop too. Any jump here ends processing of all remaining selected
 ' rows.
 EndProgress:
