@@ -56,7 +56,7 @@ Partial Public Class Hoofdmenu
             If grdvInventarisatiesArchief.SelectedRows.Count > 1 Then
                 '  2.De te verwijderen/archiveren project zoeken
                 lngRowIndexSelectedRow = grdvInventarisatiesArchief.SelectedRows(i).Index
-                If CheckAndGetProjectInfoSelectedRow(strDirProjectData, strAanvrager, strProjnaam, lngRowIndexSelectedRow, grdvInventarisatiesArchief, "DEARCHIVEREN", strInvulvelden, "", "", "", "", "", "") = False Then Exit Sub
+                If CheckAndGetProjectInfoSelectedRow(strDirProjectData, strAanvrager, strProjnaam, lngRowIndexSelectedRow, grdvInventarisatiesArchief, "DEARCHIVEREN", strInvulvelden, "", "", "", "", "", "") = False Then GoTo EndArchiveDirect
             End If
 
             '1a) Voortgangs scherm
@@ -77,9 +77,9 @@ Partial Public Class Hoofdmenu
                 End If
                 Dim resultDearchiveren As RALVORIA.Asbestos.RALVORIA_Asbestos_Functions.ResultStructure_General
                 resultDearchiveren = gsRALVORIAAsbestos.ArchiveProject(strDirProjectData, gsDirDatabase, gsDirProject, strProjnaam, gsRALVORIAAlgemeen.SaveLocationFile, False, "DEARCHIVE", strInvulvelden, frmVoortgang)
-                ' Failed or Succes_Message ends the whole run. The remaining selected projects are
+                ' Failed ends the whole run. The remaining selected projects are
                 ' skipped, and the jump passes over the grid reload and the summary.
-                If resultDearchiveren.Code = RALVORIA.Asbestos.RALVORIA_Asbestos_Functions.ResultCode_General.Failed Or resultDearchiveren.Code = RALVORIA.Asbestos.RALVORIA_Asbestos_Functions.ResultCode_General.Succes_Message Then
+                If resultDearchiveren.Code = RALVORIA.Asbestos.RALVORIA_Asbestos_Functions.ResultCode_General.Failed Then
                     Try
                         frmVoortgang.Close()
                         frmVoortgang.Dispose()
