@@ -117,7 +117,12 @@ Partial Public Class Hoofdmenu
           If .optTypeInventoryComplex.Checked Then bComplex = True
           ' The folder is created before CheckDir, so the check is made on an existing folder.
           If IO.Directory.Exists(sNewProjectNameDirName) = False Then
-            IO.Directory.CreateDirectory(sNewProjectNameDirName)
+            Try
+              IO.Directory.CreateDirectory(sNewProjectNameDirName)
+            Catch ex As Exception
+              MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+              Continue Do
+            End Try
           End If
           bGevonden = True
           gsDirProjectAktueel = sNewProjectNameDirName
