@@ -63,7 +63,7 @@ Public Class ImportUitBestaandProject
         ' When checked, every row with an Archief value is kept. When unchecked, rows with Archief
         ' 1 (archived) are dropped.
         If chkFilterenArchief.Checked Then
-            lsFilter = lsFilter & "Archief<>''"
+            lsFilter = lsFilter & "Archief IS NOT NULL"
         Else
             lsFilter = lsFilter & "Archief<>'1'"
         End If
@@ -149,6 +149,7 @@ Public Class ImportUitBestaandProject
                 ' Opening is retried until it succeeds. Once the elapsed seconds exceed 5, the
                 ' function returns ErrorOpenDatabase.
                 If lsFirstTime = False And Date.Now.Subtract(lsStartConnectionTime).Seconds > 5 Then
+                    lsDatagrid.Visible = True
                     Return "ErrorOpenDatabase"
                 End If
                 Try
