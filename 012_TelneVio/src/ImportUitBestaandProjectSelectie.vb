@@ -154,6 +154,7 @@ Public Class ImportUitBestaandProjectSelectie
             Catch ex As Exception
                 FileNameToFind = ""
                 If gbMakeDataDump Then Opstarten.ToDump("CheckAndChangeFile error=" & ex.Message.ToString)
+                Return ""
             End Try
 
             ' Sidecar files with the same base name get the new name. Their copy errors are
