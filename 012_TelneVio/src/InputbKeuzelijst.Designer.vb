@@ -9,6 +9,9 @@ Partial Class InputbKeuzelijst
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
