@@ -114,7 +114,7 @@ Partial Public Class Inspectie
                         Me.txtOpdrachtgeverPlaats.Text = r.Cells("Plaats").Value
                         Me.txtOpdrachtgeverContactpersoonTitel.Text = r.Cells("Geslacht").Value
                         Me.txtOpdrachtgeverContactpersoonVoorletters.Text = r.Cells("Initialen").Value
-                        Me.txtOpdrachtgeverContactpersoonAchternaam.Text = r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value
+                        Me.txtOpdrachtgeverContactpersoonAchternaam.Text = (r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value).Trim
                         ' This setting chooses between the contact person's and the company's
                         ' phone and email.
                         If gsRALVORIAAlgemeen.lbKisOpdrCPEmail Then
