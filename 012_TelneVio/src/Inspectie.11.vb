@@ -93,7 +93,7 @@ Partial Public Class Inspectie
                 ' record. A copied source whose first field equals TEKST(4034) or TEKST(4035) is
                 ' refused when the room already has a standard source with that value.
                 For ordFld = 1 To NFLDS
-                    If KEYFLD(ordFld) = "1" And gsFldsTreeviewIndex(ordFld) = sPlaceNieuwItem Then
+                    If KEYFLD(ordFld) = "1" And gsFldsTreeviewIndex(ordFld) = sPlaceNieuwItem.Substring(sPlaceNieuwItem.IndexOf("R") + 1) Then
                         If ordFld <> NFLDS Then
                             For i = ordFld + 1 To NFLDS
                                 If KEYFLD(i) = "1" Then Exit For 'einde 
