@@ -49,7 +49,7 @@ Partial Public Class Inspectie
 
         ' only check if this rubriek was already added to project
 
-        Dim sSelectedItem As String = lstAanvullendeRubrieken.SelectedItem.ToString
+        Dim sSelectedItem As String = If(lstAanvullendeRubrieken.SelectedItem Is Nothing, "", lstAanvullendeRubrieken.SelectedItem.ToString)
         ' Nothing is stored when the label or the trimmed text is empty, so clearing the box
         ' leaves a previously stored value in place.
         If lblAanvullenderubriekLast.Text <> "" And txtAanvullendeRubrieken.Text.Trim <> "" Then
@@ -416,7 +416,7 @@ Partial Public Class Inspectie
 
         Dim sZoekNode As String
         ' The photo-folder timer is stopped while the form is made and restarted with the same
-        ' mode at the end. Only a run that reaches the end restarts it.
+        ' mode at the end, or before any earlier exit below.
         If gsStartTimerUitwisselmapFotosModus <> "" Then
             sZoekNode = gsStartTimerUitwisselmapFotosModus
             StopTimerFotoMapUitlezen()
@@ -466,10 +466,14 @@ Partial Public Class Inspectie
             If sTekst <> "" Then
                 MsgBoxAntwoord = MsgBox(sTekst, MsgBoxStijl, gsSoftwareNaam)
             End If
-            If MsgBoxAntwoord = MsgBoxResult.Cancel Then Exit Sub
+            If MsgBoxAntwoord = MsgBoxResult.Cancel Then
+                If sZoekNode <> "" Then StartTimerFotoMapUitlezen(sZoekNode)
+                Exit Sub
+            End If
             If MsgBoxAntwoord = MsgBoxResult.No Then
                 ' Do LAVS melding
                 If txtLAVSZaaknummerProject.Text.Trim = "" Then
+                    If sZoekNode <> "" Then StartTimerFotoMapUitlezen(sZoekNode)
                     Exit Sub
                 End If
             ElseIf MsgBoxAntwoord = MsgBoxResult.Yes Then
@@ -528,6 +532,7 @@ Partial Public Class Inspectie
                     ' do a declined retry after an error and a sent melding when
                     ' lsShowMeldingFormulierNaLAVSMelding is "0".
                     If bAllowToPrint = True Then
+                        If sZoekNode <> "" Then StartTimerFotoMapUitlezen(sZoekNode)
                         Exit Sub
                     End If
                 End If
@@ -557,8 +562,9 @@ Partial Public Class Inspectie
             gsMeldingsformulierAangemaakt = "1"
             lbDataGewijzigd = True
             ' The second save stores gsMeldingsformulierAangemaakt. If it fails, the photo-folder
-            ' timer is not restarted.
+            ' timer is restarted before leaving.
             If ProjectValideerEnSlaOp("OPSLAANDOORGAAN") = False Then
+                If sZoekNode <> "" Then StartTimerFotoMapUitlezen(sZoekNode)
                 Exit Sub
             End If
             'update formulier
@@ -825,10 +831,10 @@ Partial Public Class Inspectie
     End Sub
 
     Private Sub cmbPlanningAanvangOpmerking_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlanningAanvangTijdstip.TextChanged
-        ' Index 0 is skipped. The date comparison uses the full DateTime value, including the time
+        ' Index 0 is skipped. The date comparison uses only the date part, ignoring the time
         ' of day.
         If cmbPlanningAanvangTijdstip.SelectedIndex > 0 Then
-            If dtpPlanningAanvang.Value = dtpPlanningEindeVerwacht.Value Then
+            If dtpPlanningAanvang.Value.Date = dtpPlanningEindeVerwacht.Value.Date Then
                 On Error Resume Next
                 ' Sets the expected end time one entry past the start when both dates are equal.
                 ' If the start is on the last entry, index + 1 is out of range. On Error Resume
