@@ -867,6 +867,7 @@ Partial Public Class Inspectie
       ' The dialog is released before the recursive call opens a new one for the neighbouring row.
       ' Each consecutive Next or Prev nests one more call.
       F.Hide()
+      F.Dispose()
       F = Nothing
       OnderzoekVraag = Nothing
       Try
