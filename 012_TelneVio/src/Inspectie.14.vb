@@ -410,9 +410,9 @@ Partial Public Class Inspectie
 
                 End If
             Else
-                ' With no selection, the first investigation is preselected only when the root has
-                ' more than one child. With exactly one child, nothing is selected.
-                If .treeOverzicht.Nodes(0).Nodes.Count > 1 Then
+                ' With no selection, the first investigation is preselected whenever the root has
+                ' at least one child.
+                If .treeOverzicht.Nodes(0).Nodes.Count > 0 Then
                     Dim tnEerste As TreeNode
                     tnEerste = .treeOverzicht.Nodes(0).Nodes(0)
                     .treeOverzicht.SelectedNode = tnEerste
