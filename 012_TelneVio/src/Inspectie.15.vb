@@ -96,18 +96,23 @@ Partial Public Class Inspectie
                     Next
                 End If
 
-                ' All three conditions are needed: without a linked record or a known old code
+                ' Without a linked record there is nothing to update; without a known old code
                 ' there is nothing to pass on. Other records whose field 10 holds the old code,
                 ' compared case-insensitively, get the new code. The row's own field 4 is written
                 ' last.
-                If giNr14Records > 0 AndAlso lsIndexMonsterNummerRegistratie <> "" AndAlso lsMonsterRegistratieNummer <> "" Then
-                    For liInd As Integer = 1 To giNr14Records
-                        lsNewMonstercode = GetField(gs14Records(liInd), 10)
-                        If lsNewMonstercode.ToLower = lsMonsterRegistratieNummer.ToLower AndAlso lsIndexMonsterNummerRegistratie <> liInd.ToString Then
-                            SetField(gs14Records(liInd), 10, lsEntryMonstercodeBarcode)
-                        End If
-                    Next
-                    SetField(gs14Records(lsIndexMonsterNummerRegistratie), 4, lsEntryMonstercodeBarcode)
+                If giNr14Records > 0 AndAlso lsIndexMonsterNummerRegistratie <> "" Then
+                    If lsMonsterRegistratieNummer <> "" Then
+                        For liInd As Integer = 1 To giNr14Records
+                            lsNewMonstercode = GetField(gs14Records(liInd), 10)
+                            If lsNewMonstercode.ToLower = lsMonsterRegistratieNummer.ToLower AndAlso lsIndexMonsterNummerRegistratie <> liInd.ToString Then
+                                SetField(gs14Records(liInd), 10, lsEntryMonstercodeBarcode)
+                            End If
+                        Next
+                    End If
+                    Try
+                        SetField(gs14Records(lsIndexMonsterNummerRegistratie), 4, lsEntryMonstercodeBarcode)
+                    Catch ex As Exception
+                    End Try
                 End If
 
             End If
@@ -203,7 +208,7 @@ Partial Public Class Inspectie
                         liIndexMonster = liIndexMonster + 1
                         lsMonsternummer = GetField(lsMonsternummersAll, liIndexMonster)
                         If lsMonsternummer = "" Then Exit Do
-                        If lsMonsternummer.IndexOf("#") > -1 Then
+                        If lsMonsternummer.IndexOf("#") > -1 AndAlso lsMonsternummer.Substring(lsMonsternummer.IndexOf("#") + 1).ToLower = lsMonstercode.ToLower Then
                             lsMonsternummers = lsMonsternummers + lsMonsternummer.Substring(0, lsMonsternummer.IndexOf("#")) + "|"
                         End If
                     Loop
@@ -255,7 +260,7 @@ Partial Public Class Inspectie
 
         ' DoEvents below pumps messages, timer ticks included, so the timer stays off while files
         ' are handled to keep a second tick from importing the same photos. It is switched back on
-        ' at the end of this sub.
+        ' at the end of this sub, unless the timer was stopped meanwhile.
         tmrGezamenlijkeFotoMapUitlezen.Enabled = False
 
         Dim ld1 As Date = Now
@@ -480,7 +485,7 @@ Partial Public Class Inspectie
                 End If
             Next
         End If
-        tmrGezamenlijkeFotoMapUitlezen.Enabled = True
+        If gsStartTimerUitwisselmapFotosModus <> "" Then tmrGezamenlijkeFotoMapUitlezen.Enabled = True
     End Sub
 
     Public Sub StartTimerFotoMapUitlezen(ByVal lsModus As String)
