@@ -159,6 +159,7 @@ Partial Public Class Inspectie
                                 End If
                             Else
                                 Call MsgBox(TEKST(2337), vbInformation, gsSoftwareNaam)
+                                myInzienLabOpdracht.Dispose()
                                 Exit Sub
                             End If
                         Else
