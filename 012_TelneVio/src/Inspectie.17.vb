@@ -287,7 +287,7 @@ Partial Public Class Inspectie
     Private Sub btnBronMonstersAdd_Click(sender As Object, e As EventArgs) Handles btnBronMonstersAdd.Click
         Dim iResult As Integer
         Dim dr As DialogResult
-        Dim frmMonstersAdd As MonstersAanmaken = New MonstersAanmaken
+        Using frmMonstersAdd As MonstersAanmaken = New MonstersAanmaken
 
         With frmMonstersAdd
             .cmbTypeMonster.Text = ""
@@ -543,6 +543,7 @@ Partial Public Class Inspectie
                 SetControlsBronChange(True, 1)
             End If
         End With
+        End Using
     End Sub
 
     Private Sub cmbBronTypeVelsavia_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbBronTypeVelsavia.SelectedIndexChanged
