@@ -41,6 +41,7 @@ Partial Public Class Inspectie
                 Dim len = frmInspectie.dgvBronMonsters.Rows.Count
                 For zz = 1 To len
                     sMonsterTypeCode = ""
+                    sMonsterNummer = ""
                     Dim sRef As String = ""
 
                     If Not IsNothing(frmInspectie.dgvBronMonsters.Rows(zz - 1).Cells(frmInspectie.Monstercode.Index).Value) Then
@@ -192,6 +193,7 @@ Partial Public Class Inspectie
             iFormNr = CInt(sVraagnr.Substring(3))
         Catch ex As Exception
         End Try
+        If iFormNr = -1 Then Exit Sub
         ' The flag holds "0" or "1" as text. "1" overwrites answers that are already filled in.
         Dim bReplaceAllAswers As String = "0"
         If gsFormulierData(iFormNr).NrDefaultSets > 0 Then
