@@ -79,7 +79,7 @@ Partial Public Class Inspectie
                 lstFormulier.Top = 115
                 ' The category panel takes 73 pixels (115 - 42), so the list keeps the same bottom
                 ' edge as without categories.
-                lstFormulier.Height = giSavedHeigth - 73
+                If giSavedHeigth <> -2 Then lstFormulier.Height = giSavedHeigth - 73
             End If
         End If
 
@@ -133,7 +133,7 @@ Partial Public Class Inspectie
                     clbCategorieen.Font = gfFontInventarisatieGrid
                 End If
 
-                ' Columns are added in this order: question, info 1-3, present, location, answer,
+                ' Columns are added in this order: question, present, location, info 1-3, answer,
                 ' further investigation. Each width is a percentage of the list width, so a width
                 ' of 800 with OpmaakVraag 40 gives 320 px.
                 .Columns.Clear()
@@ -146,21 +146,6 @@ Partial Public Class Inspectie
                         .Columns.Add(TEKST(2235), columnwidth)
                     End If
                 End If
-
-                If gsFormulierData(liLijst).Info1 > 0 Then
-                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info1 / 100))
-                    .Columns.Add(gsFormulierData(liLijst).LabelInfo1, columnwidth)
-
-                End If
-                If gsFormulierData(liLijst).Info2 > 0 Then
-                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info2 / 100))
-                    .Columns.Add(gsFormulierData(liLijst).LabelInfo2, columnwidth)
-                End If
-                If gsFormulierData(liLijst).Info3 > 0 Then
-                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info3 / 100))
-                    .Columns.Add(gsFormulierData(liLijst).LabelInfo3, columnwidth)
-                End If
-
 
                 If gsFormulierData(liLijst).OpmaakAanwezig > 0 Then
                     columnwidth = CInt(.Width * (gsFormulierData(liLijst).OpmaakAanwezig / 100))
@@ -179,6 +164,21 @@ Partial Public Class Inspectie
                         .Columns.Add("Locatie", columnwidth)
                     End If
                 End If
+
+                If gsFormulierData(liLijst).Info1 > 0 Then
+                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info1 / 100))
+                    .Columns.Add(gsFormulierData(liLijst).LabelInfo1, columnwidth)
+
+                End If
+                If gsFormulierData(liLijst).Info2 > 0 Then
+                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info2 / 100))
+                    .Columns.Add(gsFormulierData(liLijst).LabelInfo2, columnwidth)
+                End If
+                If gsFormulierData(liLijst).Info3 > 0 Then
+                    columnwidth = CInt(.Width * (gsFormulierData(liLijst).Info3 / 100))
+                    .Columns.Add(gsFormulierData(liLijst).LabelInfo3, columnwidth)
+                End If
+
 
                 If gsFormulierData(liLijst).OpmaakAntwoord > 0 Then
                     columnwidth = CInt(.Width * (gsFormulierData(liLijst).OpmaakAntwoord / 100))
