@@ -329,7 +329,7 @@ Partial Public Class Inspectie
                                 Try
                                     ' Copy does not overwrite, which the loop above relies on. If
                                     ' the copy or the record call throws, the drawing is neither
-                                    ' recorded nor listed, and no message is shown.
+                                    ' recorded nor listed, and a message names the file and the error.
                                     IO.File.Copy(sfile, gsDirProjectAktueel & sProjectfoutFileName & strExtension)
                                     '' Nieuw 07 07 2013
                                     '' Een kort tijd wachten
@@ -344,7 +344,7 @@ Partial Public Class Inspectie
                                     lstTekeningenProjectShadow.Items.Add(giNrTekeningenProject.ToString)
 
                                 Catch ex As Exception
-
+                                    MsgBox(sfile & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, gsSoftwareNaam)
                                 End Try
                             End If
                             ' The show-on-screen button is enabled only when at least one drawing
