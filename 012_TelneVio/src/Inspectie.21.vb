@@ -63,7 +63,11 @@ Partial Public Class Inspectie
             Catch ex As Exception
                 'make sure we revert to the default printer
                 MsgBox("Printer is niet actief te maken! Standaardprinter wordt gebruikt", MsgBoxStyle.Information, gsSoftwareNaam)
-                oWshxx.SetDefaultPrinter(oldPrinter)
+                Try
+                    If oWshxx IsNot Nothing Then oWshxx.SetDefaultPrinter(oldPrinter)
+                Catch ex2 As Exception
+
+                End Try
             Finally
                 oWshxx = Nothing
             End Try
@@ -130,7 +134,7 @@ Partial Public Class Inspectie
                 If System.IO.File.Exists(gsDirProjectAktueel & sDocName) Then
                     ' The extension is taken from the last dot, including the dot, and is compared
                     ' in lower case.
-                    sDocExt = sDocName.Substring(sDocName.LastIndexOf("."))
+                    sDocExt = System.IO.Path.GetExtension(sDocName)
                     If sDocExt.ToLower = ".doc" Or sDocExt.ToLower = ".docx" Then
                         iNrWordDocs = iNrWordDocs + 1
                         ReDim Preserve sWordList(iNrWordDocs)
@@ -163,7 +167,7 @@ Partial Public Class Inspectie
                 sDocName = GetField(gsDeskresearchRecords(iCnt), 5)
                 If sDocName = "" Then Continue For
                 If System.IO.File.Exists(gsDirProjectAktueel & sDocName) Then
-                    sDocExt = sDocName.Substring(sDocName.LastIndexOf("."))
+                    sDocExt = System.IO.Path.GetExtension(sDocName)
                     If sDocExt.ToLower = ".doc" Or sDocExt.ToLower = ".docx" Then
                         iNrWordDocs = iNrWordDocs + 1
                         ReDim Preserve sWordList(iNrWordDocs)
@@ -221,6 +225,7 @@ Partial Public Class Inspectie
                                 If KEYFLD(j) = "1" Then
                                     'monsters
                                     If GetField(FLDS(j), 5) = sBewijs Then
+                                        sOmschrijving = GetField(FLDS(j), 1)
                                         sData = sData & sOmschrijving & "#" & "0000000" & "|"
                                         sData = sData & sOmschrijving & "|"
                                         blVerwerk = True
@@ -294,6 +299,7 @@ Partial Public Class Inspectie
             sPDFList(1) = sPDFWerkmap
         Catch ex As Exception
             MsgBox(Opstarten.TEKST(3010) & " " & ex.Message, MsgBoxStyle.Information, gsSoftwareNaam)
+            oWerkbladDoc.Dispose()
             GoTo Afsluiten
         End Try
 
