@@ -97,7 +97,7 @@ Partial Public Class Inspectie
             For linr = 1 To lstPlanningUitvoerenDoor.CheckedItems.Count
                 lsItem = lstPlanningUitvoerenDoor.CheckedItems(linr - 1).ToString
                 If gbrapportagesFromCloud Then
-                    If lsGehele_WerkUitvoerendeInspecteurs.ToLower.IndexOf(" " & lsItem.ToLower & " ") < 0 Then
+                    If lsGehele_WerkUitvoerendeInspecteurs.ToLower.IndexOf("|" & lsItem.ToLower & "|") < 0 Then
                         lsGehele_WerkUitvoerendeInspecteurs = lsGehele_WerkUitvoerendeInspecteurs & lsItem.Trim & "|"
                     End If
                 Else
@@ -389,7 +389,7 @@ Partial Public Class Inspectie
         Else
             btnLAVSCommunicatieBekijken.Enabled = False
             btnLAVSCommunicatieVerwijder.Enabled = False
-            btnLAVSCommunicatieStatus.Enabled = True
+            btnLAVSCommunicatieStatus.Enabled = False
         End If
 
     End Sub
