@@ -31,6 +31,10 @@ Partial Public Class Inspectie
             ' defaults below are filled in.
             Try
                 lsTijdstipMonsternameField = dgvBronMonsters.Rows(liRowIndex).Cells(TijdstipMonstername.Index).Value.ToString
+            Catch ex As Exception
+
+            End Try
+            Try
                 lsDatumMonsternameField = dgvBronMonsters.Rows(liRowIndex).Cells(DatumMonstername.Index).Value.ToString
             Catch ex As Exception
 
@@ -226,7 +230,8 @@ Partial Public Class Inspectie
             ' For example, 1080 gives 918.
             .Height = msScreen.Height * 0.85
             .Width = 820
-            Me.Location = New Point((msScreen.Width - .Width) / 2, 0)
+            .StartPosition = FormStartPosition.Manual
+            .Location = New Point((msScreen.Width - .Width) / 2, 0)
 
 
             ' The split container follows the form size. With a height of 918 and a width of 820,
@@ -311,7 +316,7 @@ Partial Public Class Inspectie
                 ' Air-sample fields are written back only for NEN2991 projects and only when
                 ' Monstertype is "luchtmonster", compared case-insensitively.
                 If gsProjectNEN2991 = "1" Then
-                    If dgvBronMonsters.Rows(liRowIndex).Cells(Monstertype.Index).Value.ToString.ToLower = "luchtmonster".ToLower Then
+                    If Convert.ToString(dgvBronMonsters.Rows(liRowIndex).Cells(Monstertype.Index).Value).ToLower = "luchtmonster".ToLower Then
                         Try
                             ' gsDateFormat is split at its last space, so "dd-MM-yyyy HH:mm" gives
                             ' "dd-MM-yyyy" for the date cell and "HH:mm" for the time cell.
@@ -352,6 +357,7 @@ Partial Public Class Inspectie
                 SetControlsBronChange(True, 1)
             End If
         End With
+        obj.Dispose()
     End Sub
 
     Private Sub dgvBronMonsters_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvBronMonsters.RowHeaderMouseDoubleClick
