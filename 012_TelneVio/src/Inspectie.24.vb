@@ -381,10 +381,10 @@ Partial Public Class Inspectie
             Dim lsNewArrayRecords10() As String
             Dim liRecordnummer10 As Integer
             For liRecordnummer10 = 1 To giNr10Records
-                ' Photo records for this source id whose category equals the strategy are blanked
-                ' first, then left out by the compaction below. Files on disk are not deleted
-                ' here.
-                If gs10Records(liRecordnummer10).StartsWith("10|" & lsBronId & "|") Then
+                ' Photo records for this source id or short field whose category equals the
+                ' strategy are blanked first, then left out by the compaction below. Files on
+                ' disk are not deleted here.
+                If gs10Records(liRecordnummer10).StartsWith("10|" & lsBronId & "|") OrElse gs10Records(liRecordnummer10).StartsWith("10|" & lsBronVeld_Short & "|") Then
                     If gsRALVORIAGeneral.GetField(gs10Records(liRecordnummer10), 10) = lsRecordOnderzoekStategie Then
                         gs10Records(liRecordnummer10) = ""
                     End If
