@@ -312,6 +312,8 @@ Partial Public Class Inspectie
                             FormProgressBarTimewax = Nothing
                         End If
                         Me.Enabled = True
+                        Application.UseWaitCursor = False
+                        Cursor.Current = Cursors.Default
                         Exit Sub
                     Else
                         ' After selection the project must carry a project manager and an
@@ -384,7 +386,7 @@ Partial Public Class Inspectie
                             ' The file is read again for every checked person. A read error is
                             ' ignored here; without a match sResources stays empty and the whole
                             ' booking stops below.
-                            Dim FileStreamRow As New IO.FileStream(gsDirConfigCentraal & inifilename, IO.FileMode.Open)
+                            Dim FileStreamRow As New IO.FileStream(gsDirConfigCentraal & inifilename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                             Dim FileReader As New IO.StreamReader(FileStreamRow, System.Text.Encoding.Default)
                             arrFile = Split(FileReader.ReadToEnd, vbCrLf)
                             FileReader.Close()
