@@ -111,6 +111,7 @@ Partial Public Class Inspectie
                                     Exit Sub
                                 End If
                             Catch ex As Exception
+                                MsgBox(ex.Message.ToString, MsgBoxStyle.Information, gsSoftwareNaam)
                             End Try
                         End If
                     End If
