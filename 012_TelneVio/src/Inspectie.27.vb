@@ -649,7 +649,8 @@ Partial Public Class Inspectie
                                         For ix As Integer = 0 To sProjectenAbsestUinput.Length - 1
                                             If gbMakeDataDump Then ToDump("- =" & (ix).ToString)
                                             If IsNothing(sProjectenAbsestUinput(ix)) = False Then
-                                                If sProjectenAbsestUinput(ix).StartsWith("1|") Then
+                                                If sProjectenAbsestUinput(ix).StartsWith("1|") AndAlso .treeProject.Nodes("N0").Nodes.ContainsKey("N3") AndAlso _
+                                                    .treeProject.Nodes("N0").Nodes("N3").Nodes.ContainsKey("N3R" & ix.ToString) Then
                                                     With .treeProject.Nodes("N0").Nodes("N3").Nodes("N3R" & ix.ToString)
                                                         Dim bAdd As Boolean = False 'Must be done because root item gives True by default.
                                                         If .Checked = True Then
@@ -935,7 +936,7 @@ Partial Public Class Inspectie
                                                                                 gsRALVORIAGeneral.SetField(sPuttekst, 1, sObjectcode)
                                                                                 gsRALVORIAGeneral.SetField(sPuttekst, 69, sObjectcodeTemp)
                                                                                 'af-ID, mater.m2 e.d. hier wissen
-                                                                                gsRALVORIAGeneral.SetField(sPuttekst, 51, "yyyyMMddHHmmss")
+                                                                                gsRALVORIAGeneral.SetField(sPuttekst, 51, Now.ToString("yyyyMMddHHmmss"))
                                                                                 gsRALVORIAGeneral.SetField(sPuttekst, 52, "")
                                                                                 'Controle bronnummer
                                                                                 Dim sBronnummersAlAanwezig As String = frmInspectie.GetBronnummersAlGehad("")
