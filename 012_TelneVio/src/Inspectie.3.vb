@@ -42,7 +42,7 @@ Partial Public Class Inspectie
                         'Complex overzichtscode vullen indien leeg
                         If txtBronCodeOverzicht.Text = "" Then
                             If txtBronNaam.Text <> "" Then
-                                If txtBronNaam.Text.Length > 15 Then
+                                If txtBronNaam.Text.Length > gsRALVORIAAlgemeen.liComplexOverzichtCodeLengte Then
                                     txtBronCodeOverzicht.Text = txtBronNaam.Text.Substring(0, gsRALVORIAAlgemeen.liComplexOverzichtCodeLengte).Trim()
                                 Else
                                     txtBronCodeOverzicht.Text = txtBronNaam.Text
