@@ -631,7 +631,7 @@ Partial Public Class Inspectie
                 ' then add nothing, and the inspector list further down is used instead.
                 On Error Resume Next
                 Dim fs As System.IO.FileStream
-                fs = New System.IO.FileStream(gsDirConfigCentraal & "Rapporteurs.dat", System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(gsDirConfigCentraal & "Rapporteurs.dat", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                 Dim sr As System.IO.StreamReader
                 sr = New System.IO.StreamReader(fs, System.Text.Encoding.Default)
                 Dim strArray As String() = Split(sr.ReadToEnd, vbCrLf, , CompareMethod.Binary)
@@ -674,8 +674,8 @@ Partial Public Class Inspectie
             End If
             ' The column width is measured by putting each item into lblTestSize with the list's
             ' font. It grows to the widest item plus 20 pixels. Example: starting at 10, an item
-            ' measuring 85 is more than 30, so the width becomes 105. A following item of 70 is
-            ' not more than 125, so the width stays 105.
+            ' measuring 85 plus 20 is more than 10, so the width becomes 105. A following item of
+            ' 70 plus 20 is not more than 105, so the width stays 105.
             .ColumnWidth = 10
             If .Items.Count > 0 Then
                 frmHoofdmenu.lblTestSize.Font = .Font
@@ -684,7 +684,7 @@ Partial Public Class Inspectie
                 For i As Integer = 0 To maxi
                     lsItemx = .Items(i).ToString
                     frmHoofdmenu.lblTestSize.Text = lsItemx
-                    If frmHoofdmenu.lblTestSize.Width > .ColumnWidth + 20 Then
+                    If frmHoofdmenu.lblTestSize.Width + 20 > .ColumnWidth Then
                         .ColumnWidth = frmHoofdmenu.lblTestSize.Width + 20
                     End If
                 Next
@@ -844,7 +844,7 @@ Partial Public Class Inspectie
             liF = FreeFile()
             On Error GoTo Itemsniet
             Dim strread As FileStream
-            strread = New FileStream(CheckCfgMap("items.dat"), FileMode.Open)
+            strread = New FileStream(CheckCfgMap("items.dat"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim strreadString As StreamReader
             strreadString = New StreamReader(strread, System.Text.Encoding.Default)
             Dim strArray As String() = Split(strreadString.ReadToEnd, vbCrLf, , CompareMethod.Binary)
@@ -867,7 +867,7 @@ Partial Public Class Inspectie
             giVar = 0
             liF = FreeFile()
             On Error GoTo Itemsniet
-            strread = New FileStream(CheckCfgMap("items.dat"), FileMode.Open)
+            strread = New FileStream(CheckCfgMap("items.dat"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             strreadString = New StreamReader(strread, System.Text.Encoding.Default)
             strArray = Split(strreadString.ReadToEnd, vbCrLf, , CompareMethod.Binary)
             strreadString.Close()
