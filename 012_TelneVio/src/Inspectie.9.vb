@@ -935,12 +935,12 @@ Partial Public Class Inspectie
         ' This uses the same condition that hid the camera buttons. When the camera button is
         ' hidden, the select button takes the right-aligned spot at the edge of txtProjectnaam.
         ' Otherwise the camera button takes that spot and the select button sits 10 pixels to its
-        ' left. Example: txtProjectnaam Left 100 and Width 400, with btnProjectSelectFoto.Width
-        ' 80, put the camera button at 420 and the select button at 330.
+        ' left. Example: txtProjectnaam Left 100 and Width 400, with both button widths 80, put
+        ' the camera button at 420 and the select button at 330.
         If gsButtonFotosNietTonen = "1" And gsDirUitwisselmapFotos <> "" And gbModusVoorbereiding = False Then
             Me.btnProjectSelectFoto.Left = Me.txtProjectnaam.Width + Me.txtProjectnaam.Left - Me.btnProjectSelectFoto.Width
         Else
-            Me.btnProjectMaakFoto.Left = Me.txtProjectnaam.Width + Me.txtProjectnaam.Left - Me.btnProjectSelectFoto.Width
+            Me.btnProjectMaakFoto.Left = Me.txtProjectnaam.Width + Me.txtProjectnaam.Left - Me.btnProjectMaakFoto.Width
             Me.btnProjectSelectFoto.Left = Me.btnProjectMaakFoto.Left - Me.btnProjectSelectFoto.Width - 10
         End If
 
