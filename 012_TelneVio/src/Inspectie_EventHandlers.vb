@@ -65,13 +65,14 @@ Partial Public Class Inspectie
                                                                                                      flowpanelRuimte.DragEnter,
                                                                                                      flowpanelBron.DragEnter
         ' One handler serves all three panels. A move is accepted only when Move is the exact
-        ' allowed effect and data of dragtype is present, which is what the thumbnail MouseDown
-        ' handlers offer. Files get Copy. Anything else gets None, so DragDrop is not raised for
+        ' allowed effect and data of dragtype from this same panel is present, which is what the
+        ' thumbnail MouseDown handlers offer. Files get Copy, and on the source panel so do shell
+        ' items without a file path. Anything else gets None, so DragDrop is not raised for
         ' it.
-        If e.AllowedEffect = DragDropEffects.Move AndAlso e.Data.GetDataPresent(dragtype) Then
+        If e.AllowedEffect = DragDropEffects.Move AndAlso e.Data.GetDataPresent(dragtype) AndAlso CType(e.Data.GetData(dragtype), Control).Parent Is sender Then
             If gbMakeDataDump Then ToDump("Move en datapresent")
             e.Effect = DragDropEffects.Move
-        ElseIf e.Data.GetDataPresent(DataFormats.FileDrop) Then
+        ElseIf e.Data.GetDataPresent(DataFormats.FileDrop) OrElse (sender Is flowpanelBron AndAlso e.Data.GetDataPresent("FileGroupDescriptor")) Then
             If gbMakeDataDump Then ToDump("Filedrop")
             e.Effect = DragDropEffects.Copy
 
@@ -352,7 +353,7 @@ Partial Public Class Inspectie
 
         'Nodig om een deselectie van een tabblad te voorkomen
         If giTabAktueelDeskresearch > -1 And Not tabDeskresearch.TabPages(tabDeskresearch.SelectedIndex).Enabled Then
-            tabInventarisatie.SelectedTab = tabInventarisatie.TabPages(giTabAktueelDeskresearch)
+            tabDeskresearch.SelectedTab = tabDeskresearch.TabPages(giTabAktueelDeskresearch)
         Else
             NodeKey = tabDeskresearch.SelectedTab.Name
             Try
