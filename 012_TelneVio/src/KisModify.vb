@@ -414,6 +414,7 @@ Public Class KisModify
         IniFileVelsaviaIni.WriteString("Last", "KisLogo", lsStr)
 
         With picLogo
+            Dim loSize As Size = .Size
             .Visible = False
             ' AutoSize makes the box take the image's own pixel size on Load, so .Width and
             ' .Height below are the image size, not the designer size.
@@ -427,11 +428,15 @@ Public Class KisModify
             Dim ry As Double
 
             If File.Exists(lsFilenaam) Then
-                ' Load errors are ignored. The box then keeps whatever size it had before, and
-                ' that size feeds the scaling below.
+                ' On a load error the box is shown again at its old size and the sub ends, so no
+                ' scaling or label update happens for a file that is not an image.
                 Try
                     .Load() 'zet het bestand in de pb
                 Catch ex As Exception
+                    .SizeMode = PictureBoxSizeMode.StretchImage
+                    .Size = loSize
+                    .Visible = True
+                    Exit Sub
                 End Try
             End If
 
@@ -456,10 +461,12 @@ Public Class KisModify
             .Height = oy
             .Width = ox
 
-            Dim fs As FileStream
+            Dim fs As FileStream = Nothing
             Try
                 fs = New FileStream(lsFilenaam, FileMode.Open, FileAccess.Read)
-                .Image = Image.FromStream(fs)
+                Using loImg As Image = Image.FromStream(fs)
+                    .Image = New Bitmap(loImg)
+                End Using
                 fs.Close()
 
             Catch ex As Exception
@@ -468,6 +475,8 @@ Public Class KisModify
                 If gbMakeDataDump Then
                     ToDump("CreatePictureboxAndButtons C: error: " & ex.Message)
                 End If
+            Finally
+                If fs IsNot Nothing Then fs.Close()
             End Try
 
             ' The hidden label carries the selected logo: the full path after a load, or "[EMPTY]"
