@@ -611,14 +611,16 @@ Metertellen:
 			End Try
 		End If
 
-		' Only a successful result with a status message is shown. Any other result still returns
-		' "OK".
+		' Only a successful result with a status message is shown. Any other result returns its
+		' numeric result code as text.
 		Select Case loResult.Resultaat
 
 			Case BRABEVIO.BRABEVIO_Export.EnumResultaatBerichten.Ok
 				If loResult.StatusBericht <> "" Then
 					MsgBox(TEKST(3126) + " " + loResult.StatusBericht, vbInformation, gsSoftwareNaam)
 				End If
+			Case Else
+				Return CInt(loResult.Resultaat)
 		End Select
 
 		Return "OK"
@@ -1206,9 +1208,6 @@ Metertellen:
 					End Try
 					Try
 						IO.File.Copy(aryFi(liteller - 1).FullName, gsDirProjectAktueel + "LAVS_Data\" + aryFi(liteller - 1).Name, True)
-					Catch ex As Exception
-					End Try
-					Try
 						IO.File.Delete(aryFi(liteller - 1).FullName)
 					Catch ex As Exception
 					End Try
@@ -1516,11 +1515,10 @@ ContinueAndRead:
 											gs3Records(giNr3Records) += "" + "|"
 											' Sort key built from postcode without spaces, house
 											' number padded to three digits and letter: "1234 AB",
-											' "5", "A" gives "1234AB005A". Huisnummer must be
-											' numeric, because CInt throws and nothing in this
-											' function catches it.
+											' "5", "A" gives "1234AB005A". Huisnummer is read by
+											' its leading digits, so an empty one gives "000".
 											lsGetal = .postcode.Replace(" ", "") +
-												Format(CInt(.Huisnummer), "000") + .Huisletter
+												Format(CInt(Val(.Huisnummer)), "000") + .Huisletter
 											gs3Records(giNr3Records) += lsGetal + "|"
 										End If
 									End With
@@ -1813,7 +1811,9 @@ ContinueAndRead:
 				FotosOnFlowpanel.FillFotosProject(liFotosVulling, Nothing)
 				frmInspectie.FillTekeningenProject()
 			End If
+			loToolTip.Dispose()
 		End With
+		loBinaries.Dispose()
 		Return True
 
 	End Function
