@@ -296,6 +296,7 @@ Public Class LAVSOntvangenBijlagen
                                             ReDim Preserve gsTekeningenProject(giNrTekeningenProject)
                                             gsTekeningenProject(giNrTekeningenProject) = sGraphicsFilesArray(i)
                                         Next
+                                        bSuccess = True
                                     End If
                                 End If
                             Else
@@ -342,9 +343,8 @@ Public Class LAVSOntvangenBijlagen
                                 giNrTekeningenProject = giNrTekeningenProject + 1
                                 ReDim Preserve gsTekeningenProject(giNrTekeningenProject)
                                 gsTekeningenProject(giNrTekeningenProject) = sScherm
+                                bSuccess = True
                             End If
-                            ' Set for the PDF branch as well as for single drawings.
-                            bSuccess = True
                     End Select
 
                     If bSuccess Then
