@@ -148,6 +148,7 @@ Module MilestonesExport
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         ' The form stays disabled through export and Timewax, and is re-enabled at the end.
         Opstarten.frmInspectie.Enabled = False
+        Try
 
         If APEXExportStatusInfo.ExportToApex <> "0" Then
             Database.LockAsbFile("UNLOCK", Opstarten.gsASBFilenaam)
@@ -180,7 +181,7 @@ Module MilestonesExport
                     End If
                 End If
             End If
-            Database.LockAsbFile("UNLOCK", Opstarten.gsASBFilenaam)
+            Database.LockAsbFile("LOCK", Opstarten.gsASBFilenaam)
             Try
                 ' The exported file is removed whether or not sending succeeded.
                 If System.IO.File.Exists(OutputMileStones) Then
@@ -222,9 +223,11 @@ Module MilestonesExport
             End If
         End If
 
+        Finally
         Opstarten.frmInspectie.UseWaitCursor = False
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Opstarten.frmInspectie.Enabled = True
+        End Try
     End Sub
     Public Sub CloseTimewaxExport(ByRef lvVoortgang As RALVORIA.General.Voortgang, Optional ResetTimewaxInstance As Boolean = True)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
