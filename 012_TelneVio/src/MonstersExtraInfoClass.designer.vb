@@ -695,7 +695,7 @@ Partial Class MonstersExtraInfoClass
         '
         'dtpEindtijd
         '
-        Me.dtpEindtijd.CustomFormat = "hh:mm"
+        Me.dtpEindtijd.CustomFormat = "HH:mm"
         Me.dtpEindtijd.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dtpEindtijd.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpEindtijd.Location = New System.Drawing.Point(228, 398)
@@ -706,7 +706,7 @@ Partial Class MonstersExtraInfoClass
         '
         'dtpStarttijd
         '
-        Me.dtpStarttijd.CustomFormat = "hh:mm"
+        Me.dtpStarttijd.CustomFormat = "HH:mm"
         Me.dtpStarttijd.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dtpStarttijd.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpStarttijd.Location = New System.Drawing.Point(228, 358)
