@@ -98,6 +98,7 @@ Public Class MonstersExtraInfoClass
                     frmMessageIgnore1.ShowDialog()
 
                     Dim Result As Boolean = frmMessageIgnore1.IgnoreSet
+                    frmMessageIgnore1.Dispose()
                     If Result = True Then
                         lsDisableCommitmentFoto = "1"
                     Else
@@ -162,6 +163,7 @@ Public Class MonstersExtraInfoClass
     End Sub
 
     Private Sub btnQuitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstrpAnnuleren.Click
+        lsUitWaarde = ""
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
