@@ -232,7 +232,7 @@ Module NieuwProjectUitPDF
 
                             lsInspectie = "aaaaa"
                             If giDefault = True Then
-                                If CheckNewProjectName(lsInspectie, gsDirProjectAktueel, True) = False Then
+                                If CheckNewProjectName(lsProjectCode, gsDirProjectAktueel, True) = False Then
                                     giDefault = False
                                 End If
                             End If
@@ -436,6 +436,7 @@ Module NieuwProjectUitPDF
 
                 Catch ex As Exception
                     giDefault = False
+                    If giFileNr IsNot Nothing Then giFileNr.Close()
                     MsgBox(TEKST(2252), MsgBoxStyle.Information, gsSoftwareNaam)
                     GoTo Einde
                 End Try
@@ -770,11 +771,11 @@ FoutZonderC:
         Dim resultaat = ""
 
         ' Extract attachment
+        Dim mc As MySql.Data.MySqlClient.MySqlConnection = Nothing
         Try
             Dim lsMYSQLconnectstring As String
             lsMYSQLconnectstring = GetMYSQLConnectionstring()
 
-            Dim mc As MySql.Data.MySqlClient.MySqlConnection
             mc = New MySql.Data.MySqlClient.MySqlConnection(lsMYSQLconnectstring)
             mc.Open()
             Dim lsSQL As String
@@ -802,6 +803,8 @@ FoutZonderC:
         Catch ex As Exception
             ToDump("GetPDFfromDB: " & ex.Message)
 
+        Finally
+            If mc IsNot Nothing Then mc.Close()
         End Try
         Return resultaat
     End Function
@@ -1039,8 +1042,8 @@ FoutZonderC:
         Dim Connection = GetMYSQLConnectionstring()
         Dim bestandsnaam = ""
 
+        Dim mc As MySql.Data.MySqlClient.MySqlConnection = Nothing
         Try
-            Dim mc As MySql.Data.MySqlClient.MySqlConnection
             mc = New MySql.Data.MySqlClient.MySqlConnection(Connection)
             mc.Open()
             Dim lsSQL As String
@@ -1069,6 +1072,8 @@ FoutZonderC:
             bestandsnaam = attachmentFilename
         Catch ex As Exception
 
+        Finally
+            If mc IsNot Nothing Then mc.Close()
         End Try
 
         Return bestandsnaam
@@ -1077,8 +1082,8 @@ FoutZonderC:
         Dim Connection = GetMYSQLConnectionstring()
         Dim attachtmentID As String = ""
 
+        Dim mc As MySql.Data.MySqlClient.MySqlConnection = Nothing
         Try
-            Dim mc As MySql.Data.MySqlClient.MySqlConnection
             mc = New MySql.Data.MySqlClient.MySqlConnection(Connection)
             mc.Open()
             Dim lsSQL As String
@@ -1090,6 +1095,8 @@ FoutZonderC:
 
         Catch ex As Exception
 
+        Finally
+            If mc IsNot Nothing Then mc.Close()
         End Try
 
         Return attachtmentID
@@ -1100,8 +1107,8 @@ FoutZonderC:
         Dim lsMYSQLconnectstring As String
         lsMYSQLconnectstring = GetMYSQLConnectionstring()
 
+        Dim mc As MySql.Data.MySqlClient.MySqlConnection = Nothing
         Try
-            Dim mc As MySql.Data.MySqlClient.MySqlConnection
             mc = New MySql.Data.MySqlClient.MySqlConnection(lsMYSQLconnectstring)
             mc.Open()
             Dim lsSQL As String
@@ -1119,6 +1126,8 @@ FoutZonderC:
 
         Catch ex As Exception
 
+        Finally
+            If mc IsNot Nothing Then mc.Close()
         End Try
         Return resultaat
 
