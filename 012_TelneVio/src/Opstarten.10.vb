@@ -35,7 +35,7 @@ Partial Module Opstarten
         objCryptoStream = New CryptoStream _
             (objEncryptedStream, objAES.CreateDecryptor, CryptoStreamMode.Read)
 
-        On Error Resume Next
+        On Error GoTo Fout
         With objCryptoStream
             lngLengte = .Read(bytByteArray, 0, CInt(objEncryptedStream.Length))
             If lngLengte > 0 Then .Close()
@@ -45,6 +45,13 @@ Partial Module Opstarten
         On Error GoTo 0
         objStreamcopy.Write(bytByteArray, 0, lngLengte)
 
+        Return objStreamcopy
+
+Fout:
+        ' A wrong key or damaged data fails on the padding. The caller then gets "ERROR", as
+        ' OntsleutelTekst gives for text that is not Base64, and keeps the stored value.
+        bytByteArray = ConvertStringToBytes("ERROR")
+        objStreamcopy.Write(bytByteArray, 0, bytByteArray.Length)
         Return objStreamcopy
     End Function
 
