@@ -154,6 +154,7 @@ Partial Public Class RALVORIA_Applications_Functions
             FileClose(77)
             File.Delete(Paths.LocationFilesLockingProject + "Test.lock.txt")
         Catch ex As Exception
+            FileClose(77)
             MessageBox.Show(AppState.DataFieldReader.SetText(44, AppState.DefaultTexts(44), AppState.CurrentLanguage) + vbCrLf + "LocationFilesLockingProject = " + Paths.LocationFilesLockingProject, AppState.AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End Try
