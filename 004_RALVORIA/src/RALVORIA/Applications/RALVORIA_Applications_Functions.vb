@@ -265,6 +265,7 @@ Partial Public Class RALVORIA_Applications_Functions
             Threading.Thread.Sleep(100)
         End While
         AppState.CurrentBadgeSplash.Hide()
+        AppState.CurrentBadgeSplash.Dispose()
         AppState.CurrentBadgeSplash = Nothing
     End Sub
     ''' <summary>
