@@ -183,6 +183,7 @@ Module FileTransferHelpers
             Catch ex As Exception
                 Return "module = ImportFtpFile. Response opbouwen is mislukt."
             End Try
+            FtpResponse.Close()
         End If
 
 
