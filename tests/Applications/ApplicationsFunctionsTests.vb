@@ -143,6 +143,33 @@ Namespace Applications
         End Sub
 
         <Fact>
+        Public Sub ReadConfigurationGivesUsersTheConnectionsListedForTheirLogin()
+            Dim lFunctions = Activated()
+            Dim lsConfig As String = msTemp & Path.DirectorySeparatorChar
+            File.WriteAllText(lsConfig & "Visual.xml.org", "<Visual />")
+            File.WriteAllText(lsConfig & "Pm.xml.org", "<Pm>" &
+                "<FunctionLevels><Name>Beheer</Name><ID>1</ID></FunctionLevels>" &
+                "<DataConnections><Name>Projecten</Name><IDDatabaseConnection>DB1</IDDatabaseConnection><TypeOfConnection>Access2007</TypeOfConnection><Query>SELECT * FROM Projecten</Query><UniqueIdColumn>Code</UniqueIdColumn></DataConnections>" &
+                "<Users><Name>Anna</Name><Login>Anna</Login><FunctionLevel_ID>1</FunctionLevel_ID><IDDatabaseConnection>DB1</IDDatabaseConnection></Users>" &
+                "<UsersProductionOrder><UserLogin>anna</UserLogin><IDDatabaseConnection>DB1</IDDatabaseConnection></UsersProductionOrder>" &
+                "</Pm>")
+            Dim lGeneral As RALVORIA_Applications_Functions.RALVORIA_General_Config
+            Dim lPaths As RALVORIA_Applications_Functions.RALVORIA_Paths_Config
+            Dim lLevels() As RALVORIA_Applications_Functions.RALVORIA_FunctionLevels_Data = Nothing
+            Dim lUsers() As RALVORIA_Applications_Functions.RALVORIA_User_Data = Nothing
+            Dim lConnections() As RALVORIA_Applications_Functions.RALVORIA_DataConnections_Data = Nothing
+            Dim lEmail As RALVORIA_Applications_Functions.EmailSettings
+            Dim lInspections() As RALVORIA_Applications_Functions.InspectionConnection = Nothing
+
+            Dim lResult = lFunctions.ReadConfigConfigurationManager(msTemp, lGeneral, lPaths, lLevels, lUsers, lConnections, lEmail, lInspections, "")
+
+            Assert.Equal(RALVORIA_Applications_Functions.ReadConfigConfigurationManager_ResultCode.OK, lResult.Result)
+            Assert.Single(lConnections)
+            Assert.Single(lUsers)
+            Assert.Equal({"DB1"}, lUsers(0).IDDatabaseConnection)
+        End Sub
+
+        <Fact>
         Public Sub ReadConfigurationWithoutOrgFileReportsIt()
             Dim lFunctions = Activated()
             Dim lGeneral As RALVORIA_Applications_Functions.RALVORIA_General_Config
