@@ -50,6 +50,17 @@ Namespace Report
             Assert.Equal("Rapport", StaticTables.TextValueBX)
         End Sub
 
+        <Fact>
+        Public Sub AnEmptyDataFileIsClosedAgainSoItCanBeRewritten()
+            File.WriteAllText(msData, "")
+            Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
+            StaticTables.TextValueBX = "Rapport"
+            ConfigFileReader.MSOWP0iVC()
+            StaticTables.TextValueBX = ""
+            ConfigFileReader.RunImport()
+            Assert.Equal("Rapport", StaticTables.TextValueBX)
+        End Sub
+
     End Class
 
 End Namespace
