@@ -960,6 +960,7 @@ Namespace AsbestosReport
                                                             UpdateFlagFromCell(found, markChar, tr, bm)
                                                         End If
                                                     Next
+                                                    If found Then Exit For
                                                 Next
                                             Else
                                                 If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
