@@ -130,8 +130,7 @@ Partial Module ReportBuilder
         nTotal = CDbl(Format(Total_ratio - nTotal, StringTable.StringTable.GetString(555400)))
 
         If nTotal <> 0 Then
-            ' Only a positive remainder goes to asbestos. A negative one goes to scale or glass.
-            If nTotal > 0 And asbestos_ratio > 0 Then asbestos_ratio = asbestos_ratio + nTotal : nTotal = 0
+            If nTotal <> 0 And asbestos_ratio > 0 Then asbestos_ratio = asbestos_ratio + nTotal : nTotal = 0
             If nTotal <> 0 And scale_ratio > 0 Then scale_ratio = scale_ratio + nTotal : nTotal = 0
             If nTotal <> 0 And glass_ratio > 0 Then glass_ratio = glass_ratio + nTotal : nTotal = 0
         End If
