@@ -124,6 +124,17 @@ Namespace Reporting
             Assert.DoesNotContain("After", lsDocument)
         End Sub
 
+        ''' <summary>
+        ''' The results table of a "Prosulti" report (BuildReport3, its report type in field 10)
+        ''' closes each row that it opens.
+        ''' </summary>
+        <Fact>
+        Public Sub TheResultsTableClosesEveryRow()
+            File.WriteAllLines(msConfig & "InventarisatieTextLeav", {"BuildReport3" & New String(Chr(16), 9) & "Prosulti"})
+            Dim lsDocument As String = MaakRapport()
+            Assert.Equal(Split(lsDocument, "<w:tr>").Length, Split(lsDocument, "</w:tr>").Length)
+        End Sub
+
         ''' <summary>Inspectie's own code is not the report module's: it refuses, and nothing is read.</summary>
         <Fact>
         Public Sub WithoutTheReportModulesCodeNothingIsMade()
