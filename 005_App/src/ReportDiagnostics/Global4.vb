@@ -137,8 +137,7 @@ Public Module Global4
             End If
         Loop
 
-        ' An empty choice shows the message but does not exit, so this loop ends only on a folder
-        ' that can be entered.
+        ' Repeats until a folder that can be entered is chosen; an empty choice ends the setup.
         Do
             q = ReportHelpers.ReportTitle
 
@@ -154,6 +153,7 @@ Public Module Global4
 
             If Tekst = "" Then
                 ReportBuilder.ShowMessage("Nog niets bepaald.  Het programma moet hierna weer opgestart worden.", MsgBoxStyle.Exclamation, Nothing)
+                Exit Sub
             Else
                 If Right$(Trim$(Tekst), 1) = "\" Then
                     Tekst = Left$(Trim$(Tekst), Len(Tekst) - 1)
