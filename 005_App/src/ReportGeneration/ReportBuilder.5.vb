@@ -402,7 +402,8 @@ Partial Module ReportBuilder
                                         includeItem = True
                                     End If
                                 End If
-                                If includeItem Then
+                                ' As above, an item whose code the printing pass won't find is not counted.
+                                If includeItem AndAlso (itemCode = GetString(351652) OrElse IsCodeListed(itemCode)) Then
                                     countBefore = photoCount
                                     If Left(items(itemIndex), 5) = GetString(350098) Then
                                         If ConfigFileReader.GeneralFunctions.GetField(items(itemIndex), 10) <> "" Then
@@ -1424,18 +1425,23 @@ L1:
 
     Private Function IsMappedCodeListed(ByVal textValue As String) As Boolean
         Dim extraIndex As Short
-        Dim groupIndex As Short
-        Dim columnIndex As Short
         For extraIndex = 1 To StaticTables.ShortSlotC
             If General.GetField(StaticTables.StringSlotB(extraIndex), 19) = textValue Then
                 textValue = General.GetField(StaticTables.StringSlotB(extraIndex), 2)
-                For groupIndex = 1 To ReportHelpers.GroupCount
-                    If ReportHelpers.Keys(groupIndex) = textValue Then Return True
-                    For columnIndex = 1 To ReportHelpers.ColumnCounts(groupIndex)
-                        If ReportHelpers.SubKeys(groupIndex, columnIndex) = textValue Then Return True
-                    Next
-                Next
+                If IsCodeListed(textValue) Then Return True
             End If
+        Next
+        Return False
+    End Function
+
+    Private Function IsCodeListed(ByVal textValue As String) As Boolean
+        Dim groupIndex As Short
+        Dim columnIndex As Short
+        For groupIndex = 1 To ReportHelpers.GroupCount
+            If ReportHelpers.Keys(groupIndex) = textValue Then Return True
+            For columnIndex = 1 To ReportHelpers.ColumnCounts(groupIndex)
+                If ReportHelpers.SubKeys(groupIndex, columnIndex) = textValue Then Return True
+            Next
         Next
         Return False
     End Function
