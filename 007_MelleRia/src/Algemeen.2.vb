@@ -80,7 +80,7 @@ Partial Public Class Algemeen
                 On Error Resume Next
                 Dim liofiles1() As FileInfo
                 Dim liofiles2() As FileInfo
-                liofiles2 = lioCurrentDirectory.GetFiles(lsprojectFileNameZonder_ralvoria + "_" + lsSaveFileName + "." + lsSaveExtensie, SearchOption.AllDirectories)
+                liofiles2 = lioCurrentDirectory.GetFiles(lsTijdStempelSave, SearchOption.AllDirectories)
                 If liofiles2.Length > 0 Then
                     lsProjectCurrentTimeStamp = liofiles2(0).LastWriteTime.ToString
                     lsMsg2 += vbCrLf + "Is "
