@@ -122,6 +122,15 @@ Namespace MelleRiaTests
         End Sub
 
         <Fact>
+        Public Sub ValdatesAcceptsLeapDayBefore1996()
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+            Dim lsUit As String = "", lbCorrect As Boolean, lsFormat As String = ""
+            NewAlgemeen().VALDATES("2-29-1992", lsUit, lbCorrect, lsFormat)
+            Assert.True(lbCorrect)
+            Assert.Equal(New Date(1992, 2, 29), Date.Parse(lsUit, New CultureInfo("en-US")))
+        End Sub
+
+        <Fact>
         Public Sub ValdatesDoesNothingWithoutActivation()
             Dim lsUit As String = "x", lbCorrect As Boolean = False, lsFormat As String = ""
             NewAlgemeen("J").VALDATES("5-6-2007", lsUit, lbCorrect, lsFormat)

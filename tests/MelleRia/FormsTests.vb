@@ -64,6 +64,21 @@ Namespace MelleRiaTests
             End Using
         End Sub
 
+        ' The record announces three results but ends after the second result's value.
+        <Fact>
+        Public Sub InzienLabOpdrachtShowsAnOrderCutOffAfterItsResults()
+            Dim lsFile As String = OrderFile()
+            Dim lsFields() As String = File.ReadAllText(Path.Combine(msTemp, "order.txt")).Split("|"c)
+            lsFields(29) = "3"
+            File.WriteAllText(Path.Combine(msTemp, "order.txt"), String.Join("|", lsFields, 0, 43))
+            Using loForm As New InzienLabOpdracht
+                loForm.BestandsnaamOpdrachtbestand = lsFile
+                Assert.Equal("", loForm.PrintLabopdracht("PRINT", msTemp & "\"))
+                Assert.Contains("A2" & vbTab & "Amosiet" & vbTab & "Niet aangetoond (*)", loForm.DocumentTextControl.Text)
+                Assert.Equal(4, loForm.DocumentTextControl.TableRows(200))
+            End Using
+        End Sub
+
         ' An XML order and the offer catalogue, each with a schema written from the same tables.
         Private Sub WriteXmlOrder(ByVal liResultaten As Integer)
             Dim loOrder As New DataSet("ORDER")
