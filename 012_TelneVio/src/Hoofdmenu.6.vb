@@ -260,7 +260,9 @@ Partial Public Class Hoofdmenu
                                 If lsFilenaam.LastIndexOf("\") > -1 Then lsTemp = lsFilenaam.Substring(lsFilenaam.LastIndexOf("\") + 1)
                             End If
                             If File.Exists(lsFilenaam) Then
+                                On Error GoTo BijlageFout
                                 File.Copy(lsFilenaam, lsDirConfigVerzending & lsTemp, True)
+                                On Error GoTo 0
                             End If
                             lsInventarisatieFilenaam = GetField(gsNotitiesAfspraken(j), 4) 'DutFileName
                             If lsInventarisatieFilenaam.LastIndexOf(".") > -1 Then
@@ -286,7 +288,9 @@ Partial Public Class Hoofdmenu
                                 If lsFilenaam.LastIndexOf("\") > -1 Then lsTemp = lsFilenaam.Substring(lsFilenaam.LastIndexOf("\") + 1)
                             End If
                             If File.Exists(lsFilenaam) Then
+                                On Error GoTo BijlageFout
                                 File.Copy(lsFilenaam, lsDirConfigVerzending & lsTemp, True)
+                                On Error GoTo 0
                             End If
 
                             lsInventarisatieFilenaam = GetField(gsTekeningenProject(j), 3) 'TekFileName
