@@ -94,7 +94,7 @@ Partial Public Class Inspectie
                     Me.txtECSaneringsbedrijfPlaats.Text = (r.Cells("Postcode").Value & " " & r.Cells("Plaats").Value).trim
                     ' Contact is built as Geslacht, Initialen, Voorvoegsel, Achternaam. Gender and
                     ' initials are only prefixed when they are not blank.
-                    lsContact = r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value
+                    lsContact = (r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value).Trim
                     If Not IsNothing(r.Cells("Initialen").Value) Then If r.Cells("Initialen").Value.trim <> "" Then lsContact = r.Cells("Initialen").Value & " " & lsContact
                     If Not IsNothing(r.Cells("Geslacht").Value) Then If r.Cells("Geslacht").Value.trim <> "" Then lsContact = r.Cells("Geslacht").Value & " " & lsContact
                     Me.txtECSaneringsbedrijfContactpersoon.Text = lsContact
