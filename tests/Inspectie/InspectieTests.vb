@@ -115,6 +115,35 @@ Namespace TelneVioTests
             Next
         End Sub
 
+        ''' <summary>
+        ''' A project with a drawing made ready for an inspector keeps in its 78 line the archive
+        ''' folder that the list holds for it, not the drawing's name.
+        ''' </summary>
+        <Fact>
+        Public Sub KlaarzettenOfAProjectWithADrawingKeepsItsArchiveFolder()
+            IniFileVelsaviaIni.WriteString("Directories", "RALVORIAServerInspectors", msRoot & "inspecteurs")
+            ReadIni("START")
+            Dim lsTekening As String = msRoot & "plattegrond.png"
+            Using loBeeld As New Drawing.Bitmap(40, 30)
+                loBeeld.Save(lsTekening, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            Dim lsAsb As String = MaakProject("KLZ1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T23")
+                              Beantwoord(lsTekening)
+                              f.btnTekeningenProject.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Dim lsArchief As String = frmHoofdmenu.grdvProjects.Rows(0).Cells("ArchiefFolder").Value.ToString
+
+            ProgramBase.Kies(frmHoofdmenu, "mnKlaarzetten1")
+
+            Dim lsVerzonden As String = msRoot & "inspecteurs/J. de Vries/VelsaviaCE/"
+            Assert.True(File.Exists(lsVerzonden & "KLZ1_plattegrond.png"))
+            Dim ls78 As String = File.ReadAllLines(lsVerzonden & "KLZ1.ASB").Single(Function(l) l.StartsWith("78|"))
+            Assert.Equal(lsArchief, GetField(ls78, 3))
+        End Sub
+
         <Fact>
         Public Sub DeskResearchSourcesSavedInTheDialogAreListed()
             Dim lsAsb As String = MaakProject("DESK1")
