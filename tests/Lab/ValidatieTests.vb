@@ -20,7 +20,7 @@ Namespace Lab
             Dim loIni As New RALVORIA.General.iniFile(msConfig & "LaboConfig.xml")
             loIni.WriteString("Contact", "NaamCollega", lsContact)
             loIni.WriteString("Contact", "EmailadresCollega", "jansen@example.nl")
-            loIni.WriteString("Workflow", "CompleteLaboratoriumAanbodFile", msOffer)
+            loIni.WriteString("Workflow", "CompleteLaboratoriumAanbodFile", msOffer & "Aanbod.xml")
             loIni.WriteString("Workflow1", "LaboratoriumNaam", "Lab")
             loIni.WriteString("Workflow1", "DirLaboratoriumCommunication", msComm)
             loIni.WriteString("Workflow1", "CommunicatieViaFTP", "J")
@@ -60,7 +60,7 @@ Namespace Lab
 
             Assert.Equal("Jansen", lsContact)
             Assert.True(File.Exists(msCentral & "AanbodBestandLab.xml"))
-            Assert.Equal(msOffer & "\Aanbod.xsd", loIni.GetString("Workflow1", "ValidatieSchemaFile", ""))
+            Assert.Equal(msOffer.TrimEnd("/"c) & "\Aanbod.xsd", loIni.GetString("Workflow1", "ValidatieSchemaFile", ""))
             Assert.Equal(msOffer & "Aanbod.xml", loIni.GetString("Workflow1", "ValidatieXMLFile", ""))
             ' One sample for each parameter of the inventory record; the detect lab is left out.
             Assert.Equal(2, liNrMonsters)
