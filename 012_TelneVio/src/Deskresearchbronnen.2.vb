@@ -277,7 +277,8 @@ Partial Public Class Deskresearchbronnen
         End If
 
         'Node index
-        lsSelectedItemInvNav = treeOverzicht.SelectedNode.Name              'N0 = notitie (nieuw item), N# item from database
+        lsSelectedItemInvNav = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsSelectedItemInvNav = treeOverzicht.SelectedNode.Name              'N0 = notitie (nieuw item), N# item from database
 
         ' An unsaved new item has nothing to reload, so -1 loads an empty item, as on load.
         If lsSelectedItemInvNav = "N0" Then                                 'new item (there is no record in the database for this item)
