@@ -218,6 +218,27 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' A project file whose two sources have no number (field 38 of their rows empty): opened, each
+        ''' source gets a number of its own, and the save writes them.
+        ''' </summary>
+        <Fact>
+        Public Sub SourcesWithoutNumberEachGetTheirOwnWhenOpened()
+            Dim lsAsb As String = MaakProject("BRON1")
+            Dim lsRegels As List(Of String) = File.ReadAllLines(lsAsb, Text.Encoding.Default).ToList
+            Dim liBron As Integer = lsRegels.FindIndex(Function(r) r.StartsWith("2|Vloerzeil|"))
+            Dim lsVelden() As String = lsRegels(liBron).Split("|"c)
+            lsVelden(37) = ""
+            lsRegels(liBron) = String.Join("|", lsVelden)
+            lsRegels.Insert(liBron + 1, lsRegels(liBron).Replace("2|Vloerzeil|", "2|Golfplaat|"))
+            File.WriteAllText(lsAsb, String.Join(vbCrLf, lsRegels) & vbCrLf, Text.Encoding.Default)
+            Bewerk(lsAsb, Sub(f) f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick())
+            Dim lsNummers As List(Of String) = File.ReadAllLines(lsAsb, Text.Encoding.Default).Where(Function(r) r.StartsWith("2|")).Select(Function(r) r.Split("|"c)(37)).ToList
+            Assert.Equal(2, lsNummers.Count)
+            Assert.DoesNotContain("", lsNummers)
+            Assert.NotEqual(lsNummers(0), lsNummers(1))
+        End Sub
+
+        ''' <summary>
         ''' Notes made in the notes dialog are saved as 12-records; reopened, the project lists them
         ''' again and still holds the sample that the file keeps after them.
         ''' </summary>
