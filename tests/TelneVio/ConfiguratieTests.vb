@@ -36,6 +36,28 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' A mail password kept in the ini as typed, not encrypted, is used as it is and keeps the
+        ''' mail authentication on.
+        ''' </summary>
+        <Fact>
+        Public Sub PlainMailPasswordInTheIniIsUsed()
+            Dim loIni As New RALVORIA.General.iniFile(gsDirConfig & "Velsavia.ini")
+            loIni.WriteString("Email", "UseAuthentication", "1")
+            loIni.WriteString("Email", "CredentialsAccount", "inspectie@example.nl")
+            loIni.WriteString("Email", "CredentialsPassword", "Welkom12")
+            ReadIni("START")
+
+            Dim lsGelezen() As String = Nothing
+            WhenShown(Of Configuratie)(Sub(loForm)
+                                           lsGelezen = {loForm.txtEmailCredentialsPassword.Text, loForm.chkEmailAuthentication.Checked.ToString}
+                                           Antwoorden.Enqueue(DialogResult.Yes)
+                                           loForm.Close()
+                                       End Sub)
+            Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            Assert.Equal({"Welkom12", "True"}, lsGelezen)
+        End Sub
+
+        ''' <summary>
         ''' A new inspector (the last entry of the list) is refused without a name; with one it is
         ''' a line of INSPECTEURS.DAT and an item of the klaarzetten menus.
         ''' </summary>
