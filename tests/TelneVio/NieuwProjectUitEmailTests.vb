@@ -83,6 +83,38 @@ Namespace TelneVioTests
             Assert.Equal(1, CInt(Voer("SELECT verwerkt FROM opdrachtinformatie WHERE opdrachtID = @p0", liOrder)))
         End Sub
 
+        ''' <summary>
+        ''' A project of the same code already at the storage location typed in the new-project
+        ''' dialog is not overwritten: the dialog asks again.
+        ''' </summary>
+        <Fact>
+        Public Sub ExistingProjectAtTheChosenLocationIsKept()
+            Voer("INSERT INTO opdrachtinformatie (EmailDate, EmailFrom, EmailSubject, EmailBody, LocatieAdres, LocatieHuisnummer, LocatiePostcode, LocatiePlaats, opdrachtgeverNaam) " &
+                 "VALUES (NOW(), @p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                 "planning@woonstede.example", "Inventarisatie Stationsweg 4", "Graag een inventarisatie.", "Stationsweg", "4", "6711 PM", "Ede", "Woonstede")
+            Directory.CreateDirectory(msRoot & "elders")
+            File.WriteAllText(msRoot & "elders/5555.ASB", "1|5555|")
+
+            Dim lbOpnieuw As Boolean = False
+            WhenShown(Of frmNieuwProjectFromPDF)(Sub(loForm)
+                                                     WhenShown(Of InputbNewProject)(Sub(loNew)
+                                                                                        loNew.txtLocatieOpslag.Text = msRoot & "elders\"
+                                                                                        loNew.cmbOnderzoekOpzet.Text = "Asbestinventarisatie"
+                                                                                        WhenShown(Of InputbNewProject)(Sub(loAgain)
+                                                                                                                           lbOpnieuw = True
+                                                                                                                           loAgain.btnCancel.PerformClick()
+                                                                                                                       End Sub)
+                                                                                        loNew.btnOK.PerformClick()
+                                                                                    End Sub)
+                                                     loForm.btnCreate.PerformClick()
+                                                     loForm.Close()
+                                                 End Sub)
+            Kies(Hoofdmenu(), "mnProjectNieuwUitEmail")
+
+            Assert.True(lbOpnieuw)
+            Assert.Equal("1|5555|", File.ReadAllText(msRoot & "elders/5555.ASB"))
+        End Sub
+
     End Class
 
 End Namespace
