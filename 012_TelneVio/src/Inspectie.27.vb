@@ -211,7 +211,7 @@ Partial Public Class Inspectie
                                 If File.Exists(gsDirConfigCentraal & "AlternativeProjectLocations.dat") Then
                                     Dim sLocaties() As String
                                     Try
-                                        Dim fsinput As FileStream = New FileStream(gsDirConfigCentraal & "AlternativeProjectLocations.dat", FileMode.Open)
+                                        Dim fsinput As FileStream = New FileStream(gsDirConfigCentraal & "AlternativeProjectLocations.dat", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                                         Dim finput As StreamReader = New StreamReader(fsinput, System.Text.Encoding.Default)
                                         ' The list holds one folder per line, split on CR LF.
                                         ' Empty lines and folders that do not exist are skipped,
@@ -246,7 +246,7 @@ Partial Public Class Inspectie
                         Else
                             Dim sProjectenAbsestUinput() As String
                             Try
-                                Dim fsinput As New FileStream(sImportFile, FileMode.Open)
+                                Dim fsinput As New FileStream(sImportFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                                 Dim finput As New StreamReader(fsinput, System.Text.Encoding.Default)
                                 ' The project file is read with the system's default code page and
                                 ' split on CR LF. Each line is one record whose first field is its
