@@ -94,9 +94,9 @@ Public Class LAVSOntvangenBijlagen
                 Dim LAVSBestandsnaamExt As String
                 LAVSBestandFull = dgvLAVSOntvangenBijlagen.Rows(iRow).Cells(BestandFull.Index).Value.ToString
                 LAVSBestandsnaam = dgvLAVSOntvangenBijlagen.Rows(iRow).Cells(Bestandsnaam.Index).Value.ToString
-                ' The file name must contain a dot. The extension is taken from the last one, so
-                ' "plan.v2.pdf" gives ".pdf".
-                LAVSBestandsnaamExt = LAVSBestandsnaam.Substring(LAVSBestandsnaam.LastIndexOf("."))
+                ' The extension is taken from the last dot, so "plan.v2.pdf" gives ".pdf"; a name
+                ' without a dot has none.
+                LAVSBestandsnaamExt = System.IO.Path.GetExtension(LAVSBestandsnaam)
                 If cmbSelectieVerwerkenAls.SelectedItem.ToString.ToLower = TEKST(4188).ToLower Then
                     ' Photos accept .jpg, .jpeg and .png only.
                     If LAVSBestandsnaamExt.ToLower <> ".jpg" And LAVSBestandsnaamExt.ToLower <> ".jpeg" And LAVSBestandsnaamExt.ToLower <> ".png" Then
@@ -137,9 +137,9 @@ Public Class LAVSOntvangenBijlagen
                 Dim LAVSBestandsnaamExt As String
                 LAVSBestandFull = dgvLAVSOntvangenBijlagen.Rows(iRow).Cells(BestandFull.Index).Value.ToString
                 LAVSBestandsnaam = dgvLAVSOntvangenBijlagen.Rows(iRow).Cells(Bestandsnaam.Index).Value.ToString
-                LAVSBestandsnaamExt = LAVSBestandsnaam.Substring(LAVSBestandsnaam.LastIndexOf("."))
+                LAVSBestandsnaamExt = System.IO.Path.GetExtension(LAVSBestandsnaam)
                 ' Splits the name at the last dot, so "plan.v2.pdf" becomes "plan.v2" plus ".pdf".
-                LAVSBestandsnaam = LAVSBestandsnaam.Substring(0, LAVSBestandsnaam.LastIndexOf("."))
+                LAVSBestandsnaam = LAVSBestandsnaam.Substring(0, LAVSBestandsnaam.Length - LAVSBestandsnaamExt.Length)
                 If System.IO.File.Exists(gsDirProjectAktueel & "LAVS_Data\" & LAVSBestandFull) Then
                     ' Finds the first free suffix. If foto.jpg and foto_1.jpg both exist, the copy
                     ' is named foto_2.jpg. The new name is then used in every record below.
