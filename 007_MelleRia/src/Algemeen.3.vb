@@ -65,8 +65,8 @@ Partial Public Class Algemeen
             End Try
             lsUrl += ResourceLoader.DecryptString(4546) & lsUse & ResourceLoader.DecryptString(4568)
 
-            lsUrl += ResourceLoader.DecryptString(4574) & lsTitel & ResourceLoader.DecryptString(4598)
-            lsUrl += ResourceLoader.DecryptString(4604) & LogWebsiteDatabaseRemoveKarakters(lsRemarks.Replace(ResourceLoader.DecryptString(4632), ResourceLoader.DecryptString(4644)))
+            lsUrl += ResourceLoader.DecryptString(4574) & Uri.EscapeDataString(If(lsTitel, "")) & ResourceLoader.DecryptString(4598)
+            lsUrl += ResourceLoader.DecryptString(4604) & Uri.EscapeDataString(LogWebsiteDatabaseRemoveKarakters(lsRemarks.Replace(ResourceLoader.DecryptString(4632), ResourceLoader.DecryptString(4644))))
             ' The request is fire-and-forget. The response is never read, and every error is
             ' swallowed so logging never throws to the caller.
             Dim wbWeb As New Windows.Forms.WebBrowser()
@@ -80,6 +80,7 @@ Partial Public Class Algemeen
             Catch ex As Exception
             End Try
             Try
+                wbWeb.Dispose()
                 wbWeb = Nothing
             Catch ex As Exception
             End Try
