@@ -70,14 +70,14 @@ Partial Public Class Algemeen
             Try
                 Dim oThumbPic As System.Drawing.Image
                 oThumbPic = Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(lsFile)))
+                Try
                 Dim lnRatio As Double = 1
                 Dim lnJPGWidth As Integer = oThumbPic.Width
                 Dim lnJPGHeight As Integer = oThumbPic.Height
                 Dim lngWidth As Integer = 200
                 Dim lnHeight As Integer = 100
                 ' At 50 or below, the fixed 200x100 size is used. Above it, the longer side is
-                ' scaled to liThumbSize: 4000x3000 at 400 gives ratio 10 and a 400x300 thumb. A
-                ' square picture takes neither branch and keeps 200x100.
+                ' scaled to liThumbSize: 4000x3000 at 400 gives ratio 10 and a 400x300 thumb.
                 If liThumbSize > 50 Then
 
                     'JPG in juiste formaat zetten
@@ -86,7 +86,7 @@ Partial Public Class Algemeen
                         lnRatio = lnJPGWidth / liThumbSize
                         lnHeight = lnJPGHeight / lnRatio
                         lngWidth = lnJPGWidth / lnRatio
-                    ElseIf lnJPGHeight > lnJPGWidth Then
+                    Else
                         lnRatio = lnJPGHeight / liThumbSize
                         lnHeight = lnJPGHeight / lnRatio
                         lngWidth = lnJPGWidth / lnRatio
@@ -103,6 +103,9 @@ Partial Public Class Algemeen
                 oBitmap.Dispose()
                 oThumbPic = Nothing
                 oBitmap = Nothing
+                Finally
+                    If oThumbPic IsNot Nothing Then oThumbPic.Dispose()
+                End Try
             Catch ex As Exception
 
             End Try
