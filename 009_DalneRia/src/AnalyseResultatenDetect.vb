@@ -238,6 +238,16 @@ Public Class AnalyseResultatenDetect
             End If
             LeesAnalyseresultatenEnMaakXML = "Detect_0100 - LeesAnalyseresultatenEnMaakXML: " & fex.Message()
             Exit Function
+        Finally
+            Try
+                If Client.State = CommunicationState.Faulted Then
+                    Client.Abort()
+                Else
+                    Client.Close()
+                End If
+            Catch
+                Client.Abort()
+            End Try
         End Try
 
     End Function
@@ -652,6 +662,16 @@ Public Class AnalyseResultatenDetect
             End If
             HaalPDFCertificatenBestandOp = "Detect_0111 - fout bij aanroep functie"
             Exit Function
+        Finally
+            Try
+                If Client.State = CommunicationState.Faulted Then
+                    Client.Abort()
+                Else
+                    Client.Close()
+                End If
+            Catch
+                Client.Abort()
+            End Try
         End Try
     End Function
     ''' <summary>
