@@ -193,8 +193,7 @@ Partial Module ReportBuilder
         ' it is added to the first share that is above zero.
         Diff = Format(DesAr - TotPunti, StringTable.StringTable.GetString(557346))
         If Diff <> 0 Then
-            ' A negative remainder never goes to unotre; it starts at duetre.
-            If Diff > 0 And unotre > 0 Then
+            If Diff <> 0 And unotre > 0 Then
                 unotre = unotre + Diff
                 Diff = 0
             End If
