@@ -17,9 +17,11 @@ Namespace App.Configuration
             Dim FileWordReport As Integer
             Dim OpenFailed As Object
             Dim ImageFile As Object
+            Dim LoadError As Exception
 
             FileWordReport = FreeFile()
             FileOpen(FileWordReport, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            On Error GoTo L1
             Dim TextLine As String
 
             ' The first two lines are read only to move past them; removing either read shifts
@@ -79,11 +81,11 @@ Namespace App.Configuration
             If Trim(StaticTables.TextValueCW) <> "" Then
                 OpenFailed = 0
                 ' Any open error jumps to L0, which sets OpenFailed and resumes at the next
-                ' statement. The handler stays on only until On Error GoTo 0.
+                ' statement. The handler stays on only until On Error GoTo L1.
                 On Error GoTo L0
                 ImageFile = FreeFile()
                 FileOpen(ImageFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-                On Error GoTo 0
+                On Error GoTo L1
                 If OpenFailed = 1 Then
                     TempValue = StaticTables.TextValueCW
                     ' The output path is joined directly, with no separator added, for a second
@@ -93,7 +95,7 @@ Namespace App.Configuration
                     On Error GoTo L0
                     ImageFile = FreeFile()
                     FileOpen(ImageFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-                    On Error GoTo 0
+                    On Error GoTo L1
                     If OpenFailed = 1 Then
                         ' The warning shows the path as it was stored, not the prefixed retry. The
                         ' path is then cleared, so later code sees no image file.
@@ -271,6 +273,7 @@ Namespace App.Configuration
                 Next
             End If
             FileClose(FileWordReport)
+            On Error GoTo 0
 
             ' These values do not come from the file. They are reset on every load, so entries
             ' from an earlier session never carry over.
@@ -300,6 +303,12 @@ L0:
             ' tested.
             OpenFailed = 1
             Resume Next
+L1:
+            ' Reached when reading the setup file fails. The file is closed before the error is
+            ' passed on to the caller.
+            LoadError = Err.GetException()
+            FileClose(FileWordReport)
+            Throw LoadError
         End Sub
     End Module
 End Namespace
