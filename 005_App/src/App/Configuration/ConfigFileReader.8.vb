@@ -23,6 +23,7 @@ Partial Module ConfigFileReader
 
         intFileNo = FreeFile
         FileOpen(intFileNo, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        On Error GoTo readerror
         ' The heading line is read only to move past it.
         sIniEntry = LineInput(intFileNo) 'Population Heading
 
@@ -87,7 +88,7 @@ Partial Module ConfigFileReader
             ' A separate file number is used because the template file is still open on intFileNo.
             freenum = FreeFile
             FileOpen(freenum, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            On Error GoTo 0
+            On Error GoTo readerror
             If x = 1 Then
                 varTemp = StaticTables.TextValueCW
                 ' No separator is inserted here, so DefaultOutputPath must end with one. For
@@ -98,7 +99,7 @@ Partial Module ConfigFileReader
                 freenum = FreeFile
                 FileOpen(freenum, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
 
-                On Error GoTo 0
+                On Error GoTo readerror
                 ' If both opens fail, the message shows the name as it appeared in the file, and
                 ' the logo filename is cleared so no logo is used.
                 If x = 1 Then
@@ -366,6 +367,7 @@ Partial Module ConfigFileReader
 
         ' The file is closed before the answers are reset. Nothing after this point reads from it.
         FileSystem.FileClose(intFileNo)
+        On Error GoTo 0
         ReportHelpers.JYaQJOpoj1 = "" 'No measures table
 
         ' Loaded answers are not kept. Every item is reset to "NOT GIVEN", and the per-group and
@@ -394,6 +396,11 @@ Partial Module ConfigFileReader
 nexfileexists:
         x = 1
         Resume Next
+' Reached when reading the file fails: it is closed before the error goes on to the caller.
+readerror:
+        Dim readException As Exception = Err.GetException()
+        FileSystem.FileClose(intFileNo)
+        Throw readException
 
     End Sub
 
