@@ -16,6 +16,7 @@ Partial Module ConfigFileReader
         Dim K As Object, vType As Object, vColumns As Object, intData As Integer, strSkip As String
         intFreeFile = FreeFile()
         FileOpen(intFreeFile, StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
+        On Error GoTo L1
         strTest = LineInput(intFreeFile)
         strTest = LineInput(intFreeFile)
         StaticTables.TextValueBB = LineInput(intFreeFile)
@@ -69,7 +70,7 @@ Partial Module ConfigFileReader
             ' the handle is closed again at once.
             intCheckFile = FreeFile()
             FileOpen(intCheckFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
-            On Error GoTo 0
+            On Error GoTo L1
             If intTest = 1 Then
                 strAddress = StaticTables.TextValueCW
                 ' Second try puts DefaultOutputPath in front of the value from the file.
@@ -79,7 +80,7 @@ Partial Module ConfigFileReader
                 On Error GoTo L0
                 intCheckFile = FreeFile()
                 FileOpen(intCheckFile, StaticTables.TextValueCW, OpenMode.Input, OpenAccess.Read, OpenShare.Shared, -1)
-                On Error GoTo 0
+                On Error GoTo L1
                 If intTest = 1 Then
                     ReportBuilder.ShowMessage(CStr(StringTable.StringTable.GetString(5092) + strAddress + StringTable.StringTable.GetString(5156)), MsgBoxStyle.Exclamation, Nothing)
                     ' When neither location opens, the user is warned and the reference is
@@ -396,15 +397,20 @@ Partial Module ConfigFileReader
         End If
         ' The file is closed before MSOWP0iVC runs on the loaded settings.
         FileClose(intFreeFile)
+        On Error GoTo 0
         MSOWP0iVC()
         ' Keeps normal flow from falling into the error handler below.
         Exit Sub
 ' Only the two probe opens route errors here. A failed FileOpen sets intTest to 1 and Resume Next
-' continues at the following On Error GoTo 0, so the caller sees a flag instead of an exception.
-' Other read errors are not caught and leave the sub.
+' continues at the following On Error GoTo L1, so the caller sees a flag instead of an exception.
 L0:
         intTest = 1
         Resume Next
+' Other read errors close the file and leave the sub.
+L1:
+        Dim readException As Exception = Err.GetException()
+        FileClose(intFreeFile)
+        Throw readException
     End Sub
 
 End Module
