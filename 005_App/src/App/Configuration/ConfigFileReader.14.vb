@@ -49,6 +49,7 @@ Partial Module ConfigFileReader
 
         fileNumber = FreeFile()
         FileOpen(fileNumber, LookupTables.StaticTables.TextValueAG, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        Try
         LineInput(fileNumber)
         LineInput(fileNumber)
         ReadMultiLineEntry(fileNumber, LookupTables.StaticTables.TextValueBB)
@@ -342,7 +343,9 @@ Partial Module ConfigFileReader
             Next
         End If
         ReadMultiLineEntry(fileNumber, SecondaryPath)
+        Finally
         FileClose(fileNumber)
+        End Try
         ' The report takes the project's investigation plan: of the plans that LoadReport read, the
         ' one whose UniqueID RALVORIA.Reporting's CreateReportASBFile writes as TextValueCX.
         If Not IsNothing(AsbestosFunctionsHelper.Functions) Then CurrentIndex = AsbestosFunctionsHelper.Functions.GetInvestigationPlanSelected(LookupTables.StaticTables.TextValueCX, "", False, AsbestosFunctionsHelper.PlanCount, AsbestosFunctionsHelper.InvestigationPlans, "")
