@@ -282,14 +282,15 @@ Partial Module FolderPaths
         fileNumber = FreeFile()
         If ReportHelpers.SystemHelper.FileExists(ResolveFilePath(StringTable.StringTable.GetString(61214))) Then
             FileOpen(fileNumber, ResolveFilePath(StringTable.StringTable.GetString(61242)), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            On Error GoTo ReadError
             Do While Not EOF(fileNumber)
                 line = LineInput(fileNumber)
                 line = Trim(line)
                 If line <> "" Then
                     ' Text from the first comment marker onward is dropped. The index comes before
                     ' the separator and the value after it. For example, an index part of 3 sets
-                    ' ShortSlotsA(3). Indices outside 0–15 raise an out-of-range error, and no
-                    ' error handler is active at this point.
+                    ' ShortSlotsA(3). Indices outside 0–15 raise an out-of-range error, which
+                    ' ReadError passes on once the file is closed.
                     loopIndex = InStr(1, line, StringTable.StringTable.GetString(61270), CompareMethod.Binary)
                     If loopIndex > 0 Then
                         line = Left(line, loopIndex - 1)
@@ -300,6 +301,7 @@ Partial Module FolderPaths
                 End If
             Loop
             FileClose(fileNumber)
+            On Error GoTo 0
         End If
 
         errorFlag = 0
@@ -310,6 +312,7 @@ Partial Module FolderPaths
         StaticTables.ObjectSlotAS = 0
         If ReportHelpers.SystemHelper.FileExists(ResolveFilePath(StringTable.StringTable.GetString(61282))) Then
             FileOpen(fileNumber, ResolveFilePath(StringTable.StringTable.GetString(61310)), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            On Error GoTo ReadError
             Do While Not EOF(fileNumber)
                 line = LineInput(fileNumber)
                 line = Trim(line)
@@ -328,6 +331,7 @@ Partial Module FolderPaths
                 End If
             Loop
             FileClose(fileNumber)
+            On Error GoTo 0
         End If
 
         ' Index 0 of KeyValueTable stays unused, and entries fill from 1. ShortSlotA holds the
@@ -378,6 +382,7 @@ Partial Module FolderPaths
         fileNumber = FreeFile()
         If ReportHelpers.SystemHelper.FileExists(ResolveFilePath(StringTable.StringTable.GetString(61692))) Then
             FileOpen(fileNumber, ResolveFilePath(StringTable.StringTable.GetString(61720)), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            On Error GoTo ReadError
             Do While Not EOF(fileNumber)
                 line = LineInput(fileNumber)
                 line = Trim(line)
@@ -394,6 +399,7 @@ Partial Module FolderPaths
                 End If
             Loop
             FileClose(fileNumber)
+            On Error GoTo 0
         End If
 
         ' Keeps normal flow from running into the handler.
@@ -404,6 +410,11 @@ Partial Module FolderPaths
 ErrorHandler:
         errorFlag = 1
         Resume Next
+' A failed read of a slot, record or factor file closes that file before the error goes on.
+ReadError:
+        Dim readException As Exception = Err.GetException()
+        FileClose(fileNumber)
+        Throw readException
 
     End Sub
 
