@@ -224,9 +224,11 @@ Partial Module FolderPaths
             ' defaults are used.
             If Dir(ResolveFilePath(StaticTables.SearchName), FileAttribute.Normal) <> "" Then
                 FileOpen(1, ResolveFilePath(StaticTables.SearchName), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+                On Error GoTo ReadError
                 ReportHelpers.DurationLabel = LineInput(1)
                 ReportHelpers.DurationUnit = LineInput(1)
                 FileClose(1)
+                On Error GoTo 0
             Else
                 ReportHelpers.DurationLabel = StringTable.StringTable.VertaalTekst(50270)
                 ReportHelpers.DurationUnit = StringTable.StringTable.VertaalTekst(50278)
@@ -287,6 +289,11 @@ Partial Module FolderPaths
 L0:
         J = 1
         Resume Next
+' A file of fewer than two lines is closed before the read error goes on.
+ReadError:
+        Dim readException As Exception = Err.GetException()
+        FileClose(1)
+        Throw readException
 
     End Function
 
