@@ -270,7 +270,7 @@ Partial Module Opstarten
         ' A blank path returns "" without a backslash; otherwise the trimmed path always ends with
         ' "\".
         If (sNewPath <> "") Then
-            Replace(sNewPath, "\\", "\", 2, -1, vbTextCompare)
+            sNewPath = Left(sNewPath, 1) & Replace(sNewPath, "\\", "\", 2, -1, vbTextCompare)
 
             ' add a trailing backslash (\) if one is not present
             If (Right(sNewPath, 1) <> "\") Then
