@@ -61,6 +61,17 @@ Namespace Report
             Assert.Equal("Rapport", StaticTables.TextValueBX)
         End Sub
 
+        <Fact>
+        Public Sub ASpecFileCutOffAfterItsHeaderIsClosedAgainSoItCanBeRewritten()
+            File.WriteAllText(msData, "0[SPEC]" & vbCrLf)
+            Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
+            StaticTables.TextValueBX = "Rapport"
+            ConfigFileReader.MSOWP0iVC()
+            StaticTables.TextValueBX = ""
+            ConfigFileReader.RunImport()
+            Assert.Equal("Rapport", StaticTables.TextValueBX)
+        End Sub
+
     End Class
 
 End Namespace
