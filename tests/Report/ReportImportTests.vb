@@ -51,25 +51,18 @@ Namespace Report
         End Sub
 
         <Fact>
-        Public Sub AnEmptyDataFileIsClosedAgainSoItCanBeRewritten()
-            File.WriteAllText(msData, "")
-            Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
-            StaticTables.TextValueBX = "Rapport"
-            ConfigFileReader.MSOWP0iVC()
-            StaticTables.TextValueBX = ""
-            ConfigFileReader.RunImport()
-            Assert.Equal("Rapport", StaticTables.TextValueBX)
-        End Sub
-
-        <Fact>
-        Public Sub ASpecFileCutOffAfterItsHeaderIsClosedAgainSoItCanBeRewritten()
-            File.WriteAllText(msData, "0[SPEC]" & vbCrLf)
-            Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
-            StaticTables.TextValueBX = "Rapport"
-            ConfigFileReader.MSOWP0iVC()
-            StaticTables.TextValueBX = ""
-            ConfigFileReader.RunImport()
-            Assert.Equal("Rapport", StaticTables.TextValueBX)
+        Public Sub AnEmptyOrCutOffDataFileIsClosedAgainSoItCanBeRewritten()
+            ' An empty file fails in RunImport's first read, a [SPEC] file cut off after its
+            ' header fails in ReadSpecFile.
+            For Each lsInhoud As String In {"", "0[SPEC]" & vbCrLf}
+                File.WriteAllText(msData, lsInhoud)
+                Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
+                StaticTables.TextValueBX = "Rapport"
+                ConfigFileReader.MSOWP0iVC()
+                StaticTables.TextValueBX = ""
+                ConfigFileReader.RunImport()
+                Assert.Equal("Rapport", StaticTables.TextValueBX)
+            Next
         End Sub
 
     End Class
