@@ -27,7 +27,7 @@ Partial Module Opstarten
         lifile = FreeFile()
         On Error GoTo Geen_Bestand
         Dim lStream As System.IO.FileStream
-        lStream = New System.IO.FileStream(CheckCfgMap("HOOFDGR.DAT"), System.IO.FileMode.Open)
+        lStream = New System.IO.FileStream(CheckCfgMap("HOOFDGR.DAT"), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
         Dim lSR As System.IO.StreamReader
         lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
         Dim lLines() As String
@@ -68,7 +68,7 @@ Partial Module Opstarten
         liInd = 0
         lifile = FreeFile()
         On Error GoTo Geen_Bestand
-        lStream = New System.IO.FileStream(CheckCfgMap("INSPECTEURS.DAT"), System.IO.FileMode.Open)
+        lStream = New System.IO.FileStream(CheckCfgMap("INSPECTEURS.DAT"), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
         lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
         lLines = Split(lSR.ReadToEnd(), vbCrLf)
         lSR.Close()
@@ -184,7 +184,7 @@ Partial Module Opstarten
                     Dim lsFile As String = fileInfo(liTeller - 1).FullName
                     lLines = Nothing
                     On Error Resume Next
-                    lStream = New System.IO.FileStream(lsFile, System.IO.FileMode.Open)
+                    lStream = New System.IO.FileStream(lsFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
                     lLines = Split(lSR.ReadToEnd(), vbCrLf)
                     lSR.Close()
@@ -236,7 +236,7 @@ Partial Module Opstarten
                         Dim lsUserStandaardbronnenFile As String = fileInfo(liTeller - 1).Name
                         lLines = Nothing
                         On Error Resume Next
-                        lStream = New System.IO.FileStream(fileInfo(liTeller - 1).FullName, System.IO.FileMode.Open)
+                        lStream = New System.IO.FileStream(fileInfo(liTeller - 1).FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                         lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
                         lLines = Split(lSR.ReadToEnd(), vbCrLf)
                         lSR.Close()
@@ -298,7 +298,7 @@ Partial Module Opstarten
         liInd = 0
         lifile = FreeFile()
         On Error GoTo Geen_Bestand
-        lStream = New System.IO.FileStream(CheckCfgMap("StandaardNamenBronToevoegen.dat"), System.IO.FileMode.Open)
+        lStream = New System.IO.FileStream(CheckCfgMap("StandaardNamenBronToevoegen.dat"), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
         lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
         lLines = Split(lSR.ReadToEnd(), vbCrLf)
         lSR.Close()
@@ -446,7 +446,7 @@ Geen_Bestand:
             lifile = FreeFile()
             On Error GoTo Geen_TcpConfig
             Dim lStream As System.IO.FileStream
-            lStream = New System.IO.FileStream(CheckCfgMap("TCPconfig.dat"), System.IO.FileMode.Open)
+            lStream = New System.IO.FileStream(CheckCfgMap("TCPconfig.dat"), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             Dim lSR As System.IO.StreamReader
             lSR = New System.IO.StreamReader(lStream, System.Text.Encoding.Default)
             If liInd = 0 Then
