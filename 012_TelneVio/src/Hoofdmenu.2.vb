@@ -568,7 +568,7 @@ Partial Public Class Hoofdmenu
                                     ' Split on vbCrLf leaves a file that uses bare LF line ends as
                                     ' a single element.
                                     On Error Resume Next
-                                    StreamFile = New FileStream(gsDirProjectAktueel & sFileProject, FileMode.Open)
+                                    StreamFile = New FileStream(gsDirProjectAktueel & sFileProject, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                                     StreamText = New StreamReader(StreamFile, System.Text.Encoding.Default)
                                     sBuffer = Split(StreamText.ReadToEnd, vbCrLf)
                                     StreamText.Close()
@@ -1073,7 +1073,7 @@ Partial Public Class Hoofdmenu
                     ' Every step of the migration ignores errors. A failed read leaves the new
                     ' file with only the standard types, and a failed write leaves no new file.
                     On Error Resume Next 'Volgende regel mag niet falen!
-                    StreamFileIn = New FileStream(CheckCfgMap("TYPEASB.DAT"), FileMode.Open)
+                    StreamFileIn = New FileStream(CheckCfgMap("TYPEASB.DAT"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     StreamTextIn = New StreamReader(StreamFileIn, System.Text.Encoding.Default)
                     astrContent = Split(StreamTextIn.ReadToEnd, vbCrLf)
                     StreamTextIn.Close()
