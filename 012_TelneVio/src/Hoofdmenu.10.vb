@@ -177,7 +177,7 @@ Partial Public Class Hoofdmenu
                                         ' gsDirProject\<name>\<name>.<gsASBExtension>. Only its
                                         ' first CRLF-separated line is used, read with the system
                                         ' default encoding.
-                                        Dim strm1 As New FileStream(gsDirProject & lsaProjects(lIndex) & "\" & lsaProjects(lIndex) & "." & gsASBExtension, FileMode.Open)
+                                        Dim strm1 As New FileStream(gsDirProject & lsaProjects(lIndex) & "\" & lsaProjects(lIndex) & "." & gsASBExtension, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                                         Dim srdr1 As New StreamReader(strm1, System.Text.Encoding.Default)
                                         lsaLines = Split(srdr1.ReadToEnd(), vbCrLf)
                                         srdr1.Close()
