@@ -638,7 +638,7 @@ Metertellen:
 
 		Try
 			' FileMode.Open returns False when the file does not exist.
-			lsreader = New System.IO.FileStream(XMLFile, IO.FileMode.Open)
+			lsreader = New System.IO.FileStream(XMLFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
 		Catch ex As Exception
 			Return False
 		End Try
