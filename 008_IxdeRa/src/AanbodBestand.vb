@@ -378,6 +378,7 @@ LBL_GETNAMEANDCHECK:
             If lsModificationDateTimeFTP.Length > 4 Then
                 lsModificationDateTimeFTP = lsModificationDateTimeFTP.Substring(4)
             End If
+            lobjFTPResponse.Close()
             Select Case lsModus
                 Case Is <> "Terugkoppel"
                     InvokeFormVisible("lblVoortgang", lobjVoortgang)
@@ -406,6 +407,7 @@ LBL_GETNAMEANDCHECK:
             If lsFTPFileSize.Length > 4 Then
                 lsFTPFileSize = Trim(lsFTPFileSize.Substring(4))
             End If
+            lobjFTPResponse.Close()
 
         End If
         If System.IO.File.Exists(m_strDirConfigCentraal & m_strAanbodBestand) Then
