@@ -111,6 +111,7 @@ Partial Public Class Deskresearchbronnen
             If .cmdOK.Enabled = False Then ltextbox.Text = Trim(.txtGroot.Text)
             General_2017.SaveSplitterInvoerGroot(lInvoerGroot)
         End With
+        lInvoerGroot.Dispose()
     End Sub
 
     ''' <summary>
