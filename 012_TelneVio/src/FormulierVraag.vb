@@ -171,6 +171,7 @@ Public Class FormulierVraag
             'Zorgen dat de splitter goed opgeslagen wordt
             General_2017.SaveSplitterInvoerGroot(fileMemo)
         End With
+        fileMemo.Dispose()
     End Sub
 
 
