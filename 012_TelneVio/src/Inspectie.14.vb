@@ -293,6 +293,7 @@ Partial Public Class Inspectie
             Call SaveSplitterInvoerGroot(sInvoer)
 
         End With
+        sInvoer.Dispose()
 
     End Sub
 
