@@ -798,6 +798,7 @@ Handles _
             End If
             Call SaveSplitterInvoerGroot(lInvoerGroot)
         End With
+        lInvoerGroot.Dispose()
 
     End Sub
 
