@@ -163,7 +163,7 @@ Public Class frmNieuwProjectFromPDF
                     txtOpdrTelefoon.Text = row.Cells("Telefoon_Bedrijf").Value
                     txtOpdrEmail.Text = row.Cells("Email_bedrijf").Value
                     txtOpdrKlantcode.Text = row.Cells("Klantnummer").Value
-                    txtOpdrContactpersoon.Text = row.Cells("Voorvoegsel").Value & " " & row.Cells("Achternaam").Value
+                    txtOpdrContactpersoon.Text = (row.Cells("Voorvoegsel").Value & " " & row.Cells("Achternaam").Value).Trim
                     txtOpdrContactpersoonGeslacht.Text = row.Cells("Geslacht").Value
                     txtOpdrContactpersoonInitialen.Text = row.Cells("Initialen").Value
                     Algemeen.SetNotitieAfsprakenBedrijf(row.Cells("Klantnummer").Value)
