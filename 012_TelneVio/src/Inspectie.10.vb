@@ -94,7 +94,7 @@ Partial Public Class Inspectie
                     Me.txtECSaneringsbedrijfPlaats.Text = (r.Cells("Postcode").Value & " " & r.Cells("Plaats").Value).trim
                     ' Contact is built as Geslacht, Initialen, Voorvoegsel, Achternaam. Gender and
                     ' initials are only prefixed when they are not blank.
-                    lsContact = r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value
+                    lsContact = (r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value).Trim
                     If Not IsNothing(r.Cells("Initialen").Value) Then If r.Cells("Initialen").Value.trim <> "" Then lsContact = r.Cells("Initialen").Value & " " & lsContact
                     If Not IsNothing(r.Cells("Geslacht").Value) Then If r.Cells("Geslacht").Value.trim <> "" Then lsContact = r.Cells("Geslacht").Value & " " & lsContact
                     Me.txtECSaneringsbedrijfContactpersoon.Text = lsContact
@@ -114,7 +114,7 @@ Partial Public Class Inspectie
                         Me.txtOpdrachtgeverPlaats.Text = r.Cells("Plaats").Value
                         Me.txtOpdrachtgeverContactpersoonTitel.Text = r.Cells("Geslacht").Value
                         Me.txtOpdrachtgeverContactpersoonVoorletters.Text = r.Cells("Initialen").Value
-                        Me.txtOpdrachtgeverContactpersoonAchternaam.Text = r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value
+                        Me.txtOpdrachtgeverContactpersoonAchternaam.Text = (r.Cells("Voorvoegsel").Value & " " & r.Cells("Achternaam").Value).Trim
                         ' This setting chooses between the contact person's and the company's
                         ' phone and email.
                         If gsRALVORIAAlgemeen.lbKisOpdrCPEmail Then

@@ -115,6 +115,35 @@ Namespace TelneVioTests
             Next
         End Sub
 
+        ''' <summary>
+        ''' A project with a drawing made ready for an inspector keeps in its 78 line the archive
+        ''' folder that the list holds for it, not the drawing's name.
+        ''' </summary>
+        <Fact>
+        Public Sub KlaarzettenOfAProjectWithADrawingKeepsItsArchiveFolder()
+            IniFileVelsaviaIni.WriteString("Directories", "RALVORIAServerInspectors", msRoot & "inspecteurs")
+            ReadIni("START")
+            Dim lsTekening As String = msRoot & "plattegrond.png"
+            Using loBeeld As New Drawing.Bitmap(40, 30)
+                loBeeld.Save(lsTekening, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            Dim lsAsb As String = MaakProject("KLZ1")
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N1T23")
+                              Beantwoord(lsTekening)
+                              f.btnTekeningenProject.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Dim lsArchief As String = frmHoofdmenu.grdvProjects.Rows(0).Cells("ArchiefFolder").Value.ToString
+
+            ProgramBase.Kies(frmHoofdmenu, "mnKlaarzetten1")
+
+            Dim lsVerzonden As String = msRoot & "inspecteurs/J. de Vries/VelsaviaCE/"
+            Assert.True(File.Exists(lsVerzonden & "KLZ1_plattegrond.png"))
+            Dim ls78 As String = File.ReadAllLines(lsVerzonden & "KLZ1.ASB").Single(Function(l) l.StartsWith("78|"))
+            Assert.Equal(lsArchief, GetField(ls78, 3))
+        End Sub
+
         <Fact>
         Public Sub DeskResearchSourcesSavedInTheDialogAreListed()
             Dim lsAsb As String = MaakProject("DESK1")
@@ -186,6 +215,27 @@ Namespace TelneVioTests
             Assert.Contains("0|Gewijzigd project|", lsInhoud)
             Assert.Contains("1|Kelder|Kruipruimte|", lsInhoud)
             Assert.Contains("2|Vloerzeil|Zeil op de vloer|", lsInhoud)
+        End Sub
+
+        ''' <summary>
+        ''' A project file whose two sources have no number (field 38 of their rows empty): opened, each
+        ''' source gets a number of its own, and the save writes them.
+        ''' </summary>
+        <Fact>
+        Public Sub SourcesWithoutNumberEachGetTheirOwnWhenOpened()
+            Dim lsAsb As String = MaakProject("BRON1")
+            Dim lsRegels As List(Of String) = File.ReadAllLines(lsAsb, Text.Encoding.Default).ToList
+            Dim liBron As Integer = lsRegels.FindIndex(Function(r) r.StartsWith("2|Vloerzeil|"))
+            Dim lsVelden() As String = lsRegels(liBron).Split("|"c)
+            lsVelden(37) = ""
+            lsRegels(liBron) = String.Join("|", lsVelden)
+            lsRegels.Insert(liBron + 1, lsRegels(liBron).Replace("2|Vloerzeil|", "2|Golfplaat|"))
+            File.WriteAllText(lsAsb, String.Join(vbCrLf, lsRegels) & vbCrLf, Text.Encoding.Default)
+            Bewerk(lsAsb, Sub(f) f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick())
+            Dim lsNummers As List(Of String) = File.ReadAllLines(lsAsb, Text.Encoding.Default).Where(Function(r) r.StartsWith("2|")).Select(Function(r) r.Split("|"c)(37)).ToList
+            Assert.Equal(2, lsNummers.Count)
+            Assert.DoesNotContain("", lsNummers)
+            Assert.NotEqual(lsNummers(0), lsNummers(1))
         End Sub
 
         ''' <summary>

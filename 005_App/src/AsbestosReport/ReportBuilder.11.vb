@@ -909,6 +909,7 @@ Namespace AsbestosReport
                                                     End If
                                                 End If
                                             Next
+                                            If found Then Exit For
                                         Next
                                     Else
                                         If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
@@ -932,6 +933,7 @@ Namespace AsbestosReport
                                                         End If
                                                     End If
                                                 Next
+                                                If found Then Exit For
                                             Next
                                         Else
                                             If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
@@ -958,6 +960,7 @@ Namespace AsbestosReport
                                                             UpdateFlagFromCell(found, markChar, tr, bm)
                                                         End If
                                                     Next
+                                                    If found Then Exit For
                                                 Next
                                             Else
                                                 If Trim(ResolveCodeEntry(tk, tel, codeText, True, "")) <> "" Then
