@@ -239,15 +239,7 @@ Public Class AnalyseResultatenDetect
             LeesAnalyseresultatenEnMaakXML = "Detect_0100 - LeesAnalyseresultatenEnMaakXML: " & fex.Message()
             Exit Function
         Finally
-            Try
-                If Client.State = CommunicationState.Faulted Then
-                    Client.Abort()
-                Else
-                    Client.Close()
-                End If
-            Catch
-                Client.Abort()
-            End Try
+            Utilities.FileTransferHelpers.CloseClient(Client)
         End Try
 
     End Function
@@ -663,15 +655,7 @@ Public Class AnalyseResultatenDetect
             HaalPDFCertificatenBestandOp = "Detect_0111 - fout bij aanroep functie"
             Exit Function
         Finally
-            Try
-                If Client.State = CommunicationState.Faulted Then
-                    Client.Abort()
-                Else
-                    Client.Close()
-                End If
-            Catch
-                Client.Abort()
-            End Try
+            Utilities.FileTransferHelpers.CloseClient(Client)
         End Try
     End Function
     ''' <summary>

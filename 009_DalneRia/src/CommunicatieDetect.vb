@@ -97,15 +97,7 @@ Public Class CommunicatieDetect
             WriteToDataDumpLSP(ex.Message.ToString)
             strReturnvalue = "Bij Registreer Analyse heeft zich een onbekende fout voorgedaan."
         Finally
-            Try
-                If clntNormaal.State = CommunicationState.Faulted Then
-                    clntNormaal.Abort()
-                Else
-                    clntNormaal.Close()
-                End If
-            Catch
-                clntNormaal.Abort()
-            End Try
+            Utilities.FileTransferHelpers.CloseClient(clntNormaal)
         End Try
 
         Return strReturnvalue

@@ -544,15 +544,7 @@ Public Class frmConfiguratieLaboratoriumDetect
                 End If
             End If
         Finally
-            Try
-                If client.State = System.ServiceModel.CommunicationState.Faulted Then
-                    client.Abort()
-                Else
-                    client.Close()
-                End If
-            Catch exClose As Exception
-                client.Abort()
-            End Try
+            Utilities.FileTransferHelpers.CloseClient(client)
         End Try
 
     End Sub

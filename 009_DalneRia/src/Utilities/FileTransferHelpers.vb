@@ -8,6 +8,22 @@ Module FileTransferHelpers
 
     Public Entries() As String
 
+    ''' <summary>
+    ''' Closes a lab service client after its call, or aborts it when it is faulted or closing
+    ''' fails, so its channel and connection do not stay open.
+    ''' </summary>
+    Friend Sub CloseClient(ByVal client As System.ServiceModel.ICommunicationObject)
+        Try
+            If client.State = System.ServiceModel.CommunicationState.Faulted Then
+                client.Abort()
+            Else
+                client.Close()
+            End If
+        Catch
+            client.Abort()
+        End Try
+    End Sub
+
     Private m_AesKey() As Byte
     Private m_AesVector() As Byte
 
