@@ -103,30 +103,37 @@ Partial Module Opstarten
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).OpmaakVraag = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Aanwezig", 0)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).OpmaakAanwezig = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Locatie", 0)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).OpmaakLocatie = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Antwoord", 50)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).OpmaakAntwoord = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "NaderOnderzoek", 17)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).OpmaakNaderOnderzoek = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Info1", 0)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).Info1 = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Info2", 0)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).Info2 = liTemp
 
+                    liTemp = -1
                     liTemp = tmpIniDO.GetString("LayoutGrid", "Info3", 0)
                     If liTemp = -1 Then liTemp = 0
                     gsFormulierData(giNrFormulierData).Info3 = liTemp
@@ -301,7 +308,7 @@ Partial Module Opstarten
                             'categorie
                             lsCode = tmpIniDO.GetString("Vraag" & liTemp, "Categorie", "")
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "0" & "|"
                             End If
@@ -309,7 +316,7 @@ Partial Module Opstarten
                             'vraag langer dan 30?
                             lsCode = tmpIniDO.GetStringFull("Vraag" & liTemp, "VraagLang", "")
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "|"
                             End If
@@ -338,7 +345,8 @@ Partial Module Opstarten
                                     ' unchanged.
                                     Dim lForm As System.Windows.Forms.Form = New Form
                                     Dim lGraph As Graphics = lForm.CreateGraphics
-                                    Dim liLabelOpm_Vraag_Lengte As SizeF = lGraph.MeasureString(lsCode, New Font("Microsoft Sans Serif", 11.25))
+                                    Dim lFont As New Font("Microsoft Sans Serif", 11.25)
+                                    Dim liLabelOpm_Vraag_Lengte As SizeF = lGraph.MeasureString(lsCode, lFont)
                                     If liLabelOpm_Vraag_Lengte.Width > (350) Then
                                         lsLabelOpm_Vraag_Tekst = lsCode
                                         'String is langer dan ruimte beschikbaar in het formulier, vervolgens labelOpmerkingen leeg maken en ander tekstje via Tekst bestand gebruiken
@@ -349,6 +357,9 @@ Partial Module Opstarten
 
                                         lsCode = TEKST(4073)
                                     End If
+                                    lFont.Dispose()
+                                    lGraph.Dispose()
+                                    lForm.Dispose()
                                     ' This On Error GoTo 0 also cancels the Resume Next armed for
                                     ' this form, so any error in the rest of this form's questions
                                     ' is raised. Resume Next is armed again only when the next
@@ -357,7 +368,7 @@ Partial Module Opstarten
                                 End If
                             End If
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "|"
                             End If
@@ -387,7 +398,8 @@ Partial Module Opstarten
                                     On Error Resume Next
                                     Dim lForm As System.Windows.Forms.Form = New Form
                                     Dim lGraph As Graphics = lForm.CreateGraphics
-                                    Dim liLabelTel_Vraag_Lengte As SizeF = lGraph.MeasureString(lsCode, New Font("Microsoft Sans Serif", 11.25))
+                                    Dim lFont As New Font("Microsoft Sans Serif", 11.25)
+                                    Dim liLabelTel_Vraag_Lengte As SizeF = lGraph.MeasureString(lsCode, lFont)
                                     If liLabelTel_Vraag_Lengte.Width > (350) Then
                                         lsLabelTel_Vraag_Tekst = lsCode
                                         'String is langer dan ruimte beschikbaar in het formulier, vervolgens labelTelvkingen leeg maken en ander tekstje via Tekst bestand gebruiken
@@ -399,11 +411,14 @@ Partial Module Opstarten
 
                                         lsCode = TEKST(4074)
                                     End If
+                                    lFont.Dispose()
+                                    lGraph.Dispose()
+                                    lForm.Dispose()
                                     On Error GoTo 0
                                 End If
                             End If
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "|"
                             End If
@@ -432,7 +447,7 @@ Partial Module Opstarten
                             ' reverse of the Opmerkingen/Toelichtingen order of the label fields
                             ' above.
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "|"
                             End If
@@ -451,7 +466,7 @@ Partial Module Opstarten
                                 End If
                             End If
                             If Not String.IsNullOrEmpty(lsCode) Then
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             Else
                                 lsTemp = lsTemp & "|"
                             End If
@@ -469,19 +484,19 @@ Partial Module Opstarten
                             If String.IsNullOrEmpty(lsCode) Then
                                 lsTemp = lsTemp & "|"
                             Else
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             End If
                             lsCode = tmpIniDO.GetString("Vraag" & liTemp, "Info2", "")
                             If String.IsNullOrEmpty(lsCode) Then
                                 lsTemp = lsTemp & "|"
                             Else
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             End If
                             lsCode = tmpIniDO.GetString("Vraag" & liTemp, "Info3", "")
                             If String.IsNullOrEmpty(lsCode) Then
                                 lsTemp = lsTemp & "|"
                             Else
-                                lsTemp = lsTemp & lsCode & "|"
+                                lsTemp = lsTemp & lsCode.Replace("|", " ") & "|"
                             End If
 
                             'verwerken naar array
