@@ -687,7 +687,7 @@ ErrorControle:
                 lsEmailII = LineInput(ff2)
                 lsAscertCodeII = LineInput(ff2)
                 FileClose(ff2)
-                If File.Exists(gsDirConfigCentraal & "MELDDATA.DAT") Then
+                If Not File.Exists(gsDirConfig & "MELDDATA.DAT") Then
                     lsNaamA = ProperPath(gsDirConfigCentraal) & "MELDDATA.DAT"
                 Else
                     lsNaamA = ProperPath(gsDirConfig) & "MELDDATA.DAT"
