@@ -142,6 +142,7 @@ ByVal lsDefault As String, Optional ByVal lsModusToegestandeInvoer As String = "
             .Hide()
         End With
 
+        myInputbox.Dispose()
         Cursor.Current = myCursor
         System.Windows.Forms.Application.DoEvents()
         ' The result again comes from gsRetourInputBox.
