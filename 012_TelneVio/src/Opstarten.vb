@@ -63,9 +63,9 @@ Partial Module Opstarten
     ''' </summary>
     Public Const E_INVALIDARG As Integer = &H80070057
     ''' <summary>
-    ''' The S suffix makes a Short literal that widens to Long. Because these constants are Long,
-    ''' passing one with a String buffer selects the Declare overload. The DllImport overload needs
-    ''' them narrowed to Integer, which Option Strict Off does implicitly.
+    ''' The S suffix makes a Short literal that widens to Long. Passed with a String buffer, one
+    ''' selects the Declare overload, with a StringBuilder the DllImport one; both need it narrowed
+    ''' to Integer, which Option Strict Off does implicitly.
     ''' </summary>
     Public Const CSIDL_LOCAL_APPDATA As Long = &H1CS
     ''' <summary>
@@ -81,10 +81,10 @@ Partial Module Opstarten
     ''' </summary>
     Public Const MAX_PATH As Long = 260
     ''' <summary>
-    ''' Nonzero means a network path and zero means not. The result is a Long, not a Boolean, so
+    ''' Nonzero means a network path and zero means not. The result is an Integer, not a Boolean, so
     ''' test it against 0.
     ''' </summary>
-    Public Declare Function PathIsNetworkPath Lib "shlwapi.dll" Alias "PathIsNetworkPathA" (ByVal pszPath As String) As Long
+    Public Declare Function PathIsNetworkPath Lib "shlwapi.dll" Alias "PathIsNetworkPathA" (ByVal pszPath As String) As Integer
     Public Declare Sub VERPROT32CALL Lib "SCPW32.DLL" (ByVal lpString As String)
     Public Declare Sub VERNLW32CALL Lib "NLWDLL32.DLL" (ByVal lpString As String)
     ''' <summary>
@@ -92,11 +92,11 @@ Partial Module Opstarten
     ''' already hold at least MAX_PATH characters, because the folder path is written into that
     ''' buffer. The text after the first Chr(0) is leftover padding.
     ''' </summary>
-    Public Declare Function SHGetFolderPath Lib "shfolder.dll" Alias "SHGetFolderPathA" (ByVal hwndOwner As Long, ByVal nFolder As Long, ByVal hToken As Long, ByVal dwFlags As Long, ByVal pszPath As String) As Long
+    Public Declare Function SHGetFolderPath Lib "shfolder.dll" Alias "SHGetFolderPathA" (ByVal hwndOwner As Integer, ByVal nFolder As Integer, ByVal hToken As Integer, ByVal dwFlags As Integer, ByVal pszPath As String) As Integer
 
     ''' <summary>
     ''' Same name as the Declare above, so VB chooses between them by argument types: an IntPtr
-    ''' owner with a StringBuilder reaches shell32, while Long arguments with a String reach
+    ''' owner with a StringBuilder reaches shell32, while Integer arguments with a String reach
     ''' shfolder. No CharSet is set, so DllImport marshals ANSI and binds to SHGetFolderPathA. The
     ''' StringBuilder needs a capacity of at least MAX_PATH (260), because the function assumes a
     ''' buffer of that size.
