@@ -250,21 +250,22 @@ Public Class OverzichtNietVerzondenOpdrachten
                                         End If
                                     Next lsMeter
                                 End If
-                                ' A found record leaves its row removal to the shared block after
-                                ' the rewrite.
-                                If lbActReportFound = False Then
-                                    Try
-                                        dgvNietVerzondenOpdrachten.Rows.RemoveAt(e.RowIndex)
-                                    Catch Exp As Exception
-                                    End Try
-                                    If dgvNietVerzondenOpdrachten.Rows.Count = 0 Then
-                                        dgvNietVerzondenOpdrachten.Visible = False
-                                        lblQuestion.Text = TEKST(2312)
-                                    End If
-                                End If
                             End If
                         End If
 
+                    End If
+
+                    ' A found record leaves its row removal to the shared block after the rewrite;
+                    ' without a readable project file or record the row goes now.
+                    If lbActReportFound = False Then
+                        Try
+                            dgvNietVerzondenOpdrachten.Rows.RemoveAt(e.RowIndex)
+                        Catch Exp As Exception
+                        End Try
+                        If dgvNietVerzondenOpdrachten.Rows.Count = 0 Then
+                            dgvNietVerzondenOpdrachten.Visible = False
+                            lblQuestion.Text = TEKST(2312)
+                        End If
                     End If
 
                 End If
@@ -302,16 +303,17 @@ Public Class OverzichtNietVerzondenOpdrachten
                     System.IO.File.Copy(lsProjectmap + lsProjectcode + "." + gsASBExtension, lsCheckResult + ".backA1", True)
                 End If
             Catch ex As Exception
+                lbRecordFound = False
             End Try
 
             Try
-                If System.IO.File.Exists(lsProjectmap + lsProjectcode + "." + gsASBExtension) = True Then
+                If lbRecordFound = True And System.IO.File.Exists(lsProjectmap + lsProjectcode + "." + gsASBExtension) = True Then
                     System.IO.File.Delete(lsProjectmap + lsProjectcode + "." + gsASBExtension)
                 End If
             Catch ex As Exception
             End Try
 
-            ' If the delete failed, the file is not rewritten, but the row is still removed
+            ' If the backup or the delete failed, the file is not rewritten, but the row is still removed
             ' further down.
             If Not System.IO.File.Exists(lsProjectmap + lsProjectcode + "." + gsASBExtension) = True Then
 
