@@ -294,7 +294,7 @@ Partial Module ShowHide
                                 End If
                             End If
                             If Not lbFout Then
-                                If Not ValidateControlsAlgemeenCheckboxesExt(GetField(lsRiskClass, 2), "BronRisicoKlasse2", "YY1", "'" & TEKST(4403) & "' " & lsLogMessage, Nothing, Nothing) Then
+                                If Not ValidateControlsAlgemeenCheckboxesExt(GetField(lsRiskClass, 2), "BronRisicoKlasse2", "YY0", "'" & TEKST(4403) & "' " & lsLogMessage, Nothing, Nothing) Then
                                     lbFout = True
                                 End If
                             End If
