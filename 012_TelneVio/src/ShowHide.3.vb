@@ -221,6 +221,8 @@ Partial Module ShowHide
                 lvForm.lblEindTijdDebiet.Visible = True
                 lvForm.updStartDebiet.Visible = True
                 lvForm.updEindDebiet.Visible = True
+                lvForm.lblStartEindDebietExt.Visible = True
+                lvForm.lblStartEindDebietExt2.Visible = True
 
                 ' Inputs go 2 px above their row's top so they line up with the label text.
                 lvForm.lblStartTijdDebiet.Top = liTopStep
