@@ -16,7 +16,7 @@ Partial Module ShowHide
                 ' If the setting is not a number, CInt fails and the pink default set on the line
                 ' above stays in place.
                 On Error Resume Next
-                llBackcolorVerplicht = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
+                llBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)))
                 On Error GoTo 0
                 ' Color.FromArgb(Int32) reads the alpha channel from the high byte, so 16777215
                 ' (&H00FFFFFF) would give fully transparent white. The explicit Color.White gives
@@ -27,7 +27,7 @@ Partial Module ShowHide
             Else
                 llBackcolorVerplicht = Color.FromArgb(&HFFFFD7D7)
                 On Error Resume Next
-                llBackcolorVerplicht = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
+                llBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then
                     llBackcolorVerplicht = Color.White
