@@ -322,8 +322,13 @@ Partial Module ShowHide
                             lvFormInspectie.lstEerderUitgevoerdOnderzoek.SelectedIndex = liX - 1
                             lvFormInspectie.lstEerderUitgevoerdOnderzoek.Focus()
                             Dim sender As Windows.Forms.Button = lvFormInspectie.btnDeskresearchbronEdit
+                            Dim lsOrigineleNaam As String = sender.Name
                             sender.Name = "btnEerderUitgevoerdOnderzoek"
-                            lvFormInspectie.btnEerderUitgevoerdOnderzoek_Click(sender, Nothing)
+                            Try
+                                lvFormInspectie.btnEerderUitgevoerdOnderzoek_Click(sender, Nothing)
+                            Finally
+                                sender.Name = lsOrigineleNaam
+                            End Try
                         Catch ex As Exception
 
                         End Try
