@@ -176,6 +176,7 @@ Partial Module ShowHide
             'Ruimte
             If Not ValidateControlsAlgemeenExt(GetField(lsRecord, 3), "RuimteOmschrijving", "1", TEKST(609), lvRuimteValidate.txtRuimteOmschrijving, Nothing, Nothing, lsNode, lvRuimteValidate.treeProject) Then Return False
 
+            If Not ValidateControlsAlgemeenExt(GetField(lsRecord, 5), "RuimteDatumUitvoering", "0", TEKST(605), lvRuimteValidate.txtRuimteDatumUitvoering, Nothing, Nothing, lsNode, lvRuimteValidate.treeProject) Then Return False
             If Not ValidateControlsAlgemeenExt(GetField(lsRecord, 4), "RuimteUitvoerendInspecteur", "0", TEKST(604), lvRuimteValidate.cmbRuimteUitvoerendInspecteur, Nothing, Nothing, lsNode, lvRuimteValidate.treeProject) Then Return False
 
             If gsFlagBarcode = "1" Then
