@@ -96,7 +96,7 @@ Partial Module ShowHide
             If Not ValidateControlsAlgemeenExt(lvOmvang, "Reikwijdte", "0", TEKST(3839)) Then Exit Function
 
             'omvang/gebouwdeel(tekstblok)
-            If ("|" & lvOmvang.ToLower.Replace("#", "|")).IndexOf("|" & "Gedeelte van bouwwerk of object".ToLower & "|") > -1 Then
+            If ("|" & lvOmvang.ToLower.Replace("#", "|") & "|").IndexOf("|" & "Gedeelte van bouwwerk of object".ToLower & "|") > -1 Then
                 ' lvOmvang can hold several entries joined by '#'. Wrapping it in '|' and turning
                 ' '#' into '|' makes this a whole-entry, case-insensitive match. "Geheel#Gedeelte
                 ' van bouwwerk of object" matches, but an entry that merely contains the phrase
@@ -463,7 +463,7 @@ Partial Module ShowHide
                 If Not ValidateControlsAlgemeenExt(lvOmvang, "Reikwijdte", "0", .lblOmvang, .lstOmvang, Nothing, Nothing, "N3T1", treeProjectLocal) Then Exit Function
 
                 'omvang/gebouwdeel(tekstblok)
-                If ("|" & lvOmvang.Replace("#", "|").ToLower).IndexOf("|" & "Gedeelte van bouwwerk of object".ToLower & "|") > -1 Then
+                If ("|" & lvOmvang.Replace("#", "|").ToLower & "|").IndexOf("|" & "Gedeelte van bouwwerk of object".ToLower & "|") > -1 Then
                     ' Uses the same whole-entry match as the formless branch, so "Namelijk" is
                     ' checked only when that exact scope entry is selected.
                     If Not ValidateControlsAlgemeenExt(gsReikwijdteOnderzoekNamelijk, "ReikwijdteNamelijk", "0", .lblOmvangNamelijk, .txtOmvangNamelijk, Nothing, Nothing, "N3T1", treeProjectLocal) Then Exit Function
