@@ -34,9 +34,8 @@ Public NotInheritable Class SplashCloudInventarisatie
             ' Repaints now, since a busy UI thread would otherwise not paint the new text.
             ListBoxProgress.Update()
             Opstarten.ToDump("Splash Screen:" & text)
+            ListBoxProgress.Visible = True
         End If
-
-        ListBoxProgress.Visible = True
     End Sub
 
     Private Sub ListBoxProgress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxProgress.Click
