@@ -34,9 +34,9 @@ Public NotInheritable Class SplashCloudVoorbereiding
             ' Repaints now, since a busy UI thread would otherwise not paint the new text.
             ListBoxProgress.Update()
             Opstarten.ToDump("Splash Screen:" & text)
-        End If
 
-        ListBoxProgress.Visible = True
+            ListBoxProgress.Visible = True
+        End If
     End Sub
 
     Private Sub ListBoxProgress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxProgress.Click
