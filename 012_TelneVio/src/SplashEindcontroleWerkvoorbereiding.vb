@@ -42,8 +42,8 @@ Public NotInheritable Class SplashEindcontroleWerkvoorbereiding
             ListBoxProgress.Text = text
             ListBoxProgress.Update()
             ToDump("Splash Screen:" & text)
+            ListBoxProgress.Visible = True
         End If
-        ListBoxProgress.Visible = True
     End Sub
 
 #End Region
