@@ -162,7 +162,8 @@ Public Class UitsluitingBeperkingAlgemeen
         ElseIf MsgBox(TEKST(259), vbYesNo + MsgBoxStyle.Question, gsSoftwareNaam) = vbNo Then
             Exit Sub
         End If
-        Dim lsUitslNode As String = treeOverzicht.SelectedNode.Name
+        Dim lsUitslNode As String = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsUitslNode = treeOverzicht.SelectedNode.Name
         Dim liUitslBepZBEIndex As Integer
         ' "N0" is the parent of all entry nodes. Selecting it means no entry, so the form is
         ' cleared and disabled.
