@@ -121,6 +121,7 @@ Public Class UitsluitingBeperkingZBE
         '----- Stel de gebruiker gerust. Sedert version 7.3 geen verdere stappen meer ondernemen -----
         If lsModus = "ADD" Then
             'Niks doen
+            lsModus = "EDIT"
         Else
             ' A new, unsaved item is discarded without asking. Discarding changes to an existing
             ' item needs confirmation.
@@ -128,7 +129,8 @@ Public Class UitsluitingBeperkingZBE
         End If
 
         Dim liIndexUitsluitingBeperking As Integer
-        Dim lsNodeName As String = treeOverzicht.SelectedNode.Name
+        Dim lsNodeName As String = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsNodeName = treeOverzicht.SelectedNode.Name
 
         ' "N0" is the group node. Cancelling there clears and disables the fields instead of
         ' reloading a record.
@@ -213,11 +215,11 @@ Public Class UitsluitingBeperkingZBE
                 Else
                     gsUitslBepZBE(liIndexUitsluitingBeperking) &= "|"
                 End If
-                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtBetreft.Text & "|"
+                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtBetreft.Text.Replace("|", "") & "|"
                 ' Line breaks become "##" so a multi-line reason stays inside one "|"-delimited
                 ' field. Loading turns "##" back into line breaks.
-                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtReden.Text.Replace(vbCrLf, "##") & "|"
-                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtOmschrijvingVoorkomen.Text & "|"
+                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtReden.Text.Replace("|", "").Replace(vbCrLf, "##") & "|"
+                gsUitslBepZBE(liIndexUitsluitingBeperking) &= txtOmschrijvingVoorkomen.Text.Replace("|", "") & "|"
                 lsNaderOnderzoek = ""
                 ' Saving matches on the texts "Type A" and "Type B", while loading selects by list
                 ' position 1 and 2. Both sides must stay in step. Any other text saves an empty
