@@ -113,7 +113,11 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                     End Try
                 Next
             End If
-            System.IO.Directory.Delete(gsDirReceived & "ProgramUpd\")
+            Try
+                System.IO.Directory.Delete(gsDirReceived & "ProgramUpd\", True)
+            Catch ex As Exception
+
+            End Try
         End If
 
         If System.IO.File.Exists(gsDirReceived & gsExecutableName) = True Then
@@ -548,6 +552,7 @@ AanmeldenNopg:
             dTime = Now
             liNrInfomoment = liNrInfomoment + 1
             If liNrInfomoment > 1 Then
+                If client IsNot Nothing Then client.Close()
                 If gbMakeDataDump = True Then ToDump("Gebruik IP6")
                 client = New System.Net.Sockets.TcpClient(System.Net.Sockets.AddressFamily.InterNetworkV6)
                 gsGebruikIPV6 = "1"
