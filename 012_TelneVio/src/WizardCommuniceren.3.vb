@@ -14,7 +14,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = lsReturn
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsReturn.Substring(lsReturn.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFileWerk2 & ".GDT"
         End If
         lsReturn = CopyPhotoToSendFolder(lsFileWerk2 & ".JHT", lsDir)
         If lsReturn <> "" Then
@@ -22,7 +22,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = lsReturn
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsReturn.Substring(lsReturn.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFileWerk2 & ".JHT"
         End If
         ' Thumbnails are looked for in a "Thumb\" subfolder, so lsDir must end with "\".
         lsReturn = CopyPhotoToSendFolder(lsFileWerk2 & "_Thumb.JHT", lsDir & "Thumb\")
@@ -31,7 +31,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = lsReturn
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsReturn.Substring(lsReturn.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFileWerk2 & "_Thumb.JHT"
         End If
         lsReturn = CopyPhotoToSendFolder(lsFileWerk2 & "_Thumb.JPG", lsDir & "Thumb\")
         If lsReturn <> "" Then
@@ -39,7 +39,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = lsReturn
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsReturn.Substring(lsReturn.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFileWerk2 & "_Thumb.JPG"
         End If
     End Sub
 
@@ -149,6 +149,8 @@ Partial Public Class WizardCommuniceren
         ElseIf Not IO.File.Exists(FileName) Then
             Return False '"File " & FileName & " does not exist."
         Else
+            Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
+            Dim fstream As System.IO.FileStream = Nothing
             Try
 
                 If Not System.IO.Directory.Exists(FolderName) Then
@@ -160,8 +162,7 @@ Partial Public Class WizardCommuniceren
                 If gbMakeDataDump Then ToDump("Start unzip")
 
                 ' decompress the zip file into the FolderName directory
-                Dim s As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(FileName))
-                Dim fstream As System.IO.FileStream
+                s = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(FileName))
                 Dim ZELEMENTS As ICSharpCode.SharpZipLib.Zip.ZipEntry
                 Dim buff() As Byte = New Byte(2047) {}
                 Dim lSize As Integer
@@ -176,6 +177,7 @@ Partial Public Class WizardCommuniceren
                     ' with the same name replaces an earlier one. Zip stores full source paths,
                     ' and this undoes them.
                     lsEntryName = System.IO.Path.GetFileName(ZELEMENTS.Name)
+                    If lsEntryName = "" Then Continue Do
                     System.IO.File.Delete(FolderName & lsEntryName)
                     ' The "\\?\" prefix allows paths beyond the normal length limit, for a full drive
                     ' path (Mono has none). FolderName must end with a separator, because the name
@@ -200,6 +202,9 @@ Partial Public Class WizardCommuniceren
                 ' Any failure returns False without deleting the zip. Files already extracted stay
                 ' in place.
                 Return False
+            Finally
+                If fstream IsNot Nothing Then fstream.Close()
+                If s IsNot Nothing Then s.Close()
             End Try
             If DeleteZip Then System.IO.File.Delete(FileName)
             gdStartTime = Now
@@ -258,7 +263,8 @@ Partial Public Class WizardCommuniceren
 
 
     Public Sub Zip(ByVal TargetFile As String, ByVal SourceFiles() As String, ByRef IERRZIP As Integer)
-        Dim zList As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
+        Dim zList As ICSharpCode.SharpZipLib.Zip.ZipOutputStream = Nothing
+        Dim fs As System.IO.FileStream = Nothing
 
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
@@ -304,7 +310,7 @@ Partial Public Class WizardCommuniceren
                 Application.DoEvents()
             End If
 
-            Dim fs As System.IO.FileStream = IO.File.OpenRead(SourceFiles(ALENGTH))
+            fs = IO.File.OpenRead(SourceFiles(ALENGTH))
 
             ' Reads the whole file into memory. A file over 2 GB overflows CInt and jumps to L0.
             ' An empty file gives a zero-length array.
@@ -339,6 +345,15 @@ Partial Public Class WizardCommuniceren
 
 L0: 'error handling
         IERRZIP = 1
+        On Error GoTo -1
+        On Error Resume Next
+        If fs IsNot Nothing Then fs.Close()
+        If zList IsNot Nothing Then zList.Close()
+        Cursor.Current = Cursors.Default
+        If SourceFiles.Length > iv Then
+            myVoortGang.Visible = False
+            UpdateVoortgang(myVoortGang)
+        End If
 
     End Sub
 
@@ -447,10 +462,17 @@ L0:
             ' while the UI thread pumps messages, as the wait loop in Button2_Click does with
             ' DoEvents.
             Me.Invoke(New delUpdateHistory(AddressOf UpdateHistory), New Object() {message})
-            ' The next read starts only after UpdateHistory has returned. Any exception above ends
-            ' in the empty Catch, and then no further server messages are read.
+            ' The next read starts only after UpdateHistory has returned. Any exception above is
+            ' logged in the Catch, which starts the next read while the client is still connected.
             Me.client.GetStream.BeginRead(Me.data, 0, Me.client.ReceiveBufferSize, AddressOf ReceiveMessage, Nothing)
-        Catch
+        Catch ex As Exception
+            If gbMakeDataDump Then Opstarten.ToDump("ReceiveMessage fout=" & ex.Message)
+            Try
+                If Me.client IsNot Nothing AndAlso Me.client.Connected Then
+                    Me.client.GetStream.BeginRead(Me.data, 0, Me.client.ReceiveBufferSize, AddressOf ReceiveMessage, Nothing)
+                End If
+            Catch
+            End Try
         End Try
     End Sub
     Public Sub UpdateHistory(str As String)
@@ -508,7 +530,7 @@ L0:
                 Dim lsFileSendSize As String = "" 'Gets file path and size and what not
                 Dim llFileSize As Long = 0
                 Try
-                    Dim MyFileStream As New System.IO.FileStream(lsFileSendSize, IO.FileMode.Open)
+                    Dim MyFileStream As New System.IO.FileStream(lsFileSendNaam, IO.FileMode.Open)
                     llFileSize = MyFileStream.Length
                     MyFileStream.Close()
                 Catch ex As Exception
