@@ -44,6 +44,7 @@ Partial Public Class WizardCommuniceren
         ' DeleteClientPart.
         FtpClient.Connect(gsServerIP, giFTPPort)
         Dim nws As Net.Sockets.NetworkStream = Nothing
+        Dim fs As FileStream = Nothing
 
         Try
             ' The receive buffer size is also used as the send chunk size.
@@ -57,7 +58,7 @@ Partial Public Class WizardCommuniceren
                 If gbMakeDataDump Then ToDump("FtpSendClientConnected: nws.CanRead false")
                 GoTo DeleteClientPart
             End If
-            Dim fs As FileStream = New FileStream(FtpFileName, FileMode.Open, FileAccess.Read)
+            fs = New FileStream(FtpFileName, FileMode.Open, FileAccess.Read)
             Dim RecieveBuffer(buffersize) As Byte
 
             If gbMakeDataDump Then ToDump("Show progress")
@@ -198,6 +199,7 @@ DeleteClientPart:
         SystemTimerReset()
         gdStartTime = Now
         Dim nws As Net.Sockets.NetworkStream = Nothing
+        Dim fs As FileStream = Nothing
         Try
             ' Errors from EndConnect are swallowed; the Connected check below decides success.
             FtpClient.Client.EndConnect(ar)
@@ -219,7 +221,7 @@ DeleteClientPart:
                         If gbMakeDataDump Then ToDump("FtpSendClientConnected: nws.CanRead false")
                         GoTo DeleteClientPart
                     End If
-                    Dim fs As FileStream = New FileStream(FtpFileName, FileMode.Open, FileAccess.Read)
+                    fs = New FileStream(FtpFileName, FileMode.Open, FileAccess.Read)
                     ' The whole file is read into one array. CInt throws for files over
                     ' 2,147,483,647 bytes, which lands in the Catch and then the failure path.
                     Dim RecieveBuffer(CInt(fs.Length) - 1) As Byte
