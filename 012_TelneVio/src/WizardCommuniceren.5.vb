@@ -12,6 +12,10 @@ Partial Public Class WizardCommuniceren
 
     Public Sub FtpReceive(ByVal FullName As String, ByVal FileSize As Long)
         If gbMakeDataDump Then ToDump("FtpReceive=" & FullName & "  " & FileSize.ToString())
+        Do While FtpBusy = True
+            Application.DoEvents()
+        Loop
+        FtpBusy = True
 
         SystemTimerReset()
         FtpFileName = FullName
@@ -26,19 +30,20 @@ Partial Public Class WizardCommuniceren
                 FtpClient.Close()
             Catch : End Try
         End If
-        If gsGebruikIPV6 = "1" Then
-            FtpClient = New TcpClient(AddressFamily.InterNetworkV6)
-        Else
-            FtpClient = New TcpClient
-        End If
-        FtpClient.Connect(gsServerIP, giFTPPort)
+        Try
+            If gsGebruikIPV6 = "1" Then
+                FtpClient = New TcpClient(AddressFamily.InterNetworkV6)
+            Else
+                FtpClient = New TcpClient
+            End If
+            FtpClient.Connect(gsServerIP, giFTPPort)
+        Catch
+            FtpBusy = False
+            Throw
+        End Try
 
         If gbMakeDataDump Then ToDump("Start FtpReceiveClientConnected")
         Dim liCount As Integer = 0
-        Do While FtpBusy = True
-            Application.DoEvents()
-        Loop
-        FtpBusy = True
         SystemTimerReset()
 
         gbSendType = False
@@ -152,174 +157,181 @@ Afsluiten:
             SystemTimerReset()
 
             If gbMakeDataDump Then ToDump("Uitpakken=" & gsDirReceived & lsNaamPackageOntvangen)
-            If Unzip(gsDirReceived & lsNaamPackageOntvangen, gsDirReceived, True) Then
-                If gbMakeDataDump Then ToDump("Uitgepakt!")
-                SystemTimerReset()
-                Dim liIndex As Integer
-                Dim lsLine As String
-                Dim liTotalFiles As Integer
-                Dim lbFlagEndFound As Boolean = False
-                Dim liCounter As Integer
-                Dim fs2 As FileStream
-                Dim sr As StreamReader
-                Dim lsLines() As String
-                If gbMakeDataDump Then ToDump("gsDirReceived=" & gsDirReceived)
-                If File.Exists(gsDirReceived & "DeleteProject.del") Then
-                    fs2 = New FileStream(gsDirReceived & "DeleteProject.del", FileMode.Open)
-                    sr = New StreamReader(fs2, System.Text.Encoding.Default)
-                    lsLines = Split(sr.ReadToEnd(), vbCrLf)
-                    sr.Close()
-                    fs2.Close()
-                    If lsLines.Length > 0 Then
-                        For liIndex = 1 To lsLines.Length
-                            lsLine = lsLines(liIndex - 1).ToString().Trim()
-                            If lsLine <> "" Then
-                                lsLine = Mid(lsLine, 1, Len(lsLine) - 4)
-                            End If
-                        Next
+            Try
+                If Unzip(gsDirReceived & lsNaamPackageOntvangen, gsDirReceived, True) Then
+                    If gbMakeDataDump Then ToDump("Uitgepakt!")
+                    SystemTimerReset()
+                    Dim liIndex As Integer
+                    Dim lsLine As String
+                    Dim liTotalFiles As Integer
+                    Dim lbFlagEndFound As Boolean = False
+                    Dim liCounter As Integer
+                    Dim fs2 As FileStream
+                    Dim sr As StreamReader
+                    Dim lsLines() As String
+                    If gbMakeDataDump Then ToDump("gsDirReceived=" & gsDirReceived)
+                    If File.Exists(gsDirReceived & "DeleteProject.del") Then
+                        fs2 = New FileStream(gsDirReceived & "DeleteProject.del", FileMode.Open)
+                        sr = New StreamReader(fs2, System.Text.Encoding.Default)
+                        lsLines = Split(sr.ReadToEnd(), vbCrLf)
+                        sr.Close()
+                        fs2.Close()
+                        If lsLines.Length > 0 Then
+                            For liIndex = 1 To lsLines.Length
+                                lsLine = lsLines(liIndex - 1).ToString().Trim()
+                                If lsLine <> "" Then
+                                    lsLine = Mid(lsLine, 1, Len(lsLine) - 4)
+                                End If
+                            Next
+                        End If
+                        File.Delete(gsDirReceived & "DeleteProject.del")
                     End If
-                    File.Delete(gsDirReceived & "DeleteProject.del")
-                End If
-                Dim gsNieuweFile As String
-                Dim lsFileName As String
-                If gsFlagEindcontrole Then
-                    Dim liIndex2 As Integer
-                    Dim lsFileNames As String()
-                    Dim lsFile As String
-                    Dim bFound As Boolean
-                    liCounter = 0
-                    liIndex2 = 0
-                    lsFileNames = Directory.GetFiles(gsDirReceived, "*_APEX.XML")
+                    Dim gsNieuweFile As String
+                    Dim lsFileName As String
+                    If gsFlagEindcontrole Then
+                        Dim liIndex2 As Integer
+                        Dim lsFileNames As String()
+                        Dim lsFile As String
+                        Dim bFound As Boolean
+                        liCounter = 0
+                        liIndex2 = 0
+                        lsFileNames = Directory.GetFiles(gsDirReceived, "*_APEX.XML")
 
-                    For Each lsFile In lsFileNames
-                        liIndex2 = liIndex2 + 1
-                        lsVerzonden &= lsFile & "|"
-                        Dim lsFileName2 As String = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
-                        myVoortGang.Visible = True
-                        myVoortGang.text = TEKST(3402)
-                        myVoortGang.TextSub = lsFileName2.Substring(0, lsFileName2.Length - 9)
-                        myVoortGang.TextSubVisible = True
-                        myVoortGang.ProgressBarVisible = False
-                        UpdateVoortgang(myVoortGang)
-                        SystemTimerReset()
-                        Dim apex As RALVORIA.APEX.RALVORIA_ApeX_Functions = New RALVORIA.APEX.RALVORIA_ApeX_Functions("YOUR_PRODUCT_KEY", bFound, gsDirConfig, gsModeProjectTypeApex)
-                        If bFound = False Then
-                        Else
-                            With apex
-                                .TimeOutAccept = 10
-                                .SoftwareNaam = gsSoftwareNaam
-                                .Icon = Me.Icon
-                                .ConversionType = RALVORIA.APEX.RALVORIA_ApeX_Functions.DataConversionType.xmlToAsb
-                                .ShowMessage = False
-                                If gbMakeDataDump Then .LogFile = gsDirConfig & gsNameLogFile
-                            End With
+                        For Each lsFile In lsFileNames
+                            liIndex2 = liIndex2 + 1
+                            lsVerzonden &= lsFile & "|"
+                            Dim lsFileName2 As String = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
+                            myVoortGang.Visible = True
+                            myVoortGang.text = TEKST(3402)
+                            myVoortGang.TextSub = lsFileName2.Substring(0, lsFileName2.Length - 9)
+                            myVoortGang.TextSubVisible = True
+                            myVoortGang.ProgressBarVisible = False
+                            UpdateVoortgang(myVoortGang)
+                            SystemTimerReset()
+                            Dim apex As RALVORIA.APEX.RALVORIA_ApeX_Functions = New RALVORIA.APEX.RALVORIA_ApeX_Functions("YOUR_PRODUCT_KEY", bFound, gsDirConfig, gsModeProjectTypeApex)
+                            If bFound = False Then
+                                Try : apex.Dispose() : Catch : End Try
+                            Else
+                                With apex
+                                    .TimeOutAccept = 10
+                                    .SoftwareNaam = gsSoftwareNaam
+                                    .Icon = Me.Icon
+                                    .ConversionType = RALVORIA.APEX.RALVORIA_ApeX_Functions.DataConversionType.xmlToAsb
+                                    .ShowMessage = False
+                                    If gbMakeDataDump Then .LogFile = gsDirConfig & gsNameLogFile
+                                End With
 
-                            Dim CreateASBFileFromApexXML_Result As RALVORIA.APEX.RALVORIA_ApeX_Functions.CreateASBFileFromApexXML_Result = apex.CreateASBFileFromApexXml(lsFile, "ECB", gsDirReceived, "", Nothing)
+                                Dim CreateASBFileFromApexXML_Result As RALVORIA.APEX.RALVORIA_ApeX_Functions.CreateASBFileFromApexXML_Result = apex.CreateASBFileFromApexXml(lsFile, "ECB", gsDirReceived, "", Nothing)
 
-                            If CreateASBFileFromApexXML_Result.Code <> 0 Then
-                                If gbMakeDataDump Then ToDump("error during conversion of APEX.XML to ASB" & vbNewLine & CStr(CreateASBFileFromApexXML_Result.Code) & vbNewLine & CreateASBFileFromApexXML_Result.Message)
+                                If CreateASBFileFromApexXML_Result.Code <> 0 Then
+                                    If gbMakeDataDump Then ToDump("error during conversion of APEX.XML to ASB" & vbNewLine & CStr(CreateASBFileFromApexXML_Result.Code) & vbNewLine & CreateASBFileFromApexXML_Result.Message)
 
-                                liNrReceivedFilesError += 1
-                                ReDim Preserve lsReceivedFilesError(liNrReceivedFilesError)
-                                ReDim Preserve lsReceivedFilesErrorCode(liNrReceivedFilesError)
-                                lsReceivedFilesError(liNrReceivedFilesError) = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
-                                lsReceivedFilesErrorCode(liNrReceivedFilesError) = CStr(CreateASBFileFromApexXML_Result.Code) & "|" & CreateASBFileFromApexXML_Result.Message
-                                SetField(lsVerzondenResultaat, CStr(liIndex2), "ERRORCONVERSION")
+                                    liNrReceivedFilesError += 1
+                                    ReDim Preserve lsReceivedFilesError(liNrReceivedFilesError)
+                                    ReDim Preserve lsReceivedFilesErrorCode(liNrReceivedFilesError)
+                                    lsReceivedFilesError(liNrReceivedFilesError) = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
+                                    lsReceivedFilesErrorCode(liNrReceivedFilesError) = CStr(CreateASBFileFromApexXML_Result.Code) & "|" & CreateASBFileFromApexXML_Result.Message
+                                    SetField(lsVerzondenResultaat, CStr(liIndex2), "ERRORCONVERSION")
 
-                                Dim lsNaamASB As String = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
-                                lsNaamASB = lsNaamASB.Substring(0, lsNaamASB.Length - 9)
-                                AddVoortgang("        > " & lsNaamASB & ": " & TEKST(3401), False)
+                                    Dim lsNaamASB As String = lsFile.Substring(lsFile.LastIndexOf("\") + 1)
+                                    lsNaamASB = lsNaamASB.Substring(0, lsNaamASB.Length - 9)
+                                    AddVoortgang("        > " & lsNaamASB & ": " & TEKST(3401), False)
 
-                                Dim lsNaamECB As String = lsFile.Substring(0, lsFile.Length - 9) & ".ECB"
+                                    Dim lsNaamECB As String = lsFile.Substring(0, lsFile.Length - 9) & ".ECB"
+                                    Try
+                                        File.Delete(lsNaamECB)
+                                    Catch ex As Exception
+
+                                    End Try
+                                Else
+                                    SetField(lsVerzondenResultaat, CStr(liIndex2), "OK")
+                                    liNrReceivedFilesOK += 1
+                                    ReDim Preserve lsReceivedFilesOK(liNrReceivedFilesOK)
+                                    lsReceivedFilesOK(liNrReceivedFilesOK) = lsFileName2
+                                End If
+
                                 Try
-                                    File.Delete(lsNaamECB)
+                                    apex.Dispose()
+                                    apex = Nothing
                                 Catch ex As Exception
 
                                 End Try
-                            Else
-                                SetField(lsVerzondenResultaat, CStr(liIndex2), "OK")
-                                liNrReceivedFilesOK += 1
-                                ReDim Preserve lsReceivedFilesOK(liNrReceivedFilesOK)
-                                lsReceivedFilesOK(liNrReceivedFilesOK) = lsFileName2
                             End If
-
-                            Try
-                                apex.Dispose()
-                                apex = Nothing
-                            Catch ex As Exception
-
-                            End Try
-                        End If
-                    Next
-                End If
-                myVoortGang.Visible = True
-                myVoortGang.text = TEKST(1038)
-                myVoortGang.TextSub = ""
-                myVoortGang.ProgressBarVisible = False
-                UpdateVoortgang(myVoortGang)
-                SystemTimerReset()
-
-                liCounter = 0
-                Dim strFile As String
-                For Each strFile In Directory.GetFiles(gsDirReceived)
-                    liCounter += 1
-                Next
-                If gbMakeDataDump Then ToDump("liNrFiles=" & liCounter.ToString())
-                If liCounter <= 5 Then
+                        Next
+                    End If
                     myVoortGang.Visible = True
                     myVoortGang.text = TEKST(1038)
+                    myVoortGang.TextSub = ""
                     myVoortGang.ProgressBarVisible = False
                     UpdateVoortgang(myVoortGang)
-                Else
-                    myVoortGang.Visible = True
-                    myVoortGang.text = TEKST(1038)
-                    myVoortGang.ProgressBarVisible = True
-                    myVoortGang.ProgressBarMax = liCounter
-                    myVoortGang.ProgressBarValue = 0
-                    UpdateVoortgang(myVoortGang)
-                End If
-                liIndex = 0
-                For Each lsFileName In Directory.GetFiles(gsDirReceived)
                     SystemTimerReset()
-                    gdStartTime = Now()
-                    If liCounter > 5 Then
-                        liIndex += 1
+
+                    liCounter = 0
+                    Dim strFile As String
+                    For Each strFile In Directory.GetFiles(gsDirReceived)
+                        liCounter += 1
+                    Next
+                    If gbMakeDataDump Then ToDump("liNrFiles=" & liCounter.ToString())
+                    If liCounter <= 5 Then
                         myVoortGang.Visible = True
-                        myVoortGang.ProgressBarValue = liIndex
+                        myVoortGang.text = TEKST(1038)
+                        myVoortGang.ProgressBarVisible = False
+                        UpdateVoortgang(myVoortGang)
+                    Else
+                        myVoortGang.Visible = True
+                        myVoortGang.text = TEKST(1038)
+                        myVoortGang.ProgressBarVisible = True
+                        myVoortGang.ProgressBarMax = liCounter
+                        myVoortGang.ProgressBarValue = 0
                         UpdateVoortgang(myVoortGang)
                     End If
-                    If gbMakeDataDump Then ToDump("lsFileName=" & lsFileName)
-                    gsNieuweFile = ""
-                    If lsFileName.ToUpper.EndsWith("." & gsASBExtension.ToUpper()) Then
-                        If gsFlagEindcontrole = True Then
-                            Dim lsApexFile As String = lsFileName.Substring(0, lsFileName.Length - 4) & "_APEX.XML"
+                    liIndex = 0
+                    For Each lsFileName In Directory.GetFiles(gsDirReceived)
+                        SystemTimerReset()
+                        gdStartTime = Now()
+                        If liCounter > 5 Then
+                            liIndex += 1
+                            myVoortGang.Visible = True
+                            myVoortGang.ProgressBarValue = liIndex
+                            UpdateVoortgang(myVoortGang)
+                        End If
+                        If gbMakeDataDump Then ToDump("lsFileName=" & lsFileName)
+                        gsNieuweFile = ""
+                        If lsFileName.ToUpper.EndsWith("." & gsASBExtension.ToUpper()) Then
+                            If gsFlagEindcontrole = True Then
+                                Dim lsApexFile As String = lsFileName.Substring(0, lsFileName.Length - 4) & "_APEX.XML"
 
-                            If ("|" & lsVerzonden.ToLower & "|").IndexOf("|" & lsApexFile.ToLower & "|") < 0 Then
+                                If ("|" & lsVerzonden.ToLower & "|").IndexOf("|" & lsApexFile.ToLower & "|") < 0 Then
+                                    lsVerzonden &= lsFileName & "|"
+                                End If
+                            Else
                                 lsVerzonden &= lsFileName & "|"
                             End If
-                        Else
-                            lsVerzonden &= lsFileName & "|"
                         End If
-                    End If
-                    If gbMakeDataDump Then ToDump("lsFileName New=" & gsNieuweFile)
-                    If File.Exists(gsNieuweFile) Then
-                        If gbMakeDataDump Then ToDump("Delete")
-                        File.Delete(gsNieuweFile)
-                    End If
+                        If gbMakeDataDump Then ToDump("lsFileName New=" & gsNieuweFile)
+                        If File.Exists(gsNieuweFile) Then
+                            If gbMakeDataDump Then ToDump("Delete")
+                            File.Delete(gsNieuweFile)
+                        End If
 
-                    If gsNieuweFile <> "" Then
-                        If gbMakeDataDump Then ToDump("Move=" & lsFileName & " > " & gsNieuweFile)
-                        File.Move(lsFileName, gsNieuweFile)
-                    End If
-                Next
-            Else
-                If gbMakeDataDump Then ToDump("Fout: " & TEKST(1046))
-                myVoortGang.Visible = True
-                myVoortGang.text = TEKST(1046)
-                myVoortGang.ProgressBarVisible = False
-                UpdateVoortgang(myVoortGang)
-                Threading.Thread.Sleep(1000)
-            End If
+                        If gsNieuweFile <> "" Then
+                            If gbMakeDataDump Then ToDump("Move=" & lsFileName & " > " & gsNieuweFile)
+                            File.Move(lsFileName, gsNieuweFile)
+                        End If
+                    Next
+                Else
+                    If gbMakeDataDump Then ToDump("Fout: " & TEKST(1046))
+                    myVoortGang.Visible = True
+                    myVoortGang.text = TEKST(1046)
+                    myVoortGang.ProgressBarVisible = False
+                    UpdateVoortgang(myVoortGang)
+                    Threading.Thread.Sleep(1000)
+                End If
+            Catch
+                FtpBusy = False
+                gbSendType = True
+                Throw
+            End Try
             If gbMakeDataDump Then ToDump("Verder")
             myVoortGang.Visible = False
             UpdateVoortgang(myVoortGang)
