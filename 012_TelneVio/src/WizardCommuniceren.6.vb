@@ -63,6 +63,8 @@ Partial Public Class WizardCommuniceren
         End If
 
         Dim lbError As Boolean = False
+        Dim z As ZipInputStream = Nothing
+        Dim fs As FileStream = Nothing
 
         If gbMakeDataDump = True Then ToDump("Start unzip C")
 
@@ -76,9 +78,8 @@ Partial Public Class WizardCommuniceren
 
             If gbMakeDataDump = True Then ToDump("Start unzip D")
 
-            Dim z As ZipInputStream = New ZipInputStream(File.OpenRead(FileName))
+            z = New ZipInputStream(File.OpenRead(FileName))
 
-            Dim fs As FileStream
             Dim e As ZipEntry
             Dim data(2047) As Byte
             While True
@@ -88,6 +89,7 @@ Partial Public Class WizardCommuniceren
                 Dim count As Integer
 
                 Dim lsName As String = Path.GetFileName(e.Name)
+                If lsName = "" Then Continue While
 
                 System.IO.File.Delete(FolderName & lsName)
 
@@ -142,6 +144,9 @@ Partial Public Class WizardCommuniceren
             UpdateVoortgang(myVoortGang)
 
             Return False
+        Finally
+            If fs IsNot Nothing Then fs.Close()
+            If z IsNot Nothing Then z.Close()
         End Try
 
         If gbMakeDataDump = True Then ToDump("ZIP verwijderen")
