@@ -152,9 +152,16 @@ Public Class frmKisNotitieAfspraak
             isDirty = True
             index = lstStandaardNotities.SelectedIndex + 1
 
-            ' Removes every entry of this client with the selected title, duplicates included,
-            ' while the list box loses only the selected row.
-            RemoveCount = StandaardNotitiesLijst.RemoveAll(Function(notitie) notitie.Klantnummer = lsKlantnummer And notitie.Titel = lstStandaardNotities.SelectedItem)
+            ' Removes the entry of the selected row only: the list box holds this client's
+            ' entries in the list's order, so the selected row is this client's index-th entry.
+            Dim pos As Integer = -1
+            For i As Integer = 1 To index
+                pos = StandaardNotitiesLijst.FindIndex(pos + 1, Function(notitie) notitie.Klantnummer = lsKlantnummer)
+            Next
+            If pos >= 0 Then
+                StandaardNotitiesLijst.RemoveAt(pos)
+                RemoveCount = 1
+            End If
 
             lstStandaardNotities.Items.RemoveAt(lstStandaardNotities.SelectedIndex)
         End If
@@ -172,9 +179,12 @@ Public Class frmKisNotitieAfspraak
                 If System.IO.File.Exists(DatFile) Then
                     ' The old file is moved aside first so the catch block can put it back if
                     ' writing fails; the Finally block deletes the backup either way.
+                    If System.IO.File.Exists(DatFile & "_back") Then
+                        System.IO.File.Delete(DatFile & "_back")
+                    End If
                     System.IO.File.Move(DatFile, DatFile & "_back")
                 End If
-                Dim objWriter As New System.IO.StreamWriter(DatFile, False)
+                Using objWriter As New System.IO.StreamWriter(DatFile, False)
                 Dim line As String = ""
                 ' The list holds every client's entries, so the whole file is rewritten, not only
                 ' this client's part.
@@ -188,6 +198,7 @@ Public Class frmKisNotitieAfspraak
                     objWriter.WriteLine(line)
                 Next
                 objWriter.Close()
+                End Using
 
             Catch ex As Exception
                 ToDump("Fout bij opslaan: " & DatFile & "[" & ex.Message & "]")
