@@ -171,12 +171,14 @@ Public Class frmNieuwProjectFromPDF
                 End If
 
                 If .chkToepassenEigenaar.Checked Then
+                    On Error Resume Next
                     txtEigenaar.Text = row.Cells("Bedrijf").Value
                     txtEigAdres.Text = row.Cells("correspondentie_adres").Value
                     txtEigPlaats.Text = row.Cells("Plaats").Value
                     txtEigPostcode.Text = row.Cells("Postcode").Value
                     txtEigTelefoon.Text = row.Cells("Telefoon_Bedrijf").Value
                     txtEigEmail.Text = row.Cells("Email_bedrijf").Value
+                    On Error GoTo 0
                 End If
 
             End If
@@ -260,6 +262,7 @@ Public Class frmNieuwProjectFromPDF
         ClearForm()
         btnCreateAndGoto.Enabled = True
         btnCreate.Enabled = True
+        btnReject.Enabled = True
 
         'Er is niets in het grid dus ook geen selectie
         ' While the grid changes its selection, SelectionChanged comes with none selected for a moment.
@@ -283,6 +286,9 @@ Public Class frmNieuwProjectFromPDF
         Else
             If liStatus <> liSessieID Then
                 MsgBox("Deze opdracht is op dit moment door iemand anders in behandeling genomen.")
+                btnCreateAndGoto.Enabled = False
+                btnCreate.Enabled = False
+                btnReject.Enabled = False
                 ' Returns with the form already cleared, so nothing from the locked order is
                 ' shown.
                 Exit Sub
