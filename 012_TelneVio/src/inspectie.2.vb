@@ -288,7 +288,7 @@ Partial Public Class Inspectie
                     ' The date format is cut before the first space in gsDateFormat. If the format
                     ' has no space, Substring throws and lsDATE stays empty. An empty result falls
                     ' back to the default string conversion of the picker value.
-                    lsDATE = Format(txtRuimteDatumUitvoering.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+                    lsDATE = Format(txtRuimteDatumUitvoering.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
                     If lsDATE.Trim = "" Then lsDATE = txtRuimteDatumUitvoering.Value
                     On Error GoTo 0
                     lsRecord = lsRecord & lsDATE & "|"
