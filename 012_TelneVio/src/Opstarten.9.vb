@@ -20,7 +20,7 @@ Partial Module Opstarten
             gsHoofdgroepAspectenMODE(1) = "1"
             gsHoofdgroepAspecten(1) = "Geen"
             gsHoofdgroepAspectenMODE(2) = "2"
-            gsHoofdgroepAspecten(1) = "Geen"
+            gsHoofdgroepAspecten(2) = "Geen"
         End If
         Dim liInd As Integer = 0
         Dim lifile As Integer
@@ -138,8 +138,8 @@ Partial Module Opstarten
                 lIni.WriteString("Item" & i.ToString(), "Type", lsTypeDeskresearchItems(i).Type)
             Next
         End If
-        ' The count is not reset before this block, so items read here are appended after whatever
-        ' the array already holds.
+        ' The count is reset inside this block, so items read here replace whatever the array
+        ' already holds.
         If System.IO.File.Exists(gsDirConfig & "DeskresearchItemsType.ini") Or System.IO.File.Exists(gsDirConfigCentraal & "DeskresearchItemsType.ini") Then
             Dim lIni As iniFile
             ' The central file takes precedence over the local one.
@@ -148,6 +148,8 @@ Partial Module Opstarten
             Else
                 lIni = New iniFile(gsDirConfig & "DeskresearchItemsType.ini")
             End If
+            liNrTypeDeskresearchItems = 0
+            ReDim lsTypeDeskresearchItems(liNrTypeDeskresearchItems)
             Dim liTeller As Integer = 0
             ' Reads Item1, Item2 and so on until one has an empty description, so a gap in the
             ' numbering ends the list.
@@ -190,7 +192,7 @@ Partial Module Opstarten
                     lSR.Close()
                     lStream.Close()
                     On Error GoTo 0
-                    If lLines.Length > 0 Then
+                    If lLines IsNot Nothing AndAlso lLines.Length > 0 Then
                         ' The key and IV are set up before each RALVORIA file is decrypted line by
                         ' line.
                         InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
@@ -242,7 +244,7 @@ Partial Module Opstarten
                         lSR.Close()
                         lStream.Close()
                         On Error GoTo 0
-                        If lLines.Length > 0 Then
+                        If lLines IsNot Nothing AndAlso lLines.Length > 0 Then
                             If lLines(0) <> "" Then
                                 ' A user file is read only when its first line contains a "|".
                                 If lLines(0).LastIndexOf("|") > -1 Then 'dus een ralvoria-standaardbronnenfile
@@ -338,7 +340,7 @@ Geen_Bestand:
         lsTekst2 = lsTekst.ToLower()
         If lsProj2.ToLower().IndexOf(lsTekst2) > -1 Then
             lsOmschrijving = lsProj2.Substring(lsProj2.ToLower().IndexOf(lsTekst2) + lsTekst2.Length)
-            If lsOmschrijving.Substring(0, 1) = "#" Then lsOmschrijving = lsOmschrijving.Substring(1)
+            If lsOmschrijving.StartsWith("#") Then lsOmschrijving = lsOmschrijving.Substring(1)
             If lsOmschrijving.ToLower().IndexOf("#") > -1 Then lsOmschrijving = lsOmschrijving.Substring(0, lsOmschrijving.ToLower().IndexOf("#"))
             lsProj2 = lsProj2.Replace(lsTekst & "#", "$$")
             lsProj2 = lsProj2.Replace(lsOmschrijving & "#", "$$")
@@ -490,7 +492,7 @@ Geen_TcpConfig:
     Sub SaveTCPConfig()
         Try
             Dim oStreamWrite As New System.IO.FileStream(gsDirConfigCentraal & "TCPconfig.dat", System.IO.FileMode.Create)
-            Dim oSW As New System.IO.StreamWriter(oStreamWrite)
+            Dim oSW As New System.IO.StreamWriter(oStreamWrite, System.Text.Encoding.Default)
             oSW.WriteLine(CStr(giPPCPort))
             oSW.WriteLine(CStr(giFTPPortDefault))
             oSW.WriteLine(gsServerIP)
