@@ -169,6 +169,33 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' At the first start (no DeskresearchItemsType.ini yet) the dialog offers each type once,
+        ''' and a source saved with one keeps its code, not "code|name", in its 11-record.
+        ''' </summary>
+        <Fact>
+        Public Sub DeskResearchTypeOfTheFirstStartIsStoredAsItsCode()
+            Dim lsAsb As String = MaakProject("DESK2")
+            Dim lsTypen() As String = Nothing
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T2AS1")
+                              WhenShown(Of Deskresearchbronnen)(Sub(d)
+                                                                    lsTypen = d.cmbType.Items.Cast(Of String).ToArray
+                                                                    d.btnAdd.PerformClick()
+                                                                    d.txtTitel.Text = "Bestek 1972"
+                                                                    d.cmbType.Text = "Bestekken"
+                                                                    d.btnOpslaan.PerformClick()
+                                                                    d.Close()
+                                                                End Sub)
+                              f.btnDeskresearchbronEdit.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.Equal(lsTypen.Distinct, lsTypen)
+            Dim ls11 As String = File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("11|"))
+            Assert.Equal({"Bestekken", "13"}, {GetField(ls11, 4), GetField(ls11, 8)})
+            Assert.True(IsDate(GetField(ls11, 9)))
+        End Sub
+
+        ''' <summary>
         ''' Sub-forms open one after another, each closed with its own close button: the notes of a
         ''' project that has none yet, then the earlier investigations.
         ''' </summary>

@@ -188,6 +188,26 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' A local MELDDATA.DAT of the old layout is brought to the 2.0 layout where it is at the
+        ''' start, so the notification form shows its values; the central one stays as it was.
+        ''' </summary>
+        <Fact>
+        Public Sub NotificationFormShowsTheUpgradedLocalMelddata()
+            Dim lsCentraal As String = File.ReadAllText(gsDirConfigCentraal & "MELDDATA.DAT")
+            File.WriteAllText(gsDirConfig & "MELDDATA.DAT", "Melddata" & vbCrLf & "Gemeente Ede" & vbCrLf & "P. Jansen" & vbCrLf)
+            ValideerMelddata()
+            NieuwProject("P-2024-090")
+            Dim lsMelding As String = Nothing
+            WhenShown(Of FRM_PrintMeldingsformulier)(Sub(loForm)
+                                                          lsMelding = loForm.txtMelding.Text
+                                                          loForm.btnAnnuleren.PerformClick()
+                                                      End Sub)
+            Kies(frmHoofdmenu, "mnMeldingsformulierAanmaken")
+            Assert.Contains("Naam CI".PadRight(45) & ": Gemeente Ede", lsMelding)
+            Assert.Equal(lsCentraal, File.ReadAllText(gsDirConfigCentraal & "MELDDATA.DAT"))
+        End Sub
+
+        ''' <summary>
         ''' Behind a refused licence the licence window names no licensed user; the about window
         ''' names the program and its version.
         ''' </summary>
