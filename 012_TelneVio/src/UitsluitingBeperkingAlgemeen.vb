@@ -159,6 +159,7 @@ Public Class UitsluitingBeperkingAlgemeen
         ' A new, unsaved entry is discarded without asking.
         If lsModus = "ADD" Then
             'Do nothing
+            lsModus = "EDIT"
         ElseIf MsgBox(TEKST(259), vbYesNo + MsgBoxStyle.Question, gsSoftwareNaam) = vbNo Then
             Exit Sub
         End If
