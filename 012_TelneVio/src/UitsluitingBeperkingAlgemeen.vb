@@ -273,13 +273,13 @@ Public Class UitsluitingBeperkingAlgemeen
             ElseIf optVelsaviaVerdacht.Checked Then
                 gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += "3|"
             End If
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtBetreft.Text & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtBetreft.Text.Replace("|", "") & "|"
             ' Line breaks are stored as "##" because each record is a single line.
             ' LoadUitslBepItem turns "##" back into vbNewLine.
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtReden.Text.Replace(vbNewLine, "##") & "|"
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtOmschrijvingVoorkomen.Text & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtReden.Text.Replace("|", "").Replace(vbNewLine, "##") & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtOmschrijvingVoorkomen.Text.Replace("|", "") & "|"
             lsNaderOnderzoek = ""
-            lsNaderOnderzoek = cmbNaderOnderzoek.Text
+            lsNaderOnderzoek = cmbNaderOnderzoek.Text.Replace("|", "")
             gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += lsNaderOnderzoek & "|"
             gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += lblEnriaID.Text & "|"
 
