@@ -210,6 +210,7 @@ Public Class frmNieuwProjectFromPDF
             loDt = GetOpdrachtGeverFromKis(KisIDOpdrachtGever)
 
             If loDt.Rows.Count > 0 Then
+                On Error Resume Next
                 txtOpdrachtgever.Text = loDt.Rows(0)("Bedrijf")
                 txtOpdrAdres.Text = loDt.Rows(0)("Correspondentie_adres")
                 txtOpdrPostcode.Text = loDt.Rows(0)("Postcode")
@@ -222,6 +223,7 @@ Public Class frmNieuwProjectFromPDF
                 txtOpdrContactpersoon.Text = (loDt.Rows(0)("Voorvoegsel").trim + " " + loDt.Rows(0)("Achternaam")).trim()
                 txtOpdrContactpersoonGeslacht.Text = loDt.Rows(0)("Geslacht")
                 txtOpdrContactpersoonInitialen.Text = loDt.Rows(0)("Initialen")
+                On Error GoTo 0
             Else
                 ' When no register record is found, the opdrachtgever fields keep their current
                 ' values. When called from FillFormfromDGV, those values are the empty ones left
@@ -245,12 +247,14 @@ Public Class frmNieuwProjectFromPDF
             loDt = GetOpdrachtGeverFromKis(KisIDEigenaar)
 
             If loDt.Rows.Count > 0 Then
+                On Error Resume Next
                 txtEigenaar.Text = loDt.Rows(0)("Bedrijf")
                 txtEigAdres.Text = loDt.Rows(0)("Correspondentie_adres")
                 txtEigPostcode.Text = loDt.Rows(0)("Postcode")
                 txtEigPlaats.Text = loDt.Rows(0)("Plaats")
                 txtEigTelefoon.Text = loDt.Rows(0)("Telefoon_Bedrijf")
                 txtEigEmail.Text = loDt.Rows(0)("Email_Bedrijf")
+                On Error GoTo 0
             Else
                 Opstarten.ToDump("LoadFromOrder: Geen record gevonden in KIS voor ID [" + KisIDEigenaar.ToString + "]")
             End If
