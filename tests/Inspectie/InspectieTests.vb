@@ -435,6 +435,42 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' The exclusions of the project and of a room, none yet: a new one cancelled, one saved,
+        ''' then a new one cancelled and the saved one edited with a pasted "|". Each list keeps the
+        ''' one exclusion, edited, its fields in place.
+        ''' </summary>
+        <Fact>
+        Public Sub ExclusionEditedAfterACancelledNewOneStaysOne()
+            Dim Invoer = Sub(d As Form, loAdd As Button, loCancel As Button, loOpslaan As Button, loType As RadioButton, loBetreft As Control)
+                             Try
+                                 For Each lsBetreft As String In {"Kruipruimte", "Kruipruimte | kelder"}
+                                     loAdd.PerformClick()
+                                     loCancel.PerformClick()
+                                     If lsBetreft = "Kruipruimte" Then loAdd.PerformClick()
+                                     loType.Checked = True
+                                     loBetreft.Text = lsBetreft
+                                     loOpslaan.PerformClick()
+                                 Next
+                             Finally
+                                 d.Close()
+                                 If d.Visible Then d.Dispose()
+                             End Try
+                         End Sub
+            Bewerk(MaakProject("UITSL1"), Sub(f)
+                                              WhenShown(Of UitsluitingBeperkingZBE)(Sub(d) Invoer(d, d.btnAdd, d.btnCancel, d.btnOpslaan, d.optUitsluiting, d.txtBetreft))
+                                              Kies(f, "N2R1")
+                                              f.TabRuimteBronnen.SelectedTab = f.TabPageRuimteUitslBep
+                                              Application.DoEvents()
+                                              f.btnUitslBepZBEEdit.PerformClick()
+                                              Assert.Equal({"Kruipruimte  kelder"}, f.lstUitslBepZBE.Items.Cast(Of String))
+                                              WhenShown(Of UitsluitingBeperkingAlgemeen)(Sub(d) Invoer(d, d.btnAdd, d.btnCancel, d.btnOpslaan, d.optUitsluiting, d.txtBetreft))
+                                              Kies(f, "N2T5")
+                                              f.btnBeperkingenSepEdit.PerformClick()
+                                              Assert.Equal({"Kruipruimte  kelder"}, f.lstBeperkingenSep.Items.Cast(Of String))
+                                          End Sub)
+        End Sub
+
+        ''' <summary>
         ''' A source added to a room, and a sample to it in "Monsters toevoegen" with the sample
         ''' configuration: auto-numbering turned off in Configuratie, the type chosen (an air sample
         ''' shows its time and volume rows where the material row was) and the code typed.
