@@ -115,6 +115,32 @@ Namespace TelneVioTests
             Assert.Equal("1|5555|", File.ReadAllText(msRoot & "elders/5555.ASB"))
         End Sub
 
+        ''' <summary>
+        ''' Two orders; while this form shows the first, another session takes the second. Chosen,
+        ''' that order is announced as taken and cannot be rejected here: the other session keeps it,
+        ''' and the first is rejected.
+        ''' </summary>
+        <Fact>
+        Public Sub OrderTakenByAnotherSessionStaysWithIt()
+            Dim liOrders(1) As Integer
+            For i As Integer = 0 To 1
+                liOrders(i) = CInt(Voer("INSERT INTO opdrachtinformatie (EmailDate, EmailFrom, EmailSubject, EmailBody) VALUES (NOW() - INTERVAL @p0 HOUR, @p1, @p2, @p3); SELECT LAST_INSERT_ID()",
+                                        2 - i, "planning@woonstede.example", "Inventarisatie Stationsweg " & (4 + i), "Graag een inventarisatie."))
+            Next
+            WhenShown(Of frmNieuwProjectFromPDF)(Sub(loForm)
+                                                     Voer("UPDATE opdrachtinformatie SET verwerkt = 4242, tsverwerkt = NOW() WHERE opdrachtID = @p0", liOrders(1))
+                                                     loForm.DataGridView1.CurrentCell = loForm.DataGridView1.Rows(1).Cells("EmailSubject")
+                                                     loForm.btnReject.PerformClick()
+                                                     loForm.DataGridView1.CurrentCell = loForm.DataGridView1.Rows(0).Cells("EmailSubject")
+                                                     loForm.btnReject.PerformClick()
+                                                     loForm.Close()
+                                                 End Sub)
+            Kies(Hoofdmenu(), "mnProjectNieuwUitEmail")
+
+            Assert.Contains("Deze opdracht is op dit moment door iemand anders in behandeling genomen.", Meldingen)
+            Assert.Equal({1, 4242}, liOrders.Select(Function(o) CInt(Voer("SELECT verwerkt FROM opdrachtinformatie WHERE opdrachtID = @p0", o))))
+        End Sub
+
     End Class
 
 End Namespace
