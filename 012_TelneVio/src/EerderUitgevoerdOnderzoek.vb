@@ -126,11 +126,13 @@ Public Class EerderUitgevoerdOnderzoek
         ' Cancelling a new item asks no confirmation. Cancelling an edit asks first.
         If lsModus = "ADD" Then
             'Met toevoegen van een eerder uitgevoerd onderzoek wordt er geen popup weergegeven bij de cancel button
+            lsModus = "EDIT"
         Else
             If MsgBox(TEKST(259), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
         End If
 
-        Dim lsSelectedItem As String = treeOverzicht.SelectedNode.Name
+        Dim lsSelectedItem As String = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsSelectedItem = treeOverzicht.SelectedNode.Name
         Dim liIndex As Integer
         ' "N0" is the root and maps to -1, which disables the fields. Item nodes are named "N1I"
         ' plus the array index, so Substring(3) yields that index.
