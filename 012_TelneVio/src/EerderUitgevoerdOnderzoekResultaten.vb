@@ -123,6 +123,7 @@ Public Class EerderUitgevoerdOnderzoekResultaten
         ' Cancelling a new record needs no confirmation. Cancelling an edit asks first, and then
         ' reloads the stored record, which discards the edits.
         If lsModus = "ADD" Then
+            lsModus = "EDIT"
         Else
             If MsgBox(TEKST(259), MsgBoxStyle.Question + MsgBoxStyle.YesNo, gsSoftwareNaam) = MsgBoxResult.No Then Exit Sub
         End If
