@@ -270,6 +270,7 @@ Partial Public Class Deskresearchbronnen
         'Check if changes are made
         If lsModus = "ADD" Then
             'No check
+            lsModus = "EDIT"
         Else
             ' Only in EDIT mode is confirmation asked; answering No leaves the form and its edits
             ' untouched.
