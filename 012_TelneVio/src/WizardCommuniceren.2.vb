@@ -224,7 +224,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs10Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs10Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -245,7 +245,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs18Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs18Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -266,7 +266,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs19Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs19Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -287,7 +287,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsDeskresearchRecords(x), 5)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsDeskresearchRecords(x), 5), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -307,7 +307,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsNotitiesAfspraken(x), 4)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsNotitiesAfspraken(x), 4), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -327,7 +327,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsTekeningenProject(x), 3)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsTekeningenProject(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -382,7 +382,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs10Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -407,7 +407,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs18Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -431,7 +431,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs19Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -457,7 +457,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsTekeningenProject(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
