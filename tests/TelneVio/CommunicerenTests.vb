@@ -90,6 +90,27 @@ Namespace TelneVioTests
             Assert.Empty(Directory.GetFileSystemEntries(mvTablet.InspectorFolder("JDV")))
         End Sub
 
+        ''' <summary>
+        ''' A CONFIG.ZIP packed from a folder by a zipper that stores the folder too (an entry
+        ''' "Config/" before its files) is applied all the same.
+        ''' </summary>
+        <Fact>
+        Public Sub ConfigurationZippedWithItsFolderIsAppliedOnReceipt()
+            Dim lsLijst As String = File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT")
+            Directory.CreateDirectory(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE")
+            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE/CONFIG.ZIP"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/HOOFDGR.DAT"))
+                Dim lbLijst() As Byte = File.ReadAllBytes(gsDirConfigCentraal & "HOOFDGR.DAT")
+                loZip.Write(lbLijst, 0, lbLijst.Length)
+            End Using
+            File.WriteAllText(gsDirConfigCentraal & "HOOFDGR.DAT", "")
+
+            Communiceer("mnProjectCommuniceren")
+
+            Assert.Equal(lsLijst, File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT"))
+        End Sub
+
     End Class
 
 End Namespace
