@@ -1544,7 +1544,10 @@ ExitCorrect:
                     Dim fiProgramFiles() As System.IO.FileInfo = fiInfo.GetFiles("*.*")
                     If fiProgramFiles.Length > 0 Then
                         For Each ofileinfo In fiProgramFiles
-                            System.IO.File.Delete(gsDirReceived & "ProgramUpd\" & ofileinfo.Name)
+                            Try
+                                System.IO.File.Delete(gsDirReceived & "ProgramUpd\" & ofileinfo.Name)
+                            Catch ex As Exception
+                            End Try
                         Next
                     End If
                 End If
