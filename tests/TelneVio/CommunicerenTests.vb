@@ -91,18 +91,25 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
-        ''' A CONFIG.ZIP packed from a folder by a zipper that stores the folder too (an entry
-        ''' "Config/" before its files) is applied all the same.
+        ''' A package and the CONFIG.ZIP in it, each zipped with its folder as an entry of its own
+        ''' (here before the files), are still unpacked and applied.
         ''' </summary>
         <Fact>
-        Public Sub ConfigurationZippedWithItsFolderIsAppliedOnReceipt()
+        Public Sub PackageAndConfigurationZippedWithTheirFolderAreApplied()
             Dim lsLijst As String = File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT")
-            Directory.CreateDirectory(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE")
-            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE/CONFIG.ZIP"))
+            Dim loConfig As New MemoryStream()
+            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(loConfig)
                 loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/"))
                 loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/HOOFDGR.DAT"))
                 Dim lbLijst() As Byte = File.ReadAllBytes(gsDirConfigCentraal & "HOOFDGR.DAT")
                 loZip.Write(lbLijst, 0, lbLijst.Length)
+            End Using
+            Directory.CreateDirectory(mvTablet.InspectorFolder("JDV"))
+            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE_1.zip"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("CONFIG.ZIP"))
+                Dim lbData() As Byte = loConfig.ToArray()
+                loZip.Write(lbData, 0, lbData.Length)
             End Using
             File.WriteAllText(gsDirConfigCentraal & "HOOFDGR.DAT", "")
 
