@@ -248,7 +248,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = ltemp
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & ltemp.Substring(ltemp.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFilet & ".GDT"
         End If
 
         'Bestand-issee (stond er maar 1 erin)
@@ -258,7 +258,7 @@ Partial Public Class WizardCommuniceren
             ReDim Preserve lsVerwijderFilesOrg(liNrVerwijderFiles)
             ReDim Preserve lsVerwijderFilesSend(liNrVerwijderFiles)
             lsVerwijderFilesOrg(liNrVerwijderFiles) = ltemp
-            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & ltemp.Substring(ltemp.LastIndexOf("\") + 1)
+            lsVerwijderFilesSend(liNrVerwijderFiles) = ProperPath(gsDirSend) & lsFilet & ".JHT"
         End If
 
     End Sub
