@@ -117,7 +117,7 @@ Partial Module ShowHide
             If gbModusVoorbereiding Then
                 llBackcolorVerplicht = Color.FromArgb(&HFFFFD7D7)
                 On Error Resume Next
-                llBackcolorVerplicht = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
+                llBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding = "16777215" Then
                     llBackcolorVerplicht = Color.White
@@ -125,7 +125,7 @@ Partial Module ShowHide
             Else
                 llBackcolorVerplicht = Color.FromArgb(&HFFFFD7D7)
                 On Error Resume Next
-                llBackcolorVerplicht = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
+                llBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then
                     llBackcolorVerplicht = Color.White
