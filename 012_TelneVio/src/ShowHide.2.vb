@@ -33,7 +33,7 @@ Partial Module ShowHide
                 lcolor = Color.FromArgb(&HFFD7D7)
                 ' If the setting is not numeric, CInt throws and the default colour above is kept.
                 On Error Resume Next
-                lcolor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
+                lcolor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)))
                 On Error GoTo 0
                 ' 16777215 is &HFFFFFF, which gives FromArgb an alpha of 0, so it is replaced with
                 ' opaque Color.White.
@@ -41,7 +41,7 @@ Partial Module ShowHide
             Else
                 lcolor = Color.FromArgb(&HFFD7D7)
                 On Error Resume Next
-                lcolor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
+                lcolor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then lcolor = Color.White
             End If
@@ -85,13 +85,13 @@ Partial Module ShowHide
             If gbModusVoorbereiding = True Then
                 lcolor = Color.FromArgb(&HFFD7D7)
                 On Error Resume Next
-                lcolor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
+                lcolor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding = "16777215" Then lcolor = Color.White
             Else
                 lcolor = Color.FromArgb(&HFFD7D7)
                 On Error Resume Next
-                lcolor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
+                lcolor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then lcolor = Color.White
             End If
