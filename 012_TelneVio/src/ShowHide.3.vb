@@ -17,7 +17,7 @@ Partial Module ShowHide
                 ' Next swallows the failed conversion.
                 liBGColor = System.Drawing.Color.FromArgb(-10281)
                 On Error Resume Next
-                liBGColor = System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)
+                liBGColor = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
                 On Error GoTo 0
                 ' FromArgb(16777215) gives alpha 0 (0x00FFFFFF), so that value would be
                 ' transparent; it is forced to opaque white instead.
@@ -25,7 +25,7 @@ Partial Module ShowHide
             Else
                 liBGColor = System.Drawing.Color.FromArgb(-10281)
                 On Error Resume Next
-                liBGColor = System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)
+                liBGColor = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
                 On Error GoTo 0
                 ' Same override as in preparation mode: 16777215 would otherwise have alpha 0.
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then liBGColor = System.Drawing.Color.White
@@ -129,7 +129,7 @@ Partial Module ShowHide
                 ' Fallback colour, kept when the setting is not numeric.
                 liBGColor = System.Drawing.Color.FromArgb(-10281)
                 On Error Resume Next
-                liBGColor = System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)
+                liBGColor = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
                 On Error GoTo 0
                 ' 16777215 would give a fully transparent colour through FromArgb, so it is forced
                 ' to opaque white.
@@ -137,7 +137,7 @@ Partial Module ShowHide
             Else
                 liBGColor = System.Drawing.Color.FromArgb(-10281)
                 On Error Resume Next
-                liBGColor = System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)
+                liBGColor = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then liBGColor = System.Drawing.Color.White
             End If
