@@ -221,7 +221,7 @@ Partial Module ShowHide
                 ' Resume Next skips the failed assignment.
                 lBackColor = Color.FromArgb(-10281)
                 On Error Resume Next
-                lBackColor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding))
+                lBackColor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding)))
                 On Error GoTo 0
                 ' FromArgb(16777215) gives white with alpha 0, which is transparent. That value is
                 ' turned into opaque white instead.
@@ -229,7 +229,7 @@ Partial Module ShowHide
             Else
                 lBackColor = Color.FromArgb(-10281)
                 On Error Resume Next
-                lBackColor = Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie))
+                lBackColor = Color.FromArgb(255, Color.FromArgb(CInt(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie)))
                 On Error GoTo 0
                 If gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16777215" Then lBackColor = Color.White
             End If
