@@ -19,7 +19,7 @@ Partial Public Class Deskresearchbronnen
                 Try
                     ' A configured value that is empty or not an integer makes CType throw; the
                     ' exception is swallowed, so the default colour set just above stays in force.
-                    lsBackcolorVerplicht = Color.FromArgb(CType(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding, Integer))
+                    lsBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CType(gsRALVORIAAlgemeen.lsBackcolorVerplichtWerkvoorbereiding, Integer)))
                 Catch ex As Exception
 
                 End Try
@@ -32,7 +32,7 @@ Partial Public Class Deskresearchbronnen
                 'inventariseren
                 lsBackcolorVerplicht = Color.FromArgb(-10281)
                 Try
-                    lsBackcolorVerplicht = Color.FromArgb(CType(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie, Integer))
+                    lsBackcolorVerplicht = Color.FromArgb(255, Color.FromArgb(CType(gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie, Integer)))
                 Catch ex As Exception
 
                 End Try
