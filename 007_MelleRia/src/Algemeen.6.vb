@@ -141,7 +141,7 @@ Partial Public Class Algemeen
                         Else
                             Dim BackColor As Color = Color.FromArgb(-10281)
                             Try
-                                BackColor = Color.FromArgb(CInt(lsBackcolorVerplichtRapportage))
+                                BackColor = Color.FromArgb(255, Color.FromArgb(CInt(lsBackcolorVerplichtRapportage)))
                             Catch ex As Exception
                             End Try
                             If lsBackcolorVerplichtRapportage = "-1" Then
@@ -162,7 +162,7 @@ Partial Public Class Algemeen
                             Else
                                 Dim BackColor As Color = Color.FromArgb(-10281)
                                 Try
-                                    BackColor = Color.FromArgb(CInt(lsBackcolorVerplichtWerkvoorbereiding))
+                                    BackColor = Color.FromArgb(255, Color.FromArgb(CInt(lsBackcolorVerplichtWerkvoorbereiding)))
                                 Catch ex As Exception
                                 End Try
                                 If lsBackcolorVerplichtWerkvoorbereiding = "-1" Then
