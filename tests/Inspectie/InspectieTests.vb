@@ -220,6 +220,35 @@ Namespace TelneVioTests
                                         End Sub)
         End Sub
 
+        ''' <summary>
+        ''' A required-field colour held as a 24-bit number (the form of the white 16777215 that the
+        ''' code knows), here red: the results of an earlier investigation open with it, opaque.
+        ''' </summary>
+        <Fact>
+        Public Sub EarlierInvestigationResultsOpenWithARequiredColourOf24Bits()
+            gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16711680"
+            Dim liKleur As Integer = 0
+            Bewerk(MaakProject("KLEUR1"), Sub(f)
+                                              WhenShown(Of EerderUitgevoerdOnderzoek)(Sub(d)
+                                                                                          Try
+                                                                                              WhenShown(Of EerderUitgevoerdOnderzoekResultaten)(Sub(r)
+                                                                                                                                                    liKleur = r.cmbDescription.BackColor.ToArgb
+                                                                                                                                                    r.tstrpClose.PerformClick()
+                                                                                                                                                End Sub)
+                                                                                              d.treeOverzicht.SelectedNode = d.treeOverzicht.Nodes(0)
+                                                                                              d.btnAdd.PerformClick()
+                                                                                              d.btnResultsInventory.PerformClick()
+                                                                                          Finally
+                                                                                              d.btnCancel.PerformClick()
+                                                                                              d.tstrpClose.PerformClick()
+                                                                                          End Try
+                                                                                      End Sub)
+                                              Kies(f, "N2T2AS4")
+                                              f.btnEerderUitgevoerdOnderzoek.PerformClick()
+                                          End Sub)
+            Assert.Equal(&HFFFF0000, liKleur)
+        End Sub
+
         <Fact>
         Public Sub ChangesAreSavedWithVastleggenIntoTheAsbFile()
             Dim lsAsb As String = MaakProject("SAVE1")
