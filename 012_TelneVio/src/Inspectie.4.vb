@@ -371,7 +371,7 @@ Partial Public Class Inspectie
                     On Error Resume Next
                     ' Errors are ignored here. When formatting gives nothing, for instance when
                     ' gsDateFormat has no space, the picker value itself is stored.
-                    lsNewString2 = Format(txtBronUitvoering.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+                    lsNewString2 = Format(txtBronUitvoering.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
                     If lsNewString2.Trim = "" Then
                         lsNewString2 = txtBronUitvoering.Value
                     End If
