@@ -171,7 +171,7 @@ Public Class EerderUitgevoerdOnderzoek
         ' then skips the assignment, and the empty result falls back to the DateTimePicker's
         ' default string.
         On Error Resume Next
-        newVrijgave = Format(txtEerderOnderzoekVrijgave.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+        newVrijgave = Format(txtEerderOnderzoekVrijgave.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
         If (newVrijgave.Trim = "") Then
             newVrijgave = CStr(txtEerderOnderzoekVrijgave.Value)
         End If
@@ -256,7 +256,7 @@ Public Class EerderUitgevoerdOnderzoek
         gsEerderUitgevoerdOnderzoek(liMRecord) &= txtEerderOnderzoekRapportnummer.Text & "|"
         lsVrijgave = ""
         On Error Resume Next
-        lsVrijgave = Format(txtEerderOnderzoekVrijgave.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+        lsVrijgave = Format(txtEerderOnderzoekVrijgave.Value, gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
         If (lsVrijgave.Trim = "") Then
             lsVrijgave = CStr(txtEerderOnderzoekVrijgave.Value)
         End If
