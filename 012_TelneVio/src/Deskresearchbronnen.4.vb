@@ -47,7 +47,7 @@ Partial Public Class Deskresearchbronnen
             Try
                 ' If the stored date cannot be converted or formatted, the error is only logged
                 ' and the picker keeps Now.
-                dtpDatum.Value = Format(CDate(GetField(gsDeskresearchRecords(liIndexDeskresearchRecord), 3)), gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+                dtpDatum.Value = Format(CDate(GetField(gsDeskresearchRecords(liIndexDeskresearchRecord), 3)), gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
             Catch ex As Exception
                 ToDump("Error instellen dtpDatum ex=" + ex.Message)
             End Try
@@ -147,7 +147,7 @@ Partial Public Class Deskresearchbronnen
             Try
                 ' If the stored date cannot be converted or formatted, the error is only logged
                 ' and the picker keeps Now.
-                dtpDatum.Value = Format(CDate(GetField(gsNotitiesAfspraken(liIndexNotitiesAfspraken), 3)), gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ") - 1))
+                dtpDatum.Value = Format(CDate(GetField(gsNotitiesAfspraken(liIndexNotitiesAfspraken), 3)), gsDateFormat.Substring(0, gsDateFormat.IndexOf(" ")))
             Catch ex As Exception
                 ToDump("Error instellen dtpDatum ex=" + ex.Message)
             End Try
