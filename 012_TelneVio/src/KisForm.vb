@@ -902,7 +902,7 @@ Afronden:
             .BedrijfTextBox.Text = GetDBField("Bedrijf", lirow)
             .KlantnummerTextBox.Text = GetDBField("Klantnummer", lirow)
             .CrediteurnummerTextBox.Text = GetDBField("Crediteurnummer", lirow)
-            .Correspondentie_adresTextBox.Text = GetDBField("correspondentie_adres", lirow)
+            .Correspondentie_adresTextBox.Text = GetDBField("Correspondentie_adres", lirow)
             .PostcodeTextBox.Text = GetDBField("Postcode", lirow)
             .PlaatsTextBox.Text = GetDBField("Plaats", lirow)
             .Email_bedrijfTextBox.Text = GetDBField("Email_bedrijf", lirow)
@@ -1274,7 +1274,7 @@ repeat:
         End Try
         ' With no current row lirow stays -1, and GetDBField hands the dialog empty values.
         frmNotitieAfspraak.bedrijf = GetDBField("Bedrijf", lirow)
-        frmNotitieAfspraak.klantnummer = GetDBField("klantnummer", lirow)
+        frmNotitieAfspraak.klantnummer = GetDBField("Klantnummer", lirow)
         frmNotitieAfspraak.ShowDialog()
     End Sub
 
