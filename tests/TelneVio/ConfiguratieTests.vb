@@ -139,6 +139,45 @@ Namespace TelneVioTests
             Assert.Equal(0, liFinalizerLayouts)
         End Sub
 
+        ''' <summary>
+        ''' A client's standard note deleted in the register's notes dialog, the second of two with
+        ''' one title, leaves the first and the other clients' notes in NotitieAfsprakenBedrijven.dat,
+        ''' also where an earlier save left its "_back" copy behind.
+        ''' </summary>
+        <Fact>
+        Public Sub NoteDeletedFromTwoWithOneTitleLeavesTheOtherInTheFile()
+            Dim lsDat As String = msRoot & "NotitieAfsprakenBedrijven.dat"
+            File.WriteAllLines(lsDat, {"K100|Asbestkaart|[config]kaart_2019.pdf|Oude kaart|", "K200|Werkinstructie|[config]instructie.pdf||", "K100|Asbestkaart|[config]kaart_2024.pdf|Nieuwe kaart|"})
+            File.WriteAllLines(lsDat & "_back", {"K100|Asbestkaart|[config]kaart_2019.pdf|Oude kaart|"})
+            WhenShown(Of Configuratie)(Sub(loConfig)
+                                           loConfig.TabControl1.SelectedTab = loConfig.TabDiversen
+                                           WhenShown(Of KisForm)(Sub(loKis)
+                                                                     WhenShown(Of KisModify)(Sub(loForm)
+                                                                                                 loForm.KlantnummerTextBox.Text = "K100"
+                                                                                                 loForm.BedrijfTextBox.Text = "Bouwbedrijf De Wit"
+                                                                                                 loForm.Correspondentie_adresTextBox.Text = "Markt 1"
+                                                                                                 loForm.PlaatsTextBox.Text = "Ede"
+                                                                                                 loForm.btnOK.PerformClick()
+                                                                                             End Sub)
+                                                                     Kies(loKis, "tstrpMnAdd")
+                                                                     loKis.grdKlanten.CurrentCell = loKis.grdKlanten.Rows(0).Cells(1)
+                                                                     WhenShown(Of frmKisNotitieAfspraak)(Sub(loForm)
+                                                                                                             loForm.lstStandaardNotities.SelectedIndex = 1
+                                                                                                             loForm.btnStandaardNotitiesDelete.PerformClick()
+                                                                                                             loForm.btnOk.PerformClick()
+                                                                                                         End Sub)
+                                                                     Kies(loKis, "ToolStripButton1")
+                                                                     Kies(loKis, "tstrpClose")
+                                                                 End Sub)
+                                           loConfig.btnKIS2.PerformClick()
+                                           loConfig.btnOK.PerformClick()
+                                       End Sub)
+            Kies(Hoofdmenu(), "mnConfigConfiguratie")
+
+            Assert.Empty(Meldingen)
+            Assert.Equal({"K100|Asbestkaart|[config]kaart_2019.pdf|Oude kaart|", "K200|Werkinstructie|[config]instructie.pdf||"}, File.ReadAllLines(lsDat))
+        End Sub
+
     End Class
 
 End Namespace
