@@ -159,10 +159,12 @@ Public Class UitsluitingBeperkingAlgemeen
         ' A new, unsaved entry is discarded without asking.
         If lsModus = "ADD" Then
             'Do nothing
+            lsModus = "EDIT"
         ElseIf MsgBox(TEKST(259), vbYesNo + MsgBoxStyle.Question, gsSoftwareNaam) = vbNo Then
             Exit Sub
         End If
-        Dim lsUitslNode As String = treeOverzicht.SelectedNode.Name
+        Dim lsUitslNode As String = "N0"
+        If treeOverzicht.SelectedNode IsNot Nothing Then lsUitslNode = treeOverzicht.SelectedNode.Name
         Dim liUitslBepZBEIndex As Integer
         ' "N0" is the parent of all entry nodes. Selecting it means no entry, so the form is
         ' cleared and disabled.
@@ -271,13 +273,13 @@ Public Class UitsluitingBeperkingAlgemeen
             ElseIf optVelsaviaVerdacht.Checked Then
                 gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += "3|"
             End If
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtBetreft.Text & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtBetreft.Text.Replace("|", "") & "|"
             ' Line breaks are stored as "##" because each record is a single line.
             ' LoadUitslBepItem turns "##" back into vbNewLine.
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtReden.Text.Replace(vbNewLine, "##") & "|"
-            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtOmschrijvingVoorkomen.Text & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtReden.Text.Replace("|", "").Replace(vbNewLine, "##") & "|"
+            gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += txtOmschrijvingVoorkomen.Text.Replace("|", "") & "|"
             lsNaderOnderzoek = ""
-            lsNaderOnderzoek = cmbNaderOnderzoek.Text
+            lsNaderOnderzoek = cmbNaderOnderzoek.Text.Replace("|", "")
             gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += lsNaderOnderzoek & "|"
             gsUitslBepZBE(liUitsluitingBeperkingZBEIndex) += lblEnriaID.Text & "|"
 

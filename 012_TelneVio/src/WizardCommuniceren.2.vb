@@ -113,7 +113,11 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                     End Try
                 Next
             End If
-            System.IO.Directory.Delete(gsDirReceived & "ProgramUpd\")
+            Try
+                System.IO.Directory.Delete(gsDirReceived & "ProgramUpd\", True)
+            Catch ex As Exception
+
+            End Try
         End If
 
         If System.IO.File.Exists(gsDirReceived & gsExecutableName) = True Then
@@ -220,7 +224,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs10Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs10Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -241,7 +245,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs18Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs18Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -262,7 +266,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs19Records(x), 3)
                                     End If
                                     CopySubFotoBestanden(GetField(gs19Records(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
 
@@ -283,7 +287,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsDeskresearchRecords(x), 5)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsDeskresearchRecords(x), 5), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -303,7 +307,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsNotitiesAfspraken(x), 4)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsNotitiesAfspraken(x), 4), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -323,7 +327,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                         ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                         lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                        lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsTekeningenProject(x), 3)
                                     End If
                                     ZetGdtJhtBestandenOver(GetField(gsTekeningenProject(x), 3), lsJustCheckSendDirectory, liNrFilesWijzig, lsFilesList, lsFilesListSend)
                                     If liTotaal > liDrempel Then
@@ -378,7 +382,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs10Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -403,7 +407,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs18Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -427,7 +431,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gs19Records(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -453,7 +457,7 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
                                             ReDim Preserve lsFilesListSend(liNrFilesWijzig)
 
                                             lsFilesList(liNrFilesWijzig) = lsNieuwBestand
-                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & lsNieuwBestand.Substring(lsNieuwBestand.LastIndexOf("\") + 1)
+                                            lsFilesListSend(liNrFilesWijzig) = ProperPath(gsDirSend) & GetField(gsTekeningenProject(x), 3)
                                         End If
                                         System.Threading.Thread.Sleep(500)
                                         System.Windows.Forms.Application.DoEvents()
@@ -548,6 +552,7 @@ AanmeldenNopg:
             dTime = Now
             liNrInfomoment = liNrInfomoment + 1
             If liNrInfomoment > 1 Then
+                If client IsNot Nothing Then client.Close()
                 If gbMakeDataDump = True Then ToDump("Gebruik IP6")
                 client = New System.Net.Sockets.TcpClient(System.Net.Sockets.AddressFamily.InterNetworkV6)
                 gsGebruikIPV6 = "1"
@@ -1539,7 +1544,10 @@ ExitCorrect:
                     Dim fiProgramFiles() As System.IO.FileInfo = fiInfo.GetFiles("*.*")
                     If fiProgramFiles.Length > 0 Then
                         For Each ofileinfo In fiProgramFiles
-                            System.IO.File.Delete(gsDirReceived & "ProgramUpd\" & ofileinfo.Name)
+                            Try
+                                System.IO.File.Delete(gsDirReceived & "ProgramUpd\" & ofileinfo.Name)
+                            Catch ex As Exception
+                            End Try
                         Next
                     End If
                 End If

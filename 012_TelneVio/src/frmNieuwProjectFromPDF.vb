@@ -171,12 +171,14 @@ Public Class frmNieuwProjectFromPDF
                 End If
 
                 If .chkToepassenEigenaar.Checked Then
+                    On Error Resume Next
                     txtEigenaar.Text = row.Cells("Bedrijf").Value
                     txtEigAdres.Text = row.Cells("correspondentie_adres").Value
                     txtEigPlaats.Text = row.Cells("Plaats").Value
                     txtEigPostcode.Text = row.Cells("Postcode").Value
                     txtEigTelefoon.Text = row.Cells("Telefoon_Bedrijf").Value
                     txtEigEmail.Text = row.Cells("Email_bedrijf").Value
+                    On Error GoTo 0
                 End If
 
             End If
@@ -208,6 +210,7 @@ Public Class frmNieuwProjectFromPDF
             loDt = GetOpdrachtGeverFromKis(KisIDOpdrachtGever)
 
             If loDt.Rows.Count > 0 Then
+                On Error Resume Next
                 txtOpdrachtgever.Text = loDt.Rows(0)("Bedrijf")
                 txtOpdrAdres.Text = loDt.Rows(0)("Correspondentie_adres")
                 txtOpdrPostcode.Text = loDt.Rows(0)("Postcode")
@@ -220,6 +223,7 @@ Public Class frmNieuwProjectFromPDF
                 txtOpdrContactpersoon.Text = (loDt.Rows(0)("Voorvoegsel").trim + " " + loDt.Rows(0)("Achternaam")).trim()
                 txtOpdrContactpersoonGeslacht.Text = loDt.Rows(0)("Geslacht")
                 txtOpdrContactpersoonInitialen.Text = loDt.Rows(0)("Initialen")
+                On Error GoTo 0
             Else
                 ' When no register record is found, the opdrachtgever fields keep their current
                 ' values. When called from FillFormfromDGV, those values are the empty ones left
@@ -243,12 +247,14 @@ Public Class frmNieuwProjectFromPDF
             loDt = GetOpdrachtGeverFromKis(KisIDEigenaar)
 
             If loDt.Rows.Count > 0 Then
+                On Error Resume Next
                 txtEigenaar.Text = loDt.Rows(0)("Bedrijf")
                 txtEigAdres.Text = loDt.Rows(0)("Correspondentie_adres")
                 txtEigPostcode.Text = loDt.Rows(0)("Postcode")
                 txtEigPlaats.Text = loDt.Rows(0)("Plaats")
                 txtEigTelefoon.Text = loDt.Rows(0)("Telefoon_Bedrijf")
                 txtEigEmail.Text = loDt.Rows(0)("Email_Bedrijf")
+                On Error GoTo 0
             Else
                 Opstarten.ToDump("LoadFromOrder: Geen record gevonden in KIS voor ID [" + KisIDEigenaar.ToString + "]")
             End If
@@ -260,6 +266,7 @@ Public Class frmNieuwProjectFromPDF
         ClearForm()
         btnCreateAndGoto.Enabled = True
         btnCreate.Enabled = True
+        btnReject.Enabled = True
 
         'Er is niets in het grid dus ook geen selectie
         ' While the grid changes its selection, SelectionChanged comes with none selected for a moment.
@@ -283,6 +290,9 @@ Public Class frmNieuwProjectFromPDF
         Else
             If liStatus <> liSessieID Then
                 MsgBox("Deze opdracht is op dit moment door iemand anders in behandeling genomen.")
+                btnCreateAndGoto.Enabled = False
+                btnCreate.Enabled = False
+                btnReject.Enabled = False
                 ' Returns with the form already cleared, so nothing from the locked order is
                 ' shown.
                 Exit Sub

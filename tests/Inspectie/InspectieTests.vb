@@ -169,6 +169,33 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' At the first start (no DeskresearchItemsType.ini yet) the dialog offers each type once,
+        ''' and a source saved with one keeps its code, not "code|name", in its 11-record.
+        ''' </summary>
+        <Fact>
+        Public Sub DeskResearchTypeOfTheFirstStartIsStoredAsItsCode()
+            Dim lsAsb As String = MaakProject("DESK2")
+            Dim lsTypen() As String = Nothing
+            Bewerk(lsAsb, Sub(f)
+                              Kies(f, "N2T2AS1")
+                              WhenShown(Of Deskresearchbronnen)(Sub(d)
+                                                                    lsTypen = d.cmbType.Items.Cast(Of String).ToArray
+                                                                    d.btnAdd.PerformClick()
+                                                                    d.txtTitel.Text = "Bestek 1972"
+                                                                    d.cmbType.Text = "Bestekken"
+                                                                    d.btnOpslaan.PerformClick()
+                                                                    d.Close()
+                                                                End Sub)
+                              f.btnDeskresearchbronEdit.PerformClick()
+                              f.OpslaanEnDoorgaanToolStripMenuItem.PerformClick()
+                          End Sub)
+            Assert.Equal(lsTypen.Distinct, lsTypen)
+            Dim ls11 As String = File.ReadAllLines(lsAsb).Single(Function(r) r.StartsWith("11|"))
+            Assert.Equal({"Bestekken", "13"}, {GetField(ls11, 4), GetField(ls11, 8)})
+            Assert.True(IsDate(GetField(ls11, 9)))
+        End Sub
+
+        ''' <summary>
         ''' Sub-forms open one after another, each closed with its own close button: the notes of a
         ''' project that has none yet, then the earlier investigations.
         ''' </summary>
@@ -191,6 +218,35 @@ Namespace TelneVioTests
                                             Assert.Equal({"NOTITIES", "EerderUitgevoerdOnderzoek"}, loGeopend)
                                             Assert.True(f.Enabled)
                                         End Sub)
+        End Sub
+
+        ''' <summary>
+        ''' A required-field colour held as a 24-bit number (the form of the white 16777215 that the
+        ''' code knows), here red: the results of an earlier investigation open with it, opaque.
+        ''' </summary>
+        <Fact>
+        Public Sub EarlierInvestigationResultsOpenWithARequiredColourOf24Bits()
+            gsRALVORIAAlgemeen.lsBackcolorVerplichtInventarisatie = "16711680"
+            Dim liKleur As Integer = 0
+            Bewerk(MaakProject("KLEUR1"), Sub(f)
+                                              WhenShown(Of EerderUitgevoerdOnderzoek)(Sub(d)
+                                                                                          Try
+                                                                                              WhenShown(Of EerderUitgevoerdOnderzoekResultaten)(Sub(r)
+                                                                                                                                                    liKleur = r.cmbDescription.BackColor.ToArgb
+                                                                                                                                                    r.tstrpClose.PerformClick()
+                                                                                                                                                End Sub)
+                                                                                              d.treeOverzicht.SelectedNode = d.treeOverzicht.Nodes(0)
+                                                                                              d.btnAdd.PerformClick()
+                                                                                              d.btnResultsInventory.PerformClick()
+                                                                                          Finally
+                                                                                              d.btnCancel.PerformClick()
+                                                                                              d.tstrpClose.PerformClick()
+                                                                                          End Try
+                                                                                      End Sub)
+                                              Kies(f, "N2T2AS4")
+                                              f.btnEerderUitgevoerdOnderzoek.PerformClick()
+                                          End Sub)
+            Assert.Equal(&HFFFF0000, liKleur)
         End Sub
 
         <Fact>
@@ -405,6 +461,42 @@ Namespace TelneVioTests
                                                  Next
                                              Next
                                          End Sub)
+        End Sub
+
+        ''' <summary>
+        ''' The exclusions of the project and of a room, none yet: a new one cancelled, one saved,
+        ''' then a new one cancelled and the saved one edited with a pasted "|". Each list keeps the
+        ''' one exclusion, edited, its fields in place.
+        ''' </summary>
+        <Fact>
+        Public Sub ExclusionEditedAfterACancelledNewOneStaysOne()
+            Dim Invoer = Sub(d As Form, loAdd As Button, loCancel As Button, loOpslaan As Button, loType As RadioButton, loBetreft As Control)
+                             Try
+                                 For Each lsBetreft As String In {"Kruipruimte", "Kruipruimte | kelder"}
+                                     loAdd.PerformClick()
+                                     loCancel.PerformClick()
+                                     If lsBetreft = "Kruipruimte" Then loAdd.PerformClick()
+                                     loType.Checked = True
+                                     loBetreft.Text = lsBetreft
+                                     loOpslaan.PerformClick()
+                                 Next
+                             Finally
+                                 d.Close()
+                                 If d.Visible Then d.Dispose()
+                             End Try
+                         End Sub
+            Bewerk(MaakProject("UITSL1"), Sub(f)
+                                              WhenShown(Of UitsluitingBeperkingZBE)(Sub(d) Invoer(d, d.btnAdd, d.btnCancel, d.btnOpslaan, d.optUitsluiting, d.txtBetreft))
+                                              Kies(f, "N2R1")
+                                              f.TabRuimteBronnen.SelectedTab = f.TabPageRuimteUitslBep
+                                              Application.DoEvents()
+                                              f.btnUitslBepZBEEdit.PerformClick()
+                                              Assert.Equal({"Kruipruimte  kelder"}, f.lstUitslBepZBE.Items.Cast(Of String))
+                                              WhenShown(Of UitsluitingBeperkingAlgemeen)(Sub(d) Invoer(d, d.btnAdd, d.btnCancel, d.btnOpslaan, d.optUitsluiting, d.txtBetreft))
+                                              Kies(f, "N2T5")
+                                              f.btnBeperkingenSepEdit.PerformClick()
+                                              Assert.Equal({"Kruipruimte  kelder"}, f.lstBeperkingenSep.Items.Cast(Of String))
+                                          End Sub)
         End Sub
 
         ''' <summary>

@@ -90,6 +90,34 @@ Namespace TelneVioTests
             Assert.Empty(Directory.GetFileSystemEntries(mvTablet.InspectorFolder("JDV")))
         End Sub
 
+        ''' <summary>
+        ''' A package and the CONFIG.ZIP in it, each zipped with its folder as an entry of its own
+        ''' (here before the files), are still unpacked and applied.
+        ''' </summary>
+        <Fact>
+        Public Sub PackageAndConfigurationZippedWithTheirFolderAreApplied()
+            Dim lsLijst As String = File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT")
+            Dim loConfig As New MemoryStream()
+            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(loConfig)
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/HOOFDGR.DAT"))
+                Dim lbLijst() As Byte = File.ReadAllBytes(gsDirConfigCentraal & "HOOFDGR.DAT")
+                loZip.Write(lbLijst, 0, lbLijst.Length)
+            End Using
+            Directory.CreateDirectory(mvTablet.InspectorFolder("JDV"))
+            Using loZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(mvTablet.InspectorFolder("JDV") & "/VelsaviaCE_1.zip"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Config/"))
+                loZip.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("CONFIG.ZIP"))
+                Dim lbData() As Byte = loConfig.ToArray()
+                loZip.Write(lbData, 0, lbData.Length)
+            End Using
+            File.WriteAllText(gsDirConfigCentraal & "HOOFDGR.DAT", "")
+
+            Communiceer("mnProjectCommuniceren")
+
+            Assert.Equal(lsLijst, File.ReadAllText(gsDirConfigCentraal & "HOOFDGR.DAT"))
+        End Sub
+
     End Class
 
 End Namespace
