@@ -493,6 +493,7 @@ Geen_TcpConfig:
         Try
             Dim oStreamWrite As New System.IO.FileStream(gsDirConfigCentraal & "TCPconfig.dat", System.IO.FileMode.Create)
             Dim oSW As New System.IO.StreamWriter(oStreamWrite, System.Text.Encoding.Default)
+            oSW.NewLine = vbCrLf
             oSW.WriteLine(CStr(giPPCPort))
             oSW.WriteLine(CStr(giFTPPortDefault))
             oSW.WriteLine(gsServerIP)

@@ -16,6 +16,7 @@ Namespace TelneVioTests
                                            loForm.txtEmailAlgSMTP.Text = "smtp.example.nl"
                                            loForm.txtEmailAlgSMTPPort.Text = "2525"
                                            loForm.BEDRIJFSNAAMTXT.Text = "Asbest Advies Ede"
+                                           loForm.txtInspecteur.Text = "Jan Dé Vries"
                                            loForm.btnOK.PerformClick()
                                        End Sub)
             Kies(Hoofdmenu(), "mnConfigConfiguratie")
@@ -25,14 +26,15 @@ Namespace TelneVioTests
             Assert.Equal("smtp.example.nl", loIni.GetAppSetting("Email", "Algemeen_SMTP", ""))
             Assert.Equal("2525", loIni.GetAppSetting("Email", "Algemeen_SMTPPoort", ""))
 
+            ReadTCPConfig() ' as the next start does
             Dim lsGelezen() As String = Nothing
             WhenShown(Of Configuratie)(Sub(loForm)
-                                           lsGelezen = {loForm.txtEmailAlgSMTP.Text, loForm.txtEmailAlgSMTPPort.Text, loForm.BEDRIJFSNAAMTXT.Text}
+                                           lsGelezen = {loForm.txtEmailAlgSMTP.Text, loForm.txtEmailAlgSMTPPort.Text, loForm.BEDRIJFSNAAMTXT.Text, loForm.txtInspecteur.Text}
                                            Antwoorden.Enqueue(DialogResult.Yes)
                                            loForm.Close()
                                        End Sub)
             Kies(frmHoofdmenu, "mnConfigConfiguratie")
-            Assert.Equal({"smtp.example.nl", "2525", "Asbest Advies Ede"}, lsGelezen)
+            Assert.Equal({"smtp.example.nl", "2525", "Asbest Advies Ede", "Jan Dé Vries"}, lsGelezen)
         End Sub
 
         ''' <summary>
