@@ -9,9 +9,5 @@ Friend Module StringTable
         Return Number.ToString
     End Function
 
-    Public Function pGgLvQpDTT(ByVal Number As Integer) As String
-        Return Number.ToString
-    End Function
-
 End Module
 End Namespace

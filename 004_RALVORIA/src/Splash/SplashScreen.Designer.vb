@@ -39,44 +39,44 @@ Partial NotInheritable Class SplashScreen
         'ProgramVersionLabel
         '
         Me.ProgramVersionLabel.BackColor = System.Drawing.Color.Transparent
-        Me.ProgramVersionLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.pGgLvQpDTT(43140), 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProgramVersionLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.GetString(43140), 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ProgramVersionLabel.ForeColor = System.Drawing.Color.Transparent
         Me.ProgramVersionLabel.Location = New System.Drawing.Point(22, 122)
-        Me.ProgramVersionLabel.Name = ConfigStrings.StringTable.pGgLvQpDTT(43158)
+        Me.ProgramVersionLabel.Name = ConfigStrings.StringTable.GetString(43158)
         Me.ProgramVersionLabel.Size = New System.Drawing.Size(100, 23)
         Me.ProgramVersionLabel.TabIndex = 19
-        Me.ProgramVersionLabel.Text = ConfigStrings.StringTable.pGgLvQpDTT(43196)
+        Me.ProgramVersionLabel.Text = ConfigStrings.StringTable.GetString(43196)
         Me.ProgramVersionLabel.Visible = False
         '
         'ProductNameLabel
         '
         Me.ProductNameLabel.BackColor = System.Drawing.Color.Transparent
-        Me.ProductNameLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.pGgLvQpDTT(43214), 33.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProductNameLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.GetString(43214), 33.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ProductNameLabel.ForeColor = System.Drawing.Color.White
         Me.ProductNameLabel.Location = New System.Drawing.Point(16, 45)
-        Me.ProductNameLabel.Name = ConfigStrings.StringTable.pGgLvQpDTT(43232)
+        Me.ProductNameLabel.Name = ConfigStrings.StringTable.GetString(43232)
         Me.ProductNameLabel.Size = New System.Drawing.Size(648, 74)
         Me.ProductNameLabel.TabIndex = 20
-        Me.ProductNameLabel.Text = ConfigStrings.StringTable.pGgLvQpDTT(43264)
+        Me.ProductNameLabel.Text = ConfigStrings.StringTable.GetString(43264)
         Me.ProductNameLabel.Visible = False
         '
         'ProductDescriptionLabel
         '
         Me.ProductDescriptionLabel.BackColor = System.Drawing.Color.Transparent
-        Me.ProductDescriptionLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.pGgLvQpDTT(43310), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProductDescriptionLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.GetString(43310), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ProductDescriptionLabel.ForeColor = System.Drawing.Color.White
         Me.ProductDescriptionLabel.Location = New System.Drawing.Point(22, 97)
-        Me.ProductDescriptionLabel.Name = ConfigStrings.StringTable.pGgLvQpDTT(43328)
+        Me.ProductDescriptionLabel.Name = ConfigStrings.StringTable.GetString(43328)
         Me.ProductDescriptionLabel.Size = New System.Drawing.Size(619, 43)
         Me.ProductDescriptionLabel.TabIndex = 22
-        Me.ProductDescriptionLabel.Text = ConfigStrings.StringTable.pGgLvQpDTT(43374)
+        Me.ProductDescriptionLabel.Text = ConfigStrings.StringTable.GetString(43374)
         Me.ProductDescriptionLabel.Visible = False
         '
         'TopIconPicture
         '
         Me.TopIconPicture.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.TopIconPicture.Location = New System.Drawing.Point(170, 14)
-        Me.TopIconPicture.Name = ConfigStrings.StringTable.pGgLvQpDTT(43496)
+        Me.TopIconPicture.Name = ConfigStrings.StringTable.GetString(43496)
         Me.TopIconPicture.Size = New System.Drawing.Size(80, 80)
         Me.TopIconPicture.TabIndex = 23
         Me.TopIconPicture.TabStop = False
@@ -85,7 +85,7 @@ Partial NotInheritable Class SplashScreen
         '
         Me.LogTextBox.Location = New System.Drawing.Point(10, 9)
         Me.LogTextBox.Multiline = True
-        Me.LogTextBox.Name = ConfigStrings.StringTable.pGgLvQpDTT(43520)
+        Me.LogTextBox.Name = ConfigStrings.StringTable.GetString(43520)
         Me.LogTextBox.Size = New System.Drawing.Size(14, 202)
         Me.LogTextBox.TabIndex = 24
         Me.LogTextBox.Visible = False
@@ -94,7 +94,7 @@ Partial NotInheritable Class SplashScreen
         '
         Me.BottomLeftPicture.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.BottomLeftPicture.Location = New System.Drawing.Point(220, 139)
-        Me.BottomLeftPicture.Name = ConfigStrings.StringTable.pGgLvQpDTT(43540)
+        Me.BottomLeftPicture.Name = ConfigStrings.StringTable.GetString(43540)
         Me.BottomLeftPicture.Size = New System.Drawing.Size(30, 31)
         Me.BottomLeftPicture.TabIndex = 25
         Me.BottomLeftPicture.TabStop = False
@@ -104,23 +104,23 @@ Partial NotInheritable Class SplashScreen
         Me.ProgressLabel.BackColor = System.Drawing.Color.Transparent
         Me.ProgressLabel.ForeColor = System.Drawing.Color.White
         Me.ProgressLabel.Location = New System.Drawing.Point(7, 221)
-        Me.ProgressLabel.Name = ConfigStrings.StringTable.pGgLvQpDTT(43570)
+        Me.ProgressLabel.Name = ConfigStrings.StringTable.GetString(43570)
         Me.ProgressLabel.Size = New System.Drawing.Size(243, 28)
         Me.ProgressLabel.TabIndex = 18
-        Me.ProgressLabel.Text = ConfigStrings.StringTable.pGgLvQpDTT(43604)
+        Me.ProgressLabel.Text = ConfigStrings.StringTable.GetString(43604)
         Me.ProgressLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.ProgressLabel.Visible = False
         '
         'ProductGroupLabel
         '
         Me.ProductGroupLabel.BackColor = System.Drawing.Color.Transparent
-        Me.ProductGroupLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.pGgLvQpDTT(43740), 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProductGroupLabel.Font = New System.Drawing.Font(ConfigStrings.StringTable.GetString(43740), 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ProductGroupLabel.ForeColor = System.Drawing.Color.White
         Me.ProductGroupLabel.Location = New System.Drawing.Point(30, 14)
-        Me.ProductGroupLabel.Name = ConfigStrings.StringTable.pGgLvQpDTT(43758)
+        Me.ProductGroupLabel.Name = ConfigStrings.StringTable.GetString(43758)
         Me.ProductGroupLabel.Size = New System.Drawing.Size(509, 43)
         Me.ProductGroupLabel.TabIndex = 21
-        Me.ProductGroupLabel.Text = ConfigStrings.StringTable.pGgLvQpDTT(43792)
+        Me.ProductGroupLabel.Text = ConfigStrings.StringTable.GetString(43792)
         Me.ProductGroupLabel.Visible = False
         '
         'SplashScreen
@@ -128,7 +128,7 @@ Partial NotInheritable Class SplashScreen
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.BackgroundImage = CType(resources.GetObject(ConfigStrings.StringTable.pGgLvQpDTT(43810)), System.Drawing.Image)
+        Me.BackgroundImage = CType(resources.GetObject(ConfigStrings.StringTable.GetString(43810)), System.Drawing.Image)
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.ClientSize = New System.Drawing.Size(256, 256)
         Me.ControlBox = False
@@ -144,7 +144,7 @@ Partial NotInheritable Class SplashScreen
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = ConfigStrings.StringTable.pGgLvQpDTT(43856)
+        Me.Name = ConfigStrings.StringTable.GetString(43856)
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.TransparencyKey = System.Drawing.Color.Lime

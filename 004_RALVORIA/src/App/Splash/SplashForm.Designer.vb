@@ -41,53 +41,53 @@ Partial Class SplashForm
         'lblProgramVersion
         '
         Me.lblProgramVersion.BackColor = System.Drawing.Color.Transparent
-        Me.lblProgramVersion.Font = New System.Drawing.Font(StringTable.pGgLvQpDTT(42528), 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProgramVersion.Font = New System.Drawing.Font(StringTable.GetString(42528), 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProgramVersion.ForeColor = System.Drawing.Color.Transparent
         Me.lblProgramVersion.Location = New System.Drawing.Point(68, 261)
-        Me.lblProgramVersion.Name = StringTable.pGgLvQpDTT(42546)
+        Me.lblProgramVersion.Name = StringTable.GetString(42546)
         Me.lblProgramVersion.Size = New System.Drawing.Size(100, 23)
         Me.lblProgramVersion.TabIndex = 19
-        Me.lblProgramVersion.Text = StringTable.pGgLvQpDTT(42584)
+        Me.lblProgramVersion.Text = StringTable.GetString(42584)
         '
         'lblProductname
         '
         Me.lblProductname.BackColor = System.Drawing.Color.Transparent
-        Me.lblProductname.Font = New System.Drawing.Font(StringTable.pGgLvQpDTT(42602), 33.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProductname.Font = New System.Drawing.Font(StringTable.GetString(42602), 33.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProductname.ForeColor = System.Drawing.Color.White
         Me.lblProductname.Location = New System.Drawing.Point(60, 175)
-        Me.lblProductname.Name = StringTable.pGgLvQpDTT(42620)
+        Me.lblProductname.Name = StringTable.GetString(42620)
         Me.lblProductname.Size = New System.Drawing.Size(648, 74)
         Me.lblProductname.TabIndex = 20
-        Me.lblProductname.Text = StringTable.pGgLvQpDTT(42652)
+        Me.lblProductname.Text = StringTable.GetString(42652)
         '
         'lblProductgroup
         '
         Me.lblProductgroup.BackColor = System.Drawing.Color.Transparent
-        Me.lblProductgroup.Font = New System.Drawing.Font(StringTable.pGgLvQpDTT(42698), 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProductgroup.Font = New System.Drawing.Font(StringTable.GetString(42698), 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProductgroup.ForeColor = System.Drawing.Color.White
         Me.lblProductgroup.Location = New System.Drawing.Point(62, 141)
-        Me.lblProductgroup.Name = StringTable.pGgLvQpDTT(42716)
+        Me.lblProductgroup.Name = StringTable.GetString(42716)
         Me.lblProductgroup.Size = New System.Drawing.Size(509, 43)
         Me.lblProductgroup.TabIndex = 21
-        Me.lblProductgroup.Text = StringTable.pGgLvQpDTT(42750)
+        Me.lblProductgroup.Text = StringTable.GetString(42750)
         '
         'lblProductDescription
         '
         Me.lblProductDescription.BackColor = System.Drawing.Color.Transparent
-        Me.lblProductDescription.Font = New System.Drawing.Font(StringTable.pGgLvQpDTT(42768), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProductDescription.Font = New System.Drawing.Font(StringTable.GetString(42768), 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProductDescription.ForeColor = System.Drawing.Color.White
         Me.lblProductDescription.Location = New System.Drawing.Point(67, 238)
-        Me.lblProductDescription.Name = StringTable.pGgLvQpDTT(42786)
+        Me.lblProductDescription.Name = StringTable.GetString(42786)
         Me.lblProductDescription.Size = New System.Drawing.Size(619, 43)
         Me.lblProductDescription.TabIndex = 22
-        Me.lblProductDescription.Text = StringTable.pGgLvQpDTT(42832)
+        Me.lblProductDescription.Text = StringTable.GetString(42832)
         '
         'picIconTop
         '
         Me.picIconTop.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.picIconTop.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.picIconTop.Location = New System.Drawing.Point(511, 12)
-        Me.picIconTop.Name = StringTable.pGgLvQpDTT(42954)
+        Me.picIconTop.Name = StringTable.GetString(42954)
         Me.picIconTop.Size = New System.Drawing.Size(86, 86)
         Me.picIconTop.TabIndex = 23
         Me.picIconTop.TabStop = False
@@ -96,7 +96,7 @@ Partial Class SplashForm
         '
         Me.TextBox1.Location = New System.Drawing.Point(56, 87)
         Me.TextBox1.Multiline = True
-        Me.TextBox1.Name = StringTable.pGgLvQpDTT(42978)
+        Me.TextBox1.Name = StringTable.GetString(42978)
         Me.TextBox1.Size = New System.Drawing.Size(14, 202)
         Me.TextBox1.TabIndex = 24
         Me.TextBox1.Visible = False
@@ -105,7 +105,7 @@ Partial Class SplashForm
         '
         Me.picBottomLeft.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.picBottomLeft.Location = New System.Drawing.Point(23, 429)
-        Me.picBottomLeft.Name = StringTable.pGgLvQpDTT(42998)
+        Me.picBottomLeft.Name = StringTable.GetString(42998)
         Me.picBottomLeft.Size = New System.Drawing.Size(30, 31)
         Me.picBottomLeft.TabIndex = 25
         Me.picBottomLeft.TabStop = False
@@ -115,10 +115,10 @@ Partial Class SplashForm
         Me.ListBoxProgress.BackColor = System.Drawing.Color.Transparent
         Me.ListBoxProgress.ForeColor = System.Drawing.Color.Black
         Me.ListBoxProgress.Location = New System.Drawing.Point(210, 406)
-        Me.ListBoxProgress.Name = StringTable.pGgLvQpDTT(43028)
+        Me.ListBoxProgress.Name = StringTable.GetString(43028)
         Me.ListBoxProgress.Size = New System.Drawing.Size(274, 43)
         Me.ListBoxProgress.TabIndex = 18
-        Me.ListBoxProgress.Text = StringTable.pGgLvQpDTT(43062)
+        Me.ListBoxProgress.Text = StringTable.GetString(43062)
         Me.ListBoxProgress.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.ListBoxProgress.Visible = False
         '
@@ -127,7 +127,7 @@ Partial Class SplashForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.BackgroundImage = CType(resources.GetObject(StringTable.pGgLvQpDTT(43078)), System.Drawing.Image)
+        Me.BackgroundImage = CType(resources.GetObject(StringTable.GetString(43078)), System.Drawing.Image)
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ClientSize = New System.Drawing.Size(609, 478)
         Me.ControlBox = False
@@ -143,7 +143,7 @@ Partial Class SplashForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = StringTable.pGgLvQpDTT(43124)
+        Me.Name = StringTable.GetString(43124)
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.TransparencyKey = System.Drawing.Color.DarkSlateGray
