@@ -16,7 +16,7 @@ Namespace RALVORIA.Applications
             Dim tr As FileStream
             Dim xmldata As DataSet
             Dim r, r2 As DataRow
-            Dim tDataTable, tDataTable2, tDataTable3, tDataTable4, tDataTable5, tDataTable6, tDataTable_NewExtraDataInterfaceSettings As DataTable
+            Dim tDataTable, tDataTable_ValuesComboLanguage, tDataTable3, tDataTable4, tDataTable_UsersProductionOrder, tDataTable_UsersDatabasesCheckboxes, tDataTable_NewExtraDataInterfaceSettings As DataTable
             Dim tString As String
             Dim Reader As XmlTextReader
             Dim tKLIniFile As RALVORIA.General.iniFile
@@ -180,9 +180,9 @@ Namespace RALVORIA.Applications
                     Next
                 End If
             End If
-            tDataTable2 = Nothing
+            tDataTable_ValuesComboLanguage = Nothing
             Try
-                tDataTable2 = xmldata.Tables("ValuesComboLanguage")
+                tDataTable_ValuesComboLanguage = xmldata.Tables("ValuesComboLanguage")
             Catch ex As Exception
             End Try
             tDataTable_NewExtraDataInterfaceSettings = Nothing
@@ -440,14 +440,14 @@ Namespace RALVORIA.Applications
                                                 Dim tID As String = Activation.AppState.DataFieldReader.GetDataField("IDSelection", tLayoutRow)
                                                 iw = -1
                                                 ReDim DataConnections(N2).ColumnLayout(iz).Selections(iw)
-                                                If Not IsNothing(tDataTable2) AndAlso Not IsNothing(tDataTable2.Rows) AndAlso tDataTable2.Rows.Count > 0 Then
-                                                    For iy = 0 To tDataTable2.Rows.Count - 1
-                                                        Dim tID2 As String = Activation.AppState.DataFieldReader.GetDataField("IDSelection", tDataTable2.Rows(iy))
+                                                If Not IsNothing(tDataTable_ValuesComboLanguage) AndAlso Not IsNothing(tDataTable_ValuesComboLanguage.Rows) AndAlso tDataTable_ValuesComboLanguage.Rows.Count > 0 Then
+                                                    For iy = 0 To tDataTable_ValuesComboLanguage.Rows.Count - 1
+                                                        Dim tID2 As String = Activation.AppState.DataFieldReader.GetDataField("IDSelection", tDataTable_ValuesComboLanguage.Rows(iy))
                                                         If tID = tID2 Then
                                                             iw += 1
                                                             ReDim Preserve DataConnections(N2).ColumnLayout(iz).Selections(iw)
-                                                            DataConnections(N2).ColumnLayout(iz).Selections(iw).Name = Activation.AppState.DataFieldReader.GetDataField("Name", tDataTable2.Rows(iy))
-                                                            DataConnections(N2).ColumnLayout(iz).Selections(iw).StatusOverview = Activation.AppState.DataFieldReader.GetDataField("StatusOverview", tDataTable2.Rows(iy))
+                                                            DataConnections(N2).ColumnLayout(iz).Selections(iw).Name = Activation.AppState.DataFieldReader.GetDataField("Name", tDataTable_ValuesComboLanguage.Rows(iy))
+                                                            DataConnections(N2).ColumnLayout(iz).Selections(iw).StatusOverview = Activation.AppState.DataFieldReader.GetDataField("StatusOverview", tDataTable_ValuesComboLanguage.Rows(iy))
 
                                                             ' The SetWhen... and ResultsInPartFinished fields
                                                             ' always start empty and are not read from the XML
@@ -559,7 +559,7 @@ Namespace RALVORIA.Applications
                                     ReDim DataConnections(ir).DatabaseConnectionExtraData.ExtraDataInterfaceSettings(iz)
                                     If tString2 <> "" AndAlso Not IsNothing(tDatabaseConnectionExtraData_ColumnLayout) AndAlso tDatabaseConnectionExtraData_ColumnLayout.Rows.Count > 0 Then
                                         For iir = 0 To 12
-                                            SetLayoutSettingsExtraData(iir, tDatabaseConnectionExtraData_ColumnLayout, tDataTable, tDataTable2, _
+                                            SetLayoutSettingsExtraData(iir, tDatabaseConnectionExtraData_ColumnLayout, tDataTable, tDataTable_ValuesComboLanguage, _
                                                        tString2, iz, DataConnections(ir), tDataTable_NewExtraDataInterfaceSettings, Paths)
                                         Next
                                     End If
@@ -580,9 +580,9 @@ Namespace RALVORIA.Applications
                 tDataTable4 = xmldata.Tables("Users")
             Catch ex As Exception
             End Try
-            tDataTable5 = Nothing
+            tDataTable_UsersProductionOrder = Nothing
             Try
-                tDataTable5 = xmldata.Tables("UsersProductionOrder")
+                tDataTable_UsersProductionOrder = xmldata.Tables("UsersProductionOrder")
             Catch ex As Exception
 
             End Try
@@ -663,8 +663,8 @@ Namespace RALVORIA.Applications
                         ' Connections are looked up only when the user has an IDDatabaseConnection
                         ' value, at least one connection was accepted, and UsersProductionOrder
                         ' exists.
-                        If tIDDatabaseConnection <> "" AndAlso N2 > -1 AndAlso Not IsNothing(tDataTable5) AndAlso tDataTable5.Rows.Count > 0 Then
-                            For Each r2 In tDataTable5.Rows
+                        If tIDDatabaseConnection <> "" AndAlso N2 > -1 AndAlso Not IsNothing(tDataTable_UsersProductionOrder) AndAlso tDataTable_UsersProductionOrder.Rows.Count > 0 Then
+                            For Each r2 In tDataTable_UsersProductionOrder.Rows
                                 Try
                                     tString = Activation.AppState.DataFieldReader.GetDataField("UserLogin", r2)
                                     ' The table's UserLogin and the user's login are both trimmed
@@ -706,9 +706,9 @@ Namespace RALVORIA.Applications
             End If
 
 
-            tDataTable6 = Nothing
+            tDataTable_UsersDatabasesCheckboxes = Nothing
             Try
-                tDataTable6 = xmldata.Tables("UsersDatabasesCheckboxes")
+                tDataTable_UsersDatabasesCheckboxes = xmldata.Tables("UsersDatabasesCheckboxes")
             Catch ex As Exception
 
             End Try
@@ -750,8 +750,8 @@ Namespace RALVORIA.Applications
                         .DefaultFilter5 = ""
                         .DefaultFilter5Description = ""
 
-                        If Not IsNothing(tDataTable6) AndAlso tDataTable6.Rows.Count > 0 Then
-                            For Each r2 In tDataTable6.Rows
+                        If Not IsNothing(tDataTable_UsersDatabasesCheckboxes) AndAlso tDataTable_UsersDatabasesCheckboxes.Rows.Count > 0 Then
+                            For Each r2 In tDataTable_UsersDatabasesCheckboxes.Rows
                                 Try
                                     tString = Activation.AppState.DataFieldReader.GetDataField("IDProgressControlSettings", r2)
                                 Catch ex As Exception
