@@ -79,8 +79,7 @@ Namespace RALVORIA.Applications
                 ' window responsive. ORAFout keeps the last open error so the timeout message and
                 ' log can show it.
                 Do While openOK = False
-                    Dim NuTijd As DateTime = DateTime.Now
-                    Dim Verschil As TimeSpan = NuTijd.Subtract(startTijd)
+                    Dim Verschil As TimeSpan = DateTime.Now.Subtract(startTijd)
                     ' This uses the Seconds component of the elapsed time, not TotalSeconds.
                     If Verschil.Seconds > 10 Then
                         If Modus = "ShowOnErr" Then
@@ -263,8 +262,7 @@ Afsluiten:
             ' This gives up after more than 5 seconds without any signal. Callers must check the
             ' connection State to know whether it opened.
             Do While llOpened = False
-                Dim NuTijd As DateTime = DateTime.Now
-                Dim Verschil As TimeSpan = NuTijd.Subtract(startTijd)
+                Dim Verschil As TimeSpan = DateTime.Now.Subtract(startTijd)
                 If llAfgebroken = False And Verschil.Seconds > 5 Then
                     ' connectie niet gelukt omdat de DB bezet is
                     llAfgebroken = True

@@ -116,8 +116,7 @@ Partial Public Class RALVORIA_Applications_Functions
                         pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
                         ' Scales the picture to the box size. For example, an 800x600 image in a
                         ' 64x64 box becomes a 64x64 copy.
-                        Dim resized As Bitmap = New Bitmap(CType(Image, Image), pictureBox1.Width, pictureBox1.Height)
-                        pictureBox1.Image = resized
+                        pictureBox1.Image = New Bitmap(Image, pictureBox1.Width, pictureBox1.Height)
                         pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
                         pictureBox1.Visible = True
                         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageSucess")
@@ -141,7 +140,7 @@ Partial Public Class RALVORIA_Applications_Functions
                         End If
                         Dim pb As PictureBox = .GetBadgePictureBox()
                         ' Copies the file image at its own size, and the box is resized to match.
-                        Dim resized As Bitmap = New Bitmap(CType(bimgTmp, Image), bimgTmp.Width, bimgTmp.Height)
+                        Dim resized As Bitmap = New Bitmap(bimgTmp, bimgTmp.Width, bimgTmp.Height)
                         pb.Width = bimgTmp.Width
                         pb.Height = bimgTmp.Height
                         bimgTmp.Dispose()
