@@ -109,16 +109,16 @@ Partial Public Class RALVORIA_Applications_Functions
                     .GetProgramVersionLabel().Text = ProgramVersion
                     .GetProgramVersionLabel().Visible = True
                 End If
-                Dim pictureBox1 As PictureBox = .GetTopIconPictureBox()
-                pictureBox1.Visible = False
+                Dim picTopIcon As PictureBox = .GetTopIconPictureBox()
+                picTopIcon.Visible = False
                 Try
                     If Not IsNothing(Image) Then
-                        pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
+                        picTopIcon.BackgroundImageLayout = ImageLayout.Stretch
                         ' Scales the picture to the box size. For example, an 800x600 image in a
                         ' 64x64 box becomes a 64x64 copy.
-                        pictureBox1.Image = New Bitmap(Image, pictureBox1.Width, pictureBox1.Height)
-                        pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
-                        pictureBox1.Visible = True
+                        picTopIcon.Image = New Bitmap(Image, picTopIcon.Width, picTopIcon.Height)
+                        picTopIcon.BackgroundImageLayout = ImageLayout.Stretch
+                        picTopIcon.Visible = True
                         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageSucess")
                     Else
                         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageNotSet")
@@ -126,7 +126,7 @@ Partial Public Class RALVORIA_Applications_Functions
                 Catch ex As Exception
                     If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageProblem " & ex.Message)
                 End Try
-                pictureBox1 = Nothing
+                picTopIcon = Nothing
                 .GetBadgePictureBox().Visible = False
                 ' The badge is shown only when the folder holds one of the two files. The png file
                 ' is used when both exist.
