@@ -84,7 +84,7 @@ Public Class iniFile
     Public Function GetInteger(ByVal Section As String, ByVal Key As String, _
         ByVal [Default] As Integer) As Integer
 
-        Return CInt(GetPrivateProfileInt(Section, Key, [Default], m_FileName))
+        Return GetPrivateProfileInt(Section, Key, [Default], m_FileName)
     End Function
 
     Public Function GetBoolean(ByVal Section As String, ByVal Key As String, _
