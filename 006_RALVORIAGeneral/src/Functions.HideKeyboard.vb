@@ -11,9 +11,9 @@ Partial Public Class RALVORIA_General_Functions
         If IsActivated = False Then Exit Sub
         If ShowKeyboardDynamicly = StringResources.GetString(5274) And Not DoNotReact Then
             Try
-                lhWnd = New IntPtr(0)
+                lhWnd = IntPtr.Zero
                 lhWnd = AppConfig.FindWindow(StringResources.GetString(5280), Nothing)
-                AppConfig.PostMessage(lhWnd, CUInt(AppConfig.WM_SYSCOMMAND), New IntPtr(AppConfig.SC_CLOSE), New IntPtr(0))
+                AppConfig.PostMessage(lhWnd, CUInt(AppConfig.WM_SYSCOMMAND), New IntPtr(AppConfig.SC_CLOSE), IntPtr.Zero)
             Catch ex As Exception
             End Try
         End If
