@@ -90,7 +90,7 @@ Partial Public Class RALVORIA_Reporting_Functions
         Next
 
         ' The data file in the [SPEC] form that the module's loader ProcessModeSix reads (the form
-        ' ConfigFileReader.MSOWP0iVC writes), one value a line: line 46 holds the report type, lines
+        ' ConfigFileReader.WriteSpecFile writes), one value a line: line 46 holds the report type, lines
         ' 116 to 121 the project's header blocks, which the section BuildReport5 writes, line 101 the
         ' UniqueID of the project's investigation plan (0-record field 56), line 69 the numbers of
         ' its samples (14-records, field 4) and line 71 -1 (no sample text of the module's list).

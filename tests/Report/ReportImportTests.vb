@@ -8,7 +8,7 @@ Namespace Report
 
     ''' <summary>
     ''' RunImport picks the loader from the header on the data file's first line (the text after the
-    ''' marker TextValueN): the [SPEC] file that MSOWP0iVC writes is read again by ProcessModeSix.
+    ''' marker TextValueN): the [SPEC] file that WriteSpecFile writes is read again by ProcessModeSix.
     ''' </summary>
     Public Class ReportImportTests
         Implements IDisposable
@@ -30,7 +30,7 @@ Namespace Report
         End Sub
 
         <Fact>
-        Public Sub ASpecFileThatMSOWP0iVCRewroteIsReadBack()
+        Public Sub ASpecFileThatWriteSpecFileRewroteIsReadBack()
             ReportHelpers.GroupCount = 1
             ReportHelpers.ResizeStringArrays()
             ReportHelpers.ColumnCounts(1) = 1
@@ -40,7 +40,7 @@ Namespace Report
             StaticTables.TextValueBX = "Rapport"
             StaticTables.ShortSlotU = 0
             File.WriteAllText(msData, "")
-            ConfigFileReader.MSOWP0iVC()
+            ConfigFileReader.WriteSpecFile()
             ReportHelpers.GroupCount = 0
             StaticTables.TextValueBX = ""
             ConfigFileReader.RunImport()
@@ -58,7 +58,7 @@ Namespace Report
                 File.WriteAllText(msData, lsInhoud)
                 Assert.ThrowsAny(Of Exception)(Sub() ConfigFileReader.RunImport())
                 StaticTables.TextValueBX = "Rapport"
-                ConfigFileReader.MSOWP0iVC()
+                ConfigFileReader.WriteSpecFile()
                 StaticTables.TextValueBX = ""
                 ConfigFileReader.RunImport()
                 Assert.Equal("Rapport", StaticTables.TextValueBX)

@@ -6,7 +6,7 @@ Public Module StringTable
 
     Public Function GetString(ByVal id As Integer) As String
         Select Case id
-            Case 2082, 2092 : Return "[SPEC]" ' the header MSOWP0iVC writes (App/Configuration/ConfigFileReader.4.vb:35)
+            Case 2082, 2092 : Return "[SPEC]" ' the header WriteSpecFile writes (App/Configuration/ConfigFileReader.4.vb:35)
         End Select
         Return CStr(id)
     End Function

@@ -612,14 +612,14 @@ Partial Module ConfigFileReader
 
       End If
 
-      ' The job file is closed before the report is started, so MSOWP0iVC never runs while this
+      ' The job file is closed before the report is started, so WriteSpecFile never runs while this
       ' handle is still in use.
       On Error GoTo 0
       FileClose(t) ' close file
 
       ' Report output starts only after every field has been loaded into shared state. If a read
       ' fails partway through, it never starts.
-      MSOWP0iVC() 'Open New File
+      WriteSpecFile() 'Open New File
       ' Exit Sub keeps the normal path from falling into the error label below.
       Exit Sub
 

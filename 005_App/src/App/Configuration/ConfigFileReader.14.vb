@@ -4,7 +4,7 @@ Namespace App.Configuration
 Partial Module ConfigFileReader
 
     ''' <summary>
-    ''' Loads a survey specification file ([SPEC]) as MSOWP0iVC writes it, value by value in the same
+    ''' Loads a survey specification file ([SPEC]) as WriteSpecFile writes it, value by value in the same
     ''' order. ProcessModeSix reads each value from its own line; ProcessModeSeven also takes the
     ''' lines up to the marker line that follows a value (ReadMultiLineEntry's multi-line form).
     ''' </summary>
@@ -350,7 +350,7 @@ Partial Module ConfigFileReader
         ' one whose UniqueID RALVORIA.Reporting's CreateReportASBFile writes as TextValueCX.
         If Not IsNothing(AsbestosFunctionsHelper.Functions) Then CurrentIndex = AsbestosFunctionsHelper.Functions.GetInvestigationPlanSelected(LookupTables.StaticTables.TextValueCX, "", False, AsbestosFunctionsHelper.PlanCount, AsbestosFunctionsHelper.InvestigationPlans, "")
         LookupTables.StaticTables.TextValueGK = ""
-        MSOWP0iVC()
+        WriteSpecFile()
     End Sub
 
 End Module

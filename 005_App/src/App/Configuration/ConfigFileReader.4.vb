@@ -6,7 +6,7 @@ Namespace App.Configuration
         ''' no key, so a reader can only find a value by its position. Adding, removing or
         ''' reordering any PrintLine shifts every later line for that reader.
         ''' </summary>
-        Public Sub MSOWP0iVC()
+        Public Sub WriteSpecFile()
             ' Returns before the file is touched, so a cancelled run leaves the old file, its
             ' contents and its read-only attribute as they were.
             If LookupTables.StaticTables.TextValueHH = "Cancel" Then

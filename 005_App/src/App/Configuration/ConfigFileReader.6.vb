@@ -294,7 +294,7 @@ Namespace App.Configuration
             End If
 
             StaticTables.TextValueGK = ""
-            MSOWP0iVC()
+            WriteSpecFile()
 
             ' This exit keeps normal flow from falling into the error handler below.
             Exit Sub

@@ -347,7 +347,7 @@ Partial Module ConfigFileReader
         End If
         StaticTables.TextValueGK = ""
         ' Runs only after every value is loaded and the file is closed.
-        MSOWP0iVC()
+        WriteSpecFile()
         ' Keeps execution from falling through into the error handler below.
         Exit Sub
 L0:

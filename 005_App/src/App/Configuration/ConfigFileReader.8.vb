@@ -388,7 +388,7 @@ Partial Module ConfigFileReader
         End If
 
         StaticTables.TextValueGK = ""
-        MSOWP0iVC()
+        WriteSpecFile()
 
         Exit Sub
 ' This label is reached only through an error raised while the handler is active. The Exit Sub

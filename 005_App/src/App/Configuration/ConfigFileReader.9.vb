@@ -395,10 +395,10 @@ Partial Module ConfigFileReader
                 End If
             Next I
         End If
-        ' The file is closed before MSOWP0iVC runs on the loaded settings.
+        ' The file is closed before WriteSpecFile runs on the loaded settings.
         FileClose(intFreeFile)
         On Error GoTo 0
-        MSOWP0iVC()
+        WriteSpecFile()
         ' Keeps normal flow from falling into the error handler below.
         Exit Sub
 ' Only the two probe opens route errors here. A failed FileOpen sets intTest to 1 and Resume Next
