@@ -174,7 +174,7 @@ Namespace App.Configuration
             workText = dateText
             Call ReplaceMarkedSegment(workText, separator)
             ' ---------------------------------------------------------------
-            Call UoKX0gwJ6(workText, isRecognized, separator, firstSeparatorPos, secondSeparatorPos)
+            Call FindDateSeparators(workText, isRecognized, separator, firstSeparatorPos, secondSeparatorPos)
             ' ---------------------------------------------------------------
             If Not CBool(isRecognized) Then
                 ' As a fallback, every non-digit becomes the system separator. With "/" as the
@@ -189,7 +189,7 @@ Namespace App.Configuration
                 Next
                 ' ---------------------------------------------------------------
                 workText = cleanedText
-                Call UoKX0gwJ6(workText, isRecognized, separator, firstSeparatorPos, secondSeparatorPos)
+                Call FindDateSeparators(workText, isRecognized, separator, firstSeparatorPos, secondSeparatorPos)
                 ' ---------------------------------------------------------------
                 If Not CBool(isRecognized) Then
                     errorMessage = StringTable.StringTable.WpmPWnm7UF(8994) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(9142)

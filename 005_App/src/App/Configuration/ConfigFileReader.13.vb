@@ -20,7 +20,7 @@ Partial Module ConfigFileReader
     ''' Finds the two separators of a day-month-year text. isRecognized is "True" only when both are
     ''' there with a part before, between and after them.
     ''' </summary>
-    Public Sub UoKX0gwJ6(ByRef text As Object, ByRef isRecognized As String, ByRef separator As String, ByRef firstPos As Integer, ByRef secondPos As Integer)
+    Public Sub FindDateSeparators(ByRef text As Object, ByRef isRecognized As String, ByRef separator As String, ByRef firstPos As Integer, ByRef secondPos As Integer)
         firstPos = 0
         secondPos = 0
         If separator <> "" Then firstPos = InStr(CStr(text), separator)
