@@ -108,10 +108,10 @@ Module StaticTables
         Dim ItemName As String
         Dim Macro As String
         Dim ProfileId As String
-        Dim U9cGQIC0K5 As String
+        Dim SampleNumber As String
         Dim Veldnummer As String
         Dim Veldwaarde As String
-        Dim oeZGqRZsmf As String
+        Dim SiteType As String
         Dim DropDownId As String
     End Structure
 
@@ -122,14 +122,14 @@ Module StaticTables
     Public Structure RecordRow
         Dim Code As Short
         Dim DropDownListDropId As Integer
-        Dim AYcGNuX3UA As String
+        Dim SiteType As String
         Dim DropDownListAnswer As String
         Dim DropDownListComment As String
         Dim FolderName As String
-        Dim R6JGHhwjUn As String
+        Dim SiteReference As String
         Dim Value As String
-        Dim asUGGcTfo1 As String
-        Dim vipG8IX2Rq As String
+        Dim LocationName As String
+        Dim SiteTitle As String
         Dim TextI As String
     End Structure
 

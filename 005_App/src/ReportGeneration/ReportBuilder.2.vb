@@ -193,21 +193,21 @@ Partial Module ReportBuilder
 
                         locationList = StringTable.StringTable.WpmPWnm7UF(341294)
                         For siteIndex = 1 To StaticTables.ShortSlotAQ
-                            siteType = StaticTables.WideRowsA(siteIndex).AYcGNuX3UA
+                            siteType = StaticTables.WideRowsA(siteIndex).SiteType
                             For lineIndex = 1 To testsOnLine
                                 ' ObjectSlotsS holds, for the current phase, the row numbers into
                                 ' ExtendedRowsA. The offset picks this table's tests: with
                                 ' firstTest = 5 and lineIndex = 2 it reads item 6.
                                 siteRow = CShort(StaticTables.ObjectSlotsS(lineIndex + firstTest - 1))
-                                If StaticTables.ExtendedRowsA(siteRow).oeZGqRZsmf = siteType Then
+                                If StaticTables.ExtendedRowsA(siteRow).SiteType = siteType Then
                                     ' The search wraps the lowercased location name in delimiters
                                     ' on both sides, so a location is counted once however many
                                     ' sites share it. Exit For stops after the first matching
                                     ' test, so a site adds at most one row even when several tests
                                     ' on the line have its type.
-                                    If InStr(LCase(locationList), StringTable.StringTable.WpmPWnm7UF(341300) & LCase(StaticTables.WideRowsA(siteIndex).asUGGcTfo1) & StringTable.StringTable.WpmPWnm7UF(341306)) = 0 Then
+                                    If InStr(LCase(locationList), StringTable.StringTable.WpmPWnm7UF(341300) & LCase(StaticTables.WideRowsA(siteIndex).LocationName) & StringTable.StringTable.WpmPWnm7UF(341306)) = 0 Then
                                         rowCount = rowCount + 1
-                                        locationList = locationList & StaticTables.WideRowsA(siteIndex).asUGGcTfo1 & StringTable.StringTable.WpmPWnm7UF(341312)
+                                        locationList = locationList & StaticTables.WideRowsA(siteIndex).LocationName & StringTable.StringTable.WpmPWnm7UF(341312)
                                     End If
                                     Exit For
                                 End If
@@ -307,7 +307,7 @@ Partial Module ReportBuilder
 
                         ' When numberingText matches, sampleNumber is a running count. It is reset
                         ' only at the start of this method, so it carries on across tables and
-                        ' phases. Otherwise each test shows its own U9cGQIC0K5 value.
+                        ' phases. Otherwise each test shows its own SampleNumber value.
                         For testIndex = 1 To testsOnLine
                             If testIndex > 1 Then Call ReportFormatter.ShowNotice()
                             siteRow = CShort(StaticTables.ObjectSlotsS(testIndex + firstTest - 1))
@@ -315,7 +315,7 @@ Partial Module ReportBuilder
                                 sampleNumber = sampleNumber + 1
                                 Call ReportHelpers.ProcessInputText(Trim(Str(sampleNumber)), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StaticTables.ExtendedRowsA(siteRow).U9cGQIC0K5, outputFlag)
+                                Call ReportHelpers.ProcessInputText(StaticTables.ExtendedRowsA(siteRow).SampleNumber, outputFlag)
                             End If
                             Call ReportFormatter.ShowNotice()
                         Next testIndex
@@ -342,7 +342,7 @@ Partial Module ReportBuilder
 
                             For lineIndex = 1 To testsOnLine
                                 siteRow = CShort(StaticTables.ObjectSlotsS(lineIndex + firstTest - 1))
-                                testSiteType = StaticTables.ExtendedRowsA(siteRow).oeZGqRZsmf
+                                testSiteType = StaticTables.ExtendedRowsA(siteRow).SiteType
 
                                 siteTitle = ""
                                 resultText = ""
@@ -352,11 +352,11 @@ Partial Module ReportBuilder
                                 ' reference. With no match, siteTitle and resultText stay empty
                                 ' but are still written, so every test on the line gets its cells.
                                 For matchIndex = 1 To StaticTables.ShortSlotAQ
-                                    If LCase(StaticTables.WideRowsA(matchIndex).asUGGcTfo1) = LCase(locationName) Then
-                                        If StaticTables.WideRowsA(matchIndex).AYcGNuX3UA = testSiteType Then
-                                            siteTitle = StaticTables.WideRowsA(matchIndex).vipG8IX2Rq
+                                    If LCase(StaticTables.WideRowsA(matchIndex).LocationName) = LCase(locationName) Then
+                                        If StaticTables.WideRowsA(matchIndex).SiteType = testSiteType Then
+                                            siteTitle = StaticTables.WideRowsA(matchIndex).SiteTitle
                                             resultText = ""
-                                            siteReference = StaticTables.WideRowsA(matchIndex).R6JGHhwjUn
+                                            siteReference = StaticTables.WideRowsA(matchIndex).SiteReference
                                             Exit For
                                         End If
                                     End If
