@@ -18,7 +18,7 @@ Partial Module StaticTables
     Public CountDS As Integer
     Public EmphasisFlag As Boolean
     Public eovequfSEC As String
-    Public F3MejfC2ok As Integer
+    Public TextSlotsBXCount As Integer
     Public FileOptionFlag As Boolean
     Public FormatFlag As Boolean
     Public HeaderFlag As Boolean
@@ -43,7 +43,7 @@ Partial Module StaticTables
     Public ReportType As String
     Public RowLines(20) As String
     Public SchemeCode As String
-    Public Sd2xpONSAK As Integer
+    Public TextSlotsDSCount As Integer
     Public SearchName As String
     Public SecondLineCount As Integer
     Public StatusFlag As Boolean

@@ -127,10 +127,10 @@ Partial Module ConfigFileReader
         End If
         ReadMultiLineEntry(fileNumber, LookupTables.StaticTables.TextValueGE)
         ReadMarkedEntry(fileNumber, LookupTables.StaticTables.TextValueGF, multiLine)
-        ReadIntegerLine(fileNumber, LookupTables.StaticTables.Sd2xpONSAK)
-        If LookupTables.StaticTables.Sd2xpONSAK > 0 Then
-            ReDim LookupTables.StaticTables.TextSlotsDS(LookupTables.StaticTables.Sd2xpONSAK)
-            For Count = 1 To LookupTables.StaticTables.Sd2xpONSAK
+        ReadIntegerLine(fileNumber, LookupTables.StaticTables.TextSlotsDSCount)
+        If LookupTables.StaticTables.TextSlotsDSCount > 0 Then
+            ReDim LookupTables.StaticTables.TextSlotsDS(LookupTables.StaticTables.TextSlotsDSCount)
+            For Count = 1 To LookupTables.StaticTables.TextSlotsDSCount
                 ReadMultiLineEntry(fileNumber, LookupTables.StaticTables.TextSlotsDS(Count))
             Next
         End If
@@ -335,10 +335,10 @@ Partial Module ConfigFileReader
                 End If
             Next
         End If
-        ReadIntegerLine(fileNumber, LookupTables.StaticTables.F3MejfC2ok)
-        If LookupTables.StaticTables.F3MejfC2ok > 0 Then
-            ReDim LookupTables.StaticTables.TextSlotsBX(LookupTables.StaticTables.F3MejfC2ok)
-            For Count = 1 To LookupTables.StaticTables.F3MejfC2ok
+        ReadIntegerLine(fileNumber, LookupTables.StaticTables.TextSlotsBXCount)
+        If LookupTables.StaticTables.TextSlotsBXCount > 0 Then
+            ReDim LookupTables.StaticTables.TextSlotsBX(LookupTables.StaticTables.TextSlotsBXCount)
+            For Count = 1 To LookupTables.StaticTables.TextSlotsBXCount
                 ReadMultiLineEntry(fileNumber, LookupTables.StaticTables.TextSlotsBX(Count))
             Next
         End If

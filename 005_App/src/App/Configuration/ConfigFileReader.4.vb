@@ -130,9 +130,9 @@ Namespace App.Configuration
             PrintLine(s, LookupTables.StaticTables.TextValueGE)
             PrintLine(s, LookupTables.StaticTables.TextValueGF)
             PrintLine(s, LookupTables.StaticTables.TextValueN)
-            PrintLine(s, LookupTables.StaticTables.Sd2xpONSAK)
-            If LookupTables.StaticTables.Sd2xpONSAK > 0 Then
-                For Count = 1 To LookupTables.StaticTables.Sd2xpONSAK
+            PrintLine(s, LookupTables.StaticTables.TextSlotsDSCount)
+            If LookupTables.StaticTables.TextSlotsDSCount > 0 Then
+                For Count = 1 To LookupTables.StaticTables.TextSlotsDSCount
                     PrintLine(s, LookupTables.StaticTables.TextSlotsDS(Count))
                 Next
             End If
@@ -379,10 +379,10 @@ Namespace App.Configuration
 
             ' The count comes first and then the same number of TextSlotsBX entries, following the
             ' same pattern as the earlier lists.
-            PrintLine(s, LookupTables.StaticTables.F3MejfC2ok)
+            PrintLine(s, LookupTables.StaticTables.TextSlotsBXCount)
 
-            If LookupTables.StaticTables.F3MejfC2ok > 0 Then
-                For Count = 1 To LookupTables.StaticTables.F3MejfC2ok
+            If LookupTables.StaticTables.TextSlotsBXCount > 0 Then
+                For Count = 1 To LookupTables.StaticTables.TextSlotsBXCount
                     PrintLine(s, LookupTables.StaticTables.TextSlotsBX(Count))
                 Next
             End If
