@@ -26,7 +26,7 @@ Partial Module StaticTables
     Public LotCount As Short
     Public mBOKY2dAtb() As String
     Public NewLinesFlag As Boolean
-    Public NkImbkL7o8 As Boolean
+    Public SendWaitFlag As Boolean
     Public OptionalText As String
     Public OutputFlag As Boolean
     Public OutputMode As String

@@ -22,11 +22,11 @@ Partial Module ReportBuilder
                     ' An empty list writes only the fallback sentence, with no prefix and no list
                     ' setup, and a blank or whitespace-only emptyText writes nothing at all.
                     If Trim(emptyText) <> "" Then
-                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.SendWaitFlag)
                         ' The closing text is added only when ending differs from this table
                         ' value, the same rule used for the last item of a non-empty list.
                         If ending <> StringTable.StringTable.WpmPWnm7UF(399230) Then
-                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399236), StaticTables.NkImbkL7o8)
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399236), StaticTables.SendWaitFlag)
                         End If
                     End If
                     Exit Sub
@@ -41,9 +41,9 @@ Partial Module ReportBuilder
                 count = StaticTables.ShortSlotAD
                 If count = 0 Then
                     If Trim(emptyText) <> "" Then
-                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.SendWaitFlag)
                         If ending <> StringTable.StringTable.WpmPWnm7UF(399256) Then
-                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399262), StaticTables.NkImbkL7o8)
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399262), StaticTables.SendWaitFlag)
                         End If
                     End If
                     Exit Sub
@@ -56,9 +56,9 @@ Partial Module ReportBuilder
                 count = StaticTables.ShortSlotAE
                 If count = 0 Then
                     If Trim(emptyText) <> "" Then
-                        ReportHelpers.ProcessInputText(emptyText, StaticTables.NkImbkL7o8)
+                        ReportHelpers.ProcessInputText(emptyText, StaticTables.SendWaitFlag)
                         If ending <> StringTable.StringTable.WpmPWnm7UF(399290) Then
-                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399296), StaticTables.NkImbkL7o8)
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399296), StaticTables.SendWaitFlag)
                         End If
                     End If
                     Exit Sub
@@ -87,49 +87,49 @@ Partial Module ReportBuilder
                 Next
                 ' The prefix is trimmed before joining, and a whitespace-only prefix is skipped.
                 If Trim(prefix) <> "" Then joined = Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399334) & joined
-                ReportHelpers.ProcessInputText(joined, StaticTables.NkImbkL7o8)
+                ReportHelpers.ProcessInputText(joined, StaticTables.SendWaitFlag)
                 If ending <> StringTable.StringTable.WpmPWnm7UF(399340) Then
-                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399346), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399346), StaticTables.SendWaitFlag)
                 End If
             ElseIf listStyle = StringTable.StringTable.WpmPWnm7UF(399352) Then
                 ' The calls here and after the loop bracket the whole list, so every item is
                 ' written between them.
                 ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399358))
                 If Trim(prefix) <> "" Then
-                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399382), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399382), StaticTables.SendWaitFlag)
                 End If
                 For index = 1 To count
-                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399388), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399388), StaticTables.SendWaitFlag)
                     ' Each item repeats the styleArg and formatArg calls before its text, so each
                     ' bullet gets the same settings.
                     ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399402) & styleArg & StringTable.StringTable.WpmPWnm7UF(399448))
                     ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399456) & formatArg1 & StringTable.StringTable.WpmPWnm7UF(399506) & formatArg2 & StringTable.StringTable.WpmPWnm7UF(399540))
                     ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399548))
-                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399602) & items(index), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399602) & items(index), StaticTables.SendWaitFlag)
                     If index = count Then
                         If ending <> StringTable.StringTable.WpmPWnm7UF(399616) Then
-                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399622), StaticTables.NkImbkL7o8)
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399622), StaticTables.SendWaitFlag)
                         End If
                     Else
                         ' Every item but the last gets a separator, and the ending rule applies
                         ' only after the final item.
-                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399628), StaticTables.NkImbkL7o8)
+                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399628), StaticTables.SendWaitFlag)
                     End If
                 Next
                 ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399636))
             Else
                 ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399672))
                 If Trim(prefix) <> "" Then
-                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399696), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(Trim(prefix) & StringTable.StringTable.WpmPWnm7UF(399696), StaticTables.SendWaitFlag)
                 End If
                 For index = 1 To count
-                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399704) & items(index), StaticTables.NkImbkL7o8)
+                    ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399704) & items(index), StaticTables.SendWaitFlag)
                     If index = count Then
                         If ending <> StringTable.StringTable.WpmPWnm7UF(399720) Then
-                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399726), StaticTables.NkImbkL7o8)
+                            ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399726), StaticTables.SendWaitFlag)
                         End If
                     Else
-                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399732), StaticTables.NkImbkL7o8)
+                        ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(399732), StaticTables.SendWaitFlag)
                     End If
                 Next
                 ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(399740))
