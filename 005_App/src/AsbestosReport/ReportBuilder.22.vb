@@ -23,9 +23,9 @@ Partial Module ReportBuilder
             levelInput = fields(3)
             sizeInput = fields(4)
             extraText = fields(8)
-            openTagFirst = StringTable.StringTable.WpmPWnm7UF(542586)
-            workText = StringTable.StringTable.WpmPWnm7UF(542602)
-            closeTag = StringTable.StringTable.WpmPWnm7UF(542620)
+            openTagFirst = StringTable.StringTable.GetResourceText(542586)
+            workText = StringTable.StringTable.GetResourceText(542602)
+            closeTag = StringTable.StringTable.GetResourceText(542620)
             ' Font size falls back to 10 when blank or outside 8 to 13 inclusive. Only an exact
             ' empty string counts as blank here, so whitespace-only input is parsed.
             If sizeInput = "" Then
@@ -38,11 +38,11 @@ Partial Module ReportBuilder
             ' The level is trimmed before the blank test, unlike the size. Accepted values run
             ' from 0 to 9, and both levels get the same number.
             If Trim(levelInput) = "" Then
-                firstLevel = StringTable.StringTable.WpmPWnm7UF(542636)
-                secondLevel = StringTable.StringTable.WpmPWnm7UF(542642)
+                firstLevel = StringTable.StringTable.GetResourceText(542636)
+                secondLevel = StringTable.StringTable.GetResourceText(542642)
             ElseIf AsbestosReportTools.ReportHelpers.ParseLeadingNumber(levelInput) < 0 Or AsbestosReportTools.ReportHelpers.ParseLeadingNumber(levelInput) > 9 Then
-                firstLevel = StringTable.StringTable.WpmPWnm7UF(542648)
-                secondLevel = StringTable.StringTable.WpmPWnm7UF(542654)
+                firstLevel = StringTable.StringTable.GetResourceText(542648)
+                secondLevel = StringTable.StringTable.GetResourceText(542654)
             Else
                 ' Str puts a leading space before non-negative numbers, so Str(5) gives " 5". Trim
                 ' removes that space before the value is placed in the tag.
@@ -62,82 +62,82 @@ Partial Module ReportBuilder
             Else
                 ' The header and its surrounding codes appear only when fields(2) has text.
                 If Trim(mainText) <> "" Then
-                    Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542660))
+                    Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542660))
                     Call AsbestosReportTools.ReportHelpers.ProcessInputText(mainText, success)
-                    Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(542730), success)
-                    Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542736))
+                    Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(542730), success)
+                    Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542736))
                 End If
                 leftIndent = 2
                 rightIndent = 7
                 ' Str adds a leading space here too, so the indents go into the code as " 2" and "
                 ' 7".
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542806) & Str(leftIndent) & StringTable.StringTable.WpmPWnm7UF(542870) & Str(rightIndent) & StringTable.StringTable.WpmPWnm7UF(542896))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542902))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542942) & Str(fontSize) & StringTable.StringTable.WpmPWnm7UF(542988))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542806) & Str(leftIndent) & StringTable.StringTable.GetResourceText(542870) & Str(rightIndent) & StringTable.StringTable.GetResourceText(542896))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542902))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542942) & Str(fontSize) & StringTable.StringTable.GetResourceText(542988))
 
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(542996) & firstLevel & StringTable.StringTable.WpmPWnm7UF(543052) & secondLevel & StringTable.StringTable.WpmPWnm7UF(543084))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(542996) & firstLevel & StringTable.StringTable.GetResourceText(543052) & secondLevel & StringTable.StringTable.GetResourceText(543084))
 
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543180))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543254))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543180))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543254))
                 ' fields(5) picks the lines written only when fields(8) is empty. Otherwise
                 ' fields(8) is written near the end instead.
                 If extraText = "" Then
-                    If fields(5) = StringTable.StringTable.WpmPWnm7UF(543324) Then
-                        Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543330))
-                    ElseIf fields(5) = StringTable.StringTable.WpmPWnm7UF(543366) Then
-                        Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543372))
-                        Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543410))
+                    If fields(5) = StringTable.StringTable.GetResourceText(543324) Then
+                        Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543330))
+                    ElseIf fields(5) = StringTable.StringTable.GetResourceText(543366) Then
+                        Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543372))
+                        Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543410))
                     End If
                 End If
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543446))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543474) & openTagFirst & StringTable.StringTable.WpmPWnm7UF(543542) & closeTag & StringTable.StringTable.WpmPWnm7UF(543590))
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543598), success)
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543446))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543474) & openTagFirst & StringTable.StringTable.GetResourceText(543542) & closeTag & StringTable.StringTable.GetResourceText(543590))
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543598), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 ' This must stay before the reassignment below, because workText still holds its
                 ' string-table value at this point.
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543618) & workText & StringTable.StringTable.WpmPWnm7UF(543686) & closeTag & StringTable.StringTable.WpmPWnm7UF(543734))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543618) & workText & StringTable.StringTable.GetResourceText(543686) & closeTag & StringTable.StringTable.GetResourceText(543734))
                 ' Each block is followed by a notice, and this order sets the order of the report.
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.TextValueIO, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543742), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543742), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
 
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.TextValueII, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543764), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543764), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.ObjectSlotDE, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543792), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543792), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.TextValueIS, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543816), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543816), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.TextValueIT, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543848), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543848), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(LookupTables.StaticTables.TextValueIR, success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
-                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(543882), success)
+                Call AsbestosReportTools.ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(543882), success)
                 Call App.ReportFiles.ReportFormatter.ShowNotice()
                 workText = Trim(LookupTables.StaticTables.TextValueIP)
                 ' fields(7) decides which replacement is applied to the last stored block before
                 ' it is written.
-                If fields(7) = StringTable.StringTable.WpmPWnm7UF(543910) Then
-                    workText = Replace(LookupTables.StaticTables.TextValueIP, StringTable.StringTable.WpmPWnm7UF(543916), StringTable.StringTable.WpmPWnm7UF(543924))
+                If fields(7) = StringTable.StringTable.GetResourceText(543910) Then
+                    workText = Replace(LookupTables.StaticTables.TextValueIP, StringTable.StringTable.GetResourceText(543916), StringTable.StringTable.GetResourceText(543924))
                 Else
-                    workText = Replace(LookupTables.StaticTables.TextValueIP, StringTable.StringTable.WpmPWnm7UF(543932), StringTable.StringTable.WpmPWnm7UF(543940))
+                    workText = Replace(LookupTables.StaticTables.TextValueIP, StringTable.StringTable.GetResourceText(543932), StringTable.StringTable.GetResourceText(543940))
                 End If
                 Call AsbestosReportTools.ReportHelpers.ProcessInputText(workText, success)
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543948))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(543984))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543948))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(543984))
                 If extraText <> "" Then
-                    Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(544054) & extraText & StringTable.StringTable.WpmPWnm7UF(544096))
+                    Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(544054) & extraText & StringTable.StringTable.GetResourceText(544096))
                 End If
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(544116))
-                Call ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(544150))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(544116))
+                Call ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(544150))
             End If
         End Sub
 

@@ -59,11 +59,11 @@ Partial Module ReportBuilder
         Dim layoutName As String
         Dim weekStart As String
 
-        preambleNumber = StringTable.StringTable.WpmPWnm7UF(340966)
-        preambleJobRef = StringTable.StringTable.WpmPWnm7UF(340982)
-        preambleTests = StringTable.StringTable.WpmPWnm7UF(340998)
-        preambleDate = StringTable.StringTable.WpmPWnm7UF(341014)
-        preambleSetting = StringTable.StringTable.WpmPWnm7UF(341030)
+        preambleNumber = StringTable.StringTable.GetResourceText(340966)
+        preambleJobRef = StringTable.StringTable.GetResourceText(340982)
+        preambleTests = StringTable.StringTable.GetResourceText(340998)
+        preambleDate = StringTable.StringTable.GetResourceText(341014)
+        preambleSetting = StringTable.StringTable.GetResourceText(341030)
 
         ' With 10 tests in a phase, this gives tables of 4, 4 and 2 tests.
         maxTestsPerLine = 4   'This variable is set to the maximum number of distinct sites on an air test line...
@@ -81,45 +81,45 @@ Partial Module ReportBuilder
         End If
 
         If Trim(spacingText) = "" Then
-            spacingBefore = StringTable.StringTable.WpmPWnm7UF(341046)
-            spacingAfter = StringTable.StringTable.WpmPWnm7UF(341052)
+            spacingBefore = StringTable.StringTable.GetResourceText(341046)
+            spacingAfter = StringTable.StringTable.GetResourceText(341052)
         Else
             ' An in-range value is used for both spacing before and spacing after. Str puts a
             ' leading space before positive numbers, which Trim removes, so "3" becomes "3".
             ' Non-numeric text gives Val 0, which is in range, so it yields "0" rather than the
             ' defaults used for blank input.
             If Val(spacingText) < 0 Or Val(spacingText) > 6 Then
-                spacingBefore = StringTable.StringTable.WpmPWnm7UF(341058)
-                spacingAfter = StringTable.StringTable.WpmPWnm7UF(341064)
+                spacingBefore = StringTable.StringTable.GetResourceText(341058)
+                spacingAfter = StringTable.StringTable.GetResourceText(341064)
             Else
                 spacingBefore = Trim(Str(Val(spacingText)))
                 spacingAfter = Trim(Str(Val(spacingText)))
             End If
         End If
 
-        areaHeading = StringTable.StringTable.WpmPWnm7UF(341070)
+        areaHeading = StringTable.StringTable.GetResourceText(341070)
         layoutName = Trim(layoutText)
         ' Each recognised layout sets ObjectSlotCD to a value from 0 to 3. Some layouts also
         ' replace areaHeading, which is passed on to GenerateReport. Any unrecognised layout gives
         ' 0 and keeps the default heading.
-        If layoutName = StringTable.StringTable.WpmPWnm7UF(341076) Then
+        If layoutName = StringTable.StringTable.GetResourceText(341076) Then
             StaticTables.ObjectSlotCD = 1
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341082) Then
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341082) Then
             StaticTables.ObjectSlotCD = 2
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341088) Then
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341088) Then
             StaticTables.ObjectSlotCD = 3
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341094) Then
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341094) Then
             StaticTables.ObjectSlotCD = 1
-            areaHeading = StringTable.StringTable.WpmPWnm7UF(341100)
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341106) Then
+            areaHeading = StringTable.StringTable.GetResourceText(341100)
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341106) Then
             StaticTables.ObjectSlotCD = 2
-            areaHeading = StringTable.StringTable.WpmPWnm7UF(341112)
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341118) Then
+            areaHeading = StringTable.StringTable.GetResourceText(341112)
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341118) Then
             StaticTables.ObjectSlotCD = 3
-            areaHeading = StringTable.StringTable.WpmPWnm7UF(341124)
-        ElseIf layoutName = StringTable.StringTable.WpmPWnm7UF(341130) Then
+            areaHeading = StringTable.StringTable.GetResourceText(341124)
+        ElseIf layoutName = StringTable.StringTable.GetResourceText(341130) Then
             StaticTables.ObjectSlotCD = 0
-            areaHeading = StringTable.StringTable.WpmPWnm7UF(341136)
+            areaHeading = StringTable.StringTable.GetResourceText(341136)
         Else
             StaticTables.ObjectSlotCD = 0
         End If
@@ -133,21 +133,21 @@ Partial Module ReportBuilder
 
         ' An unrecognised week start leaves ObjectSlotCF at 0.
         weekStart = Trim(weekStartText)
-        If weekStart = StringTable.StringTable.WpmPWnm7UF(341142) Then
+        If weekStart = StringTable.StringTable.GetResourceText(341142) Then
             StaticTables.ObjectSlotCF = 1
-        ElseIf weekStart = StringTable.StringTable.WpmPWnm7UF(341148) Then
+        ElseIf weekStart = StringTable.StringTable.GetResourceText(341148) Then
             StaticTables.ObjectSlotCF = 2
-        ElseIf weekStart = StringTable.StringTable.WpmPWnm7UF(341154) Then
+        ElseIf weekStart = StringTable.StringTable.GetResourceText(341154) Then
             StaticTables.ObjectSlotCF = 3
-        ElseIf weekStart = StringTable.StringTable.WpmPWnm7UF(341160) Then
+        ElseIf weekStart = StringTable.StringTable.GetResourceText(341160) Then
             StaticTables.ObjectSlotCF = 4
-        ElseIf weekStart = StringTable.StringTable.WpmPWnm7UF(341166) Then
+        ElseIf weekStart = StringTable.StringTable.GetResourceText(341166) Then
             StaticTables.ObjectSlotCF = 5
         Else
             StaticTables.ObjectSlotCF = 0
         End If
 
-        StaticTables.TextValueEU = StringTable.StringTable.WpmPWnm7UF(341172)
+        StaticTables.TextValueEU = StringTable.StringTable.GetResourceText(341172)
 
         firstLine = True
         sampleNumber = 0
@@ -158,7 +158,7 @@ Partial Module ReportBuilder
         ' no-tests text are all skipped.
         If StaticTables.ShortSlotAQ = 0 Then
             If noSitesText = "" Then
-                noSitesText = StringTable.StringTable.WpmPWnm7UF(341178)
+                noSitesText = StringTable.StringTable.GetResourceText(341178)
             End If
             Call SplitAndProcessEntries(noSitesText, "", outputFlag)
         Else
@@ -167,7 +167,7 @@ Partial Module ReportBuilder
             ' BuildFieldList fills testCount and ObjectSlotsS for each phase in turn. totalTests
             ' sums all six phases, so the no-tests text appears only when every phase is empty.
             For phase = 1 To 6
-                Call App.Reporting.ReportBuilder.BuildFieldList(recordIndex, phase, testCount, StaticTables.ObjectSlotsS, "", StringTable.StringTable.WpmPWnm7UF(341280), "")
+                Call App.Reporting.ReportBuilder.BuildFieldList(recordIndex, phase, testCount, StaticTables.ObjectSlotsS, "", StringTable.StringTable.GetResourceText(341280), "")
                 totalTests = totalTests + testCount
                 If testCount > 0 Then
                     firstTest = 1
@@ -181,7 +181,7 @@ Partial Module ReportBuilder
                         ' firstLine is set once before the phase loop and never reset, so only the
                         ' very first table of the whole section skips this separator, not the
                         ' first table of each phase.
-                        If Not firstLine Then Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(341286), outputFlag)
+                        If Not firstLine Then Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(341286), outputFlag)
                         firstLine = False
                         ' rowCount is 2 fixed rows, plus one row per distinct location found
                         ' below, plus one more at the next step. For example, three distinct
@@ -191,7 +191,7 @@ Partial Module ReportBuilder
                         rowCount = 2                                   'rowCount records the rows of the table - it starts at 2 and is incremented for every new location
                         noFields = True
 
-                        locationList = StringTable.StringTable.WpmPWnm7UF(341294)
+                        locationList = StringTable.StringTable.GetResourceText(341294)
                         For siteIndex = 1 To StaticTables.ShortSlotAQ
                             siteType = StaticTables.WideRowsA(siteIndex).SiteType
                             For lineIndex = 1 To testsOnLine
@@ -205,9 +205,9 @@ Partial Module ReportBuilder
                                     ' sites share it. Exit For stops after the first matching
                                     ' test, so a site adds at most one row even when several tests
                                     ' on the line have its type.
-                                    If InStr(LCase(locationList), StringTable.StringTable.WpmPWnm7UF(341300) & LCase(StaticTables.WideRowsA(siteIndex).LocationName) & StringTable.StringTable.WpmPWnm7UF(341306)) = 0 Then
+                                    If InStr(LCase(locationList), StringTable.StringTable.GetResourceText(341300) & LCase(StaticTables.WideRowsA(siteIndex).LocationName) & StringTable.StringTable.GetResourceText(341306)) = 0 Then
                                         rowCount = rowCount + 1
-                                        locationList = locationList & StaticTables.WideRowsA(siteIndex).LocationName & StringTable.StringTable.WpmPWnm7UF(341312)
+                                        locationList = locationList & StaticTables.WideRowsA(siteIndex).LocationName & StringTable.StringTable.GetResourceText(341312)
                                     End If
                                     Exit For
                                 End If
@@ -218,90 +218,90 @@ Partial Module ReportBuilder
                         ' Two fixed columns plus two per test. For example, 4 tests give 10
                         ' columns and 1 test gives 4.
                         columnCount = 2 + testsOnLine * 2
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341318) & Str(columnCount) & StringTable.StringTable.WpmPWnm7UF(341382) & Str(rowCount) & StringTable.StringTable.WpmPWnm7UF(341408))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341414))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341454) & Str(fontSize) & StringTable.StringTable.WpmPWnm7UF(341500))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341508) & spacingBefore & StringTable.StringTable.WpmPWnm7UF(341564) & spacingAfter & StringTable.StringTable.WpmPWnm7UF(341596))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341692))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341766))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341786))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(341856), outputFlag)
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341874) & preambleNumber & StringTable.StringTable.WpmPWnm7UF(341942) & preambleSetting & StringTable.StringTable.WpmPWnm7UF(341990))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341318) & Str(columnCount) & StringTable.StringTable.GetResourceText(341382) & Str(rowCount) & StringTable.StringTable.GetResourceText(341408))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341414))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341454) & Str(fontSize) & StringTable.StringTable.GetResourceText(341500))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341508) & spacingBefore & StringTable.StringTable.GetResourceText(341564) & spacingAfter & StringTable.StringTable.GetResourceText(341596))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341692))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341766))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341786))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(341856), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341874) & preambleNumber & StringTable.StringTable.GetResourceText(341942) & preambleSetting & StringTable.StringTable.GetResourceText(341990))
                         Call ReportFormatter.ShowNotice()
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(341998) & preambleJobRef & StringTable.StringTable.WpmPWnm7UF(342066) & preambleSetting & StringTable.StringTable.WpmPWnm7UF(342114))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342122))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342164))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342190), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(341998) & preambleJobRef & StringTable.StringTable.GetResourceText(342066) & preambleSetting & StringTable.StringTable.GetResourceText(342114))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342122))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342164))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342190), outputFlag)
                         Call ReportFormatter.ShowNotice()
 
                         For testIndex = 1 To testsOnLine
                             ' Called between tests on the line, but not before the first one.
                             If testIndex > 1 Then Call ReportFormatter.ShowNotice()
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342196) & preambleTests & StringTable.StringTable.WpmPWnm7UF(342264) & preambleSetting & StringTable.StringTable.WpmPWnm7UF(342312))
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342320))
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342362))
-                            Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342388), outputFlag)
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342196) & preambleTests & StringTable.StringTable.GetResourceText(342264) & preambleSetting & StringTable.StringTable.GetResourceText(342312))
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342320))
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342362))
+                            Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342388), outputFlag)
                             Call ReportFormatter.ShowNotice()
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342394) & preambleDate & StringTable.StringTable.WpmPWnm7UF(342462) & preambleSetting & StringTable.StringTable.WpmPWnm7UF(342510))
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342394) & preambleDate & StringTable.StringTable.GetResourceText(342462) & preambleSetting & StringTable.StringTable.GetResourceText(342510))
                         Next testIndex
 
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342518), outputFlag)
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342536))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342572))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342592))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342622))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342660))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342686), outputFlag)
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342704))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(342728) & preambleNumber & StringTable.StringTable.WpmPWnm7UF(342782))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342826), outputFlag)
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342518), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342536))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342572))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342592))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342622))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342660))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342686), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342704))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(342728) & preambleNumber & StringTable.StringTable.GetResourceText(342782))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342826), outputFlag)
 
                         ' The caption depends on the phase and on whether the line holds one test
                         ' or several. Phase 2, and any other phase value, falls through to the
                         ' Else branch.
                         If phase = 1 Then
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342842), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342842), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342878), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342878), outputFlag)
                             End If
                         ElseIf phase = 3 Then
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342916), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342916), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342944), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342944), outputFlag)
                             End If
                         ElseIf phase = 4 Then
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(342974), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(342974), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343000), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343000), outputFlag)
                             End If
                         ElseIf phase = 5 Then
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343028), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343028), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343046), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343046), outputFlag)
                             End If
                         ElseIf phase = 6 Then
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343064), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343064), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343080), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343080), outputFlag)
                             End If
                         Else
                             If testsOnLine = 1 Then
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343096), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343096), outputFlag)
                             Else
-                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343124), outputFlag)
+                                Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343124), outputFlag)
                             End If
                         End If
 
                         Call ReportFormatter.ShowNotice()
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343154))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343190))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343210))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343246), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343154))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343190))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343210))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343246), outputFlag)
                         Call ReportFormatter.ShowNotice()
                         Call ReportFormatter.ShowNotice()
 
@@ -311,7 +311,7 @@ Partial Module ReportBuilder
                         For testIndex = 1 To testsOnLine
                             If testIndex > 1 Then Call ReportFormatter.ShowNotice()
                             siteRow = CShort(StaticTables.ObjectSlotsS(testIndex + firstTest - 1))
-                            If numberingText = StringTable.StringTable.WpmPWnm7UF(343264) Then
+                            If numberingText = StringTable.StringTable.GetResourceText(343264) Then
                                 sampleNumber = sampleNumber + 1
                                 Call ReportHelpers.ProcessInputText(Trim(Str(sampleNumber)), outputFlag)
                             Else
@@ -336,7 +336,7 @@ Partial Module ReportBuilder
                             If locationName = "" Then Exit Do
                             Call ReportFormatter.ShowNotice()
                             noFields = False
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343270))
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343270))
                             Call ReportHelpers.ProcessInputText(Trim(locationName), outputFlag)
                             Call ReportFormatter.ShowNotice()
 
@@ -372,11 +372,11 @@ Partial Module ReportBuilder
 
                                 ' The two display-name replacements apply only when GetDisplayName
                                 ' returns non-empty text. Otherwise the site's own title is kept.
-                                If Trim(UCase(siteTitle)) = StringTable.StringTable.WpmPWnm7UF(343294) Then
-                                    siteTitle = StringTable.StringTable.WpmPWnm7UF(343306)
-                                ElseIf LCase(Trim(UCase(siteTitle))) = StringTable.StringTable.WpmPWnm7UF(343318) Then
+                                If Trim(UCase(siteTitle)) = StringTable.StringTable.GetResourceText(343294) Then
+                                    siteTitle = StringTable.StringTable.GetResourceText(343306)
+                                ElseIf LCase(Trim(UCase(siteTitle))) = StringTable.StringTable.GetResourceText(343318) Then
                                     If MessageBuilder.GetDisplayName(800) <> "" Then siteTitle = MessageBuilder.GetDisplayName(800)
-                                ElseIf LCase(Trim(UCase(siteTitle))) = StringTable.StringTable.WpmPWnm7UF(343354) Then
+                                ElseIf LCase(Trim(UCase(siteTitle))) = StringTable.StringTable.GetResourceText(343354) Then
                                     If MessageBuilder.GetDisplayName(801) <> "" Then siteTitle = MessageBuilder.GetDisplayName(801)
                                 End If
                                 Call ReportHelpers.ProcessInputText(siteTitle, outputFlag)
@@ -386,13 +386,13 @@ Partial Module ReportBuilder
                         Loop
 
                         Call ReportFormatter.ShowNotice()
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343396))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343432))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343502))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343532))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343568))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343606))
-                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.WpmPWnm7UF(343632), outputFlag)
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343396))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343432))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343502))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343532))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343568))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343606))
+                        Call ReportHelpers.ProcessInputText(StringTable.StringTable.GetResourceText(343632), outputFlag)
                         ' GenerateReport takes its counters ByRef, so it may change them.
                         ' firstTest is only advanced after this call, so GenerateReport still sees
                         ' the first test of the current table.
@@ -401,13 +401,13 @@ Partial Module ReportBuilder
                         ' used, the next pass gets testsOnLine = 0 and leaves the loop.
                         firstTest = firstTest + testsOnLine
                         Call DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(5))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343650))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343678))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343650))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343678))
                         Call DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(6))
-                        ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343712))
+                        ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343712))
                         ' This extra write happens only when GroupCount exceeds 100.
                         If ReportHelpers.GroupCount > 100 Then
-                            ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343748))
+                            ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343748))
                         End If
                     Loop
                 End If
@@ -415,12 +415,12 @@ Partial Module ReportBuilder
 
             ' The default is filled in even when tests exist, which the caller sees through ByRef.
             ' It is written only when totalTests is 0.
-            If noTestsText = "" Then noTestsText = StringTable.StringTable.WpmPWnm7UF(343772)
+            If noTestsText = "" Then noTestsText = StringTable.StringTable.GetResourceText(343772)
             If totalTests = 0 Then Call SplitAndProcessEntries(noTestsText, "", outputFlag)
 
             ' When ShortSlotsA(7) is 1, one closing write is added after all phases.
             If StaticTables.ShortSlotsA(7) = 1 Then
-                ZalroRel.General.LKE(StringTable.StringTable.WpmPWnm7UF(343836))
+                ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343836))
             End If
         End If
     End Sub

@@ -15,7 +15,7 @@ Public Module StringTable
         Return CStr(id)
     End Function
 
-    Public Function WpmPWnm7UF(ByVal id As Integer) As String
+    Public Function GetResourceText(ByVal id As Integer) As String
         Return CStr(id)
     End Function
 

@@ -122,7 +122,7 @@ Namespace App.Configuration
             Dim dayPos As Object
             ' The sample date is turned into text in the current culture, so its characters show
             ' the system's separator and the positions of day, month and year.
-            Dim sampleDate As Object = DateValue(StringTable.StringTable.WpmPWnm7UF(8866))
+            Dim sampleDate As Object = DateValue(StringTable.StringTable.GetResourceText(8866))
 
             ' The first non-digit character is taken as the separator. If the text has none,
             ' separator stays "".
@@ -137,29 +137,29 @@ Namespace App.Configuration
             ' --------------------------------------
             ' Position and format of the year
             yearFormat = "/"	' Default
-            Dim yearPos As Object = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8904))
+            Dim yearPos As Object = InStr(sampleDate, StringTable.StringTable.GetResourceText(8904))
             If yearPos > 0 Then
                 yearFormat = "."
             Else
-                yearPos = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8922))
+                yearPos = InStr(sampleDate, StringTable.StringTable.GetResourceText(8922))
             End If
 
             ' Position and format of the day
             dayFormat = "/"	' Default
-            dayPos = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8936))
+            dayPos = InStr(sampleDate, StringTable.StringTable.GetResourceText(8936))
             If dayPos > 0 Then
                 dayFormat = "."
             Else
-                dayPos = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8950))
+                dayPos = InStr(sampleDate, StringTable.StringTable.GetResourceText(8950))
             End If
 
             ' Position and format of the month
-            monthFormat = StringTable.StringTable.WpmPWnm7UF(8956)
-            Dim monthPos As Object = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8962))
+            monthFormat = StringTable.StringTable.GetResourceText(8956)
+            Dim monthPos As Object = InStr(sampleDate, StringTable.StringTable.GetResourceText(8962))
             If monthPos > 0 Then
-                monthFormat = StringTable.StringTable.WpmPWnm7UF(8970)
+                monthFormat = StringTable.StringTable.GetResourceText(8970)
             Else
-                monthPos = InStr(sampleDate, StringTable.StringTable.WpmPWnm7UF(8976))
+                monthPos = InStr(sampleDate, StringTable.StringTable.GetResourceText(8976))
             End If
             ' ---------------------------------------------------------------
             ' Order of the day, month and year parts
@@ -192,7 +192,7 @@ Namespace App.Configuration
                 Call FindDateSeparators(workText, isRecognized, separator, firstSeparatorPos, secondSeparatorPos)
                 ' ---------------------------------------------------------------
                 If Not CBool(isRecognized) Then
-                    errorMessage = StringTable.StringTable.WpmPWnm7UF(8994) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(9142)
+                    errorMessage = StringTable.StringTable.GetResourceText(8994) & CStr(Today) & StringTable.StringTable.GetResourceText(9142)
                     GoTo ShowError
                 End If
             End If
@@ -210,13 +210,13 @@ Namespace App.Configuration
                 Case 2 : dayPart = part2
                 Case 3 : dayPart = part3
             End Select
-            If dayPart = "" Then dayPart = StringTable.StringTable.WpmPWnm7UF(9148)
+            If dayPart = "" Then dayPart = StringTable.StringTable.GetResourceText(9148)
             ' Pads or strips a leading zero to match the system format. For example, "5" becomes
             ' "05" and "05" becomes "5".
-            If dayFormat = StringTable.StringTable.WpmPWnm7UF(9156) And Len(dayPart) < 2 Then
+            If dayFormat = StringTable.StringTable.GetResourceText(9156) And Len(dayPart) < 2 Then
                 dayPart = "0" & dayPart
             Else
-                If dayFormat = StringTable.StringTable.WpmPWnm7UF(9168) And Len(dayPart) = 2 Then
+                If dayFormat = StringTable.StringTable.GetResourceText(9168) And Len(dayPart) = 2 Then
                     If Mid(dayPart, 1, 1) = "0" Then
                         dayPart = Mid(dayPart, 2, 1)
                     End If
@@ -240,13 +240,13 @@ Namespace App.Configuration
 
 
             End Select
-            If monthPart = "" Then monthPart = StringTable.StringTable.WpmPWnm7UF(9180)
+            If monthPart = "" Then monthPart = StringTable.StringTable.GetResourceText(9180)
 
             ' Same zero padding or stripping as the day, for the month.
-            If monthFormat = StringTable.StringTable.WpmPWnm7UF(9188) And Len(monthPart) < 2 Then
+            If monthFormat = StringTable.StringTable.GetResourceText(9188) And Len(monthPart) < 2 Then
                 monthPart = "0" & monthPart
             Else
-                If monthFormat = StringTable.StringTable.WpmPWnm7UF(9200) And Len(monthPart) = 2 Then
+                If monthFormat = StringTable.StringTable.GetResourceText(9200) And Len(monthPart) = 2 Then
                     If Mid(monthPart, 1, 1) = "0" Then
                         monthPart = Mid(monthPart, 2, 1)
                     End If
@@ -264,14 +264,14 @@ Namespace App.Configuration
                     yearPart = part3
 
             End Select
-            If yearPart = "" Then yearPart = StringTable.StringTable.WpmPWnm7UF(9212)
+            If yearPart = "" Then yearPart = StringTable.StringTable.GetResourceText(9212)
             ' A one-digit year is put in the 2000s, so "7" becomes "2007".
             If Len(yearPart) = 1 Then
                 yearPart = 200 & yearPart
             End If
 
             ' Two-digit years pivot at 50: "49" becomes "2049" and "50" becomes "1950".
-            If yearFormat = StringTable.StringTable.WpmPWnm7UF(9226) And Len(yearPart) < 4 Then
+            If yearFormat = StringTable.StringTable.GetResourceText(9226) And Len(yearPart) < 4 Then
                 ' A non-numeric year makes this comparison fail. The error is skipped here, and
                 ' the numeric check below still rejects the year.
                 On Error Resume Next
@@ -282,7 +282,7 @@ Namespace App.Configuration
                 End If
                 On Error GoTo 0
             Else
-                If yearFormat = StringTable.StringTable.WpmPWnm7UF(9248) And Len(yearPart) = 4 Then
+                If yearFormat = StringTable.StringTable.GetResourceText(9248) And Len(yearPart) = 4 Then
                     ' A four-digit year is cut to its last two digits when the system uses short
                     ' years, so "2021" becomes "21".
                     yearPart = Mid(yearPart, 3, 2)
@@ -302,7 +302,7 @@ Namespace App.Configuration
             On Error GoTo 0
 
             If errorFlag = 1 Then
-                errorMessage = StringTable.StringTable.WpmPWnm7UF(9254) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(9402)
+                errorMessage = StringTable.StringTable.GetResourceText(9254) & CStr(Today) & StringTable.StringTable.GetResourceText(9402)
 
                 ' Must be a right "date"
             Else
@@ -339,13 +339,13 @@ Namespace App.Configuration
                 End Select
                 ' ---------------------------------------------------------------
                 If CDbl(dayPart) < 1 Or CDbl(dayPart) > daysInMonth Then
-                    errorMessage = StringTable.StringTable.WpmPWnm7UF(9424) & CStr(daysInMonth) & StringTable.StringTable.WpmPWnm7UF(9622) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(9658)
+                    errorMessage = StringTable.StringTable.GetResourceText(9424) & CStr(daysInMonth) & StringTable.StringTable.GetResourceText(9622) & CStr(Today) & StringTable.StringTable.GetResourceText(9658)
 
                     ' Must be in the set 1 to 30 (or 31 or 28 or 29)
                 Else
                     ' ---------------------------------------------------------------
                     If CDbl(monthPart) < 1 Or CDbl(monthPart) > 12 Then
-                        errorMessage = StringTable.StringTable.WpmPWnm7UF(9664) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(9870)
+                        errorMessage = StringTable.StringTable.GetResourceText(9664) & CStr(Today) & StringTable.StringTable.GetResourceText(9870)
 
                         ' Must be in the set 1 to 12
                     Else
@@ -370,7 +370,7 @@ Namespace App.Configuration
                         On Error GoTo 0
 
                         If errorFlag = 1 Then
-                            errorMessage = StringTable.StringTable.WpmPWnm7UF(9876) & CStr(Today) & StringTable.StringTable.WpmPWnm7UF(10024)
+                            errorMessage = StringTable.StringTable.GetResourceText(9876) & CStr(Today) & StringTable.StringTable.GetResourceText(10024)
                         Else
                             ' ---------------------------------------------------------------
                             result = workText

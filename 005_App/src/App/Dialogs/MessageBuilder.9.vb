@@ -16,24 +16,24 @@ Partial Module MessageBuilder
         Dim p As Short
         Dim r As String = Fragments(o)
         ' Upper-casing makes the marker match in any letter case.
-        If UCase(r) = StringTable.StringTable.WpmPWnm7UF(266994) Then
+        If UCase(r) = StringTable.StringTable.GetResourceText(266994) Then
             Return ""
         End If
         Do
-            p = InStr(r, StringTable.StringTable.WpmPWnm7UF(267012))
+            p = InStr(r, StringTable.StringTable.GetResourceText(267012))
             If p > 0 Then
                 ' Cuts six characters at each match and splices in the replacement, until none
                 ' remain.
-                r = Left(r, p - 1) & StringTable.StringTable.WpmPWnm7UF(267028) & Mid(r, p + 6)
+                r = Left(r, p - 1) & StringTable.StringTable.GetResourceText(267028) & Mid(r, p + 6)
             Else
                 Exit Do
             End If
         Loop
         Do
-            p = InStr(r, StringTable.StringTable.WpmPWnm7UF(267036))
+            p = InStr(r, StringTable.StringTable.GetResourceText(267036))
             If p > 0 Then
                 ' Same splice, but cutting seven characters.
-                r = Left(r, p - 1) & StringTable.StringTable.WpmPWnm7UF(267054) & Mid(r, p + 7)
+                r = Left(r, p - 1) & StringTable.StringTable.GetResourceText(267054) & Mid(r, p + 7)
             Else
                 Exit Do
             End If
