@@ -794,7 +794,7 @@ Partial Public Class Inspectie
         End If
         If gsFormulierData(iVNr).OpmaakLocatie > 0 Then
           sResponse = ""
-          sResponse = F.txtKomtVoorIn.Text.Replace(Chr(13) & Chr(10), " ")
+          sResponse = F.txtKomtVoorIn.Text.Replace(vbCrLf, " ")
           If GetField(sRecord, 7) <> "" Then 'listbox gebruiken
             If F.lstKomtVoorIn.SelectedIndices.Count > 0 Then
               Dim listcount As Integer = F.lstKomtVoorIn.SelectedIndices.Count
@@ -821,7 +821,7 @@ Partial Public Class Inspectie
         End If
         If gsFormulierData(iVNr).OpmaakAntwoord > 0 Then
           sResponse = ""
-          sResponse = F.txtAntwoord.Text.Replace(Chr(13) & Chr(10), " ")
+          sResponse = F.txtAntwoord.Text.Replace(vbCrLf, " ")
           If F.lstAntwoorden.SelectedIndices.Count > 0 Then
             Dim listCount As Integer = F.lstAntwoorden.SelectedIndices.Count
             For i = 1 To listCount
