@@ -267,20 +267,20 @@ Partial Public Class Inspectie
                         ' the chosen set is used. For example "10#20#30" with set 2 gives "20".
                         If sMemoID.IndexOf("#") > -1 Then
                             If gsFormulierData(iFormNr).NrDefaultSets > 0 Then
-                                Dim sMemoID2 As String
+                                Dim sMemoIDDefaultSet As String
                                 Dim iDefaultSet As Integer
                                 iDefaultSet = 1
                                 Try
                                     iDefaultSet = cmbBeantwoordAlleVragenMetDefaultAntwoordSets.SelectedIndex + 1
                                 Catch ex As Exception
                                 End Try
-                                sMemoID2 = gsRALVORIAGeneral.GetField(sMemoID.Replace("#", "|"), iDefaultSet)
+                                sMemoIDDefaultSet = gsRALVORIAGeneral.GetField(sMemoID.Replace("#", "|"), iDefaultSet)
                                 ' An empty entry for the chosen set falls back to the first ID.
                                 ' For example "10##30" with set 2 gives "10".
-                                If sMemoID2 = "" Then
-                                    sMemoID2 = sMemoID.Substring(0, sMemoID.IndexOf("#"))
+                                If sMemoIDDefaultSet = "" Then
+                                    sMemoIDDefaultSet = sMemoID.Substring(0, sMemoID.IndexOf("#"))
                                 End If
-                                sMemoID = sMemoID2
+                                sMemoID = sMemoIDDefaultSet
                             Else
                                 sMemoID = sMemoID.Substring(0, sMemoID.IndexOf("#"))
                             End If
