@@ -888,11 +888,11 @@ Partial Public Class Inspectie
                                                             End If
                                                             If sNewItemkey <> "" Then
                                                                 'items overzetten
-                                                                For Each nodeN3ObjectB0 As Object In .Nodes
-                                                                    If nodeN3ObjectB0.name.ToString.ToLower.StartsWith((sNewItemkey & "B").ToLower) Then
-                                                                        If nodeN3ObjectB0.Checked = True Then
+                                                                For Each nodeN3Object As Object In .Nodes
+                                                                    If nodeN3Object.name.ToString.ToLower.StartsWith((sNewItemkey & "B").ToLower) Then
+                                                                        If nodeN3Object.Checked = True Then
                                                                             'Import object
-                                                                            sPuttekst = nodeN3ObjectB0.name.ToString
+                                                                            sPuttekst = nodeN3Object.name.ToString
                                                                             Dim iObjectIndex As Integer = -1
                                                                             Try
                                                                                 iObjectIndex = CInt(sPuttekst.Substring((sNewItemkey & "B").Length))
@@ -986,7 +986,7 @@ Partial Public Class Inspectie
                                                                                 sPuttekst = sItemNode & "B" & gsFldsTreeviewIndex(itempplace)
                                                                                 treeProject.Nodes("N0").Nodes("N2").Nodes("N2T3").Nodes(sItemNode).Nodes.Add(sPuttekst, sObjectcode)
                                                                                 'check meet 8 punten
-                                                                                For Each nodeM8 As Object In nodeN3ObjectB0.Nodes
+                                                                                For Each nodeM8 As Object In nodeN3Object.Nodes
                                                                                     ' Photo node of the object. When it is ticked, every
                                                                                     ' 10| line owned by the object's old key (field 38)
                                                                                     ' is copied, each with its owner set to the new
