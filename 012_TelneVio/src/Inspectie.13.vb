@@ -874,9 +874,9 @@ Partial Public Class Inspectie
         ' The approval check runs only when the "N2R*" node action is registered. Its errors are
         ' swallowed so navigation continues.
         If goNodeFormAction.ContainsKey("N2R*") Then
-          Dim _FormId As Integer = lstFormulier.Tag
-          Dim ok_ As Boolean = FormApproved(_FormId)
-          If ok_ Then
+          Dim iFormulierNr As Integer = lstFormulier.Tag
+          Dim bApproved As Boolean = FormApproved(iFormulierNr)
+          If bApproved Then
             SetToepassingen(treeProject, True)
           Else
             SetToepassingen(treeProject, False)
