@@ -191,8 +191,7 @@ Partial Public Class Inspectie
                 End If
 
                 ' Cipher password
-                Dim sTmp As String = sTekst
-                Dim sCrypt As String = sTmp
+                Dim sCrypt As String = sTekst
                 InitialiseerKeyEnIV("<PASSWORD_KEY>")
                 sCrypt = Trim(VersleutelTekst(sTekst))
                 ' "ERROR" is the failure value of VersleutelTekst. Nothing is saved in that case.
