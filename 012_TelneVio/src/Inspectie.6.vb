@@ -186,7 +186,7 @@ Partial Public Class Inspectie
         If lstTimewaxAddReportDateTimeDoor.CheckedItems.Count > 0 Then
             ' This loop reuses iNr from the planning loop. Each loop sets it from 1, so nothing
             ' carries over between them.
-            Dim iCnt As Integer = CInt(lstTimewaxAddReportDateTimeDoor.CheckedItems.Count)
+            Dim iCnt As Integer = lstTimewaxAddReportDateTimeDoor.CheckedItems.Count
             For iNr = 1 To iCnt
                 gsTimewaxAddReportDateTimeDoor = gsTimewaxAddReportDateTimeDoor & lstTimewaxAddReportDateTimeDoor.CheckedItems(iNr - 1).ToString & "#"
             Next
