@@ -351,8 +351,7 @@ Partial Public Class Inspectie
                                         For ix As Integer = 0 To sProjectenAbsestUinput.Length - 1
                                             If Not IsNothing(sProjectenAbsestUinput(ix)) Then
                                                 If sProjectenAbsestUinput(ix).StartsWith("11|") Then
-                                                    Dim sItem As String = GetField(sProjectenAbsestUinput(ix), 2)
-                                                    .Nodes("N0").Nodes("N1").Nodes("N1S1").Nodes.Add("N1S1D" & ix.ToString, sItem)
+                                                    .Nodes("N0").Nodes("N1").Nodes("N1S1").Nodes.Add("N1S1D" & ix.ToString, GetField(sProjectenAbsestUinput(ix), 2))
                                                 End If
                                             End If
                                         Next
@@ -939,8 +938,7 @@ Partial Public Class Inspectie
                                                                                 gsRALVORIAGeneral.SetField(sPuttekst, 51, Now.ToString("yyyyMMddHHmmss"))
                                                                                 gsRALVORIAGeneral.SetField(sPuttekst, 52, "")
                                                                                 'Controle bronnummer
-                                                                                Dim sBronnummersAlAanwezig As String = frmInspectie.GetBronnummersAlGehad("")
-                                                                                Dim sBronNummerGehad As String = BronnummerMaakAutoAan(sBronnummersAlAanwezig)
+                                                                                Dim sBronNummerGehad As String = BronnummerMaakAutoAan(frmInspectie.GetBronnummersAlGehad(""))
                                                                                 If sBronNummerGehad <> "-1" And sBronNummerGehad <> "" Then
                                                                                     gsRALVORIAGeneral.SetField(sPuttekst, 40, sBronNummerGehad)
                                                                                     If gsProjectNEN2991 = "1" Then
