@@ -252,8 +252,7 @@ Partial Public Class Inspectie
 
             If bStandaardTekstenAanwezig Then
                 'STANDAARD TEKSTEN
-                Dim sDirOmschrijvingen As String = Path.GetDirectoryName(gsDirConfigCentraal)
-                Dim direcOmschrijvingen As New DirectoryInfo(sDirOmschrijvingen)
+                Dim direcOmschrijvingen As New DirectoryInfo(Path.GetDirectoryName(gsDirConfigCentraal))
                 ' On Windows a pattern with a three-character extension such as "*.BEP" also
                 ' matches longer extensions that start with it, such as "x.BEPX".
                 Dim fileArray As FileInfo() = direcOmschrijvingen.GetFiles(sExtentie, SearchOption.TopDirectoryOnly)
