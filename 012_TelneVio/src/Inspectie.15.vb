@@ -268,8 +268,7 @@ Partial Public Class Inspectie
         ' GetDirectoryName returns the parent folder unless the path ends with a separator, so
         ' gsDirUitwisselmapFotos must end with one or the wrong folder is scanned. The same holds
         ' for gsDirProjectAktueel, which file names are simply appended to.
-        Dim lsPath As String = System.IO.Path.GetDirectoryName(gsDirUitwisselmapFotos)
-        Dim dirInfo As New System.IO.DirectoryInfo(lsPath)
+        Dim dirInfo As New System.IO.DirectoryInfo(System.IO.Path.GetDirectoryName(gsDirUitwisselmapFotos))
 
         Dim fileInfo() As System.IO.FileInfo
         'Nieuwe namen gebruiken Monsters, Research/Notities
