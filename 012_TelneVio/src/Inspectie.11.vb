@@ -351,8 +351,7 @@ Partial Public Class Inspectie
                 sFlds = sFlds & GetFieldStandaardBron("Hoeveelheid (als waarde)", iCode) & "|" '24
                 sFlds = sFlds & GetFieldStandaardBron("Eenheid", iCode) & "|" '25
                 sFlds = sFlds & GetFieldStandaardBron("Aantal", iCode) & "|" '26
-                Dim sRisicoklasse As String = GetFieldStandaardBron("Risicoklasse", iCode)
-                sFlds = sFlds & sRisicoklasse & "|" '27
+                sFlds = sFlds & GetFieldStandaardBron("Risicoklasse", iCode) & "|" '27
                 Dim sVoetnoot As String = GetFieldStandaardBron("Voetnoot plaatsen", iCode)
                 ' Only "ja" (any case) or "1" gives "1"; everything else, empty included, becomes
                 ' "0". Advice A and B below follow the same rule.
