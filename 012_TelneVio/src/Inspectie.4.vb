@@ -37,14 +37,14 @@ Partial Public Class Inspectie
 
         ' Each failed check returns False after moving to the tab of the offending field. No
         ' record is written until every check before the wait cursor passes.
-        If txtBronNaam.Text.ToString.Trim = "" Then
+        If txtBronNaam.Text.Trim = "" Then
             tabBronnenSub.SelectedTab = tabpageBronAlgemeen
             If txtBronNaam.CanFocus Then
                 txtBronNaam.Focus()
             End If
             MsgBox(Opstarten.TEKST(234), MsgBoxStyle.Information, Opstarten.gsSoftwareNaam)
             Return False
-        ElseIf txtBronBronnummer.Text.ToString.Trim = "" Then
+        ElseIf txtBronBronnummer.Text.Trim = "" Then
             tabBronnenSub.SelectedTab = tabpageBronAlgemeen
             If txtBronBronnummer.CanFocus Then
                 txtBronBronnummer.Focus()
