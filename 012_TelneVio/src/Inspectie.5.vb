@@ -31,7 +31,7 @@ Partial Public Class Inspectie
         Dim lsEindTijd As DateTime
         Dim lsDuur As TimeSpan
 
-        Dim lsiniFile1 As iniFile
+        Dim lsiniFileAutoNummering As iniFile
         Dim lsAutoNummeringActive As String
         Dim lsShowMileStones As String
 
@@ -809,8 +809,8 @@ Partial Public Class Inspectie
         ' The menu is hidden only when an autonumbering ini exists and General/Actief is "0". A
         ' missing file or key keeps it visible.
         If File.Exists(gsDirConfig & "ConfigAutoNummering.ini") Or File.Exists(gsDirConfigCentraal & "ConfigAutoNummering.ini") Then
-            lsiniFile1 = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
-            lsAutoNummeringActive = lsiniFile1.GetAppSetting("General", "Actief", "1")
+            lsiniFileAutoNummering = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+            lsAutoNummeringActive = lsiniFileAutoNummering.GetAppSetting("General", "Actief", "1")
             If lsAutoNummeringActive = "0" Then
                 mnMonstercoderingAutonummeringStartnummer.Visible = False
             End If
@@ -823,8 +823,8 @@ Partial Public Class Inspectie
         mnBronnummerAutonummeringStartnummer.Visible = True
         ' Same rule for source numbers, read from the Bronnummers section.
         If File.Exists(gsDirConfig & "ConfigAutoNummering.ini") Or File.Exists(gsDirConfigCentraal & "ConfigAutoNummering.ini") Then
-            lsiniFile1 = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
-            lsAutoNummeringActive = lsiniFile1.GetAppSetting("Bronnummers", "Actief", "1")
+            lsiniFileAutoNummering = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+            lsAutoNummeringActive = lsiniFileAutoNummering.GetAppSetting("Bronnummers", "Actief", "1")
             If lsAutoNummeringActive = "0" Then
                 mnBronnummerAutonummeringStartnummer.Visible = False
             End If
