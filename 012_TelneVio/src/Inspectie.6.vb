@@ -168,7 +168,7 @@ Partial Public Class Inspectie
         ' Each checked name is followed by "#", so the result ends in a separator. Two names give
         ' "A#B#", and none gives "".
         If lstPlanningUitvoerenDoor.CheckedItems.Count > 0 Then
-            iCnt2 = CInt(lstPlanningUitvoerenDoor.CheckedItems.Count)
+            iCnt2 = lstPlanningUitvoerenDoor.CheckedItems.Count
             For iNr = 1 To iCnt2
                 gsPlanningUitvoerenDoor = gsPlanningUitvoerenDoor & lstPlanningUitvoerenDoor.CheckedItems(iNr - 1).ToString & "#"
             Next
