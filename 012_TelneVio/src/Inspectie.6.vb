@@ -400,7 +400,7 @@ Partial Public Class Inspectie
         ' The list is built through SelectedIndices into Items, in selected-index order. Like the
         ' other lists, each entry ends in "#".
         If lstRemediationConlcusionNotInspected.SelectedIndices.Count > 0 Then
-            iCntDelScheurScharnier = CInt(lstRemediationConlcusionNotInspected.SelectedIndices.Count)
+            iCntDelScheurScharnier = lstRemediationConlcusionNotInspected.SelectedIndices.Count
             For iNrDelScheurScharnier = 1 To iCntDelScheurScharnier
                 gsRemediationNotInspectedItems = gsRemediationNotInspectedItems & lstRemediationConlcusionNotInspected.Items(lstRemediationConlcusionNotInspected.SelectedIndices(iNrDelScheurScharnier - 1)).ToString & "#"
             Next
@@ -502,7 +502,7 @@ Partial Public Class Inspectie
         With lstOverzichtItems
             Dim iCntSelect, iSelectNr As Integer
             If .SelectedItems.Count > 0 Then
-                iCntSelect = CInt(.SelectedItems.Count)
+                iCntSelect = .SelectedItems.Count
                 For iSelectNr = 1 To iCntSelect
                     giNrItemsAandacht = giNrItemsAandacht + 1
                     ReDim Preserve gsItemsAandacht(giNrItemsAandacht)
