@@ -295,9 +295,9 @@ Partial Public Class Inspectie
                     For liIndex As Integer = 1 To 10
                         Try
                             'Kijk of Pictures toegankelijk zijn
-                            Dim lsFP1 As Integer = FreeFile()
-                            FileOpen(lsFP1, fileInfo(liInd).FullName, OpenMode.Input)
-                            FileClose(lsFP1)
+                            Dim liBestand As Integer = FreeFile()
+                            FileOpen(liBestand, fileInfo(liInd).FullName, OpenMode.Input)
+                            FileClose(liBestand)
                             lbCopyResult = True
                             Exit For
                         Catch ex As Exception
