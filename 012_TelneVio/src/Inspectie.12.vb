@@ -125,10 +125,10 @@ Partial Public Class Inspectie
                         ' NFLDS rows. A room row has key "1" and its bronnen follow it directly
                         ' with key "2".
                         If KEYFLD(j) = "1" And gsFldsTreeviewIndex(j) = sRuimteIndex Then
-                            Dim l1 As Short = j
+                            Dim iDeleteStart As Short = j
                             ' NFLDS + 1 means no row follows the block, so the room's block runs
                             ' to the end of the arrays.
-                            Dim l2 As Short = NFLDS + 1
+                            Dim iNextRow As Short = NFLDS + 1
                             Dim sSavedBronnen As String = ""
 
                             'search the last item in NFLDS for this ruimte, save also bronnen
@@ -137,29 +137,29 @@ Partial Public Class Inspectie
                                 ' of each bron row is its object index, collected pipe-terminated
                                 ' for the cascade below.
                                 If KEYFLD(k) <> "2" Then
-                                    l2 = k
+                                    iNextRow = k
                                     Exit For
                                 Else
                                     sSavedBronnen = sSavedBronnen & GetField(FLDS(k), 37) & "|"
                                 End If
                             Next
 
-                            Dim i1 As Short = -1
+                            Dim iOffset As Short = -1
                             'Verplaatsen vanaf BM
-                            If l2 > NFLDS Then
-                                NFLDS = l1 - 1
+                            If iNextRow > NFLDS Then
+                                NFLDS = iDeleteStart - 1
                             Else
                                 ' Shifts the rows after the room's block down over it. Example:
                                 ' NFLDS is 10, the room is at 4 and its bronnen are at 5 and 6, so
-                                ' l2 is 7. Rows 7 to 10 move to 4 to 7 and NFLDS becomes 7. Slots
+                                ' iNextRow is 7. Rows 7 to 10 move to 4 to 7 and NFLDS becomes 7. Slots
                                 ' past the new NFLDS keep their old contents.
-                                For k = l1 To NFLDS
-                                    i1 = i1 + 1
-                                    KEYFLD(k) = KEYFLD(l2 + i1)
-                                    FLDS(k) = FLDS(l2 + i1)
-                                    gsFldsTreeviewIndex(k) = gsFldsTreeviewIndex(l2 + i1)
+                                For k = iDeleteStart To NFLDS
+                                    iOffset = iOffset + 1
+                                    KEYFLD(k) = KEYFLD(iNextRow + iOffset)
+                                    FLDS(k) = FLDS(iNextRow + iOffset)
+                                    gsFldsTreeviewIndex(k) = gsFldsTreeviewIndex(iNextRow + iOffset)
 
-                                    If l2 + i1 = NFLDS Then
+                                    If iNextRow + iOffset = NFLDS Then
                                         NFLDS = k
                                         Exit For
                                     End If
@@ -337,16 +337,16 @@ Partial Public Class Inspectie
 
                             ' Delete KEYFLDS en FLDS
 
-                            Dim l1 As Short = j
+                            Dim iDeleteStart As Short = j
 
                             ' The last row needs no shift; lowering the count drops it.
-                            If l1 = NFLDS Then
+                            If iDeleteStart = NFLDS Then
                                 NFLDS = NFLDS - 1
                             Else
                                 ' Each following row moves up one place. Example: NFLDS is 5 and
                                 ' the bron is at 3, so rows 4 and 5 move to 3 and 4 and NFLDS
                                 ' becomes 4.
-                                For k = l1 To NFLDS
+                                For k = iDeleteStart To NFLDS
                                     KEYFLD(k) = KEYFLD(k + 1)
                                     FLDS(k) = FLDS(k + 1)
                                     gsFldsTreeviewIndex(k) = gsFldsTreeviewIndex(k + 1)
