@@ -770,15 +770,15 @@ Partial Public Class Hoofdmenu
                                     ' The stored password is decrypted. If decryption returns
                                     ' "ERROR", the stored value is used unchanged, so both
                                     ' encrypted and unencrypted entries work.
-                                    Dim sDP7992 As String = ftppwdAanbodbestand
-                                    If sDP7992 <> "" Then
-                                        Dim stekst As String = sDP7992
+                                    Dim sWachtwoord As String = ftppwdAanbodbestand
+                                    If sWachtwoord <> "" Then
+                                        Dim stekst As String = sWachtwoord
                                         InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
-                                        sDP7992 = Trim(OntsleutelTekst(sDP7992))
-                                        If sDP7992 = "ERROR" Then
-                                            sDP7992 = stekst
+                                        sWachtwoord = Trim(OntsleutelTekst(sWachtwoord))
+                                        If sWachtwoord = "ERROR" Then
+                                            sWachtwoord = stekst
                                         End If
-                                        ftppwdAanbodbestand = sDP7992
+                                        ftppwdAanbodbestand = sWachtwoord
                                     End If
 
                                     ' The FTP refresh needs path, user and password all non-empty.
