@@ -788,8 +788,8 @@ Partial Public Class Hoofdmenu
 
                                         vrg.ProgressFormChange(TEKST(3425), TEKST(3429) & " " & sLaboratorium)
 
-                                        Dim aanbodBestand1995 As New IxdeRa.Aanbodbestand
-                                        With aanbodBestand1995
+                                        Dim loAanbodBestand As New IxdeRa.Aanbodbestand
+                                        With loAanbodBestand
                                             Try
                                                 .Laboratoriumnaam = sLaboratorium
                                                 .DirConfigCentraal = gsDirConfigCentraal
@@ -813,10 +813,10 @@ Partial Public Class Hoofdmenu
                                                 ' "OK" persists the timestamp the object now holds.
                                                 ' Any other result, or an exception, is ignored, and
                                                 ' the existing offer file is still queued below.
-                                                Dim resultaat1995 As String = aanbodBestand1995.HaalAanbodBestandOp("CHECK")
-                                                If resultaat1995 = "NODOWNLOAD" Then
+                                                Dim sResultaat As String = loAanbodBestand.HaalAanbodBestandOp("CHECK")
+                                                If sResultaat = "NODOWNLOAD" Then
                                                 Else
-                                                    If resultaat1995 = "OK" Then
+                                                    If sResultaat = "OK" Then
                                                         ' The timestamp is written to the ini that was read,
                                                         ' which is the local one when it exists.
                                                         iniF2.WriteString("Laboratorium" & iIndexLogin.ToString, "AanbodbestandDateTimeStamp", .AanbodBestandDateTimeStamp)
