@@ -358,13 +358,13 @@ L0: 'error handling
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
-        Dim gi30, gi60 As Short
+        Dim liTimeOutAccept, gi60 As Short
         Dim lbCommOk As Boolean = False
 
 
         Try
             If Opstarten.gbMakeDataDump Then Opstarten.ToDump("btnNext: Start communicatie")
-            gi30 = gdTimeOutAccept
+            liTimeOutAccept = gdTimeOutAccept
             gi60 = 60
             Dim lbTimeOutMemo As Boolean = False
             lstVoortgang.Items.Clear()
@@ -406,7 +406,7 @@ L0: 'error handling
                     AddVoortgang(TEKST(2023))
                     lsError = TEKST(2024) & " '" & gsServerIP & "' " & TEKST(2025) & " '" & giPPCPort.ToString & "' " & TEKST(2026)
                     GoTo L0
-                ElseIf Now.Subtract(gdStartTime).TotalSeconds >= gi30 Then
+                ElseIf Now.Subtract(gdStartTime).TotalSeconds >= liTimeOutAccept Then
                     If gbMakeDataDump Then ToDump("TimeOut C")
                     AddVoortgang(TEKST(2031))
                     lsError = TEKST(2032)
