@@ -21,7 +21,7 @@ Partial Module Database
         Dim toFileStream As FileStream
         Dim lsMsg As String
         Dim lsdir As String
-        Dim lsMsg0 As String
+        Dim lsBackupExtensie As String
         Dim lsNaam As String
         Dim i As Integer
         Dim j As Int16
@@ -56,9 +56,9 @@ Partial Module Database
 
         ' Final-check mode writes its backups as .beck1 to .beck5 instead of .back, so those saves
         ' do not rotate the ordinary set.
-        lsMsg0 = "back"
+        lsBackupExtensie = "back"
         If gsFlagEindcontrole Then
-            lsMsg0 = "beck"
+            lsBackupExtensie = "beck"
         End If
 
         ' Backup
@@ -74,24 +74,24 @@ Partial Module Database
             ' most five generations are kept. A failed copy is only logged and the save goes on.
             For i = 5 To 2 Step -1
                 Try
-                    If File.Exists(lsBackup & "." & lsMsg0 & (i - 1).ToString) Then
-                        File.Copy(lsBackup & "." & lsMsg0 & (i - 1).ToString,
-                                  lsBackup & "." & lsMsg0 & i.ToString,
+                    If File.Exists(lsBackup & "." & lsBackupExtensie & (i - 1).ToString) Then
+                        File.Copy(lsBackup & "." & lsBackupExtensie & (i - 1).ToString,
+                                  lsBackup & "." & lsBackupExtensie & i.ToString,
                                   True)
                     End If
                 Catch ex As Exception
                     If gbMakeDataDump Then
-                        ToDump("Fout tijdens wegschrijven backups! " & lsBackup & "." & lsMsg0 & (i - 1).ToString & " naar " & lsBackup & "." & lsMsg0 & i.ToString() & ", reden: " & ex.Message)
+                        ToDump("Fout tijdens wegschrijven backups! " & lsBackup & "." & lsBackupExtensie & (i - 1).ToString & " naar " & lsBackup & "." & lsBackupExtensie & i.ToString() & ", reden: " & ex.Message)
                     End If
                 End Try
             Next
             Try
                 If File.Exists(lsFilenaam) Then
-                    File.Copy(lsFilenaam, lsBackup & "." & lsMsg0 & "1", True)
+                    File.Copy(lsFilenaam, lsBackup & "." & lsBackupExtensie & "1", True)
                 End If
             Catch ex As Exception
                 If gbMakeDataDump Then
-                    ToDump("Fout tijdens wegschrijven backups! " & lsFilenaam & " naar " & lsBackup & "." & lsMsg0 & "1" & ", reden: " & ex.Message)
+                    ToDump("Fout tijdens wegschrijven backups! " & lsFilenaam & " naar " & lsBackup & "." & lsBackupExtensie & "1" & ", reden: " & ex.Message)
                 End If
             End Try
 
@@ -99,9 +99,9 @@ Partial Module Database
 
 
         ' Same split for the history backups: .bact or .bect.
-        lsMsg0 = "bact"
+        lsBackupExtensie = "bact"
         If gsFlagEindcontrole Then
-            lsMsg0 = "bect"
+            lsBackupExtensie = "bect"
         End If
 
         ' Historie backup 
@@ -140,24 +140,24 @@ Partial Module Database
                             ' generations in the Backup subfolder.
                             For i = 10 To 2 Step -1
                                 Try
-                                    If File.Exists(lsdir & lsBoekhoudtitel & "." & lsMsg0 & (i - 1).ToString) Then
-                                        File.Copy(lsdir & lsBoekhoudtitel & "." & lsMsg0 & (i - 1).ToString,
-                                                  lsdir & lsBoekhoudtitel & "." & lsMsg0 & i.ToString,
+                                    If File.Exists(lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & (i - 1).ToString) Then
+                                        File.Copy(lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & (i - 1).ToString,
+                                                  lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & i.ToString,
                                                   True)
                                     End If
                                 Catch ex As Exception
                                     If gbMakeDataDump Then
-                                        ToDump("Fout tijdens wegschrijven backups! " & lsdir & lsBoekhoudtitel & "." & lsMsg0 & (i - 1).ToString & " naar " & lsdir & lsBoekhoudtitel & "." & lsMsg0 & i.ToString() & ", reden: " & ex.Message)
+                                        ToDump("Fout tijdens wegschrijven backups! " & lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & (i - 1).ToString & " naar " & lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & i.ToString() & ", reden: " & ex.Message)
                                     End If
                                 End Try
                             Next
                             Try
                                 If File.Exists(lsFilenaam) Then
-                                    File.Copy(lsFilenaam, lsdir & lsBoekhoudtitel & "." & lsMsg0 & "1", True)
+                                    File.Copy(lsFilenaam, lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & "1", True)
                                 End If
                             Catch ex As Exception
                                 If gbMakeDataDump Then
-                                    ToDump("Fout tijdens wegschrijven backups! " & lsFilenaam & " naar " & lsdir & lsBoekhoudtitel & "." & lsMsg0 & "1" & ", reden: " & ex.Message)
+                                    ToDump("Fout tijdens wegschrijven backups! " & lsFilenaam & " naar " & lsdir & lsBoekhoudtitel & "." & lsBackupExtensie & "1" & ", reden: " & ex.Message)
                                 End If
                             End Try
 
