@@ -67,8 +67,8 @@ Partial Public Class WizardCommuniceren : Inherits System.Windows.Forms.Form
         Dim fsUpdate As FileStream
         Dim sr As StreamReader
         Dim lsUpdateExe As String
-        Dim liNrProgramUpdates2 As Integer
-        Dim lsProgramUpdates2() As String
+        Dim liNrProgramUpdates As Integer
+        Dim lsProgramUpdates() As String
         Dim lsExtensieSend As String
         Dim lbResult As Boolean
 
@@ -1509,8 +1509,8 @@ ExitCorrect:
 
         'Copy program files to the ProgramUpd directory
         '---------------------------------------------------------------
-        liNrProgramUpdates2 = 0
-        ReDim lsProgramUpdates2(liNrProgramUpdates2)
+        liNrProgramUpdates = 0
+        ReDim lsProgramUpdates(liNrProgramUpdates)
 
         'Remove files from ProgramUpd folder
         If System.IO.Directory.Exists(gsDirReceived & "ProgramUpd\") = True Then
@@ -1556,9 +1556,9 @@ ExitCorrect:
                     Dim fiFilesProgramUpd() As System.IO.FileInfo = fiInfoProgramUpd.GetFiles("*.*")
                     If fiFilesProgramUpd.Length > 0 Then
                         For Each ofileinfo In fiFilesProgramUpd
-                            liNrProgramUpdates2 = liNrProgramUpdates2 + 1
-                            ReDim lsProgramUpdates2(liNrProgramUpdates2 - 1)
-                            lsProgramUpdates2(liNrProgramUpdates2 - 1) = gsDirReceived & "ProgramUpd\" & ofileinfo.Name
+                            liNrProgramUpdates = liNrProgramUpdates + 1
+                            ReDim lsProgramUpdates(liNrProgramUpdates - 1)
+                            lsProgramUpdates(liNrProgramUpdates - 1) = gsDirReceived & "ProgramUpd\" & ofileinfo.Name
                         Next
                     End If
                 End If
@@ -1658,9 +1658,9 @@ ExitCorrect:
 
                                 System.IO.File.Copy(gsDirReceived & lsExtensieSend, gsDirReceived & "ProgramUpd\" & lsExtensieSend, True)
 
-                                liNrProgramUpdates2 = liNrProgramUpdates2 + 1
-                                ReDim lsProgramUpdates2(liNrProgramUpdates2 - 1)
-                                lsProgramUpdates2(liNrProgramUpdates2 - 1) = gsDirReceived & "ProgramUpd\" & lsExtensieSend
+                                liNrProgramUpdates = liNrProgramUpdates + 1
+                                ReDim lsProgramUpdates(liNrProgramUpdates - 1)
+                                lsProgramUpdates(liNrProgramUpdates - 1) = gsDirReceived & "ProgramUpd\" & lsExtensieSend
                             Catch ex As Exception
                             End Try
                         Finally
@@ -1699,7 +1699,7 @@ ExitCorrect:
                 End If
                 If gbMakeDataDump = True Then ToDump("lsVersie=" & lsVersie)
                 If gbMakeDataDump = True Then ToDump("WizardCommuniceren: Process.start 1")
-                If gbMakeDataDump = True Then ToDump("WizardCommuniceren: liNrProgramUpdates=" & liNrProgramUpdates2.ToString)
+                If gbMakeDataDump = True Then ToDump("WizardCommuniceren: liNrProgramUpdates=" & liNrProgramUpdates.ToString)
                 If gbMakeDataDump = True Then ToDump("WizardCommuniceren: gsFlagEindcontrole=" & gsFlagEindcontrole.ToString)
                 If lsVersie <> "" Then
                     MessageBox.Show(TEKST(2017) & ", " & TEKST(2018) & " " & lsVersie & ", " & TEKST(2019), TEKST(2020), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -1709,7 +1709,7 @@ ExitCorrect:
 
 
                 If gsFlagEindcontrole = True Then
-                    If liNrProgramUpdates2 > 0 Then
+                    If liNrProgramUpdates > 0 Then
                         If gbMakeDataDump = True Then ToDump("Startup=" & gsDirReceived & gsExecutableName2016 & "|" & gsDirProgram & gsExecutableName2016 & "|" & "1" & "|" & gsDirReceived & "ProgramUpd\" & "|" & gsDirProgram & "|" & gsCommandLine & "|")
                         Dim resProcess As ProcessStartExecuteForUpdate_ResultCode = ProcessStartExecuteForUpdate(gsDirProgram, gsDirProgram & lsUpdateExe, gsDirReceived & gsExecutableName2016 & "|" & gsDirProgram & gsExecutableName2016 & "|" & "1" & "|" & gsDirReceived & "ProgramUpd\" & "|" & gsDirProgram & "|" & gsCommandLine & "|", False)
 
@@ -1736,7 +1736,7 @@ ExitCorrect:
                         End If
                     End If
                 Else
-                    If liNrProgramUpdates2 > 0 Then
+                    If liNrProgramUpdates > 0 Then
                         If gbMakeDataDump = True Then ToDump("Startup=" & gsDirReceived & gsExecutableName & gsExecutableName & "|" & gsDirProgram & gsExecutableName & "|" & "1" & "|" & gsDirReceived & "ProgramUpd\" & "|" & gsDirProgram & "|" & gsCommandLine & "|")
                         Dim resProcess As ProcessStartExecuteForUpdate_ResultCode = ProcessStartExecuteForUpdate(gsDirProgram, gsDirProgram & lsUpdateExe, gsDirReceived & gsExecutableName & "|" & gsDirProgram & gsExecutableName & "|" & "1" & "|" & gsDirReceived & "ProgramUpd\" & "|" & gsDirProgram & "|" & gsCommandLine & "|", False)
                         If resProcess <> ProcessStartExecuteForUpdate_ResultCode.OK Then
@@ -1770,12 +1770,12 @@ ExitCorrect:
             End If
         End If
 
-        If liNrProgramUpdates2 > 0 And System.IO.File.Exists(gsDirProgram & lsUpdateExe) = True Then
+        If liNrProgramUpdates > 0 And System.IO.File.Exists(gsDirProgram & lsUpdateExe) = True Then
             '****************************************************
             'Update procedure
             '****************************************************
             If gbMakeDataDump = True Then ToDump("WizardCommuniceren: Process.start 2")
-            If gbMakeDataDump = True Then ToDump("WizardCommuniceren: liNrProgramUpdates=" & liNrProgramUpdates2.ToString)
+            If gbMakeDataDump = True Then ToDump("WizardCommuniceren: liNrProgramUpdates=" & liNrProgramUpdates.ToString)
             If gbMakeDataDump = True Then ToDump("WizardCommuniceren: gsFlagEindcontrole=" & gsFlagEindcontrole.ToString)
             MessageBox.Show(TEKST(2021), gsSoftwareNaam, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
