@@ -91,14 +91,14 @@ Public Class MonstersExtraInfoClass
                 If liTmp < liMinimum Then
                     Dim lsMessage As String = Opstarten.TEKST(4566).Replace("NNN", liMinimum.ToString)
 
-                    Dim frmMessageIgnore1 As New frmMessageIgnore()
-                    frmMessageIgnore1.Message = lsMessage
-                    frmMessageIgnore1.Text = gsSoftwareNaam
-                    frmMessageIgnore1.checkboxText = "Schakel deze controle uit voor dit Monster."
-                    frmMessageIgnore1.ShowDialog()
+                    Dim lfrmMessageIgnore As New frmMessageIgnore()
+                    lfrmMessageIgnore.Message = lsMessage
+                    lfrmMessageIgnore.Text = gsSoftwareNaam
+                    lfrmMessageIgnore.checkboxText = "Schakel deze controle uit voor dit Monster."
+                    lfrmMessageIgnore.ShowDialog()
 
-                    Dim Result As Boolean = frmMessageIgnore1.IgnoreSet
-                    frmMessageIgnore1.Dispose()
+                    Dim Result As Boolean = lfrmMessageIgnore.IgnoreSet
+                    lfrmMessageIgnore.Dispose()
                     If Result = True Then
                         lsDisableCommitmentFoto = "1"
                     Else
