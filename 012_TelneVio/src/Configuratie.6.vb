@@ -271,7 +271,7 @@ Partial Public Class Configuratie
         If Not Char.IsNumber(e.KeyChar) Then
             ' Backspace (character 8) is let through so digits can still be erased. Every other
             ' non-numeric key is swallowed.
-            If e.KeyChar = ChrW(8) Then
+            If e.KeyChar = vbBack Then
                 e.Handled = False
             Else
                 e.Handled = True

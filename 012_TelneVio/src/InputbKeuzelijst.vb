@@ -68,7 +68,7 @@ Public Class InputbKeuzelijst
     Private Sub txtAnswer_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Dim keyascii As Integer = Asc(e.KeyChar)
 
-        If keyascii = 13 Then
+        If keyascii = Keys.Enter Then
             Button1_Click(sender, e)
         Else
             If Me.lblAlleenGetallen.Text = "1" Then
@@ -107,7 +107,7 @@ Public Class InputbKeuzelijst
         Dim keyascii As Integer = Asc(e.KeyChar)
 
         ' Enter accepts the answer, as OK does.
-        If keyascii = 13 Then
+        If keyascii = Keys.Enter Then
             Button1_Click(sender, e)
         Else
             ' The hidden label's text "1" switches on digits-only input; backspace stays allowed

@@ -55,13 +55,13 @@ Public Class InputbMultiline
   Private Sub txtAnswer_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAnswer.KeyPress
     Dim char_key As Integer
     char_key = Asc(e.KeyChar)
-    If char_key = 13 Then
+    If char_key = Keys.Enter Then
       e.Handled = True
     Else
       ' Digits-only mode applies only when this label's text is "1"; backspace stays allowed.
       If Me.lblAlleenGetallen.Text = "1" Then
         If Char.IsNumber(e.KeyChar) <> True Then
-          If e.KeyChar = Chr(8) Then
+          If e.KeyChar = vbBack Then
             e.Handled = False
           Else
             e.Handled = True
