@@ -215,8 +215,7 @@ Partial Module Opstarten
     Function ResolveCarigeReturns(ByVal raw As String) As String
         ' CR+LF is replaced first so the pair becomes one "##" rather than two; a lone CR also
         ' becomes "##", a lone LF is left as it is.
-        Dim first As String = raw.Replace(Chr(13) & Chr(10), "##")
-        Return first.Replace(Chr(13), "##")
+        Return raw.Replace(vbCrLf, "##").Replace(vbCr, "##")
     End Function
     Function GetField(ByVal lsTemp As String, Optional ByVal liField As String = "1") As String
         Dim splitResult() As String ' used to store the results of the splitting process.
