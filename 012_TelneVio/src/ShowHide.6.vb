@@ -50,9 +50,9 @@ Partial Module ShowHide
 
             Dim lsFieldLabel = ""
             On Error Resume Next
-            ' If CStr gives Nothing, Trim throws and Resume Next skips the assignment, so the
+            ' If lsLabel is Nothing, Trim throws and Resume Next skips the assignment, so the
             ' label stays "".
-            lsFieldLabel = CStr(lsLabel).Trim
+            lsFieldLabel = lsLabel.Trim
             On Error GoTo 0
 
             ' A label such as "Foto's:" becomes "Foto's" before it is put into the message.
