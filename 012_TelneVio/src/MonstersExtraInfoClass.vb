@@ -299,7 +299,7 @@ Public Class MonstersExtraInfoClass
                                 For liTeller As Integer = 1 To liNrRecords
                                     ' A record matches when it starts with "18|", the sample index
                                     ' and the image file name, compared without case.
-                                    If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+                                    If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                                         Dim lsMonsterFotos As String
                                         lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                                         ' The trailing separator is dropped before the fourth
@@ -340,7 +340,7 @@ Public Class MonstersExtraInfoClass
         Dim lsMonsterFotos As String
         Dim liNrRecords As Integer = lstMonsterFotos.Items.Count
         For liTeller As Integer = 1 To liNrRecords
-            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                 lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                 lsMonsterFotos = lsMonsterFotos.Substring(0, lsMonsterFotos.Length - 1)
                 If objchk.Checked Then
@@ -409,7 +409,7 @@ Public Class MonstersExtraInfoClass
         Dim lsMonsterFotos As String
         Dim liNrRecords As Integer = lstMonsterFotos.Items.Count
         For liTeller As Integer = 1 To liNrRecords
-            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                 lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                 lsMonsterFotos = lsMonsterFotos.Substring(0, lsMonsterFotos.Length - 1)
                 SetField(lsMonsterFotos, 4, objTextbox.Text)
