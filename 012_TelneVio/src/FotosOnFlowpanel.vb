@@ -1820,7 +1820,7 @@ L0:
                             ' Target checkboxes are found by their caption matching TEKSTEN(83)
                             ' case-insensitively, so the caption set in AddThumbNail must equal
                             ' that text.
-                            If lvPanel.Controls.Item(licontrol).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If lvPanel.Controls.Item(licontrol).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim lvChkbox As CheckBox
                                 lvChkbox = CType(lvPanel.Controls.Item(licontrol), System.Windows.Forms.CheckBox)
                                 lvChkbox.Checked = liindCheckInRAppoort
@@ -2284,7 +2284,7 @@ L0:
                         lvPanel = frmInspectie.flowpanelRuimte.Controls.Item(llbSelectedIndexes(liTeller1))
                         licontrols = lvPanel.Controls.Count - 1
                         For licontrol = 0 To licontrols
-                            If lvPanel.Controls.Item(licontrol).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If lvPanel.Controls.Item(licontrol).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim lvChkbox As CheckBox
                                 lvChkbox = CType(lvPanel.Controls.Item(licontrol), System.Windows.Forms.CheckBox)
                                 lvChkbox.Checked = liindCheckInRAppoort
@@ -2679,7 +2679,7 @@ L0:
                         lvPanel = frmInspectie.flowpanelBron.Controls.Item(llbSelectedIndexes(liTeller1))
                         licontrols = lvPanel.Controls.Count - 1
                         For licontrol = 0 To licontrols
-                            If lvPanel.Controls.Item(licontrol).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If lvPanel.Controls.Item(licontrol).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim lvChkbox As CheckBox
                                 lvChkbox = CType(lvPanel.Controls.Item(licontrol), System.Windows.Forms.CheckBox)
                                 lvChkbox.Checked = liindCheckInRAppoort

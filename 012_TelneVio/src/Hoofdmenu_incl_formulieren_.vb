@@ -104,13 +104,13 @@ Partial Public Class Hoofdmenu
             Loop
           End If
           sInventarisatieType = "1" 'always NEN2991-2 (since TaldaTo V3.1)
-          sLAVSzaaknummer = .txtLAVSZaaknummer.Text.ToString.Trim.ToUpper
+          sLAVSzaaknummer = .txtLAVSZaaknummer.Text.Trim.ToUpper
           sLavsDirectAccepteren = "1"
           If Not .chkLAVSDirectAccepteren.Checked Then sLavsDirectAccepteren = "0"
           ' Direct acceptance is forced off when LAVS export is disabled, whatever the checkbox
           ' says.
           If gsLAVSExportFlag <> "1" Then sLavsDirectAccepteren = "0"
-          sLAVSProjectcode = .txtLAVSProjectcode.Text.ToString.Trim.ToUpper
+          sLAVSProjectcode = .txtLAVSProjectcode.Text.Trim.ToUpper
           sLavsDatafolder = .lblLAVSDatafolderHidden.Text
           sInvestigationPlan = .cmbOnderzoekOpzet.Text
           bComplex = False

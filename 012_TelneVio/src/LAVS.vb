@@ -1776,7 +1776,7 @@ ContinueAndRead:
 					For teller = 0 To aryFi.Length - 1
 						' After the dialog, everything except the project XML is moved to
 						' Received. A failed copy skips the delete because both are in one Try.
-						If aryFi(teller).Name.ToLower <> (frmInspectie.txtLAVSProjectnummer.Text.ToString.Trim + ".xml").ToLower Then
+						If aryFi(teller).Name.ToLower <> (frmInspectie.txtLAVSProjectnummer.Text.Trim + ".xml").ToLower Then
 							If Not IO.Directory.Exists(gsDirProjectAktueel + "LAVS_Data\") Then
 								Try
 									IO.Directory.CreateDirectory(gsDirProjectAktueel + "LAVS_Data\")

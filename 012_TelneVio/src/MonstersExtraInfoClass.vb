@@ -379,7 +379,7 @@ Public Class MonstersExtraInfoClass
                         For j As Integer = 0 To objPanelFout.Controls.Count - 1
                             ' The in-report checkbox of another panel is found by its text
                             ' matching TEKSTEN(83), compared without case.
-                            If objPanelFout.Controls(j).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If objPanelFout.Controls(j).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim objchkFout As CheckBox = objPanelFout.Controls(j)
                                 objchkFout.Checked = lbChecked
                                 Exit For

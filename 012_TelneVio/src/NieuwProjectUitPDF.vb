@@ -208,12 +208,12 @@ Module NieuwProjectUitPDF
                                 Loop
                             End If
 
-                            lsZaaknummer = .txtLAVSZaaknummer.Text.ToString.Trim.ToUpper
+                            lsZaaknummer = .txtLAVSZaaknummer.Text.Trim.ToUpper
                             lbLAVSDirectAccepteren = "1"
                             If .chkLAVSDirectAccepteren.Checked = False Then lbLAVSDirectAccepteren = "0"
                             If gsLAVSExportFlag <> "1" Then lbLAVSDirectAccepteren = "0"
 
-                            lsLAVSProjectnummer = .txtLAVSProjectcode.Text.ToString.Trim.ToUpper 'Projectcode van LAVS
+                            lsLAVSProjectnummer = .txtLAVSProjectcode.Text.Trim.ToUpper 'Projectcode van LAVS
                             lsLAVSDatafolder = .lblLAVSDatafolderHidden.Text 'Folder met bestanden uit LAVS 
                             lsOnderzoekOpzet = .cmbOnderzoekOpzet.Text
 

@@ -933,7 +933,7 @@ Handles _
                             ' The report checkbox is found by its text equal to TEKSTEN(83),
                             ' ignoring case. Errors on a single panel are swallowed, so the rest
                             ' are still updated.
-                            If lspanel1.Controls(liCountcontrol).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If lspanel1.Controls(liCountcontrol).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim lschk3 As CheckBox = DirectCast(lspanel1.Controls(liCountcontrol), System.Windows.Forms.CheckBox)
                                 lschk3.Checked = lbSet
                                 Exit For
