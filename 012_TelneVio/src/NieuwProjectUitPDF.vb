@@ -327,8 +327,7 @@ Module NieuwProjectUitPDF
 
                     lsString = SetDefaultValue("SamenvattingVooronderzoek", "", True)
                     If Not String.IsNullOrEmpty(lsString) Then
-                        Dim lsS2 = "30" & "|" & lsString & "|"
-                        lsWriter.WriteLine(lsS2)
+                        lsWriter.WriteLine("30" & "|" & lsString & "|")
                     End If
 
                     ' Importeren Technisch Verantwoordelijk
