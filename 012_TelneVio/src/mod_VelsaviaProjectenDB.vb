@@ -1611,8 +1611,7 @@ Module mod_VelsaviaProjectenDB
     ''' </summary>
     Private Function NamePartofPath(path As String) As String
         Dim v As Short = path.LastIndexOf("\")
-        Dim lsPart As String = path.Substring(v + 1)
-        Return lsPart
+        Return path.Substring(v + 1)
     End Function
 
 
