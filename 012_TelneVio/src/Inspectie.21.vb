@@ -285,8 +285,8 @@ Partial Public Class Inspectie
         ' The 14-digit timestamp gives each print run its own worksheet file, unique to the
         ' second.
         sPDFWerkmap = gsDirProjectAktueel & "Werkblad print " & " " & Format(Now(), "yyyyMMddHHmmss") & ".pdf"
-        oWerkbladDoc.d("TEST", iNrFW, iNrFWGekozen, sNrOverig, sOmschrijvingOverig, iNrOverigen, sJpgList, sJpgComment, iNrJPGdocs, iNrPDFdocsGekozen, sOverigeList, iNrOverigeDocs)
-        oWerkbladDoc.d("PRINT", iNrFW, iNrFWGekozen, sNrOverig, sOmschrijvingOverig, iNrOverigen, sJpgList, sJpgComment, iNrJPGdocs, iNrPDFdocsGekozen, sOverigeList, iNrOverigeDocs)
+        oWerkbladDoc.VulWerkblad("TEST", iNrFW, iNrFWGekozen, sNrOverig, sOmschrijvingOverig, iNrOverigen, sJpgList, sJpgComment, iNrJPGdocs, iNrPDFdocsGekozen, sOverigeList, iNrOverigeDocs)
+        oWerkbladDoc.VulWerkblad("PRINT", iNrFW, iNrFWGekozen, sNrOverig, sOmschrijvingOverig, iNrOverigen, sJpgList, sJpgComment, iNrJPGdocs, iNrPDFdocsGekozen, sOverigeList, iNrOverigeDocs)
 
 
         AddVoortgang("Opslaan werkblad", VoortgangWW)

@@ -15,7 +15,7 @@ Public Class PrintWerkmap
         Controls.Add(TXText_Formulier)
     End Sub
 
-    Public Sub d(ByVal lsModus As String, ByRef liNrFW As Integer, ByRef liNrFWGekozen As Integer, ByVal lsNrOverig() As String, ByVal lsOmschrijvingOverig() As String, ByVal liNrOverigen As Integer,
+    Public Sub VulWerkblad(ByVal lsModus As String, ByRef liNrFW As Integer, ByRef liNrFWGekozen As Integer, ByVal lsNrOverig() As String, ByVal lsOmschrijvingOverig() As String, ByVal liNrOverigen As Integer,
                  ByVal lsJpgList() As String, ByVal lsJpgComment() As String, ByVal liNrJPGdocs As Integer, ByVal liNrPDFdocsGekozen As Integer, ByVal lsOverigeList() As String, ByVal liNrOverigeDocs As Integer)
         If lsModus = "TEST" Then
             liNrFW = liNrOverigen + liNrJPGdocs + liNrOverigeDocs
