@@ -117,7 +117,7 @@ Public Class MonstersExtraInfoClass
     ''' Sets the captions, fills the photo panel, resets the change flag and then evaluates the save
     ''' button for the initial contents.
     ''' </summary>
-    Private Sub CreateNewObjectClass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MonstersExtraInfoClass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
         Me.Icon = frmHoofdmenu.Icon
