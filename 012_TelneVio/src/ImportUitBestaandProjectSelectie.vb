@@ -5,7 +5,7 @@ Public Class ImportUitBestaandProjectSelectie
         Close()
     End Sub
 
-    Private Sub ImportUitBestaandProject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ImportUitBestaandProjectSelectie_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
   

@@ -5,7 +5,7 @@ Public Class InputbMultiline
     ' receives an empty string.
     gsRetourInputBox = Trim(txtAnswer.Text)
   End Sub
-  Private Sub Inputb_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub InputbMultiline_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.Height = 277
     Me.Width = 700
     Me.Icon = frmHoofdmenu.Icon

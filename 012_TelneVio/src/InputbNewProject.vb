@@ -7,7 +7,7 @@ Public Class InputbNewProject
 
     End Sub
 
-    Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InputbNewProject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tooltiptekst As New ToolTip
         Me.Height = 185
         Me.Width = 746
@@ -306,7 +306,7 @@ Public Class InputbNewProject
             If Not Me.lblArchieflocatiePad.Text = "" Then Me.txtArchieflocatie.Text = ProperPath(gsRALVORIAAsbestos.ReplaceSpecialCodesInFolderNames(Me.lblArchieflocatiePad.Text, Me.txtNaamproject.Text)) & Me.txtNaamproject.Text.Trim & "\"
         End If
 
-        ' This condition must match the one in Inputb_Load that shows the archive row.
+        ' This condition must match the one in InputbNewProject_Load that shows the archive row.
         If gbModusVoorbereiding AndAlso gsRALVORIAAlgemeen.ArchiveerAlternatieveLocatieModus = "2" Then
             Me.btnArchieflocatie.Enabled = False
             If Not Me.txtNaamproject.Text = "" Then Me.btnArchieflocatie.Enabled = True
@@ -726,7 +726,7 @@ Public Class InputbNewProject
             End If
 
         Else
-            ' The offset is one because item 0 is the default entry added in Inputb_Load, and
+            ' The offset is one because item 0 is the default entry added in InputbNewProject_Load, and
             ' templates follow from index 1.
             lblOpslaglocatiePad.Text = gsRALVORIAAlgemeen.SaveLocationSjabloonPath(geselecteerditem - 1)
             lblArchieflocatiePad.Text = gsRALVORIAAlgemeen.SaveLocationSjabloonPathArchive(geselecteerditem - 1)

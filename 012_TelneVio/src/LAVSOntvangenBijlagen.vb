@@ -15,7 +15,7 @@ Public Class LAVSOntvangenBijlagen
 
     End Sub
 
-    Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LAVSOntvangenBijlagen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'FORM FORMATTEREN
 
         Me.Icon = frmHoofdmenu.Icon

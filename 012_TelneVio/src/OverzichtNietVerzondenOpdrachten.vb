@@ -9,7 +9,7 @@ Imports System.Drawing
 ''' </summary>
 Public Class OverzichtNietVerzondenOpdrachten
     Dim lsDialogresult As DialogResult
-    Private Sub Inputb_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OverzichtNietVerzondenOpdrachten_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = frmHoofdmenu.Icon
         System.Windows.Forms.Application.DoEvents()
 

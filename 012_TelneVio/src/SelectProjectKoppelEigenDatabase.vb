@@ -3,7 +3,7 @@ Public Class SelectProjectKoppelEigenDatabase
     ''' <summary>KoppelEigenProjectdatabase.ini, found as Configuratie finds it: central, else local.</summary>
     Private msIniFile As String
 
-    Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SelectProjectKoppelEigenDatabase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Let op: eerste regel hoogte ZONDER GROOTSTE RESOLUTIE == 448 (400 breed) met grootste resolutie 404 (700 breed)
         Me.Height = 404
@@ -38,7 +38,7 @@ Public Class SelectProjectKoppelEigenDatabase
 
     End Sub
 
-    Private Sub InputbNewProject_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub SelectProjectKoppelEigenDatabase_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         ' Cleared on every show so a cancel from an earlier opening of this dialog does not carry
         ' over.

@@ -10,7 +10,7 @@ Public Class VraagWelkLaboratorium
 
     End Sub
 
-    Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VraagWelkLaboratorium_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Height = 310
         Me.Width = 537
@@ -25,7 +25,7 @@ Public Class VraagWelkLaboratorium
         btnOK.Text = TEKST(8)
         btnCancel.Text = TEKST(7)
     End Sub
-    Private Sub InputbNewProject_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub VraagWelkLaboratorium_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         gbNietReageren = False
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
