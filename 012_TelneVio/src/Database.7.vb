@@ -262,22 +262,22 @@ Einde:
                                 ' digit, that flag and the ones after it stay 0, so "2x1" gives
                                 ' "A". Values shorter than 3 characters are stored unchanged.
                                 If Len(strTemp) >= 3 Then
-                                    Dim c1 As Short = 0
-                                    Dim c2 As Short = 0
-                                    Dim c3 As Short = 0
+                                    Dim Invtype As Short = 0
+                                    Dim Inv0 As Short = 0
+                                    Dim InvGlob As Short = 0
 
                                     Try
-                                        c1 = CInt(Mid(strTemp, 1, 1))
-                                        c2 = CInt(Mid(strTemp, 2, 1))
-                                        c3 = CInt(Mid(strTemp, 3, 1))
+                                        Invtype = CInt(Mid(strTemp, 1, 1))
+                                        Inv0 = CInt(Mid(strTemp, 2, 1))
+                                        InvGlob = CInt(Mid(strTemp, 3, 1))
                                     Catch ex As Exception
                                     End Try
                                     strTemp = ""
-                                    If c1 = 2 Then strTemp += "A" Else If c1 = 3 Then strTemp += "B" Else If c1 = 4 Then strTemp += "G"
-                                    If c2 = 1 Then If strTemp <> "" Then strTemp += ", "
-                                    If c2 = 1 Then strTemp += "0"
-                                    If c3 = 1 Then If strTemp <> "" Then strTemp += ", "
-                                    If c3 = 1 Then strTemp += "Globaal"
+                                    If Invtype = 2 Then strTemp += "A" Else If Invtype = 3 Then strTemp += "B" Else If Invtype = 4 Then strTemp += "G"
+                                    If Inv0 = 1 Then If strTemp <> "" Then strTemp += ", "
+                                    If Inv0 = 1 Then strTemp += "0"
+                                    If InvGlob = 1 Then If strTemp <> "" Then strTemp += ", "
+                                    If InvGlob = 1 Then strTemp += "Globaal"
                                 End If
                                 ' Values are cut to the column width before trimming so they fit
                                 ' the table.
