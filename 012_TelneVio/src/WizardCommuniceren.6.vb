@@ -176,12 +176,12 @@ Partial Public Class WizardCommuniceren
 
     Public Function OpenFileStream(ByRef fs As FileStream, Filename As String, ReadWrite As StreamMode, Prio As Priority) As Boolean
 
-        Dim t1 As Date
-        Dim totalMinutes As Date
-        Dim t2 As TimeSpan
+        Dim startTime As Date
+        Dim currentTime As Date
+        Dim elapsed As TimeSpan
         Dim timeoutAfterXSeconds As Integer
 
-        t1 = Now()
+        startTime = Now()
 
         If Prio = Priority.High Then
             '5 seconds wachten
@@ -221,10 +221,10 @@ Partial Public Class WizardCommuniceren
 
             Application.DoEvents()
 
-            totalMinutes = Now()
-            t2 = totalMinutes.Subtract(t1)
+            currentTime = Now()
+            elapsed = currentTime.Subtract(startTime)
 
-        Loop While CInt(t2.TotalSeconds) < timeoutAfterXSeconds Or Prio = Priority.NoTimeout
+        Loop While CInt(elapsed.TotalSeconds) < timeoutAfterXSeconds Or Prio = Priority.NoTimeout
 
         Return False
 
