@@ -423,14 +423,14 @@ Public Class InputbNewProject
 
 
 
-        Dim iniFileWIN8 As iniFile = Nothing
+        Dim iniFileAutoNummering As iniFile = Nothing
         Try
-            iniFileWIN8 = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+            iniFileAutoNummering = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
         Catch ex As Exception
 
         End Try
 
-        Dim autonummering As String = iniFileWIN8.GetAppSetting("Projectcode", "Active", "0")
+        Dim autonummering As String = iniFileAutoNummering.GetAppSetting("Projectcode", "Active", "0")
         If autonummering = "1" Then
             Dim newinvestigationplan As Integer = gsRALVORIAAsbestos.NietReagerenOpzetChangeIndex
             Dim projectnumbernew As Integer = -1
@@ -465,7 +465,7 @@ Public Class InputbNewProject
                 'bij mogelijk change
                 autonummering = "0"
                 Try
-                    autonummering = iniFileWIN8.GetAppSetting("Projectcode", "UniqueNumberAutoNumbering", "0")
+                    autonummering = iniFileAutoNummering.GetAppSetting("Projectcode", "UniqueNumberAutoNumbering", "0")
                 Catch ex As Exception
 
                 End Try
