@@ -43,7 +43,7 @@ Namespace StringResources
             Return Number.ToString
         End Function
 
-        Public Shared Function LH0BeMRpkb(ByVal Number As Integer) As String
+        Public Shared Function GetText(ByVal Number As Integer) As String
             Select Case Number
                 ' The grid's sample combo (frmLabOpdracht.2.vb fills "ParCodeMarketingOorsprong" with the samples) and package combo (frmLabOpdracht.4.vb fills it with the lab's codes).
                 Case 43808, 44572 : Return "ParCodeMarketingOorsprong"

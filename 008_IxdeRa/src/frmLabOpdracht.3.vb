@@ -23,12 +23,12 @@ Partial Public Class frmLabOpdracht
             RemoveHandler cmbEdit.SelectedIndexChanged, AddressOf ForwardSecondaryEvent
         End If
 
-        If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(44572)).Index Then
+        If GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.GetText(44572)).Index Then
             ' The editing control of a combo box column is a ComboBox, so the cast holds for this
             ' column.
             Dim cmbColumn As ComboBox = DirectCast(e.Control, ComboBox)
             AddHandler cmbColumn.SelectedIndexChanged, AddressOf ForwardPrimaryEvent     '.itemchecked is geen event van datagridviewcombocolumn
-        ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(44598)).Index Then
+        ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.GetText(44598)).Index Then
             Dim cmbColumn As ComboBox = DirectCast(e.Control, ComboBox)
             AddHandler cmbColumn.SelectedIndexChanged, AddressOf ForwardSecondaryEvent     '.itemchecked is geen event van datagridviewcombocolumn
         End If
@@ -123,7 +123,7 @@ Partial Public Class frmLabOpdracht
         Dim liTel As Integer
         Dim cmbPakket As ComboBox
 
-        If sWaarde <> "" OrElse GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(43808)).Index Then
+        If sWaarde <> "" OrElse GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.GetText(43808)).Index Then
 
             ' cmbColumn is only assigned when sWaarde is empty, and that is also the only case
             ' where cmbColumn.Text is read below.
@@ -135,17 +135,17 @@ Partial Public Class frmLabOpdracht
                 iRij = GetResultsGrid().CurrentRow.Index
             End If
 
-            sVeld1 = StringResources.LookupTable.LH0BeMRpkb(43834)
-            sVeld2 = StringResources.LookupTable.LH0BeMRpkb(43840)
+            sVeld1 = StringResources.LookupTable.GetText(43834)
+            sVeld2 = StringResources.LookupTable.GetText(43840)
             sVeld5 = ""
-            sVeld3 = StringResources.LookupTable.LH0BeMRpkb(43846)
+            sVeld3 = StringResources.LookupTable.GetText(43846)
             sVeld6 = ""
             sVeld7 = ""
             sVeld8 = ""
             sVeld9 = ""
             sVeld10 = ""
             sVeld11 = ""
-            sVeld4 = StringResources.LookupTable.LH0BeMRpkb(43852)
+            sVeld4 = StringResources.LookupTable.GetText(43852)
 
             If sWaarde <> "" Then
                 sSelectie = sWaarde
@@ -158,15 +158,15 @@ Partial Public Class frmLabOpdracht
             GetExtraInformatie(sSelectie, iExtraId, sVeld1, sVeld2, sVeld3, sVeld4, sVeld5, sVeld6, sVeld7, sVeld8, sVeld9, sVeld10, sVeld11, sVeld12)
 
             GetResultsGrid().Rows(iRij).Cells(GetNameColumn().Index).Value = FtpSessions.AppHelpers.QDOzNjebU(sVeld2)
-            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.LH0BeMRpkb(43858)).Value = FtpSessions.AppHelpers.QDOzNjebU(sVeld1)
+            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.GetText(43858)).Value = FtpSessions.AppHelpers.QDOzNjebU(sVeld1)
 
-            If GetCategoryComboBox().Text.ToLower.StartsWith(StringResources.LookupTable.LH0BeMRpkb(43882)) Then
+            If GetCategoryComboBox().Text.ToLower.StartsWith(StringResources.LookupTable.GetText(43882)) Then
                 ' This appends to the cell rather than replacing it, so each pick made in this row
                 ' adds one more entry.
-                GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.LH0BeMRpkb(43906)).Value &= StringResources.LookupTable.LH0BeMRpkb(43930) & sSelectie
+                GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.GetText(43906)).Value &= StringResources.LookupTable.GetText(43930) & sSelectie
             End If
 
-            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.LH0BeMRpkb(43936)).Value = sVeld5
+            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.GetText(43936)).Value = sVeld5
             ' The type cell is cleared first and refilled only when the selected value is found in
             ' the added list.
             GetResultsGrid().Rows(iRij).Cells(GetTypeColumn().Index).Value = ""
@@ -193,44 +193,44 @@ Partial Public Class frmLabOpdracht
 
             ' The status label is reset first so an empty selection does not leave the previous
             ' message showing.
-            GetStatusLabel().Text = StringResources.LookupTable.LH0BeMRpkb(43948)
+            GetStatusLabel().Text = StringResources.LookupTable.GetText(43948)
 
             If sSelectie <> "" And sVeld12 <> "" Then
-                GetStatusLabel().Text = StringResources.LookupTable.LH0BeMRpkb(43984) & sSelectie & StringResources.LookupTable.LH0BeMRpkb(44050) & sVeld12 & StringResources.LookupTable.LH0BeMRpkb(44058)
+                GetStatusLabel().Text = StringResources.LookupTable.GetText(43984) & sSelectie & StringResources.LookupTable.GetText(44050) & sVeld12 & StringResources.LookupTable.GetText(44058)
             ElseIf sSelectie <> "" Then
-                GetStatusLabel().Text = StringResources.LookupTable.LH0BeMRpkb(44064) & sSelectie
+                GetStatusLabel().Text = StringResources.LookupTable.GetText(44064) & sSelectie
             End If
 
-            sTekst = StringResources.LookupTable.LH0BeMRpkb(44130)
-            If sVeld12 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44136) & sVeld12 & StringResources.LookupTable.LH0BeMRpkb(44204)
-            If sVeld6 <> "" Or sVeld7 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44210) & Trim(sVeld6 & StringResources.LookupTable.LH0BeMRpkb(44258) & sVeld7) & StringResources.LookupTable.LH0BeMRpkb(44264)
-            If sVeld8 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44270) & sVeld8 & StringResources.LookupTable.LH0BeMRpkb(44290)
-            If sVeld4 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44296) & FtpSessions.AppHelpers.QDOzNjebU(sVeld4) & StringResources.LookupTable.LH0BeMRpkb(44332)
+            sTekst = StringResources.LookupTable.GetText(44130)
+            If sVeld12 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44136) & sVeld12 & StringResources.LookupTable.GetText(44204)
+            If sVeld6 <> "" Or sVeld7 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44210) & Trim(sVeld6 & StringResources.LookupTable.GetText(44258) & sVeld7) & StringResources.LookupTable.GetText(44264)
+            If sVeld8 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44270) & sVeld8 & StringResources.LookupTable.GetText(44290)
+            If sVeld4 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44296) & FtpSessions.AppHelpers.QDOzNjebU(sVeld4) & StringResources.LookupTable.GetText(44332)
             GetTotalLabel().Text = FtpSessions.AppHelpers.QDOzNjebU(sTekst)
 
-            sTekst = StringResources.LookupTable.LH0BeMRpkb(44338)
-            If sVeld10 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44344) & sVeld10 & StringResources.LookupTable.LH0BeMRpkb(44372)
+            sTekst = StringResources.LookupTable.GetText(44338)
+            If sVeld10 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44344) & sVeld10 & StringResources.LookupTable.GetText(44372)
             If sVeld9 <> "" Then
-                sTekst &= StringResources.LookupTable.LH0BeMRpkb(44378)
+                sTekst &= StringResources.LookupTable.GetText(44378)
                 ' Only this one value selects the first text. Any other non-empty value gets the
                 ' second.
-                If sVeld9 = StringResources.LookupTable.LH0BeMRpkb(44414) Then
-                    sTekst &= StringResources.LookupTable.LH0BeMRpkb(44420)
+                If sVeld9 = StringResources.LookupTable.GetText(44414) Then
+                    sTekst &= StringResources.LookupTable.GetText(44420)
                 Else
-                    sTekst &= StringResources.LookupTable.LH0BeMRpkb(44430)
+                    sTekst &= StringResources.LookupTable.GetText(44430)
                 End If
             End If
-            If sVeld11 <> "" Then sTekst = sTekst & StringResources.LookupTable.LH0BeMRpkb(44442) & sVeld11 & StringResources.LookupTable.LH0BeMRpkb(44484)
+            If sVeld11 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44442) & sVeld11 & StringResources.LookupTable.GetText(44484)
             GetSummaryLabel().Text = FtpSessions.AppHelpers.QDOzNjebU(sTekst)
 
-        ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.LH0BeMRpkb(44490)).Index Then
+        ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.GetText(44490)).Index Then
 
             ' In this branch sender must be the package ComboBox.
             cmbPakket = DirectCast(sender, ComboBox)
             ZoekPakketSamenstelling(cmbPakket.Text, lsPakketCode, lsSamenstelling)
             ' The label is cleared so an unmatched package leaves it empty.
             GetDescriptionLabel().Text = ""
-            If lsSamenstelling <> "" Then GetDescriptionLabel().Text = StringResources.LookupTable.LH0BeMRpkb(44520) & lsSamenstelling
+            If lsSamenstelling <> "" Then GetDescriptionLabel().Text = StringResources.LookupTable.GetText(44520) & lsSamenstelling
 
         End If
 
