@@ -255,10 +255,6 @@ Namespace Global.FtpSessions
             Return lsWaarde.Trim.Trim(";"c).Trim
         End Function
 
-        Public Function QDOzNjebU(ByVal lsWaarde As String) As String
-            Return CleanValue(lsWaarde)
-        End Function
-
         ''' <summary>
         ''' The text without double quotes.
         ''' </summary>

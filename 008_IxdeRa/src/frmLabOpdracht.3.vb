@@ -157,8 +157,8 @@ Partial Public Class frmLabOpdracht
 
             GetExtraInformatie(sSelectie, iExtraId, sVeld1, sVeld2, sVeld3, sVeld4, sVeld5, sVeld6, sVeld7, sVeld8, sVeld9, sVeld10, sVeld11, sVeld12)
 
-            GetResultsGrid().Rows(iRij).Cells(GetNameColumn().Index).Value = FtpSessions.AppHelpers.QDOzNjebU(sVeld2)
-            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.GetText(43858)).Value = FtpSessions.AppHelpers.QDOzNjebU(sVeld1)
+            GetResultsGrid().Rows(iRij).Cells(GetNameColumn().Index).Value = FtpSessions.AppHelpers.CleanValue(sVeld2)
+            GetResultsGrid().Rows(iRij).Cells(StringResources.LookupTable.GetText(43858)).Value = FtpSessions.AppHelpers.CleanValue(sVeld1)
 
             If GetCategoryComboBox().Text.ToLower.StartsWith(StringResources.LookupTable.GetText(43882)) Then
                 ' This appends to the cell rather than replacing it, so each pick made in this row
@@ -205,8 +205,8 @@ Partial Public Class frmLabOpdracht
             If sVeld12 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44136) & sVeld12 & StringResources.LookupTable.GetText(44204)
             If sVeld6 <> "" Or sVeld7 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44210) & Trim(sVeld6 & StringResources.LookupTable.GetText(44258) & sVeld7) & StringResources.LookupTable.GetText(44264)
             If sVeld8 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44270) & sVeld8 & StringResources.LookupTable.GetText(44290)
-            If sVeld4 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44296) & FtpSessions.AppHelpers.QDOzNjebU(sVeld4) & StringResources.LookupTable.GetText(44332)
-            GetTotalLabel().Text = FtpSessions.AppHelpers.QDOzNjebU(sTekst)
+            If sVeld4 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44296) & FtpSessions.AppHelpers.CleanValue(sVeld4) & StringResources.LookupTable.GetText(44332)
+            GetTotalLabel().Text = FtpSessions.AppHelpers.CleanValue(sTekst)
 
             sTekst = StringResources.LookupTable.GetText(44338)
             If sVeld10 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44344) & sVeld10 & StringResources.LookupTable.GetText(44372)
@@ -221,7 +221,7 @@ Partial Public Class frmLabOpdracht
                 End If
             End If
             If sVeld11 <> "" Then sTekst = sTekst & StringResources.LookupTable.GetText(44442) & sVeld11 & StringResources.LookupTable.GetText(44484)
-            GetSummaryLabel().Text = FtpSessions.AppHelpers.QDOzNjebU(sTekst)
+            GetSummaryLabel().Text = FtpSessions.AppHelpers.CleanValue(sTekst)
 
         ElseIf GetResultsGrid().CurrentCell.ColumnIndex = GetResultsGrid().Columns(StringResources.LookupTable.GetText(44490)).Index Then
 
