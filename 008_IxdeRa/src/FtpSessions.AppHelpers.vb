@@ -223,7 +223,7 @@ Namespace Global.FtpSessions
         ''' <summary>
         ''' Part liVeld (from 1) of a package entry "code::sendcode::composition".
         ''' </summary>
-        Public Function ww5mu9Ct8(ByVal lsRecord As String, ByVal lsVeld As String) As String
+        Public Function GetPackageField(ByVal lsRecord As String, ByVal lsVeld As String) As String
             Return Veld(lsRecord, "::", CInt(lsVeld))
         End Function
 

@@ -88,8 +88,8 @@ Partial Public Class frmLabOpdracht
                 ' wins.
                 If lsPakketInfo.ToLower.StartsWith(lsPakket.ToLower & " (") Then
 
-                    lsPakketCode = FtpSessions.AppHelpers.ww5mu9Ct8(lsPakketInfo, CStr(2))
-                    lsSamenstelling = FtpSessions.AppHelpers.ww5mu9Ct8(lsPakketInfo, CStr(3))
+                    lsPakketCode = FtpSessions.AppHelpers.GetPackageField(lsPakketInfo, "2")
+                    lsSamenstelling = FtpSessions.AppHelpers.GetPackageField(lsPakketInfo, "3")
                     Exit For
 
                 End If
