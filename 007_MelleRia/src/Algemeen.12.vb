@@ -344,7 +344,7 @@ Partial Public Class Algemeen
     ''' <summary>
     ''' Order matters here. The existing file is renamed to a backup in the same folder. A fresh
     ''' copy from the strMyVersion template is then put at the original path. The data is carried
-    ''' over from the backup into the new file, and CmrRmtgSs runs on the result. True is returned
+    ''' over from the backup into the new file, and DatabaseFileOpens runs on the result. True is returned
     ''' only when both of the last two steps succeed.
     ''' </summary>
     Private Function ReplaceDatabaseFile(ByVal strDatabaseFullFilePad As String, ByVal strMyVersion As String, ByRef MyProgress As RALVORIA.General.Voortgang, ByVal strLanguageFile() As String) As Boolean
@@ -398,7 +398,7 @@ Partial Public Class Algemeen
                 MyProgress.ProgressFormChange(gsRALVORIAGeneral.SetText(3426, strLanguageFile(3426), ResourceLoader.DecryptString(25142)), gsRALVORIAGeneral.SetText(3430, strLanguageFile(3430), ResourceLoader.DecryptString(25148)))
                 System.Threading.Thread.Sleep(100)
 
-                If CmrRmtgSs(strDoelBestand) Then
+                If DatabaseFileOpens(strDoelBestand) Then
                     ReplaceDatabaseFile = True
                 Else
                     ReplaceDatabaseFile = False

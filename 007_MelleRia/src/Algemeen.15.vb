@@ -185,7 +185,7 @@ Partial Public Class Algemeen
     ''' <summary>
     ''' Checks the database that ReplaceDatabaseFile has just filled: True when it opens.
     ''' </summary>
-    Private Function CmrRmtgSs(ByVal strDatabaseFullFilePad As String) As Boolean
+    Private Function DatabaseFileOpens(ByVal strDatabaseFullFilePad As String) As Boolean
         Try
             Using loConnection As New OleDb.OleDbConnection(DB_Connection_String & strDatabaseFullFilePad)
                 loConnection.Open()
