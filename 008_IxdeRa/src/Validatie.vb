@@ -108,7 +108,7 @@ Public Class Validatie
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Het laboratorium configuratiebestand is niet gevonden.")
+            Valideer = "Het laboratorium configuratiebestand is niet gevonden."
             Exit Function
         End If
         ConfigBestand = New IniFile(lsFileConfigLaboratorium)
@@ -121,7 +121,7 @@ Public Class Validatie
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Er is geen contactpersoon opgegeven in het laboratorium configuratiebestand.")
+            Valideer = "Er is geen contactpersoon opgegeven in het laboratorium configuratiebestand."
             Exit Function
         End If
 
@@ -156,14 +156,14 @@ Public Class Validatie
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr(lsUncValidatedLaboratoriumAanbodFile)
+            Valideer = lsUncValidatedLaboratoriumAanbodFile
             Exit Function
         End Try
         If lsUncValidatedLaboratoriumAanbodFile = "" Then
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Laboratoriumaanbodbestand niet gevonden" & lsUncValidatedLaboratoriumAanbodFile)
+            Valideer = "Laboratoriumaanbodbestand niet gevonden" & lsUncValidatedLaboratoriumAanbodFile
             Exit Function
         End If
 
@@ -220,7 +220,7 @@ Public Class Validatie
                 Voortgang.Close()
                 Voortgang.Dispose()
                 Voortgang = Nothing
-                Valideer = CStr("Digitoos aanbod map voor" & lsLaboratoriumNaam & " kan niet worden gevonden.")
+                Valideer = "Digitoos aanbod map voor" & lsLaboratoriumNaam & " kan niet worden gevonden."
                 Exit Function
             End If
 
@@ -229,7 +229,7 @@ Public Class Validatie
                 Voortgang.Close()
                 Voortgang.Dispose()
                 Voortgang = Nothing
-                Valideer = CStr("Digitoos aanbod map voor" & lsLaboratoriumNaam & " kan niet worden bereikt." & lsDirCommunicationLaboratorium)
+                Valideer = "Digitoos aanbod map voor" & lsLaboratoriumNaam & " kan niet worden bereikt." & lsDirCommunicationLaboratorium
                 Exit Function
             End If
 
@@ -263,7 +263,7 @@ Public Class Validatie
                     Voortgang.Close()
                     Voortgang.Dispose()
                     Voortgang = Nothing
-                    Valideer = CStr("FTPServer, FTPUser of FTPPassword bestand ontbreken nog bij FTP notatie lijst in " & lsLaboratoriumNaam & ".")
+                    Valideer = "FTPServer, FTPUser of FTPPassword bestand ontbreken nog bij FTP notatie lijst in " & lsLaboratoriumNaam & "."
                     Exit Function
                 End If
 
@@ -330,7 +330,7 @@ Public Class Validatie
                 Voortgang.Close()
                 Voortgang.Dispose()
                 Voortgang = Nothing
-                Valideer = CStr("Aanbodbestand voor " & lsLaboratoriumNaam & " ontbreekt.")
+                Valideer = "Aanbodbestand voor " & lsLaboratoriumNaam & " ontbreekt."
                 Exit Function
             End If
 
@@ -357,7 +357,7 @@ VolgendeLaboratoriumnaam:
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Er is geen laboratorium gevonden waarvan de aanbodbestanden konden worden gevalideerd.")
+            Valideer = "Er is geen laboratorium gevonden waarvan de aanbodbestanden konden worden gevalideerd."
             Exit Function
         End If
 
@@ -387,7 +387,7 @@ VolgendeLaboratoriumnaam:
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Er is onvoldoende informatie in het digitale aanbodbestand om een match te maken.")
+            Valideer = "Er is onvoldoende informatie in het digitale aanbodbestand om een match te maken."
             Exit Function
         End If
 
@@ -465,7 +465,7 @@ VolgendeLaboratoriumnaam:
             Voortgang.Close()
             Voortgang.Dispose()
             Voortgang = Nothing
-            Valideer = CStr("Er zijn geen monsters gevonden in de aanbodbestanden.")
+            Valideer = "Er zijn geen monsters gevonden in de aanbodbestanden."
             Exit Function
         End If
         AppHelpers.MeldVoortgang("Bestanden gevalideerd", Voortgang)
