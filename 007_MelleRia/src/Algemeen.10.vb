@@ -21,7 +21,7 @@ Partial Public Class Algemeen
         ' This is the default type. It is replaced when the state is 2, when a conclusion is
         ' blank, or when ProcessAnalysisMonsters sets the method flag.
         lsTypeBepaling = Loader.ResourceLoader.DecryptString(22814)
-        If PendingCounter79 = 2 Then lsTypeBepaling = Loader.ResourceLoader.DecryptString(22820)
+        If AssessmentMethod = 2 Then lsTypeBepaling = Loader.ResourceLoader.DecryptString(22820)
         ' Any exception ends the whole scan without a message. The counters and InspectionEntries
         ' keep every update made before it, and the ByRef outputs keep their last assigned values.
         Try
@@ -36,18 +36,18 @@ Partial Public Class Algemeen
                 lsOVRegStrategie = ""
                 lsGevondenDatum = ""
                 lbBlootstellingMethode = False
-                If PendingCounter79 = 2 Then
+                If AssessmentMethod = 2 Then
                     lsConclusieBeoordeling = GetField(ls14Records(j), 4)
                     If Not IsIngevuld(lsConclusieBeoordeling) Then
                         lbNormeringsMethode = True
-                        PendingCounter79 = 3
+                        AssessmentMethod = 3
                         lsTypeBepaling = Loader.ResourceLoader.DecryptString(22832)
                     Else
-                        lbMotivatieBlootstelling = ProcessAnalysisMonsters(lsConclusieBeoordeling, PendingCounter79, lbBlootstellingMethode, psTeksten)
+                        lbMotivatieBlootstelling = ProcessAnalysisMonsters(lsConclusieBeoordeling, AssessmentMethod, lbBlootstellingMethode, psTeksten)
                         ' Any value other than 3 is reset to 2 after the call. Once the state
                         ' reaches 3 it stays 3 for the rest of this scan and for later calls,
                         ' because the field is not reset here.
-                        If PendingCounter79 <> 3 Then PendingCounter79 = 2
+                        If AssessmentMethod <> 3 Then AssessmentMethod = 2
                         If lbBlootstellingMethode Then lsTypeBepaling = Loader.ResourceLoader.DecryptString(22838)
                     End If
                 End If
@@ -59,9 +59,9 @@ Partial Public Class Algemeen
                         End If
                         ' The motivation field 51 is evaluated only in state 1 or when the method
                         ' flag is set. Otherwise the flag keeps its earlier value.
-                        If PendingCounter79 = 1 Or lbBlootstellingMethode Then
+                        If AssessmentMethod = 1 Or lbBlootstellingMethode Then
                             lsConclusieMotivatie = GetField(lsRecords(i), 51)
-                            lbMotivatieBlootstelling = ProcessAnalysisMonsters(lsConclusieMotivatie, PendingCounter79, lbTekstSelectie, psTeksten)
+                            lbMotivatieBlootstelling = ProcessAnalysisMonsters(lsConclusieMotivatie, AssessmentMethod, lbTekstSelectie, psTeksten)
                         End If
                         ' This mode forces the entry into the motivated groups, whatever field 51
                         ' says.
@@ -134,7 +134,7 @@ Partial Public Class Algemeen
                 ' Both the strategy text and the inspector name are upper-cased, so the inspector
                 ' match ignores case.
                 If lsOVRegStrategie.ToUpper.IndexOf(Loader.ResourceLoader.DecryptString(23318) & lsInspecteurs(liZ).ToUpper & Loader.ResourceLoader.DecryptString(23324)) > -1 Then
-                    If PendingCounter79 = 2 Then
+                    If AssessmentMethod = 2 Then
                         Dim lsOVinspecteurs() As String, lsOVinspecteur As Object
                         Dim lsBuff As String
                         Dim liA As Integer
@@ -161,7 +161,7 @@ Partial Public Class Algemeen
                             Dim lOvProject As AnalysisRecord
                             If InspectionEntries.Count = 0 Then
                                 lOvProject.Text = lsOVinspecteurs(liVolgnr)
-                                lOvProject.Number = PendingCounter79
+                                lOvProject.Number = AssessmentMethod
                                 InspectionEntries.Add(lOvProject, lsOVinspecteurs(liVolgnr))
                             Else
                                 ' Checking Contains first avoids Add failing on a name already
@@ -171,7 +171,7 @@ Partial Public Class Algemeen
                                     ' Entries already present are never downgraded. They are
                                     ' raised to 3 only when the current state is 3 and
                                     ' lsBlootstellingMethodeBepalen is 2.
-                                    If lOvProject.Number <> 3 And lsBlootstellingMethodeBepalen = 2 And PendingCounter79 = 3 Then
+                                    If lOvProject.Number <> 3 And lsBlootstellingMethodeBepalen = 2 And AssessmentMethod = 3 Then
                                         lOvProject.Number = 3
                                         ' A Collection item cannot be replaced in place, so the
                                         ' entry is removed and added again under the same key to
@@ -181,7 +181,7 @@ Partial Public Class Algemeen
                                     End If
                                 Else
                                     lOvProject.Text = lsOVinspecteurs(liVolgnr)
-                                    lOvProject.Number = PendingCounter79
+                                    lOvProject.Number = AssessmentMethod
                                     InspectionEntries.Add(lOvProject, lsOVinspecteurs(liVolgnr))
                                 End If
                             End If
@@ -217,7 +217,7 @@ Partial Public Class Algemeen
                         ' In state 3, lsConclusieMotivatie supplies the status. It is refreshed in
                         ' the fallback above only when field 9 is blank; otherwise it keeps the
                         ' value last read.
-                        If PendingCounter79 = 3 Then
+                        If AssessmentMethod = 3 Then
                             ' Only the exact integer 1 counts as true. A parse failure leaves
                             ' liStatus at 0, so "x" gives False, and so does "12".
                             Integer.TryParse(lsConclusieMotivatie, liStatus)

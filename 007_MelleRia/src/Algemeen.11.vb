@@ -500,7 +500,7 @@ Partial Public Class Algemeen
             PendingCounter76 > 0 Or
             PendingCounter77 > 0 Or
             PendingCounter78 > 0 Or
-            PendingCounter79 > 0 Then
+            AssessmentMethod > 0 Then
             Return True
         Else
             Return False

@@ -10,7 +10,7 @@ Partial Public Class Algemeen
     ''' Writes one Bloo8 row per inspector for lsProjectcode after removing that project's rows. It
     ''' returns an empty text on success or when not activated, and otherwise a message built from
     ''' TEKSTEN, which must reach at least index 3444. pnDetermineMethod: 0 takes the method from
-    ''' the settings, 1 forces method 1, and 2 leaves PendingCounter79 as it is.
+    ''' the settings, 1 forces method 1, and 2 leaves AssessmentMethod as it is.
     ''' </summary>
     Public Function BepaalEnSchrijfBlootstellingsregistratie(ByVal liNr14Records As Integer, ByVal ls14records() As String, ByVal liRecords As Integer, ByVal lsRecords() As String, ByVal lsDirDatabase As String, ByVal lsRegel0 As String, ByVal lsProjectcode As String, ByVal TEKSTEN() As String, ByRef Voortgang As RALVORIA.General.Voortgang, ByVal psDirConfigCentraal As String, ByVal psDirConfig As String, ByVal giNrAnalyseProjecten As Integer, ByVal psAnalyseProjecten() As DefAnalyseprojecten1, ByVal giNrAnalyseMonsters As Integer, ByVal psAnalyseMonsters() As DefAnalysemonsters1, ByVal giNrAnalyseResultaten As Integer, ByVal psAnalyseResultaten() As DefAnalyseResultaten1, Optional ByVal pnDetermineMethod As Integer = 0) As String
         '0 = Bepaal wat "1" of "2"
@@ -118,25 +118,25 @@ Partial Public Class Algemeen
         If pnDetermineMethod <> 0 And pnDetermineMethod <> 1 And pnDetermineMethod <> 2 Then
             pnDetermineMethod = 0
         End If
-        ' With 0, this block takes PendingCounter79 from the method setting, and falls back to "1",
+        ' With 0, this block takes AssessmentMethod from the method setting, and falls back to "1",
         ' both locally and in the shared setting, only when that setting is not "1" or "2".
         If pnDetermineMethod = 0 Then 'Bepaal wat
             If lsAssessmentmethod <> "1" And lsAssessmentmethod <> "2" Then
-                PendingCounter79 = 1
+                AssessmentMethod = 1
                 lsBlootstellingMethodeBepalen = "1"
                 lsAssessmentmethod = "1"
             Else
-                PendingCounter79 = 1
-                Integer.TryParse(lsAssessmentmethod, PendingCounter79)
+                AssessmentMethod = 1
+                Integer.TryParse(lsAssessmentmethod, AssessmentMethod)
             End If
         Else
             If pnDetermineMethod = 1 Then
-                PendingCounter79 = 1
+                AssessmentMethod = 1
             End If
         End If
 
         ' The analysis arrays are taken over only for method 2.
-        If PendingCounter79 = 2 Then
+        If AssessmentMethod = 2 Then
             AnalyseProjects = psAnalyseProjecten
             AnalyseMonsters = psAnalyseMonsters
             AnalyseResults = psAnalyseResultaten
@@ -374,22 +374,22 @@ Partial Public Class Algemeen
                         AddFieldInt(DbRegel, "Doelgroep", PendingCounter76.ToString)
                         AddFieldInt(DbRegel, "Aantal_ruimten_gevloerd", PendingCounter77.ToString)
                         AddFieldInt(DbRegel, "PCB", PendingCounter78.ToString)
-                        ' For method 2, unless the caller forced method 1, PendingCounter79
+                        ' For method 2, unless the caller forced method 1, AssessmentMethod
                         ' briefly takes the inspector's record number from InspectionEntries,
                         ' looked up by the inspector text.
                         If CDbl(lsAssessmentmethod) = 2 And Not pnDetermineMethod = 1 Then
                             lsMeetwaarde = lsInspecteurs(liInspecteur)
                             If InspectionEntries.Contains(lsMeetwaarde) Then
                                 loRecord = CType(InspectionEntries(lsMeetwaarde), AnalysisRecord)
-                                Integer.TryParse(CStr(loRecord.Number), PendingCounter79)
+                                Integer.TryParse(CStr(loRecord.Number), AssessmentMethod)
                             End If
                         End If
 
                         AddFieldInt(DbRegel, "SOORTENLIJST", lsLogPath)
-                        ' PendingCounter79 is set back to the method number, so the record number
+                        ' AssessmentMethod is set back to the method number, so the record number
                         ' does not outlive this row.
                         If CDbl(lsAssessmentmethod) = 2 And Not pnDetermineMethod = 1 Then
-                            Integer.TryParse(lsAssessmentmethod, PendingCounter79)
+                            Integer.TryParse(lsAssessmentmethod, AssessmentMethod)
                         End If
                         DataSet.Tables(0).Rows.Add(DbRegel)
                     Catch ex As Exception

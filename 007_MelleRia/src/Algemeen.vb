@@ -82,7 +82,7 @@ Partial Public Class Algemeen
     Private PendingCounter76 As Integer = 0
     Private PendingCounter77 As Integer = 0
     Private PendingCounter78 As Integer = 0
-    Private PendingCounter79 As Integer = 0
+    Private AssessmentMethod As Integer = 0
 
     Public Const S_OK As Short = 0
     Public Const S_FALSE As Short = 1
