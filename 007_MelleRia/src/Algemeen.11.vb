@@ -340,166 +340,166 @@ Partial Public Class Algemeen
     End Sub
     Private Sub ResetPendingCounters()
         Group6OtherCount = 0
-        PendingCounter02 = 0
-        PendingCounter03 = 0
+        Group6OtherFactor = 0
+        Group6OtherProduct = 0
         Group6MatchACount = 0
-        PendingCounter05 = 0
-        PendingCounter06 = 0
+        Group6MatchAFactor = 0
+        Group6MatchAProduct = 0
         Group6MatchBCount = 0
-        PendingCounter08 = 0
-        PendingCounter09 = 0
+        Group6MatchBFactor = 0
+        Group6MatchBProduct = 0
         Group6MatchCCount = 0
-        PendingCounter11 = 0
-        PendingCounter12 = 0
+        Group6MatchCFactor = 0
+        Group6MatchCProduct = 0
         Group5OtherCount = 0
-        PendingCounter14 = 0
-        PendingCounter15 = 0
+        Group5OtherFactor = 0
+        Group5OtherProduct = 0
         Group5MatchACount = 0
-        PendingCounter17 = 0
-        PendingCounter18 = 0
+        Group5MatchAFactor = 0
+        Group5MatchAProduct = 0
         Group5MatchBCount = 0
-        PendingCounter20 = 0
-        PendingCounter21 = 0
+        Group5MatchBFactor = 0
+        Group5MatchBProduct = 0
         Group5MatchCCount = 0
-        PendingCounter23 = 0
-        PendingCounter24 = 0
+        Group5MatchCFactor = 0
+        Group5MatchCProduct = 0
         Group4OtherCount = 0
-        PendingCounter26 = 0
-        PendingCounter27 = 0
+        Group4OtherFactor = 0
+        Group4OtherProduct = 0
         Group4MatchACount = 0
-        PendingCounter29 = 0
-        PendingCounter30 = 0
+        Group4MatchAFactor = 0
+        Group4MatchAProduct = 0
         Group4MatchBCount = 0
-        PendingCounter32 = 0
-        PendingCounter33 = 0
+        Group4MatchBFactor = 0
+        Group4MatchBProduct = 0
         Group4MatchCCount = 0
-        PendingCounter35 = 0
-        PendingCounter36 = 0
+        Group4MatchCFactor = 0
+        Group4MatchCProduct = 0
         Group3OtherCount = 0
-        PendingCounter38 = 0
-        PendingCounter39 = 0
+        Group3OtherFactor = 0
+        Group3OtherProduct = 0
         Group3MatchACount = 0
-        PendingCounter41 = 0
-        PendingCounter42 = 0
+        Group3MatchAFactor = 0
+        Group3MatchAProduct = 0
         Group3MatchBCount = 0
-        PendingCounter44 = 0
-        PendingCounter45 = 0
+        Group3MatchBFactor = 0
+        Group3MatchBProduct = 0
         Group3MatchCCount = 0
-        PendingCounter47 = 0
-        PendingCounter48 = 0
+        Group3MatchCFactor = 0
+        Group3MatchCProduct = 0
         Group2OtherCount = 0
-        PendingCounter50 = 0
-        PendingCounter51 = 0
+        Group2OtherFactor = 0
+        Group2OtherProduct = 0
         Group2MatchACount = 0
-        PendingCounter53 = 0
-        PendingCounter54 = 0
+        Group2MatchAFactor = 0
+        Group2MatchAProduct = 0
         Group2MatchBCount = 0
-        PendingCounter56 = 0
-        PendingCounter57 = 0
+        Group2MatchBFactor = 0
+        Group2MatchBProduct = 0
         Group2MatchCCount = 0
-        PendingCounter59 = 0
-        PendingCounter60 = 0
+        Group2MatchCFactor = 0
+        Group2MatchCProduct = 0
         Group1OtherCount = 0
-        PendingCounter62 = 0
-        PendingCounter63 = 0
+        Group1OtherFactor = 0
+        Group1OtherProduct = 0
         Group1MatchACount = 0
-        PendingCounter65 = 0
-        PendingCounter66 = 0
+        Group1MatchAFactor = 0
+        Group1MatchAProduct = 0
         Group1MatchBCount = 0
-        PendingCounter68 = 0
-        PendingCounter69 = 0
+        Group1MatchBFactor = 0
+        Group1MatchBProduct = 0
         Group1MatchCCount = 0
-        PendingCounter71 = 0
-        PendingCounter72 = 0
-        PendingCounter73 = 0
-        PendingCounter74 = 0
-        PendingCounter75 = 0
-        PendingCounter76 = 0
-        PendingCounter77 = 0
-        PendingCounter78 = 0
+        Group1MatchCFactor = 0
+        Group1MatchCProduct = 0
+        Groups4To6ProductTotal = 0
+        Groups1To3ProductTotal = 0
+        ProductTotal = 0
+        Groups4To6CountTotal = 0
+        Groups1To3CountTotal = 0
+        CountTotal = 0
     End Sub
     ''' <summary>
     ''' Or evaluates every operand. A counter holding a negative value does not count as pending.
     ''' </summary>
     Private Function HasPendingCounts() As Boolean
         If Group6OtherCount > 0 Or
-            PendingCounter02 > 0 Or
-            PendingCounter03 > 0 Or
+            Group6OtherFactor > 0 Or
+            Group6OtherProduct > 0 Or
             Group6MatchACount > 0 Or
-            PendingCounter05 > 0 Or
-            PendingCounter06 > 0 Or
+            Group6MatchAFactor > 0 Or
+            Group6MatchAProduct > 0 Or
             Group6MatchBCount > 0 Or
-            PendingCounter08 > 0 Or
-            PendingCounter09 > 0 Or
+            Group6MatchBFactor > 0 Or
+            Group6MatchBProduct > 0 Or
             Group6MatchCCount > 0 Or
-            PendingCounter11 > 0 Or
-            PendingCounter12 > 0 Or
+            Group6MatchCFactor > 0 Or
+            Group6MatchCProduct > 0 Or
             Group5OtherCount > 0 Or
-            PendingCounter14 > 0 Or
-            PendingCounter15 > 0 Or
+            Group5OtherFactor > 0 Or
+            Group5OtherProduct > 0 Or
             Group5MatchACount > 0 Or
-            PendingCounter17 > 0 Or
-            PendingCounter18 > 0 Or
+            Group5MatchAFactor > 0 Or
+            Group5MatchAProduct > 0 Or
             Group5MatchBCount > 0 Or
-            PendingCounter20 > 0 Or
-            PendingCounter21 > 0 Or
+            Group5MatchBFactor > 0 Or
+            Group5MatchBProduct > 0 Or
             Group5MatchCCount > 0 Or
-            PendingCounter23 > 0 Or
-            PendingCounter24 > 0 Or
+            Group5MatchCFactor > 0 Or
+            Group5MatchCProduct > 0 Or
             Group4OtherCount > 0 Or
-            PendingCounter26 > 0 Or
-            PendingCounter27 > 0 Or
+            Group4OtherFactor > 0 Or
+            Group4OtherProduct > 0 Or
             Group4MatchACount > 0 Or
-            PendingCounter29 > 0 Or
-            PendingCounter30 > 0 Or
+            Group4MatchAFactor > 0 Or
+            Group4MatchAProduct > 0 Or
             Group4MatchBCount > 0 Or
-            PendingCounter32 > 0 Or
-            PendingCounter33 > 0 Or
+            Group4MatchBFactor > 0 Or
+            Group4MatchBProduct > 0 Or
             Group4MatchCCount > 0 Or
-            PendingCounter35 > 0 Or
-            PendingCounter36 > 0 Or
+            Group4MatchCFactor > 0 Or
+            Group4MatchCProduct > 0 Or
             Group3OtherCount > 0 Or
-            PendingCounter38 > 0 Or
-            PendingCounter39 > 0 Or
+            Group3OtherFactor > 0 Or
+            Group3OtherProduct > 0 Or
             Group3MatchACount > 0 Or
-            PendingCounter41 > 0 Or
-            PendingCounter42 > 0 Or
+            Group3MatchAFactor > 0 Or
+            Group3MatchAProduct > 0 Or
             Group3MatchBCount > 0 Or
-            PendingCounter44 > 0 Or
-            PendingCounter45 > 0 Or
+            Group3MatchBFactor > 0 Or
+            Group3MatchBProduct > 0 Or
             Group3MatchCCount > 0 Or
-            PendingCounter47 > 0 Or
-            PendingCounter48 > 0 Or
+            Group3MatchCFactor > 0 Or
+            Group3MatchCProduct > 0 Or
             Group2OtherCount > 0 Or
-            PendingCounter50 > 0 Or
-            PendingCounter51 > 0 Or
+            Group2OtherFactor > 0 Or
+            Group2OtherProduct > 0 Or
             Group2MatchACount > 0 Or
-            PendingCounter53 > 0 Or
-            PendingCounter54 > 0 Or
+            Group2MatchAFactor > 0 Or
+            Group2MatchAProduct > 0 Or
             Group2MatchBCount > 0 Or
-            PendingCounter56 > 0 Or
-            PendingCounter57 > 0 Or
+            Group2MatchBFactor > 0 Or
+            Group2MatchBProduct > 0 Or
             Group2MatchCCount > 0 Or
-            PendingCounter59 > 0 Or
-            PendingCounter60 > 0 Or
+            Group2MatchCFactor > 0 Or
+            Group2MatchCProduct > 0 Or
             Group1OtherCount > 0 Or
-            PendingCounter62 > 0 Or
-            PendingCounter63 > 0 Or
+            Group1OtherFactor > 0 Or
+            Group1OtherProduct > 0 Or
             Group1MatchACount > 0 Or
-            PendingCounter65 > 0 Or
-            PendingCounter66 > 0 Or
+            Group1MatchAFactor > 0 Or
+            Group1MatchAProduct > 0 Or
             Group1MatchBCount > 0 Or
-            PendingCounter68 > 0 Or
-            PendingCounter69 > 0 Or
+            Group1MatchBFactor > 0 Or
+            Group1MatchBProduct > 0 Or
             Group1MatchCCount > 0 Or
-            PendingCounter71 > 0 Or
-            PendingCounter72 > 0 Or
-            PendingCounter73 > 0 Or
-            PendingCounter74 > 0 Or
-            PendingCounter75 > 0 Or
-            PendingCounter76 > 0 Or
-            PendingCounter77 > 0 Or
-            PendingCounter78 > 0 Or
+            Group1MatchCFactor > 0 Or
+            Group1MatchCProduct > 0 Or
+            Groups4To6ProductTotal > 0 Or
+            Groups1To3ProductTotal > 0 Or
+            ProductTotal > 0 Or
+            Groups4To6CountTotal > 0 Or
+            Groups1To3CountTotal > 0 Or
+            CountTotal > 0 Or
             AssessmentMethod > 0 Then
             Return True
         Else
