@@ -303,20 +303,18 @@ Public Class Communicatie
                     Try
 
                         Dim request2 As System.Net.FtpWebRequest = System.Net.WebRequest.Create(New Uri(_UploadPath))
-                        Dim request3 As System.Net.FtpWebRequest
-                        request3 = request2
-                        request3.Credentials = New System.Net.NetworkCredential(_FTPUser, _FTPPass)
-                        request3.KeepAlive = False
-                        request3.Proxy = Nothing
-                        request3.Timeout = 20000
-                        request3.Method = System.Net.WebRequestMethods.Ftp.GetFileSize
-                        request3.UseBinary = True
+                        request2.Credentials = New System.Net.NetworkCredential(_FTPUser, _FTPPass)
+                        request2.KeepAlive = False
+                        request2.Proxy = Nothing
+                        request2.Timeout = 20000
+                        request2.Method = System.Net.WebRequestMethods.Ftp.GetFileSize
+                        request2.UseBinary = True
 
-                        Dim response2 As System.Net.FtpWebResponse = CType(request3.GetResponse(), System.Net.FtpWebResponse)
+                        Dim response2 As System.Net.FtpWebResponse = CType(request2.GetResponse(), System.Net.FtpWebResponse)
 
                         liFileCheckSize = response2.ContentLength
                         response2.Close()
-                        request3 = Nothing
+                        request2 = Nothing
 
                     Catch ex As Exception
                         If liTeller < 4 Then
