@@ -16,7 +16,7 @@ Module TranslationHelper
         _translationTable(1) = "RALVORIA Interface Communication.XML"
         _translationTable(2) = "Languages"
         _translationTable(3) = "Which language should be used?"
-        _translationTable(4) = "Do you want to translate interface elements for the new language ?" & Chr(13) & "This takes a while."
+        _translationTable(4) = "Do you want to translate interface elements for the new language ?" & vbCr & "This takes a while."
         _translationTable(5) = "*CODE"
         _translationTable(6) = "Error occurred during translation... Translation of interface elements canceled."
 
