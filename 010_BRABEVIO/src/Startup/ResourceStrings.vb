@@ -91,7 +91,7 @@ Namespace Global.EmbeddedAssemblies
                     Dim assNameByte() As Byte = System.Text.Encoding.Unicode.GetBytes(StripAssemblyName(args.Name.Trim))
                     ' MD5 yields 16 bytes, which Base64 turns into 24 characters ending in "==".
                     ' The resulting resource name must match the embedded name exactly.
-                    Dim ressourceName As String = XQoZbOpmFvcbmO7OYm.R1LYc0bcbblLkF9rhE.GDECYJRRvQ(40338) & System.Convert.ToBase64String(md5.ComputeHash(assNameByte))
+                    Dim ressourceName As String = ResourceStrings.StringTable.GetString(40338) & System.Convert.ToBase64String(md5.ComputeHash(assNameByte))
 
                     'Read the Assembly from the resources
                     Dim mystream As System.IO.Stream = GetType(AssemblyResolver).Assembly.GetManifestResourceStream(ressourceName)
