@@ -12,20 +12,20 @@ Imports BRABEVIO.LAVSReference
 
 Partial Public Class BRABEVIO_Export
 
-    Private omJzvV3PJ As Boolean
+    Private mbDLLToegestaan As Boolean
 
-    Private ce9qqtrYFy As String
-    Private E1MqeiGqMr As String
-    Private lG6qXBC0U9 As Integer
-    Private iQrqle3MfJ As String
-    Private Ke6qsFmnXq As String
-    Private pMIqCmsdZI As String
-    Private UWNqMJCWBr As String
-    Private hi8qPl7m3a As String
-    Private aurq0Vvx5G As String
-    Private zO1qUjnYh1 As Boolean
+    Private msLogBestand As String
+    Private msZaakID As String
+    Private miReferenceIDBericht As Integer
+    Private msRedenAnnulering As String
+    Private msMeldingIdentificatie As String
+    Private msMeldingBegin As String
+    Private msMeldingEind As String
+    Private msMeldingDiaCnt As String
+    Private msContactpersoon As String
+    Private mbGeenMeldingen As Boolean
 
-    Private YrvqSluqdx As Object
+    Private moVoortgang As Object
 
     Public Function ToevoegenBijlage(lsBronNaamID As String, lsBestandsnaam As String, lsTitel As String, lsToelichting As String, lsDocumenttype As String, lsContentType As String, _
                                      lsBestand As String, ByRef lsMsgAll As String, lbComplex As Boolean, ByVal ComplexAddressPart As StructureComplexPart) As StructureRetourResultaat
