@@ -53,13 +53,13 @@ Partial Public Class BRABEVIO_Export
             ' The type is reset from the resource value before it is saved, so any earlier value
             ' in the field is replaced.
             lsEntityConcernedIdType = My.Resources.ksLAVSEntityConcernedID_Type
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntityConcernedID_Type, lsEntityConcernedIdType)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntityConcernedID_Raw, lsEntityConcernedIdRaw)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntitityConcernedSubID_Type, lsEntitityConcernedSubIdType)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSEntitityConcernedSubID_Raw, lsEntitityConcernedSubIdRaw)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSExportOrganisatie, lsLAVSExportOrganisatie)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksGebruikVoorMaatregelen, lsGebruikVoorMaatregelen)
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksExporteerAnalyseResultatenVoorVM, lsExporteerAnalyseResultatenVoorVM)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSEntityConcernedID_Type, lsEntityConcernedIdType)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSEntityConcernedID_Raw, lsEntityConcernedIdRaw)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSEntitityConcernedSubID_Type, lsEntitityConcernedSubIdType)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSEntitityConcernedSubID_Raw, lsEntitityConcernedSubIdRaw)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSExportOrganisatie, lsLAVSExportOrganisatie)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksGebruikVoorMaatregelen, lsGebruikVoorMaatregelen)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksExporteerAnalyseResultatenVoorVM, lsExporteerAnalyseResultatenVoorVM)
 
             ' Certificate and connection settings go to the section named after the software,
             ' where ReadIniLAVS reads them.
@@ -80,7 +80,7 @@ Partial Public Class BRABEVIO_Export
         End Try
 
         Try
-            ObjIniFile.VrijeInstellingenSchrijven(CStr(My.Resources.ksAlgemeen), My.Resources.ksLAVSExportGebruiker, lsLAVSExportGebruiker)
+            ObjIniFile.VrijeInstellingenSchrijven(My.Resources.ksAlgemeen, My.Resources.ksLAVSExportGebruiker, lsLAVSExportGebruiker)
             ObjIniFile.VrijeInstellingenSchrijven("aankoppelingen", My.Resources.ksLAVSMeldingContactpersoon, lsLAVSMeldingContactpersoon)
         Catch Ex As Exception
         End Try
