@@ -349,7 +349,7 @@ Partial Public Class BRABEVIO_Export
         ' llEnableSSL goes to RetourEndPointAddress first. Transport security and the client
         ' certificate are applied only if it is True after that call.
         Dim llEnableSSL As Boolean = False
-        Dim oEndpointAddress1 As System.ServiceModel.EndpointAddress = CreateEndpointAddress(llEnableSSL)
+        Dim oEndpointAddress As System.ServiceModel.EndpointAddress = CreateEndpointAddress(llEnableSSL)
         Dim oSecurity As New System.ServiceModel.BasicHttpSecurity
         With oSecurity
             .Mode = System.ServiceModel.BasicHttpSecurityMode.Transport
@@ -367,7 +367,7 @@ Partial Public Class BRABEVIO_Export
                 .Security = oSecurity
             End If
         End With
-        Dim oPortalServicePortClient As New LAVSReference.PortalServicePortClient(oBinding, oEndpointAddress1)
+        Dim oPortalServicePortClient As New LAVSReference.PortalServicePortClient(oBinding, oEndpointAddress)
         If llEnableSSL = True Then
             Dim oStoreLocation As New System.Security.Cryptography.X509Certificates.StoreLocation
             Dim oStoreName As New System.Security.Cryptography.X509Certificates.StoreName
