@@ -346,7 +346,7 @@ Partial Public Class BRABEVIO_Export
             .monsters = paMonster
         End With
 
-        ' llEnableSSL goes to RetourEndPointAddress first. Transport security and the client
+        ' llEnableSSL goes to CreateEndpointAddress first. Transport security and the client
         ' certificate are applied only if it is True after that call.
         Dim llEnableSSL As Boolean = False
         Dim oEndpointAddress As System.ServiceModel.EndpointAddress = CreateEndpointAddress(llEnableSSL)
@@ -447,8 +447,8 @@ Partial Public Class BRABEVIO_Export
                             Exit Do
                         ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "VERWERKTERROR" Or loStatusOpvragenExport.StatusBericht.ToUpper = "FOUTIEF" Then
                             ExporteerResultatenInventarisatieZaak = SetExternFault(TEKST_SUB_VERWERKTERROR, ExporteerResultatenInventarisatieZaak, "")
-                            ' Resultaat is assigned after XSetError, so the caller gets this
-                            ' specific code and not whatever XSetError put in Resultaat.
+                            ' Resultaat is assigned after SetExternFault, so the caller gets this
+                            ' specific code and not whatever SetExternFault put in Resultaat.
                             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                             Exit Do
                         ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "ONTVANGEN" Or loStatusOpvragenExport.StatusBericht.ToUpper = "INBEHANDELING" Then
