@@ -305,14 +305,14 @@ Partial Public Class BRABEVIO_Export
 
                     If .Button4.Checked = True AndAlso lsLijst <> "" Then 'toevoegen aan lokale lijst
                         Try '09-11-2016
-                            Dim lsfileNrWr8 As Integer
-                            lsfileNrWr8 = FreeFile()
+                            Dim liFileNr As Integer
+                            liFileNr = FreeFile()
 
-                            FileOpen(lsfileNrWr8, pDirConfigCentral & lsFileExt, OpenMode.Append)
+                            FileOpen(liFileNr, pDirConfigCentral & lsFileExt, OpenMode.Append)
                             ' The line is appended in "text;code" order, which matches the local
                             ' list lookup above.
-                            PrintLine(lsfileNrWr8, pValueToCheck.Replace("?", "") & ";" & lsLijst)
-                            FileClose(lsfileNrWr8)
+                            PrintLine(liFileNr, pValueToCheck.Replace("?", "") & ";" & lsLijst)
+                            FileClose(liFileNr)
                         Catch ex As Exception
 
                         End Try
