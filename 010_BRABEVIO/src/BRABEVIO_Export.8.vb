@@ -210,7 +210,7 @@ Partial Public Class BRABEVIO_Export
             For x As Integer = 1 To file_Data.Length
                 ' Central list lines hold the code in field 1 and the text in field 2. The text is
                 ' matched without regard to case, and the code is returned.
-                If pValueToCheck.ToString.ToLower = GetVeldWaarde(file_Data(x - 1), 2).ToString.ToLower Then
+                If pValueToCheck.ToLower = GetVeldWaarde(file_Data(x - 1), 2).ToLower Then
                     lsLijst = GetVeldWaarde(file_Data(x - 1), 1)
                     Return lsLijst
                 End If
@@ -243,7 +243,7 @@ Partial Public Class BRABEVIO_Export
                             ' The local list has the reverse layout: user text in field 1 and code
                             ' in field 2. "?" is stripped here the same way it is stripped when a
                             ' line is written below, so saved entries match again.
-                            If pValueToCheck.ToString.Replace("?", "").ToLower = GetVeldWaarde(file_DataL(x - 1), 1).ToString.ToLower Then
+                            If pValueToCheck.Replace("?", "").ToLower = GetVeldWaarde(file_DataL(x - 1), 1).ToLower Then
                                 lsLijst = GetVeldWaarde(file_DataL(x - 1), 2)
                                 Return lsLijst
                             End If
