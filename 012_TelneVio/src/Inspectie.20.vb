@@ -100,7 +100,6 @@ Partial Public Class Inspectie
 
             End If
         End If
-        ''******* 19-11-2020 - ticket 10770
         If goed And aantalbestanden > 0 Then
 
 
@@ -129,7 +128,6 @@ Partial Public Class Inspectie
                 Dim sfile As String = files(r)
 
 
-                ''19/08/2020 - ticket 9554
                 '' bestanden met een verkeerde extensies niet accepteren
                 Dim bOntvangen As Boolean = True
 
@@ -179,7 +177,6 @@ Partial Public Class Inspectie
                     End If
                 ElseIf sTabpage.ToLower = "lsttekeningenproject".ToLower Then
 
-                    ''16/04/2020 - ticket 6583
                     '' bij bestanden via inspectie ook bestanden andere als .jpeg, .jpg, .png, .bmp, .wmf, .eps, .tif, .gif en .pdf
                     ''31/05/2019
                     ''In een ingezet project kunnen in een ingezet project meer tekeningen naast  .pdf, .jpg, jpeg, tof., png, 
@@ -235,10 +232,8 @@ Partial Public Class Inspectie
                         End If
                     End If
 
-                    ''16/04/2020 - end ticket 6583
 
                     If Not bOntvangen Then
-                        ''ticket 7671
                         sExtensionError = sfile.Substring(sfile.LastIndexOf("\") + 1)
                         sFout &= sExtensionError & "|"
                         bOntvangen = False
@@ -251,7 +246,6 @@ Partial Public Class Inspectie
                     ' Drawings are copied further down, so here only the source has to exist.
                     If sTabpage.ToLower = "lsttekeningenproject".ToLower Then
                         If IO.File.Exists(sfile) Then
-                            ''04/08/2021 - ticket 11524 - ticket 11579
                             DateiDarfHinzugefuegtWerden = True
 
                         End If
@@ -521,7 +515,6 @@ Partial Public Class Inspectie
             End If
 
         End If
-        '********** 19-11-2020 - Ticket 10770
         If SourceFileName <> "" Then
             ' SourceFileName is only handed to the HTML branch above. The file it names is removed
             ' whether or not anything was accepted. The read-only flag is cleared first because

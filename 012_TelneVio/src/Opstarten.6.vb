@@ -156,8 +156,8 @@ Partial Module Opstarten
             gsMonsterinvoerMethode = IniFileVelsaviaIni.GetAppSetting("General", "MonsterinvoerMethode", "1")
             gsMonsterinvoerMethode = "1" 'TaldaTo
             gsVoortgangOpenenProject = IniFileVelsaviaIni.GetAppSetting("General", "VoortgangOpenenProject", "1")
-            gsVerwijsMateriaalmonstersAlsVMBijKopie = IniFileVelsaviaIni.GetAppSetting("General", "VerwijsMateriaalmonstersAlsVMBijKopie", "0") ' > 4.0.16 Code #65
-            gsHandhaafVMmonstersBijKopie = IniFileVelsaviaIni.GetAppSetting("General", "HandhaafVMmonstersBijKopie", "0") ' > 4.0.16 Code #68
+            gsVerwijsMateriaalmonstersAlsVMBijKopie = IniFileVelsaviaIni.GetAppSetting("General", "VerwijsMateriaalmonstersAlsVMBijKopie", "0") ' > 4.0.16
+            gsHandhaafVMmonstersBijKopie = IniFileVelsaviaIni.GetAppSetting("General", "HandhaafVMmonstersBijKopie", "0") ' > 4.0.16
             gsValideerInvoerBijSluitenInventarisatie = IniFileVelsaviaIni.GetAppSetting("General", "ValideerInvoerBijSluitenInventarisatie", "0") ' > 4.0.16
 
             gsVerwijderUitArchiefDirectVolledigVerwijderen = IniFileVelsaviaIni.GetAppSetting("General", "VerwijderUitArchiefDirectVolledigVerwijderen", "0") ' # 4.0.12
@@ -312,8 +312,8 @@ Partial Module Opstarten
             IniFileVelsaviaIni.WriteString("General", "MonsterinvoerMethode", gsMonsterinvoerMethode)
 
             IniFileVelsaviaIni.WriteString("General", "VoortgangOpenenProject", gsVoortgangOpenenProject)
-            IniFileVelsaviaIni.WriteString("General", "VerwijsMateriaalmonstersAlsVMBijKopie", gsVerwijsMateriaalmonstersAlsVMBijKopie) ' > 4.0.16  Code #65
-            IniFileVelsaviaIni.WriteString("General", "HandhaafVMmonstersBijKopie", gsHandhaafVMmonstersBijKopie) ' > 4.0.16 Code #68
+            IniFileVelsaviaIni.WriteString("General", "VerwijsMateriaalmonstersAlsVMBijKopie", gsVerwijsMateriaalmonstersAlsVMBijKopie) ' > 4.0.16
+            IniFileVelsaviaIni.WriteString("General", "HandhaafVMmonstersBijKopie", gsHandhaafVMmonstersBijKopie) ' > 4.0.16
             IniFileVelsaviaIni.WriteString("General", "ValideerInvoerBijSluitenInventarisatie", gsValideerInvoerBijSluitenInventarisatie) ' 4.0.16
 
             IniFileVelsaviaIni.WriteString("General", "VerwijderUitArchiefDirectVolledigVerwijderen", gsVerwijderUitArchiefDirectVolledigVerwijderen)

@@ -30,7 +30,7 @@ Public Class frmKisNotitieAfspraak
 
         ' With no file found, a new file is created in the central config folder on save.
         If String.IsNullOrEmpty(DatFile) Then
-            'issue1502: Klanten waarvoor nog geen standaardnotities gedefinieerd zijn
+            'Klanten waarvoor nog geen standaardnotities gedefinieerd zijn
             DatFile = gsDirConfigCentraal & "NotitieAfsprakenBedrijven.dat"
         Else
             Dim line As String
