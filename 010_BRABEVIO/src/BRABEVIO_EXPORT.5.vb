@@ -40,10 +40,10 @@ Partial Public Class BRABEVIO_Export
 
         If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
         If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(20916) & Bericht, lsDatadumpfile)
-        '28-    Resultaat-procedure wissen
+        'Resultaat-procedure wissen
         Call ResetReturnResult(objResultaat, objResultaat)
 
-        '26-    Controleer of de gebruiker de dll mag gebruiken
+        'Controleer of de gebruiker de dll mag gebruiken
         If Activatie = False Then
 
             If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(20980), lsDatadumpfile)
@@ -53,23 +53,23 @@ Partial Public Class BRABEVIO_Export
             objResultaat.Bericht = ""
         Else
 
-            '13-    Toets of het ClaimReferentieID is gevuld, zoniet dan geen communicatie
+            'Toets of het ClaimReferentieID is gevuld, zoniet dan geen communicatie
             If lsZaaknummerOpdracht = "" Then
-                '36-    Maak Resultaatgegevens
+                'Maak Resultaatgegevens
                 objResultaat = SetExternFault(Helper.vertaling(21040), objResultaat, "")
                 If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21086), lsDatadumpfile)
                 If lsDatadumpfile <> "" Then LogToevoegen("", lsDatadumpfile)
             Else
-                '25-    Zet de bewerking-informatie in het memo
+                'Zet de bewerking-informatie in het memo
                 If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21134) & lsZaaknummerOpdracht, lsDatadumpfile)
 
-                '7-    Maak berichtgegevens voor de actie
+                'Maak berichtgegevens voor de actie
                 objOpdrachtActie = New OpdrachtActieRequest()
                 objOpdrachtActie.stuurgegevens = New LAVSReference.Stuurgegevens()
                 If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21160), lsDatadumpfile)
                 'stuurgegevens vullen
                 Call initSendBericht(objOpdrachtActie.stuurgegevens)
-                '31-    Maak de zaakgegevens
+                'Maak de zaakgegevens
                 If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21206), lsDatadumpfile)
                 objOpdrachtActie.zaak = New LAVSReference.zaakIdentifier()
                 objOpdrachtActie.zaak.id = lsZaaknummerOpdracht
@@ -112,7 +112,7 @@ Partial Public Class BRABEVIO_Export
                 If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21446), lsDatadumpfile)
 
                 objPortalService = New LAVSReference.PortalServicePortClient(objHTTPSBinding, objEndpointAddress)
-                '9-    Als beveiliging wordt toegepast dan het certificaat ophalen op basis van de certificeringsgegevens
+                'Als beveiliging wordt toegepast dan het certificaat ophalen op basis van de certificeringsgegevens
                 If BeveiligingToepassen = True Then
 
                     If lsDatadumpfile <> "" Then LogToevoegen(Helper.vertaling(21480), lsDatadumpfile)
