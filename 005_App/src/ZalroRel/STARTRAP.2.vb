@@ -110,7 +110,7 @@ Partial Module STARTRAP
             Case "ProcessElementReportSG" : ReportGeneration.ReportBuilder.ProcessElementReportSG(o)
             Case "ReportGeneration.BuildReport2" : ReportGeneration.ReportBuilder.BuildReport2(o)
             Case "SolveGrid" : ReportGeneration.ReportBuilder.SolveGrid(o)
-            Case "AppendFindingSummary" : AsbestosReport2.ReportBuilder.AppendFindingSummary(o)
+            Case "AppendFindingSummary" : SanitaryFittingsReport.ReportBuilder.AppendFindingSummary(o)
             Case "BuildReportRows" : ReportGeneration2.ReportBuilder.BuildReportRows(o, v)
             Case Else
                 ' Any other line is text of the report.

@@ -9,7 +9,7 @@ Imports App.Dialogs
 Imports ReportDiagnostics
 Imports TextTable = StringTable.StringTable
 
-Namespace AsbestosReport2
+Namespace SanitaryFittingsReport
 ''' <summary>
 ''' Builds the Dutch report text for the sanitary-fittings section and keeps the progress and
 ''' page-heading state up to date.
