@@ -2,7 +2,7 @@ Imports AsbestosReportTools
 Imports LookupTables
 Imports App.IniFile
 Imports App.Folders
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace ReportDiagnostics
     Module DiagnosticLog

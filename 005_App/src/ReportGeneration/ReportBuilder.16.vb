@@ -157,7 +157,7 @@ Final:
         If t <> "" Then
             ' nm ends one past the last field found, because the loop increments before testing;
             ' three fields give nm = 4.
-            t = ReportGeneration2.ReportBuilder.ParseCodeSuffix(t, nm)
+            t = ReportTexts.ReportBuilder.ParseCodeSuffix(t, nm)
         End If
         CollapseFields = t
         Exit Function

@@ -64,7 +64,7 @@ Partial Module STARTRAP
             Next
         Catch ex As Exception
             IFout = 1
-            ReportGeneration2.ReportBuilder.ShowMessage(ex.Message, MsgBoxStyle.Critical, fields(1))
+            ReportTexts.ReportBuilder.ShowMessage(ex.Message, MsgBoxStyle.Critical, fields(1))
         Finally
             ReportHelpers.WordDocument.SaveAs(ReportFormatter.ReportDocumentPath())
             ReportHelpers.WordApplication.Quit()
@@ -111,7 +111,7 @@ Partial Module STARTRAP
             Case "ReportGeneration.BuildReport2" : ReportGeneration.ReportBuilder.BuildReport2(o)
             Case "SolveGrid" : ReportGeneration.ReportBuilder.SolveGrid(o)
             Case "AppendFindingSummary" : SanitaryFittingsReport.ReportBuilder.AppendFindingSummary(o)
-            Case "BuildReportRows" : ReportGeneration2.ReportBuilder.BuildReportRows(o, v)
+            Case "BuildReportRows" : ReportTexts.ReportBuilder.BuildReportRows(o, v)
             Case Else
                 ' Any other line is text of the report.
                 ReportHelpers.ProcessInputText(o(1), v)

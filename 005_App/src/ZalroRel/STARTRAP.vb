@@ -230,7 +230,7 @@ Partial Module STARTRAP
             If Not (Left(RUBRIEK(3), 1) = ralvoriaASB.VISUALINSP) And Not (Left(RUBRIEK(3), 1) = ralvoriaASB.IntactVelsaviaCont) Then
                 For I = 1 To ReportHelpers.GroupCount Step 1
                     If Trim(StaticTables.TextSlotsBT(I + 1)) = "" And StaticTables.TextSlotsBU(I + 1) < 0 Then
-                        ReportGeneration2.ReportBuilder.ShowMessage(MessageBuilder.GetDisplayName(277) & " bij item " & ReportHelpers.Labels(I) & ".", MsgBoxStyle.Information, ReportHelpers.LastError)
+                        ReportTexts.ReportBuilder.ShowMessage(MessageBuilder.GetDisplayName(277) & " bij item " & ReportHelpers.Labels(I) & ".", MsgBoxStyle.Information, ReportHelpers.LastError)
                         Application.DoEvents()
                         GoTo MEF
                     End If
@@ -349,37 +349,37 @@ Partial Module STARTRAP
             If Trim(StaticTables.TextValueBN) = "" Then
                 ' A Yes answer counts as a failure and stops the caller. No lets the run continue
                 ' with IERR still 0.
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 217 Or ICODE2 = 218 Then '**** Bewaren e-bemonsteringslijst
             If Trim(StaticTables.TextValueBS) = "" Then
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Mustnosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Mustnosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 219 Then '**** Bewaren inspcodeerbare rubriek
             If Trim(StaticTables.TextValueBR) = "" Then
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 220 Then '**** Bewaren foto
             If Trim(StaticTables.TextValueBU) = "" Then
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 221 Or ICODE2 = 222 Or ICODE2 = 337 Then '**** Bewaren teksten
             If Trim(StaticTables.TextValueBO) = "" Then
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 223 Then '**** Bewaren voorbereiding
             If Trim(StaticTables.TextValueBV) = "" Then
-                If ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
@@ -779,10 +779,10 @@ MEF:
                 If RUBR <> 0 Then
                     Select Case RUBR
                         Case 1
-                            ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.SyncErrorText, MsgBoxStyle.OkOnly, Nothing)
+                            ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.SyncErrorText, MsgBoxStyle.OkOnly, Nothing)
                         Case 2
                         Case 5
-                            ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.SyncErrorPrefix & StaticTables.TextValueCW & ralvoriaASB.SyncErrorSuffix, MsgBoxStyle.Exclamation, Nothing)
+                            ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.SyncErrorPrefix & StaticTables.TextValueCW & ralvoriaASB.SyncErrorSuffix, MsgBoxStyle.Exclamation, Nothing)
                             StaticTables.SyncErrorCode = 0
                             GoTo LAP1
                     End Select
@@ -939,7 +939,7 @@ LAP:
                     ElseIf UCase(Right(Trim(StaticTables.TemplatePath), 3)) <> ralvoriaASB.DOT Then
                         ' Letter and Offerta reports get no fallback to the default template.
                         If StaticTables.TextValueFI = ralvoriaASB.Letter Or StaticTables.TextValueFI = ralvoriaASB.Offerta Then
-                            ReportGeneration2.ReportBuilder.ShowMessage(ralvoriaASB.TemplateText & StaticTables.TemplatePath & ralvoriaASB.txt1, MsgBoxStyle.Exclamation, ralvoriaASB.AppTitle)
+                            ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.TemplateText & StaticTables.TemplatePath & ralvoriaASB.txt1, MsgBoxStyle.Exclamation, ralvoriaASB.AppTitle)
                             Call ReportHelpers.ExitApplication()
                         Else
                             ' A Yes answer clears the path and sets IEXIST to 2, so the default

@@ -388,7 +388,7 @@ ShowError:
             displayMessage = False
 
             If displayMessage = True Then
-                ReportGeneration2.ReportBuilder.ShowMessage(errorMessage, MsgBoxStyle.Exclamation, messageTitle)
+                ReportTexts.ReportBuilder.ShowMessage(errorMessage, MsgBoxStyle.Exclamation, messageTitle)
             End If
 
             ' ---------------------------------------------------------------

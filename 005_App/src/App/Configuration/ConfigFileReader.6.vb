@@ -1,6 +1,6 @@
 Imports AsbestosReportTools
 Imports LookupTables
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Configuration
     Partial Module ConfigFileReader

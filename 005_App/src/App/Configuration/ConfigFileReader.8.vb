@@ -6,7 +6,7 @@ Imports RALVORIA.General.Globals_DBAdmin
 Imports RALVORIA.Asbestos.Globals_DBAdmin
 Imports LookupTables
 Imports AsbestosReportTools
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Configuration
 Partial Module ConfigFileReader

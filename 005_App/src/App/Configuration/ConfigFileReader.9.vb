@@ -1,6 +1,6 @@
 Imports LookupTables
 Imports AsbestosReportTools
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Configuration
 Partial Module ConfigFileReader

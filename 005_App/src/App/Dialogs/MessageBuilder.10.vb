@@ -1,4 +1,4 @@
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Dialogs
 Partial Module MessageBuilder

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports AsbestosReportTools
-Imports ReportGeneration2
+Imports ReportTexts
 Imports App.Folders
 
 Namespace App.Dialogs

@@ -4,7 +4,7 @@ Imports App.IniFile
 Imports AsbestosReportTools
 Imports LookupTables
 Imports ReportDiagnostics
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Folders
 Partial Module FolderPaths

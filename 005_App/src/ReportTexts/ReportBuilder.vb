@@ -1,4 +1,4 @@
-Namespace ReportGeneration2
+Namespace ReportTexts
 Module ReportBuilder
 
     ''' <summary>
