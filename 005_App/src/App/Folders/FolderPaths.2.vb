@@ -159,7 +159,7 @@ Partial Module FolderPaths
             ReportHelpers.LastResult.Btn = MsgBoxStyle.Information
         Else
 
-            ZalroRel.Global4.OpenDataDump()
+            ZalroRel.Opstarten.OpenDataDump()
 
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49816) & Now)
 

@@ -149,7 +149,7 @@ Partial Module FolderPaths
         ' (result 6) and stopping.
         If Dir(ProperPath(LastError) & BackupPath, FileAttribute.Normal) = "" Then
             If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), LastError, "") = 6 Then
-                ZalroRel.Global4.MaakConfiguratieAan()
+                ZalroRel.Opstarten.MaakConfiguratieAan()
                 ' Drive and folder changes are best effort. If LastError is not a usable path, the
                 ' current directory stays unchanged.
                 On Error Resume Next
