@@ -190,19 +190,19 @@ Namespace AsbestosReport
 				Else
 					' The current settings file path is saved so it can be put back after the
 					' legend labels are read, whichever branch below runs.
-					strFilename = App.IniFile.IniFile2.GetFilePath()
+					strFilename = App.IniFile.IniFileAccess.GetFilePath()
 					blnReturn = True
 
 					' Four candidate files across two folders are checked in this order, and the
 					' first one that exists is used.
 					If AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548588)) Then
-						App.IniFile.IniFile2.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548634))
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548634))
 					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548680)) Then
-						App.IniFile.IniFile2.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548726))
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548726))
 					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548772)) Then
-						App.IniFile.IniFile2.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548808))
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548808))
 					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548844)) Then
-						App.IniFile.IniFile2.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548880))
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548880))
 					Else
 						' With no settings file, a single entry using the default title is added,
 						' and blnReturn = False skips reading the file.
@@ -232,12 +232,12 @@ Namespace AsbestosReport
 							strSamplePath = StringTable.StringTable.GetString(548916) & CStr(k)
 							strText = StringTable.StringTable.GetString(548944)
 							varText = ""
-							strSampleNo = App.IniFile.IniFile2.ReadValueChecked(strSamplePath, strText, varText)
+							strSampleNo = App.IniFile.IniFileAccess.ReadValueChecked(strSamplePath, strText, varText)
 							If strSampleNo = "" Then Exit Do
 							varText = StringTable.StringTable.GetString(548956) & CStr(k)
 							strText = StringTable.StringTable.GetString(548984)
 							strSamplePath = StringTable.StringTable.GetString(549010)
-							strSampleNo = App.IniFile.IniFile2.ReadValueChecked(varText, strText, strSamplePath)
+							strSampleNo = App.IniFile.IniFileAccess.ReadValueChecked(varText, strText, strSamplePath)
 							If strSampleNo = StringTable.StringTable.GetString(549016) Then
 								intPos = k
 								Exit Do
@@ -256,17 +256,17 @@ Namespace AsbestosReport
 						ReDim Preserve strLabel_Na91(cntType)
 						ReDim Preserve strLabel_Na92(cntType)
 
-						strLabel(cntType) = App.IniFile.IniFile2.ReadValueChecked(StringTable.StringTable.GetString(549022) & CStr(intPos), StringTable.StringTable.GetString(549050), AsbestosReportTools.ReportHelpers.DefaultTitle)
+						strLabel(cntType) = App.IniFile.IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(549022) & CStr(intPos), StringTable.StringTable.GetString(549050), AsbestosReportTools.ReportHelpers.DefaultTitle)
 						' The caption defaults to the label just read, so an entry with no caption
 						' key still shows its label.
-						strLabel_Na10(cntType) = App.IniFile.IniFile2.ReadValueChecked(StringTable.StringTable.GetString(549062) & CStr(intPos), StringTable.StringTable.GetString(549090), strLabel(cntType))
-						strLabel_Na9(cntType) = App.IniFile.IniFile2.ReadValueChecked(StringTable.StringTable.GetString(549116) & CStr(intPos), StringTable.StringTable.GetString(549144), "")
-						strLabel_Na91(cntType) = App.IniFile.IniFile2.ReadValueChecked(StringTable.StringTable.GetString(549158) & CStr(intPos), StringTable.StringTable.GetString(549186), "")
-						strLabel_Na92(cntType) = App.IniFile.IniFile2.ReadValueChecked(StringTable.StringTable.GetString(549206) & CStr(intPos), StringTable.StringTable.GetString(549234), "")
+						strLabel_Na10(cntType) = App.IniFile.IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(549062) & CStr(intPos), StringTable.StringTable.GetString(549090), strLabel(cntType))
+						strLabel_Na9(cntType) = App.IniFile.IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(549116) & CStr(intPos), StringTable.StringTable.GetString(549144), "")
+						strLabel_Na91(cntType) = App.IniFile.IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(549158) & CStr(intPos), StringTable.StringTable.GetString(549186), "")
+						strLabel_Na92(cntType) = App.IniFile.IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(549206) & CStr(intPos), StringTable.StringTable.GetString(549234), "")
 					End If
 
 					'Restore the previous file
-					App.IniFile.IniFile2.SetFilePath(strFilename)
+					App.IniFile.IniFileAccess.SetFilePath(strFilename)
 				End If
 			End If
 

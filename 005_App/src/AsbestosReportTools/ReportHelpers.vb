@@ -576,21 +576,21 @@ Friend Module ReportHelpers
     ''' </summary>
     Public Function CheckIniOption(ByRef keyName As String) As Boolean
         Dim enabled As Boolean = False
-        ' IniFile2's path is shared state, so the current path is saved here and restored before
+        ' IniFileAccess's path is shared state, so the current path is saved here and restored before
         ' returning.
-        Dim previousFile As String = IniFile2.GetFilePath()
+        Dim previousFile As String = IniFileAccess.GetFilePath()
         Dim value, sectionName, defaultValue As String
 
         ' The first location wins. The second is checked only when the first file is absent.
         If SystemHelper.FileExists(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28634)) Then
             enabled = True
-            IniFile2.SetFilePath(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28682))
+            IniFileAccess.SetFilePath(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28682))
         End If
 
 
         If Not enabled And SystemHelper.FileExists(FolderPaths.LastError & StringTable.StringTable.GetString(28730)) Then
             enabled = True
-            IniFile2.SetFilePath(FolderPaths.LastError & StringTable.StringTable.GetString(28778))
+            IniFileAccess.SetFilePath(FolderPaths.LastError & StringTable.StringTable.GetString(28778))
         End If
 
 
@@ -598,7 +598,7 @@ Friend Module ReportHelpers
         If enabled Then
             sectionName = StringTable.StringTable.GetString(28826)
             defaultValue = StringTable.StringTable.GetString(28838)
-            value = IniFile2.ReadValueChecked(keyName, sectionName, defaultValue)
+            value = IniFileAccess.ReadValueChecked(keyName, sectionName, defaultValue)
             If value = StringTable.StringTable.GetString(28844) Then
                 enabled = False
             Else
@@ -607,9 +607,9 @@ Friend Module ReportHelpers
         End If
 
 
-        ' Restored on every normal return. An exception above would leave IniFile2 pointing at the
+        ' Restored on every normal return. An exception above would leave IniFileAccess pointing at the
         ' option file.
-        IniFile2.SetFilePath(previousFile)
+        IniFileAccess.SetFilePath(previousFile)
 
         Return enabled
     End Function

@@ -153,19 +153,19 @@ Public Module Opstarten
         ' the new Omega.dat.
         C1 = False
 
-        IniFile2.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
-        IniFile2.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
-        IniFile2.WriteValueChecked("Installatie", "Omega", FolderPaths.LastError)
-        IniFile2.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
-        IniFile2.WriteValueChecked("Installatie", "ReportDirectory", "")
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
+        IniFileAccess.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
+        IniFileAccess.WriteValueChecked("Installatie", "Omega", FolderPaths.LastError)
+        IniFileAccess.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
+        IniFileAccess.WriteValueChecked("Installatie", "ReportDirectory", "")
         If StaticTables.TextValueEA = "Ja" Then
-            IniFile2.WriteValueChecked("Installatie", "B92", "Ja")
+            IniFileAccess.WriteValueChecked("Installatie", "B92", "Ja")
             C1 = True
         End If
-        IniFile2.WriteValueChecked("Installatie", "Data", StaticTables.TextValueY)
-        IniFile2.WriteValueChecked("Installatie", "DataDirectory", "")
+        IniFileAccess.WriteValueChecked("Installatie", "Data", StaticTables.TextValueY)
+        IniFileAccess.WriteValueChecked("Installatie", "DataDirectory", "")
         If StaticTables.TextValueEB = "Ja" Then
-            IniFile2.WriteValueChecked("Installatie", "B92Data", "Ja")
+            IniFileAccess.WriteValueChecked("Installatie", "B92Data", "Ja")
             C1 = True
         End If
 

@@ -444,9 +444,9 @@ MEF:
         StaticTables.ShortSlotY = 0
         giTellerFotoNummer = 0
         ' The ini path must be set before Language4 is read on the next line.
-        IniFile2.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
 
-        OLD_LANGUAGE4 = IniFile2.ReadValueChecked(ralvoriaASB.Language4, ralvoriaASB.LanguageFile, "")
+        OLD_LANGUAGE4 = IniFileAccess.ReadValueChecked(ralvoriaASB.Language4, ralvoriaASB.LanguageFile, "")
         If ReportHelpers.IsProcessing Then
             DiagnosticLog.WriteLogEntry("AANMAAKRAPPORT: " & OLD_LANGUAGE4)
         End If

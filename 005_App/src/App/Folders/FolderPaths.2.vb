@@ -353,16 +353,16 @@ ReadError:
         With ReportHelpers.SystemHelper
             If .FileExists(ResolveFilePath(StringTable.StringTable.VertaalTekst(50418))) Then
                 ' The current INI path is saved so that it can be put back at the end;
-                ' otherwise later reads through IniFile2 would go to this file.
-                MainDir = IniFile2.GetFilePath()
-                Call IniFile2.SetFilePath(ResolveFilePath(StringTable.StringTable.VertaalTekst(50458)))
+                ' otherwise later reads through IniFileAccess would go to this file.
+                MainDir = IniFileAccess.GetFilePath()
+                Call IniFileAccess.SetFilePath(ResolveFilePath(StringTable.StringTable.VertaalTekst(50458)))
                 Counter = 0
                 ' Keys are read with suffixes 1, 2, 3 and so on until a value is empty. If
                 ' suffixes 1 to 3 exist and 4 does not, ErrorCode is 3, and any key after a
                 ' gap is never read.
                 Do
                     Counter = Counter + 1
-                    TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50498), StringTable.StringTable.VertaalTekst(50526) & Counter, "")
+                    TempText = IniFileAccess.ReadValueChecked(StringTable.StringTable.VertaalTekst(50498), StringTable.StringTable.VertaalTekst(50526) & Counter, "")
                     If TempText = "" Then Exit Do
                     ErrorCode = ErrorCode + 1
                     ReDim Preserve FolderNames(ErrorCode)
@@ -371,13 +371,13 @@ ReadError:
                 Counter = 0
                 Do
                     Counter = Counter + 1
-                    TempText = IniFile2.ReadValueChecked(StringTable.StringTable.VertaalTekst(50542), StringTable.StringTable.VertaalTekst(50570) & Counter, "")
+                    TempText = IniFileAccess.ReadValueChecked(StringTable.StringTable.VertaalTekst(50542), StringTable.StringTable.VertaalTekst(50570) & Counter, "")
                     If TempText = "" Then Exit Do
                     ItemCount = ItemCount + 1
                     ReDim Preserve ValueList(ItemCount)
                     ValueList(ItemCount) = TempText
                 Loop
-                Call IniFile2.SetFilePath(MainDir)
+                Call IniFileAccess.SetFilePath(MainDir)
             End If
         End With
 

@@ -39,11 +39,11 @@ Partial Module FolderPaths
         If Dir(ProperPath(LastError) & BackupPath, FileAttribute.Normal) = "" Then
             needsInit = True
         Else
-            IniFile2.SetFilePath(ProperPath(LastError) & BackupPath)
+            IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
             ' When IsEnabled is off, a settings file with no value under this key counts as
             ' unusable. It is deleted and rebuilt from the project file.
             If Not IsEnabled Then
-                storedValue = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(58822), StringTable.StringTable.GetString(58848), "")
+                storedValue = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(58822), StringTable.StringTable.GetString(58848), "")
                 If storedValue = "" Then
                     Kill(ProperPath(LastError) & BackupPath)
                     needsInit = True
@@ -125,19 +125,19 @@ Partial Module FolderPaths
 
                 ' In the branch where the settings file was missing, its path was never set above,
                 ' so it must be set before writing.
-                IniFile2.SetFilePath(ProperPath(LastError) & BackupPath)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(58958), StringTable.StringTable.GetString(58984), ReportHelpers.DefaultOutputPath)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59002), StringTable.StringTable.GetString(59028), LastError)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59060), StringTable.StringTable.GetString(59086), StaticTables.TextValueAD)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59112), StringTable.StringTable.GetString(59124), StaticTables.TextValueX)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59140), StringTable.StringTable.GetString(59152), "")
+                IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(58958), StringTable.StringTable.GetString(58984), ReportHelpers.DefaultOutputPath)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59002), StringTable.StringTable.GetString(59028), LastError)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59060), StringTable.StringTable.GetString(59086), StaticTables.TextValueAD)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59112), StringTable.StringTable.GetString(59124), StaticTables.TextValueX)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59140), StringTable.StringTable.GetString(59152), "")
                 If StaticTables.TextValueEA = StringTable.StringTable.GetString(59174) Then
-                    IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59182), StringTable.StringTable.GetString(59194), StringTable.StringTable.GetString(59216))
+                    IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59182), StringTable.StringTable.GetString(59194), StringTable.StringTable.GetString(59216))
                 End If
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59224), StringTable.StringTable.GetString(59236), StaticTables.TextValueY)
-                IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59252), StringTable.StringTable.GetString(59264), "")
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59224), StringTable.StringTable.GetString(59236), StaticTables.TextValueY)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59252), StringTable.StringTable.GetString(59264), "")
                 If StaticTables.TextValueEB = StringTable.StringTable.GetString(59286) Then
-                    IniFile2.WriteValueChecked(StringTable.StringTable.GetString(59294), StringTable.StringTable.GetString(59306), StringTable.StringTable.GetString(59328))
+                    IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59294), StringTable.StringTable.GetString(59306), StringTable.StringTable.GetString(59328))
                 End If
             End If
         End If
@@ -165,7 +165,7 @@ Partial Module FolderPaths
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59588))
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(LastError) & BackupPath)
 
-        IniFile2.SetFilePath(ProperPath(LastError) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59616))
 
@@ -175,14 +175,14 @@ Partial Module FolderPaths
             ' With no separator, InStrRev gives 0 and the path is built from an empty string.
             ReportHelpers.DefaultOutputPath = ProperPath(Left(StaticTables.TextValueHG, InStrRev(StaticTables.TextValueHG, StringTable.StringTable.GetString(59646))))
         Else
-            ReportHelpers.DefaultOutputPath = ProperPath(IniFile2.ReadValueChecked(StringTable.StringTable.GetString(59652), StringTable.StringTable.GetString(59678), ""))
+            ReportHelpers.DefaultOutputPath = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59652), StringTable.StringTable.GetString(59678), ""))
         End If
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59696) & ReportHelpers.DefaultOutputPath)
 
         ' If the key is missing, the LastError folder is used.
-        PendingStatus = ProperPath(IniFile2.ReadValueChecked(StringTable.StringTable.GetString(59756), StringTable.StringTable.GetString(59782), LastError))
-        LocalAppDataPath = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(59814), StringTable.StringTable.GetString(59840), "")
+        PendingStatus = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59756), StringTable.StringTable.GetString(59782), LastError))
+        LocalAppDataPath = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59814), StringTable.StringTable.GetString(59840), "")
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59874))
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59904) & LocalAppDataPath)
@@ -198,14 +198,14 @@ Partial Module FolderPaths
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59950))
 
-        StaticTables.TextValueAD = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(59980), StringTable.StringTable.GetString(60006), "")
-        StaticTables.TextValueHM = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60032), StringTable.StringTable.GetString(60058), "")
+        StaticTables.TextValueAD = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59980), StringTable.StringTable.GetString(60006), "")
+        StaticTables.TextValueHM = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60032), StringTable.StringTable.GetString(60058), "")
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(60088))
 
         ReportHelpers.CopyOutputEnabled = False
-        StaticTables.TextValueX = ProperPath(IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60116), StringTable.StringTable.GetString(60128), ""))
-        StaticTables.TextValueEA = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60144), StringTable.StringTable.GetString(60156), "")
+        StaticTables.TextValueX = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60116), StringTable.StringTable.GetString(60128), ""))
+        StaticTables.TextValueEA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60144), StringTable.StringTable.GetString(60156), "")
         ' The second check sees the value as replaced by the first, so the order of these two
         ' checks matters.
         If UCase(StaticTables.TextValueEA) = StringTable.StringTable.GetString(60178) Then
@@ -216,8 +216,8 @@ Partial Module FolderPaths
             StaticTables.TextValueEA = StringTable.StringTable.GetString(60206)
             ReportHelpers.CopyOutputEnabled = False
         End If
-        StaticTables.TextValueY = ProperPath(IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60214), StringTable.StringTable.GetString(60226), ""))
-        StaticTables.TextValueEB = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60242), StringTable.StringTable.GetString(60254), "")
+        StaticTables.TextValueY = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60214), StringTable.StringTable.GetString(60226), ""))
+        StaticTables.TextValueEB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60242), StringTable.StringTable.GetString(60254), "")
         If UCase(StaticTables.TextValueEB) = StringTable.StringTable.GetString(60276) Then
             StaticTables.TextValueEB = StringTable.StringTable.GetString(60284)
             ReportHelpers.CopyOutputEnabled = True
@@ -235,7 +235,7 @@ Partial Module FolderPaths
         StaticTables.TextValueEB = StringTable.StringTable.GetString(60320)
         StaticTables.TextValueEC = StringTable.StringTable.GetString(60328)
 
-        IniFile2.SetFilePath(ProperPath(LastError) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
         ' These three are cleared first because each read below passes the current value as its
         ' default. Without this, a missing key would keep the value from an earlier call instead
         ' of yielding an empty string.
@@ -244,31 +244,31 @@ Partial Module FolderPaths
         StaticTables.TextValueHF = ""
         ' Each read falls back to the current in-memory value, so a missing key leaves it
         ' unchanged.
-        ReportHelpers.ReportOptionA = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60334), StringTable.StringTable.GetString(60350), ReportHelpers.ReportOptionA)
-        ReportHelpers.ReportOptionB = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60362), StringTable.StringTable.GetString(60378), ReportHelpers.ReportOptionB)
-        StaticTables.TextValueHA = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60396), StringTable.StringTable.GetString(60412), StaticTables.TextValueHA)
-        StaticTables.TextValueHD = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60426), StringTable.StringTable.GetString(60456), StaticTables.TextValueHD)
-        StaticTables.TextValueHE = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60468), StringTable.StringTable.GetString(60498), StaticTables.TextValueHE)
-        StaticTables.TextValueHF = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60516), StringTable.StringTable.GetString(60546), StaticTables.TextValueHF)
-        ReportHelpers.ReportOptionC = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60560), StringTable.StringTable.GetString(60588), ReportHelpers.ReportOptionC)
-        ReportHelpers.ReportOptionD = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60600), StringTable.StringTable.GetString(60628), ReportHelpers.ReportOptionD)
-        ResourceText = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60654), StringTable.StringTable.GetString(60672), StringTable.StringTable.GetString(60716))
-        CommonAppDataPath = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60722), StringTable.StringTable.GetString(60740), StringTable.StringTable.GetString(60766))
+        ReportHelpers.ReportOptionA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60334), StringTable.StringTable.GetString(60350), ReportHelpers.ReportOptionA)
+        ReportHelpers.ReportOptionB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60362), StringTable.StringTable.GetString(60378), ReportHelpers.ReportOptionB)
+        StaticTables.TextValueHA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60396), StringTable.StringTable.GetString(60412), StaticTables.TextValueHA)
+        StaticTables.TextValueHD = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60426), StringTable.StringTable.GetString(60456), StaticTables.TextValueHD)
+        StaticTables.TextValueHE = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60468), StringTable.StringTable.GetString(60498), StaticTables.TextValueHE)
+        StaticTables.TextValueHF = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60516), StringTable.StringTable.GetString(60546), StaticTables.TextValueHF)
+        ReportHelpers.ReportOptionC = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60560), StringTable.StringTable.GetString(60588), ReportHelpers.ReportOptionC)
+        ReportHelpers.ReportOptionD = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60600), StringTable.StringTable.GetString(60628), ReportHelpers.ReportOptionD)
+        ResourceText = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60654), StringTable.StringTable.GetString(60672), StringTable.StringTable.GetString(60716))
+        CommonAppDataPath = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60722), StringTable.StringTable.GetString(60740), StringTable.StringTable.GetString(60766))
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(60790))
 
-        IniFile2.SetFilePath(ProperPath(LastError) & BackupPath)
-        ReportHelpers.LayoutOptionA = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60818), StringTable.StringTable.GetString(60836), ReportHelpers.LayoutOptionA)
-        ReportHelpers.LayoutOptionB = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60848), StringTable.StringTable.GetString(60866), ReportHelpers.LayoutOptionB)
-        ReportHelpers.LayoutOptionC = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60880), StringTable.StringTable.GetString(60898), ReportHelpers.LayoutOptionC)
-        ReportHelpers.LayoutOptionD = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60918), StringTable.StringTable.GetString(60936), ReportHelpers.LayoutOptionD)
-        ReportHelpers.LayoutOptionE = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60956), StringTable.StringTable.GetString(60974), ReportHelpers.LayoutOptionE)
-        ReportHelpers.LayoutOptionF = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(60984), StringTable.StringTable.GetString(61002), ReportHelpers.LayoutOptionF)
-        ReportHelpers.LayoutOptionG = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61020), StringTable.StringTable.GetString(61038), ReportHelpers.LayoutOptionG)
-        StaticTables.TextValueHB = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61062), StringTable.StringTable.GetString(61080), StaticTables.TextValueHB)
-        StaticTables.TextValueHC = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61094), StringTable.StringTable.GetString(61112), StaticTables.TextValueHC)
-        StaticTables.TextValueHJ = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61130), StringTable.StringTable.GetString(61148), StaticTables.TextValueHJ)
-        StaticTables.TextValueHK = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61178), StringTable.StringTable.GetString(61196), StaticTables.TextValueHK)
+        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+        ReportHelpers.LayoutOptionA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60818), StringTable.StringTable.GetString(60836), ReportHelpers.LayoutOptionA)
+        ReportHelpers.LayoutOptionB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60848), StringTable.StringTable.GetString(60866), ReportHelpers.LayoutOptionB)
+        ReportHelpers.LayoutOptionC = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60880), StringTable.StringTable.GetString(60898), ReportHelpers.LayoutOptionC)
+        ReportHelpers.LayoutOptionD = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60918), StringTable.StringTable.GetString(60936), ReportHelpers.LayoutOptionD)
+        ReportHelpers.LayoutOptionE = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60956), StringTable.StringTable.GetString(60974), ReportHelpers.LayoutOptionE)
+        ReportHelpers.LayoutOptionF = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60984), StringTable.StringTable.GetString(61002), ReportHelpers.LayoutOptionF)
+        ReportHelpers.LayoutOptionG = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61020), StringTable.StringTable.GetString(61038), ReportHelpers.LayoutOptionG)
+        StaticTables.TextValueHB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61062), StringTable.StringTable.GetString(61080), StaticTables.TextValueHB)
+        StaticTables.TextValueHC = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61094), StringTable.StringTable.GetString(61112), StaticTables.TextValueHC)
+        StaticTables.TextValueHJ = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61130), StringTable.StringTable.GetString(61148), StaticTables.TextValueHJ)
+        StaticTables.TextValueHK = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61178), StringTable.StringTable.GetString(61196), StaticTables.TextValueHK)
 
         ' Only slots 1–15 are reset. Index 0 exists but is not touched here.
         flagCount = 15
@@ -339,25 +339,25 @@ Partial Module FolderPaths
         StaticTables.ShortSlotA = 0
         ReDim StaticTables.KeyValueTable(StaticTables.ShortSlotA)
         If ReportHelpers.SystemHelper.FileExists(ProperPath(LastError) & StringTable.StringTable.GetString(61346)) Or ReportHelpers.SystemHelper.FileExists(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61400)) Then
-            savedIniPath = IniFile2.GetFilePath()
+            savedIniPath = IniFileAccess.GetFilePath()
             ' The file in the PendingStatus folder takes precedence over the one in the LastError
             ' folder.
             If ReportHelpers.SystemHelper.FileExists(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61454)) Then
-                IniFile2.SetFilePath(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61508))
+                IniFileAccess.SetFilePath(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61508))
             Else
-                IniFile2.SetFilePath(LastError & StringTable.StringTable.GetString(61562))
+                IniFileAccess.SetFilePath(LastError & StringTable.StringTable.GetString(61562))
             End If
             entryNumber = 0
             ' Entries are read under numbered keys 1, 2, 3 and so on. The first empty name ends
             ' the list, so a numbering gap hides every later entry.
             Do
                 entryNumber = entryNumber + 1
-                entryText = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61616) & CStr(entryNumber), StringTable.StringTable.GetString(61628), "")
+                entryText = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61616) & CStr(entryNumber), StringTable.StringTable.GetString(61628), "")
                 If entryText = "" Then Exit Do
                 StaticTables.ShortSlotA = CShort(StaticTables.ShortSlotA + 1)
                 ReDim Preserve StaticTables.KeyValueTable(StaticTables.ShortSlotA)
                 StaticTables.KeyValueTable(StaticTables.ShortSlotA).EntryName = entryText
-                entryText = IniFile2.ReadValueChecked(StringTable.StringTable.GetString(61656) & CStr(entryNumber), StringTable.StringTable.GetString(61668), "")
+                entryText = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(61656) & CStr(entryNumber), StringTable.StringTable.GetString(61668), "")
                 ' A value is cut before the first marker. With the marker at position 6, the first
                 ' 5 characters are kept.
                 If InStr(entryText, StringTable.StringTable.GetString(61680)) > 0 Then
@@ -366,7 +366,7 @@ Partial Module FolderPaths
                 StaticTables.KeyValueTable(StaticTables.ShortSlotA).EntryValue = entryText
             Loop
             ' The previous file path is restored so later reads go to the settings file again.
-            IniFile2.SetFilePath(savedIniPath)
+            IniFileAccess.SetFilePath(savedIniPath)
         End If
 
         For loopIndex = 1 To 80

@@ -109,11 +109,11 @@ Partial Module ReportFormatter
 					bgSer(13) = ""
 				End If
 			End If
-			IniFile2.SetFilePath(ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
+			IniFileAccess.SetFilePath(ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
 			clsDebug = "Rapport"
 			gsString2 = "Uitvoerpad"
 			gsString = ""
-			sString = IniFile2.ReadValueChecked(clsDebug, gsString2, gsString)
+			sString = IniFileAccess.ReadValueChecked(clsDebug, gsString2, gsString)
 
 			If sString <> "" Then
 				' The backslash makes U a literal character, so the folder is named date, hour, U,
@@ -130,7 +130,7 @@ Partial Module ReportFormatter
 			gsString = "Rapport"
 			gsString2 = "TypeIdr"
 			clsDebug = ""
-			gs_Type_Idr = IniFile2.ReadValueChecked(gsString, gsString2, clsDebug)
+			gs_Type_Idr = IniFileAccess.ReadValueChecked(gsString, gsString2, clsDebug)
 			' The work folder is created here. When it cannot be created, no item is processed.
 			On Error Resume Next
 			MkDir(sPath)
