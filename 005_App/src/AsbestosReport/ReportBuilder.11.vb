@@ -788,14 +788,14 @@ Namespace AsbestosReport
                 ' the form repaint during the long loop.
                 If STARTRAP.giTelOleVoortgang > -1 And total > 4 Then
                     On Error Resume Next
-                    Algemeen2.VoortgangRapportfrm.ProgressBar1.Minimum = 0
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Minimum = 0
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = total
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = 0
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Minimum = 0
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Minimum = 0
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = total
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = 0
                     On Error GoTo 0
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                     Application.DoEvents()
-                    Algemeen2.VoortgangRapportfrm.BringToFront()
+                    RapportVoortgang.VoortgangRapportfrm.BringToFront()
                 End If
                 entryNr = 1
                 For tk = 1 To ReportHelpers.GroupCount
@@ -859,14 +859,14 @@ Namespace AsbestosReport
                                 ' selected cell are counted at 1208 as well as in the full sorted
                                 ' pass, so progress can exceed total. The maximum is raised first
                                 ' because a ProgressBar throws when Value is set above Maximum.
-                                If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < progress Then
-                                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = progress
+                                If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < progress Then
+                                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = progress
                                 End If
-                                Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = progress
+                                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = progress
                                 On Error GoTo 0
-                                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                                 Application.DoEvents()
-                                Algemeen2.VoortgangRapportfrm.BringToFront()
+                                RapportVoortgang.VoortgangRapportfrm.BringToFront()
                             End If
 
                             found = False
@@ -1461,14 +1461,14 @@ Namespace AsbestosReport
                             progress = progress + 1
                             If STARTRAP.giTelOleVoortgang > -1 And total > 4 Then
                                 On Error Resume Next
-                                If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < progress Then
-                                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = progress
+                                If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < progress Then
+                                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = progress
                                 End If
-                                Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = progress
+                                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = progress
                                 On Error GoTo 0
-                                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                                 Application.DoEvents()
-                                Algemeen2.VoortgangRapportfrm.BringToFront()
+                                RapportVoortgang.VoortgangRapportfrm.BringToFront()
                             End If
                         Next
                     End If
@@ -1480,9 +1480,9 @@ Namespace AsbestosReport
                 End If
                 ' The bar is hidden only under the same condition that showed it.
                 If STARTRAP.giTelOleVoortgang > -1 And total > 4 Then
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = False
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = False
                     Application.DoEvents()
-                    Algemeen2.VoortgangRapportfrm.BringToFront()
+                    RapportVoortgang.VoortgangRapportfrm.BringToFront()
                 End If
             Else
                 ' When nothing qualifies, an emptyMessage equal to the label suppresses all

@@ -1851,7 +1851,7 @@ FileError:
     Public Function ToTwipsX(ByRef pixels As Integer) As Double
         ' The DPI comes from VoortgangRapportfrm, so that form must be available when this is
         ' called.
-        Return pixels * 1440 / Algemeen2.VoortgangRapportfrm.CreateGraphics().DpiX
+        Return pixels * 1440 / RapportVoortgang.VoortgangRapportfrm.CreateGraphics().DpiX
     End Function
 
 
@@ -1860,7 +1860,7 @@ FileError:
     ''' </summary>
     Public Function ToTwipsY(ByRef pixels As Integer) As Double
 
-        Return pixels * 1440 / Algemeen2.VoortgangRapportfrm.CreateGraphics().DpiY
+        Return pixels * 1440 / RapportVoortgang.VoortgangRapportfrm.CreateGraphics().DpiY
     End Function
 
 End Module

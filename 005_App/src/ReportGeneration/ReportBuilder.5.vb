@@ -524,13 +524,13 @@ Partial Module ReportBuilder
             ' two photos. Errors from the range settings are skipped.
             If STARTRAP.giTelOleVoortgang > -1 And photoCount > 2 Then
                 On Error Resume Next
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Minimum = 0
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = photoCount
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = 0
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Minimum = 0
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = photoCount
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = 0
                 On Error GoTo 0
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                 Application.DoEvents()
-                Algemeen2.VoortgangRapportfrm.BringToFront()
+                RapportVoortgang.VoortgangRapportfrm.BringToFront()
             End If
             printedCount = 0
 
@@ -820,12 +820,12 @@ Partial Module ReportBuilder
                             On Error Resume Next
                             ' Maximum is raised when the printed count passes it, so that Value
                             ' stays within range.
-                            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < printedCount Then Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = printedCount
-                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = printedCount
+                            If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < printedCount Then RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = printedCount
+                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = printedCount
                             On Error GoTo 0
-                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                             Application.DoEvents()
-                            Algemeen2.VoortgangRapportfrm.BringToFront()
+                            RapportVoortgang.VoortgangRapportfrm.BringToFront()
                         End If
 
                         ' These two position values put the caption above the picture. Any other
@@ -1391,9 +1391,9 @@ Partial Module ReportBuilder
 
             ' Hides the bar under the same condition that showed it.
             If STARTRAP.giTelOleVoortgang > -1 And photoCount > 2 Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = False
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = False
                 Application.DoEvents()
-                Algemeen2.VoortgangRapportfrm.BringToFront()
+                RapportVoortgang.VoortgangRapportfrm.BringToFront()
             End If
         Else
             ' archiveText is upper-cased before the comparison. An empty value falls back to

@@ -207,14 +207,14 @@ Namespace ReportGeneration
 
 
                     On Error Resume Next
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Minimum = 0
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = temp6
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = 0
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Minimum = 0
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = temp6
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = 0
                     On Error GoTo 0
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                     ' DoEvents lets the progress form repaint during the long loop.
                     System.Windows.Forms.Application.DoEvents()
-                    Algemeen2.VoortgangRapportfrm.BringToFront()
+                    RapportVoortgang.VoortgangRapportfrm.BringToFront()
 
                 End If
 
@@ -300,14 +300,14 @@ Namespace ReportGeneration
                                             ' Setting Value above Maximum throws
                                             ' ArgumentOutOfRangeException, so Maximum is raised
                                             ' first.
-                                            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < temp3 Then
-                                                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = temp3
+                                            If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < temp3 Then
+                                                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = temp3
                                             End If
-                                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = temp3
+                                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = temp3
                                             On Error GoTo 0
-                                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                                             System.Windows.Forms.Application.DoEvents()
-                                            Algemeen2.VoortgangRapportfrm.BringToFront()
+                                            RapportVoortgang.VoortgangRapportfrm.BringToFront()
                                         End If
 
                                         ' From the second matching item onward, ShowNotice runs
@@ -483,9 +483,9 @@ Namespace ReportGeneration
 
                 ' Hidden under the same condition that showed it.
                 If STARTRAP.giTelOleVoortgang > -1 And temp6 > 3 Then
-                    Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = False
+                    RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = False
                     System.Windows.Forms.Application.DoEvents()
-                    Algemeen2.VoortgangRapportfrm.BringToFront()
+                    RapportVoortgang.VoortgangRapportfrm.BringToFront()
                 End If
 
                 ' The closing commands use their own timeouts, FloatTable(23) and FloatTable(24).

@@ -9,37 +9,37 @@ Public Class frmVoortgangRapport
     Public Property ProgressBarx1() As System.Windows.Forms.ProgressBar
         Get
             ' Maximum is raised first because a ProgressBar throws when Value exceeds Maximum.
-            If Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum < Me.ProgressBar1.Value Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum = Me.ProgressBar1.Value
+            If RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Maximum < Me.ProgressBar1.Value Then
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Maximum = Me.ProgressBar1.Value
             End If
 
             ' Copies this form's ProgressBar1 position onto the shared progress form.
-            Algemeen2.VoortgangRapportfrm.ProgressBar1.Value = Me.ProgressBar1.Value
+            RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Value = Me.ProgressBar1.Value
             Return Me.ProgressBar1
         End Get
         Set(ByVal Value As System.Windows.Forms.ProgressBar)
-            If Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum < Value.Value Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar1.Maximum = Value.Value
+            If RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Maximum < Value.Value Then
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Maximum = Value.Value
             End If
-            Algemeen2.VoortgangRapportfrm.ProgressBar1.Value = Value.Value
+            RapportVoortgang.VoortgangRapportfrm.ProgressBar1.Value = Value.Value
         End Set
     End Property
     Public Property ProgressBarx2() As System.Windows.Forms.ProgressBar
         Get
             ' ProgressBar2 on the shared form is driven by this form's ProgressBar1 value. Its
             ' Maximum starts at 200 and only grows here.
-            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < Me.ProgressBar1.Value Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = Me.ProgressBar1.Value
+            If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < Me.ProgressBar1.Value Then
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = Me.ProgressBar1.Value
             End If
 
-            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = Me.ProgressBar1.Value
+            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = Me.ProgressBar1.Value
             Return Me.ProgressBar1
         End Get
         Set(ByVal Value As System.Windows.Forms.ProgressBar)
-            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < Value.Value Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = Value.Value
+            If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < Value.Value Then
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = Value.Value
             End If
-            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = Value.Value
+            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = Value.Value
         End Set
     End Property
     Private Sub frmVoortgangRapport_Activated(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -3,7 +3,7 @@ Imports Microsoft.Office.Interop
 Imports typen = ZalroRel.AlgemeenVar.tandpaks
 Imports ZalroRel.AlgemeenVar
 Namespace ZalroRel
-Public Module Algemeen2
+Public Module RapportVoortgang
     ''' <summary>
     ''' One shared progress form, created when this module is first accessed.
     ''' </summary>
