@@ -146,9 +146,9 @@ Partial Module FolderPaths
 
         ' Checked again because the rebuild only runs when the project file opens. If the settings
         ' file is still absent, the user chooses between creating the default configuration
-        ' (result 6) and stopping.
+        ' (Yes) and stopping.
         If Dir(ProperPath(LastError) & BackupPath, FileAttribute.Normal) = "" Then
-            If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), LastError, "") = 6 Then
+            If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), LastError, "") = MsgBoxResult.Yes Then
                 ZalroRel.Opstarten.MaakConfiguratieAan()
                 ' Drive and folder changes are best effort. If LastError is not a usable path, the
                 ' current directory stays unchanged.
