@@ -117,9 +117,9 @@ Namespace AsbestosReport
             If o(6) <> "" Then
                 ' Each CR LF becomes Chr(11) so the lines can be searched with Chr(11) delimiters,
                 ' and a trailing Chr(11) is added so the last line is closed as well.
-                Reporttype = Replace(o(6), CStr(Chr(13) & Chr(10)), Chr(11))
-                If Right(Reporttype, 1) <> CStr(Chr(11)) Then Reporttype = Reporttype & Chr(11)
-                If Left(Reporttype, 1) <> CStr(Chr(11)) Then Reporttype = Chr(11) & Reporttype
+                Reporttype = Replace(o(6), vbCrLf, Chr(11))
+                If Right(Reporttype, 1) <> Chr(11) Then Reporttype = Reporttype & Chr(11)
+                If Left(Reporttype, 1) <> Chr(11) Then Reporttype = Chr(11) & Reporttype
             End If
 
             Dim Agency As String
@@ -127,9 +127,9 @@ Namespace AsbestosReport
             Agency = ""
 
             If o(7) <> "" Then
-                Agency = Replace(o(7), CStr(Chr(13) & Chr(10)), Chr(11))
-                If Right(Agency, 1) <> CStr(Chr(11)) Then Agency = Agency & Chr(11)
-                If Left(Agency, 1) <> CStr(Chr(11)) Then Agency = Chr(11) & Agency
+                Agency = Replace(o(7), vbCrLf, Chr(11))
+                If Right(Agency, 1) <> Chr(11) Then Agency = Agency & Chr(11)
+                If Left(Agency, 1) <> Chr(11) Then Agency = Chr(11) & Agency
             End If
 
 
@@ -443,7 +443,7 @@ Namespace AsbestosReport
                             ReadInst = GetField(HeadArray(h), CStr(7))
 
                             ' Collapses each CR + Chr(7) pair in field 7 into a single Chr(7).
-                            ReadInst = Replace(ReadInst, CStr(Chr(13) & Chr(7)), Chr(7))
+                            ReadInst = Replace(ReadInst, Chr(13) & Chr(7), Chr(7))
                             ProcessInputText(ReadInst, Resize)
 
                         End If
