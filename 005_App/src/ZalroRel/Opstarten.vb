@@ -64,7 +64,7 @@ Public Module Opstarten
                 StaticTables.TextValueY = ""
                 StaticTables.TextValueEB = ""
 
-                ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+                ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation" & vbCrLf & vbCrLf & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
             Else
                 StaticTables.TextValueX = ""
                 StaticTables.TextValueEA = ""
@@ -141,7 +141,7 @@ Public Module Opstarten
                 On Error GoTo 0
 
                 If iError <> 0 Then
-                    ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+                    ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation." & vbCrLf & vbCrLf & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
                 Else
                     ReportHelpers.DefaultOutputPath = Tekst & "\AvtData\"
                     Exit Do
