@@ -196,7 +196,7 @@ Partial Module ReportBuilder
                     For itemIndex = 1 To ReportHelpers.ItemCount
                         ' Only items whose field 6 is empty or equals the tested value are
                         ' searched for photos.
-                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(6)) = StringTable.StringTable.GetString(517268) Or ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(6)) = "" Then
+                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "6") = StringTable.StringTable.GetString(517268) Or ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "6") = "" Then
                             For k = 1 To codeCount
                                 searchKey = StringTable.StringTable.GetString(517274) & codes(k) & StringTable.StringTable.GetString(517284)
                                 matched = False
@@ -210,12 +210,12 @@ Partial Module ReportBuilder
                                     ' which case only items whose field 10 is empty match. The
                                     ' value depends only on picture_row_count, so it is the same
                                     ' for every k.
-                                    depthValue = ConfigFileReader.GeneralFunctions.GetField(ConfigFileReader.ItemNames(picture_row_count), CStr(13))
+                                    depthValue = ConfigFileReader.GeneralFunctions.GetField(ConfigFileReader.ItemNames(picture_row_count), "13")
                                     On Error GoTo 0
                                     ' The item line is trimmed before the prefix test, so leading
                                     ' spaces do not stop a match.
                                     If Left(Trim(ReportHelpers.ItemsCopy(itemIndex)), Len(searchKey)) = searchKey Then
-                                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(10)) = depthValue.ToString() Then
+                                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "10") = depthValue.ToString() Then
                                             matched = True
                                         End If
                                     End If
@@ -225,7 +225,7 @@ Partial Module ReportBuilder
                                     End If
                                 End If
                                 If matched Then
-                                    fileName = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                    fileName = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                     tempFile = ""
                                     fileSuffix = ""
                                     If BP_MemoReplace_Check = StringTable.StringTable.GetString(517290) Then
@@ -253,7 +253,7 @@ Partial Module ReportBuilder
                                     If errorFlag = 1 Then
                                         status = 1
                                         LKE(StringTable.StringTable.GetString(517320))
-                                        ReportHelpers.ProcessInputText(ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)), StaticTables.ProcessFlag)
+                                        ReportHelpers.ProcessInputText(ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3"), StaticTables.ProcessFlag)
                                         If position = 1 Then
                                             caption1 = StringTable.StringTable.GetString(517348)
                                             text1 = ""
@@ -339,20 +339,20 @@ Partial Module ReportBuilder
                                         If BP_SubLeft = StringTable.StringTable.GetString(518026) Then
                                             captionText = ReportHelpers.Suffixes(event_row, event_col)
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(518032) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             Else
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(518038) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             Else
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(518044) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(518050) Then
                                             captionText = emptyText
@@ -375,8 +375,8 @@ Partial Module ReportBuilder
                                             captionText = tmpstr
                                             captionPrefix = ""
                                         Else
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             Else
                                                 captionText = ReportHelpers.Suffixes(event_row, event_col)
                                             End If
@@ -491,17 +491,17 @@ Partial Module ReportBuilder
                 End If
                 If ReportHelpers.ItemCount > 0 Then
                     For itemIndex = 1 To ReportHelpers.ItemCount
-                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(6)) = StringTable.StringTable.GetString(518550) Or ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(6)) = "" Then
+                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "6") = StringTable.StringTable.GetString(518550) Or ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "6") = "" Then
                             For k = 1 To codeCount
                                 searchKey = StringTable.StringTable.GetString(518556) & codes(k) & StringTable.StringTable.GetString(518566)
                                 matched2 = False
                                 If picture_row_count > -1 Then
                                     depthValue2 = ""
                                     On Error Resume Next
-                                    depthValue2 = ConfigFileReader.GeneralFunctions.GetField(ConfigFileReader.ItemNames(picture_row_count), CStr(13))
+                                    depthValue2 = ConfigFileReader.GeneralFunctions.GetField(ConfigFileReader.ItemNames(picture_row_count), "13")
                                     On Error GoTo 0
                                     If Left(Trim(ReportHelpers.ItemsCopy(itemIndex)), Len(searchKey)) = searchKey Then
-                                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(10)) = depthValue2.ToString() Then
+                                        If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "10") = depthValue2.ToString() Then
                                             matched2 = True
                                         End If
                                     End If
@@ -553,7 +553,7 @@ Partial Module ReportBuilder
                                         ReportFormatter.ShowNotice()
                                         position = 1
                                     End If
-                                    fileName = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                    fileName = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                     tempFile = ""
                                     fileSuffix = ""
                                     If BP_MemoReplace_Check = StringTable.StringTable.GetString(519292) Then
@@ -575,7 +575,7 @@ Partial Module ReportBuilder
                                     If errorFlag = 1 Then
                                         status = 1
                                         LKE(StringTable.StringTable.GetString(519322))
-                                        ReportHelpers.ProcessInputText(ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)), StaticTables.ProcessFlag)
+                                        ReportHelpers.ProcessInputText(ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3"), StaticTables.ProcessFlag)
                                         If position = 1 Then
                                             caption1 = StringTable.StringTable.GetString(519350)
                                             text1 = ""
@@ -668,20 +668,20 @@ Partial Module ReportBuilder
                                         If BP_SubLeft = StringTable.StringTable.GetString(520424) Then
                                             captionText = ReportHelpers.Suffixes(event_row, event_col)
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(520430) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             Else
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(520436) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             Else
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(520442) Then
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(3))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "3")
                                             End If
                                         ElseIf BP_SubLeft = StringTable.StringTable.GetString(520448) Then
                                             captionText = emptyText
@@ -701,8 +701,8 @@ Partial Module ReportBuilder
                                             captionText = tmpstr
                                             captionPrefix = ""
                                         Else
-                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4)) <> "" Then
-                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), CStr(4))
+                                            If ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4") <> "" Then
+                                                captionText = ConfigFileReader.GeneralFunctions.GetField(ReportHelpers.ItemsCopy(itemIndex), "4")
                                             Else
                                                 captionText = ReportHelpers.Suffixes(event_row, event_col)
                                             End If

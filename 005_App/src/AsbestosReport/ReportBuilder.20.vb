@@ -150,9 +150,9 @@ Namespace AsbestosReport
                 Found = True
 
                 ' Only entries whose field 6 is exactly "1st" qualify.
-                hstring = GetField(HeadArray(h), CStr(6))
+                hstring = GetField(HeadArray(h), "6")
 
-                TestString = GetField(HeadArray(h), CStr(8))
+                TestString = GetField(HeadArray(h), "8")
                 If hstring <> ("1st") Then Found = False
 
                 If Reporttype <> "" Then
@@ -249,9 +249,9 @@ Namespace AsbestosReport
 
                     Found = True
 
-                    hstring = GetField(HeadArray(h), CStr(6))
+                    hstring = GetField(HeadArray(h), "6")
 
-                    TestString = GetField(HeadArray(h), CStr(8))
+                    TestString = GetField(HeadArray(h), "8")
                     If hstring <> ("1st") Then Found = False
 
                     If Reporttype <> "" Then
@@ -298,7 +298,7 @@ Namespace AsbestosReport
 
                         ' Field 12 is added only when o(5) is shorter than six characters, which
                         ' leaves LSTitle empty.
-                        If LSTitle = "" And GetField(HeadArray(h), CStr(12)) <> "" Then ReadInst = ReadInst & Chr(11) & GetField(HeadArray(h), CStr(12))
+                        If LSTitle = "" And GetField(HeadArray(h), "12") <> "" Then ReadInst = ReadInst & Chr(11) & GetField(HeadArray(h), "12")
 
                         ProcessInputText(ReadInst, Resize)
 
@@ -308,7 +308,7 @@ Namespace AsbestosReport
 
                         'Heading Remainder
 
-                        ReadInst = GetField(HeadArray(h), CStr(2))
+                        ReadInst = GetField(HeadArray(h), "2")
                         ProcessInputText(ReadInst, Resize)
 
                         If RSTitle <> "0" And RSTitle <> "" Then
@@ -321,7 +321,7 @@ Namespace AsbestosReport
                             End If
 
                             ReportFormatter.ShowNotice()
-                            ReadInst = GetField(HeadArray(h), CStr(14))
+                            ReadInst = GetField(HeadArray(h), "14")
                             ProcessInputText(ReadInst, Resize)
                         End If
 
@@ -339,7 +339,7 @@ Namespace AsbestosReport
 
                             'Remove Standard and Year if it exists
 
-                            ReadInst = GetField(HeadArray(h), CStr(3))
+                            ReadInst = GetField(HeadArray(h), "3")
 
                             If ReadInst <> "" Then
                                 If InStr(ReadInst, "/") > 0 Then
@@ -358,7 +358,7 @@ Namespace AsbestosReport
                                 ReadInst = Trim(Standard)
                             End If
 
-                            If MSTitle = "0" And GetField(HeadArray(h), CStr(11)) <> "" Then ReadInst = GetField(HeadArray(h), CStr(11)) & Chr(11) & ReadInst
+                            If MSTitle = "0" And GetField(HeadArray(h), "11") <> "" Then ReadInst = GetField(HeadArray(h), "11") & Chr(11) & ReadInst
 
                             ProcessInputText(ReadInst, Resize)
                         End If
@@ -379,7 +379,7 @@ Namespace AsbestosReport
                             'Heading Remainder
                             '-----------------
 
-                            ReadInst = GetField(HeadArray(h), CStr(13))
+                            ReadInst = GetField(HeadArray(h), "13")
                             ProcessInputText(ReadInst, Resize)
                         End If
 
@@ -396,7 +396,7 @@ Namespace AsbestosReport
                             ReportFormatter.ShowNotice()
 
                             ' Heading Remainder
-                            ReadInst = GetField(HeadArray(h), CStr(4))
+                            ReadInst = GetField(HeadArray(h), "4")
                             ProcessInputText(ReadInst, Resize)
                         End If
 
@@ -411,7 +411,7 @@ Namespace AsbestosReport
 
                             ReportFormatter.ShowNotice()
                             'Heading Remainder
-                            ReadInst = GetField(HeadArray(h), CStr(5))
+                            ReadInst = GetField(HeadArray(h), "5")
                             ProcessInputText(ReadInst, Resize)
                         End If
 
@@ -426,7 +426,7 @@ Namespace AsbestosReport
 
                             ReportFormatter.ShowNotice()
                             'Heading Remainder
-                            ReadInst = GetField(HeadArray(h), CStr(11))
+                            ReadInst = GetField(HeadArray(h), "11")
                             ProcessInputText(ReadInst, Resize)
                         End If
 
@@ -440,7 +440,7 @@ Namespace AsbestosReport
                             End If
 
                             ReportFormatter.ShowNotice()
-                            ReadInst = GetField(HeadArray(h), CStr(7))
+                            ReadInst = GetField(HeadArray(h), "7")
 
                             ' Collapses each CR + Chr(7) pair in field 7 into a single Chr(7).
                             ReadInst = Replace(ReadInst, Chr(13) & Chr(7), Chr(7))

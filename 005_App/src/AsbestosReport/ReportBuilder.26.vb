@@ -257,14 +257,14 @@ Partial Module ReportBuilder
 						Case StringTable.StringTable.GetString(551662)
 							If BZ0 <> StringTable.StringTable.GetString(551668) Then
 								ReportFormatter.ShowNotice()
-								ReportHelpers.ProcessInputText(General.GetField(ReportHelpers.Records(Q4), CStr(2)), v)
+								ReportHelpers.ProcessInputText(General.GetField(ReportHelpers.Records(Q4), "2"), v)
 							End If
 						Case StringTable.StringTable.GetString(551674)
 							If BZ1 <> StringTable.StringTable.GetString(551680) Then
 								ReportFormatter.ShowNotice()
-								B1 = General.GetField(ReportHelpers.Records(Q4), CStr(3))
+								B1 = General.GetField(ReportHelpers.Records(Q4), "3")
 								W8 = Trim(B1)
-								B1 = General.GetField(ReportHelpers.Records(Q4), CStr(4))
+								B1 = General.GetField(ReportHelpers.Records(Q4), "4")
 								If B1 <> "" Then
 									W8 = W8 & StringTable.StringTable.GetString(551686) & B1
 								End If
@@ -276,10 +276,10 @@ Partial Module ReportBuilder
 								General.LKE(StringTable.StringTable.GetString(551704))
 								General.LKE(StringTable.StringTable.GetString(551752))
 								General.LKE(StringTable.StringTable.GetString(551880) & SM2 & StringTable.StringTable.GetString(551934))
-								B1 = General.GetField(ReportHelpers.Records(Q4), CStr(5))
+								B1 = General.GetField(ReportHelpers.Records(Q4), "5")
 								' If Format fails, B1 keeps the raw field read on the line before.
 								On Error Resume Next
-								B1 = Format(General.GetField(ReportHelpers.Records(Q4), CStr(5)), StringTable.StringTable.GetString(552010))
+								B1 = Format(General.GetField(ReportHelpers.Records(Q4), "5"), StringTable.StringTable.GetString(552010))
 								On Error GoTo 0
 								ReportHelpers.ProcessInputText(StringTable.StringTable.GetString(552022) & B1, v)
 							End If
@@ -289,9 +289,9 @@ Partial Module ReportBuilder
 								General.LKE(StringTable.StringTable.GetString(552050))
 								General.LKE(StringTable.StringTable.GetString(552098))
 								General.LKE(StringTable.StringTable.GetString(552226) & Q3V & StringTable.StringTable.GetString(552280))
-								B1 = General.GetField(ReportHelpers.Records(Q4), CStr(6))
+								B1 = General.GetField(ReportHelpers.Records(Q4), "6")
 								On Error Resume Next
-								B1 = Format(General.GetField(ReportHelpers.Records(Q4), CStr(6)), StringTable.StringTable.GetString(552356))
+								B1 = Format(General.GetField(ReportHelpers.Records(Q4), "6"), StringTable.StringTable.GetString(552356))
 								On Error GoTo 0
 								ReportHelpers.ProcessInputText(StringTable.StringTable.GetString(552368) & B1, v)
 							End If

@@ -349,26 +349,26 @@ Partial Module ReportBuilder
                             Case StringTable.StringTable.GetString(558892)
                                 If Uno <> StringTable.StringTable.GetString(558898) Then
                                     ReportFormatter.ShowNotice()
-                                    ReportHelpers.ProcessInputText(General.GetField(ReportHelpers.tDatt(R), CStr(2)), Flag)
+                                    ReportHelpers.ProcessInputText(General.GetField(ReportHelpers.tDatt(R), "2"), Flag)
                                 End If
                             Case StringTable.StringTable.GetString(558904)
                                 If Due <> StringTable.StringTable.GetString(558910) Then
                                     ReportFormatter.ShowNotice()
-                                    t2000 = General.GetField(ReportHelpers.tDatt(R), CStr(3))
+                                    t2000 = General.GetField(ReportHelpers.tDatt(R), "3")
                                     tr = Trim(t2000)
                                     ReportHelpers.ProcessInputText(tr, Flag)
                                 End If
                             Case StringTable.StringTable.GetString(558916)
                                 If Quattro <> StringTable.StringTable.GetString(558922) Then
                                     ReportFormatter.ShowNotice()
-                                    t2000 = General.GetField(ReportHelpers.tDatt(R), CStr(4))
+                                    t2000 = General.GetField(ReportHelpers.tDatt(R), "4")
                                     tr = Trim(t2000)
                                     ReportHelpers.ProcessInputText(tr, Flag)
                                 End If
                             Case StringTable.StringTable.GetString(558928)
                                 If Cinque = StringTable.StringTable.GetString(558934) Then
                                     ReportFormatter.ShowNotice()
-                                    t2000 = General.GetField(ReportHelpers.tDatt(R), CStr(5))
+                                    t2000 = General.GetField(ReportHelpers.tDatt(R), "5")
                                     tr = Trim(t2000)
                                     ' Drops the msDesc prefix only when it starts the text,
                                     ' compared case-insensitively.
@@ -380,7 +380,7 @@ Partial Module ReportBuilder
                             Case StringTable.StringTable.GetString(558952)
                                 If Sei <> StringTable.StringTable.GetString(558958) Then
                                     ReportFormatter.ShowNotice()
-                                    t2000 = General.GetField(ReportHelpers.tDatt(R), CStr(6))
+                                    t2000 = General.GetField(ReportHelpers.tDatt(R), "6")
                                     t2000 = Replace(t2000, StringTable.StringTable.GetString(558964), StringTable.StringTable.GetString(558972))
                                     ReportHelpers.ProcessInputText(t2000, Flag)
                                 End If
@@ -405,7 +405,7 @@ Partial Module ReportBuilder
             ' DefaultOutputPath. Files that do not exist are skipped without any output.
             If Params(9) = StringTable.StringTable.GetString(559268) Then
                 For R = 1 To ReportHelpers.maxCategInf
-                    t2000 = General.GetField(ReportHelpers.tDatt(R), CStr(5))
+                    t2000 = General.GetField(ReportHelpers.tDatt(R), "5")
                     If ReportHelpers.FileSystem2.FileExists(ReportHelpers.DefaultOutputPath & t2000) Then
                         tr = Trim(t2000)
                         If InStr(LCase(tr), LCase(ReportHelpers.msDesc & StringTable.StringTable.GetString(559274))) = 1 Then

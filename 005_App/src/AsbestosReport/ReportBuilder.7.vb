@@ -75,9 +75,9 @@ Partial Module ReportBuilder
                     ' The loop does not stop on a match. Later rows are compared against the
                     ' replaced value, so the last matching row decides CCCode and the final
                     ' selection text.
-                    If General.GetField(StaticTables.StringSlotB(n), CStr(4)) = TempSelection And General.GetField(StaticTables.StringSlotB(n), CStr(3)) = "Y" Then
+                    If General.GetField(StaticTables.StringSlotB(n), "4") = TempSelection And General.GetField(StaticTables.StringSlotB(n), "3") = "Y" Then
                         CCCode = TempSelection
-                        TempSelection = General.GetField(StaticTables.StringSlotB(n), CStr(10))
+                        TempSelection = General.GetField(StaticTables.StringSlotB(n), "10")
                     End If
                 Next n
 
@@ -220,9 +220,9 @@ Partial Module ReportBuilder
                 End If
                 CCCode = ""
                 For n = 1 To StaticTables.ShortSlotC
-                    If General.GetField(StaticTables.StringSlotB(n), CStr(4)) = TempSelection And General.GetField(StaticTables.StringSlotB(n), CStr(3)) = "Y" Then
+                    If General.GetField(StaticTables.StringSlotB(n), "4") = TempSelection And General.GetField(StaticTables.StringSlotB(n), "3") = "Y" Then
                         CCCode = TempSelection
-                        TempSelection = General.GetField(StaticTables.StringSlotB(n), CStr(10))
+                        TempSelection = General.GetField(StaticTables.StringSlotB(n), "10")
                     End If
                 Next n
 

@@ -56,13 +56,13 @@ Partial Module ReportBuilder
             t = t5
         ElseIf StaticTables.CodeCount = 1 Then
             s = StaticTables.TextSlotsEA(1)
-            s = ZalroRel.General.GetField(s, CStr(2))
+            s = ZalroRel.General.GetField(s, "2")
             t = s
         Else
 Final:
             Do
                 s = StaticTables.TextSlotsEA(1)
-                s = ZalroRel.General.GetField(s, CStr(2))
+                s = ZalroRel.General.GetField(s, "2")
                 str1 = "" : fake = "" : str2 = ""
                 ' Splits at the first separator character, so "B12;x" gives str1 "B12" and str2
                 ' ";x".
@@ -105,7 +105,7 @@ Final:
                         nf = nf + 1
                         dor = str1 & CStr(nf)
                         s = StaticTables.TextSlotsEA(1)
-                        s = ZalroRel.General.GetField(s, CStr(2))
+                        s = ZalroRel.General.GetField(s, "2")
                         If s = dor Then
                             ff = s
                             If StaticTables.CodeCount > 1 Then

@@ -1402,7 +1402,7 @@ Partial Module ReportBuilder
                 If Trim(archiveText) <> "" Then
                     ReportHelpers.ProcessInputText(Trim(archiveText) & GetString(354744), textWritten)
                 Else
-                    ReportHelpers.ProcessInputText((MessageBuilder.ResolveStatusText(CStr(775)) & GetString(354750)), textWritten)
+                    ReportHelpers.ProcessInputText((MessageBuilder.ResolveStatusText("775") & GetString(354750)), textWritten)
                 End If
             End If
         End If

@@ -1387,7 +1387,7 @@ Module ReportBuilder
                 ReDim itemCounts(AsbestosReportTools.ReportHelpers.GroupCount)
                 ReDim groupItems(AsbestosReportTools.ReportHelpers.GroupCount, 100)
                 For groupIndex = 1 To App.Configuration.ConfigFileReader.FieldCount
-                    fieldText = ZalroRel.General.GetField(App.Configuration.ConfigFileReader.ExcludedNames(groupIndex), CStr(6))
+                    fieldText = ZalroRel.General.GetField(App.Configuration.ConfigFileReader.ExcludedNames(groupIndex), "6")
                     If fieldText = "" OrElse seenNames.IndexOf(StringTable.StringTable.GetString(16522) & fieldText.ToUpper & StringTable.StringTable.GetString(16528)) >= 0 Then Continue For
                     groupCount = groupCount + 1
                     groupItems(groupCount, 1) = fieldText
@@ -1435,8 +1435,8 @@ Module ReportBuilder
                             If readError = 0 Then
                                 Do While EOF(fileNumber) = False
                                     lineText = LineInput(fileNumber)
-                                    If UCase(Trim(ZalroRel.General.GetField(lineText, CStr(1)))) = UCase(Trim(fieldText)) Then
-                                        valueList = ZalroRel.General.GetField(lineText, CStr(2))
+                                    If UCase(Trim(ZalroRel.General.GetField(lineText, "1"))) = UCase(Trim(fieldText)) Then
+                                        valueList = ZalroRel.General.GetField(lineText, "2")
                                         Exit Do
                                     End If
                                 Loop
@@ -1506,8 +1506,8 @@ Module ReportBuilder
                     If readError = 0 Then
                         Do While EOF(fileNumber) = False
                             lineText = LineInput(fileNumber)
-                            If UCase(Trim(ZalroRel.General.GetField(lineText, CStr(1)))) = UCase(Trim(nameText)) Then
-                                valueList = ZalroRel.General.GetField(lineText, CStr(2))
+                            If UCase(Trim(ZalroRel.General.GetField(lineText, "1"))) = UCase(Trim(nameText)) Then
+                                valueList = ZalroRel.General.GetField(lineText, "2")
                                 Exit Do
                             End If
                         Loop
@@ -1582,9 +1582,9 @@ Module ReportBuilder
 
                 Do While EOF(fileNumber) = False
                     fieldText = LineInput(fileNumber)
-                    If UCase(Trim(ZalroRel.General.GetField(fieldText, CStr(1)))) = UCase(Trim(fieldName)) Then
-                        valueText = ZalroRel.General.GetField(fieldText, CStr(2))
-                        descriptionText = ZalroRel.General.GetField(fieldText, CStr(3))
+                    If UCase(Trim(ZalroRel.General.GetField(fieldText, "1"))) = UCase(Trim(fieldName)) Then
+                        valueText = ZalroRel.General.GetField(fieldText, "2")
+                        descriptionText = ZalroRel.General.GetField(fieldText, "3")
                         Exit Do
                     End If
                 Loop
@@ -1747,11 +1747,11 @@ File_Read_Error:
                     ' what an earlier matching line stored, and an empty column leaves it as it
                     ' was.
                     For matchIndex = 1 To itemCount
-                        If UCase(Trim(ZalroRel.General.GetField(lineText, CStr(1)))) = UCase(Trim(names(matchIndex))) Then
-                            footerList = ZalroRel.General.GetField(lineText, CStr(2))
+                        If UCase(Trim(ZalroRel.General.GetField(lineText, "1"))) = UCase(Trim(names(matchIndex))) Then
+                            footerList = ZalroRel.General.GetField(lineText, "2")
                             If footerList <> "" Then values(matchIndex) = footerList
 
-                            footerList = ZalroRel.General.GetField(lineText, CStr(3))
+                            footerList = ZalroRel.General.GetField(lineText, "3")
                             If footerList <> "" Then descriptions(matchIndex) = footerList
 
                             Exit For

@@ -230,7 +230,7 @@ Partial Module ConfigFileReader
 
                             If Mid(output, k, 1) = StringTable.StringTable.GetString(662) Then
 
-                                output = Mid(output, 1, k - 1) & StringTable.StringTable.GetString(668) & MessageBuilder.ResolveStatusText(CStr(8)) & Mid(output, k + 1)
+                                output = Mid(output, 1, k - 1) & StringTable.StringTable.GetString(668) & MessageBuilder.ResolveStatusText("8") & Mid(output, k + 1)
 
                                 Exit For
 
@@ -276,7 +276,7 @@ Partial Module ConfigFileReader
             ' the plain separator.
             If n = iStrLen Then
 
-                output = output & StringTable.StringTable.GetString(686) & MessageBuilder.ResolveStatusText(CStr(8)) & StringTable.StringTable.GetString(692) & spaces & StringTable.StringTable.GetString(698) & whichy
+                output = output & StringTable.StringTable.GetString(686) & MessageBuilder.ResolveStatusText("8") & StringTable.StringTable.GetString(692) & spaces & StringTable.StringTable.GetString(698) & whichy
 
             Else
 

@@ -76,11 +76,11 @@ Partial Module FolderPaths
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49244))
             ' Fields 2 to 4 must be read before the next assignment to LastError, which replaces
             ' the whole delimited text with field 1.
-            StaticTables.TextValueHG = ZalroRel.General.GetField(LastError, CStr(2))
-            InstallPath = ZalroRel.General.GetField(LastError, CStr(3))
+            StaticTables.TextValueHG = ZalroRel.General.GetField(LastError, "2")
+            InstallPath = ZalroRel.General.GetField(LastError, "3")
             If InstallPath = "" Then InstallPath = StringTable.StringTable.VertaalTekst(49284)
 
-            BackupPath = ZalroRel.General.GetField(LastError, CStr(4))
+            BackupPath = ZalroRel.General.GetField(LastError, "4")
             If BackupPath = "" Then BackupPath = StringTable.StringTable.VertaalTekst(49312)
 
             ' IsEnabled is True only for this one ExportSelected value; it later decides whether
@@ -91,7 +91,7 @@ Partial Module FolderPaths
             End If
 
 
-            LastError = ZalroRel.General.GetField(LastError, CStr(1))
+            LastError = ZalroRel.General.GetField(LastError, "1")
 
 
             StaticTables.TextValueHH = StringTable.StringTable.VertaalTekst(49352)
@@ -403,8 +403,8 @@ ReadError:
                 Exit Do
             End If
             StaticTables.RowCount = StaticTables.RowCount + 1
-            StaticTables.TextSlotsB(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(1))
-            StaticTables.TextSlotsC(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, CStr(2))
+            StaticTables.TextSlotsB(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, "1")
+            StaticTables.TextSlotsC(StaticTables.RowCount) = ZalroRel.General.GetField(DataLine, "2")
             StaticTables.RowLines(StaticTables.RowCount) = DataLine
             ' These slots are cleared for each row so that values from an earlier load do not
             ' remain.

@@ -133,7 +133,7 @@ Namespace App.ReportFiles
                 ShowNotice()
             End If
 
-            Dim StatusText As String = App.Dialogs.MessageBuilder.ResolveStatusText(CStr(285))
+            Dim StatusText As String = App.Dialogs.MessageBuilder.ResolveStatusText("285")
             AsbestosReportTools.ReportHelpers.ProcessInputText(StatusText, LastCount)
             ShowNotice()
 
