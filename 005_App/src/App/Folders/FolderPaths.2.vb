@@ -399,7 +399,7 @@ ReadError:
             ' Rows are stored at indexes 1 to 20; a 21st line shows an error and the rest of
             ' the file is skipped.
             If StaticTables.RowCount >= 20 Then
-                MessageBuilder.ShowSoftwareError(151, Str(CShort(20)), "", "")
+                MessageBuilder.ShowSoftwareError(151, Str(20), "", "")
                 Exit Do
             End If
             StaticTables.RowCount = StaticTables.RowCount + 1
