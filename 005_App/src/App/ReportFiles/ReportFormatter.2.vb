@@ -7,8 +7,7 @@ Partial Module ReportFormatter
 
 	Public Sub WriteBanner(ByRef flag As Boolean)
 
-		Dim s As String = "Time sheet"
-		Call General.LKE(s)
+		Call General.LKE("Time sheet")
 	End Sub
 	''' <summary>
 	''' The counters are ByRef so the caller keeps them between records; this routine only updates
