@@ -133,8 +133,7 @@ Namespace App.ReportFiles
                 ShowNotice()
             End If
 
-            Dim StatusText As String = App.Dialogs.MessageBuilder.ResolveStatusText("285")
-            AsbestosReportTools.ReportHelpers.ProcessInputText(StatusText, LastCount)
+            AsbestosReportTools.ReportHelpers.ProcessInputText(App.Dialogs.MessageBuilder.ResolveStatusText("285"), LastCount)
             ShowNotice()
 
             Address = ""
