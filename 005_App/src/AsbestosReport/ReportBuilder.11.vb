@@ -1415,7 +1415,7 @@ Namespace AsbestosReport
                                         ' The timeout is set from FloatTable(44) before the
                                         ' closing lines and again before the line at 1193. The
                                         ' line after that uses FloatTable(45).
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(44))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(44))
                                         If reportType = StringTable.StringTable.GetLabel(502844) Or reportType = StringTable.StringTable.GetLabel(502850) Or reportType = StringTable.StringTable.GetLabel(502856) Then
 
                                         Else
@@ -1434,9 +1434,9 @@ Namespace AsbestosReport
                                             End If
                                         End If
                                         General.LKE(StringTable.StringTable.GetLabel(503042))
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(44))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(44))
                                         General.LKE(StringTable.StringTable.GetLabel(503082))
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(45))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(45))
                                         General.LKE(StringTable.StringTable.GetLabel(503110))
                                         General.LKE(StringTable.StringTable.GetLabel(503144))
 

@@ -294,14 +294,14 @@ Partial Module ReportBuilder
                                         Else
                                             LKE(StringTable.StringTable.GetString(517648) & ReportHelpers.DefaultOutputPath & fileName & StringTable.StringTable.GetString(517700))
                                         End If
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(46))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(46))
                                         ' The size commands are written only when both values are
                                         ' non-empty after ResolveImageSize; otherwise no size is
                                         ' set here.
                                         If Not (pictureFile = "") And Not (picture = "") Then
                                             LKE(StringTable.StringTable.GetString(517746))
                                             LKE(StringTable.StringTable.GetString(517780) & pictureFile & StringTable.StringTable.GetString(517862) & picture & StringTable.StringTable.GetString(517898))
-                                            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(46))
+                                            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(46))
                                             LKE(StringTable.StringTable.GetString(517912))
                                         End If
                                         On Error GoTo 0
@@ -630,20 +630,20 @@ Partial Module ReportBuilder
                                         Else
                                             LKE(StringTable.StringTable.GetString(519844) & ReportHelpers.DefaultOutputPath & fileName & StringTable.StringTable.GetString(519896))
                                         End If
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(46))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(46))
                                         If Not gbInsertPictureError Then
                                             If BP_Memo_pdf = StringTable.StringTable.GetString(519942) And BP_replaceRow = 1 Then
                                                 If Not (pictureSubject = "") And Not (defaultSubject = "") Then
                                                     LKE(StringTable.StringTable.GetString(519948))
                                                     LKE(StringTable.StringTable.GetString(519982) & pictureSubject & StringTable.StringTable.GetString(520064) & defaultSubject & StringTable.StringTable.GetString(520100))
-                                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(46))
+                                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(46))
                                                     LKE(StringTable.StringTable.GetString(520114))
                                                 End If
                                             Else
                                                 If Not (pictureFile = "") And Not (picture = "") Then
                                                     LKE(StringTable.StringTable.GetString(520144))
                                                     LKE(StringTable.StringTable.GetString(520178) & pictureFile & StringTable.StringTable.GetString(520260) & picture & StringTable.StringTable.GetString(520296))
-                                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(46))
+                                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(46))
                                                     LKE(StringTable.StringTable.GetString(520310))
                                                 End If
                                             End If

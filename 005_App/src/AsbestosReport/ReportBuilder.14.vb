@@ -237,9 +237,9 @@ Partial Module ReportBuilder
         General.LKE(rmLangCat(523210))
         General.LKE(rmLangCat(523246))
 
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(5))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(5))
         General.LKE(rmLangCat(523316))
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(6))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(6))
 
         General.LKE(rmLangCat(523344))
     End Sub

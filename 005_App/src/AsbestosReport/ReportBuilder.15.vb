@@ -288,14 +288,14 @@ Partial Module ReportBuilder
 
         ' The timeout is set before the next two commands and changed again before the final one.
         ' Moving the commands across these calls changes which timeout they run under.
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(5))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(5))
 
         General.LKE(StringTable.StringTable.GetStringRes(525488))
 
         General.LKE(StringTable.StringTable.GetStringRes(525516))
 
 
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(6))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(6))
 
         General.LKE(StringTable.StringTable.GetStringRes(525550))
 

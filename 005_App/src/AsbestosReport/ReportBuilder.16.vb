@@ -179,11 +179,11 @@ Namespace AsbestosReport
             ZalroRel.General.LKE(StringTable.StringTable.GetString(527558))
             ' The pause length comes from entry 5 of the float table, and the later pause from
             ' entry 6.
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(5))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(5))
 
             ZalroRel.General.LKE(StringTable.StringTable.GetString(527628))
             ZalroRel.General.LKE(StringTable.StringTable.GetString(527656))
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(6))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(6))
 
             ZalroRel.General.LKE(StringTable.StringTable.GetString(527690))
 

@@ -905,7 +905,7 @@ Partial Module ReportBuilder
 
         ' Timeout 44 is set again before the second row below. Timeout 45 applies from the third
         ' row on.
-        ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(44))
+        ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(44))
 
         s = GetString(533920)
         LKE(s)
@@ -916,12 +916,12 @@ Partial Module ReportBuilder
         s = GetString(534026)
         LKE(s)
 
-        ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(44))
+        ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(44))
 
         s = GetString(534066)
         LKE(s)
 
-        ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(45))
+        ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(45))
 
         s = GetString(534094)
         LKE(s)

@@ -90,7 +90,7 @@ Namespace AsbestosReport
 
 					strText = strGraphName & App.Dialogs.MessageBuilder.GetDisplayName(490)
 					AsbestosReportTools.ReportHelpers.ProcessInputText(strText, LookupTables.StaticTables.PictureOption)
-					ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(22))
+					ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(22))
 
 					strText = StringTable.StringTable.GetString(548508) & strChartRef & StringTable.StringTable.GetString(548554)
 					ZalroRel.General.LKE(strText)

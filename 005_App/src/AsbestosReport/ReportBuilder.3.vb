@@ -428,10 +428,10 @@ Partial Module ReportBuilder
 
         ' The diagnostic timeout takes FloatTable(5) for the two spacer rows below and
         ' FloatTable(6) from the final row on.
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(5))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(5))
         General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Left" & Chr(34) & "/></w:pPr></w:p></w:tc></w:tr>")
         General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Left" & Chr(34) & "/></w:pPr></w:p></w:tc></w:tr>")
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(6))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(6))
         General.LKE("<w:tr><w:tc><w:p><w:pPr><w:pStyle w:val=" & Chr(34) & "Left" & Chr(34) & "/></w:pPr></w:p></w:tc></w:tr>")
 
     End Sub

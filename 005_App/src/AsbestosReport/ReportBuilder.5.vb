@@ -384,12 +384,12 @@ Partial Module ReportBuilder
 
         ' The two commands below are written while the timeout comes from FloatTable(5); after
         ' them it is set from FloatTable(6).
-        ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(5))
+        ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(5))
         strs1 = StringTable.StringTable.GetString(488184)
         ZalroRel.General.LKE(strs1)
         strs1 = StringTable.StringTable.GetString(488212)
         ZalroRel.General.LKE(strs1)
-        ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(6))
+        ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(6))
 
         strs1 = StringTable.StringTable.GetString(488246)
         ZalroRel.General.LKE(strs1)

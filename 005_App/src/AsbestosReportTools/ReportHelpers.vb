@@ -662,7 +662,7 @@ Friend Module ReportHelpers
         System.Windows.Forms.Application.DoEvents()
 
         ' FloatTable(29) supplies the diagnostic timeout in seconds.
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(29))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(29))
 
         System.Windows.Forms.Application.DoEvents()
         ' From here an error in Application.Exit also lands in HandleError and is skipped.
@@ -1076,19 +1076,19 @@ RestartScan:
 
                                 ' The timeout is set before the keystrokes and again around the
                                 ' command, using ObjectSlotBT and ObjectSlotBS.
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBT))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBT))
 
                                 ' Two slot characters in a row leave an empty segment, and this
                                 ' check skips sending it.
                                 If position > segmentStart Then
                                     SendKeystrokes(Mid(filtered, segmentStart, position - segmentStart), sendWait)
                                 End If
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBS))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBS))
 
                                 part = StringTable.StringTable.GetString(32720) & character & StringTable.StringTable.GetString(32742)
 
                                 Call General.LKE(part)
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBS))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBS))
 
                                 segmentStart = CShort(position + 1)
 
@@ -1105,7 +1105,7 @@ RestartScan:
                         SendKeystrokes(Mid(filtered, segmentStart), sendWait)
                     End If
 
-                    DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBU))
+                    DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBU))
                 End If
             Else
                 ' For other report kinds the whole filtered string goes out as keystrokes in one

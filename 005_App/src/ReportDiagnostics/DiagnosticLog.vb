@@ -20,7 +20,7 @@ Namespace ReportDiagnostics
 
             On Error GoTo 0
         End Sub
-        Public Sub SetTimeoutSeconds(ByVal o As Single)
+        Public Sub WaitSeconds(ByVal o As Single)
             ' Seconds to milliseconds, e.g. 1.5 becomes 1500.
             ReportHelpers.Sleep(CInt(o * 1000))
         End Sub

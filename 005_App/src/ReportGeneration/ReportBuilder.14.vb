@@ -613,9 +613,9 @@ Partial Module ReportBuilder
                 If RoomCode <> "" Then
                     General.LKE(wrapWord(446324) & RoomCode & wrapWord(446366))
                 End If
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
                 General.LKE(wrapWord(446386))
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
                 General.LKE(wrapWord(446414))
                 If VolumeType <> "" Then
                     General.LKE(wrapWord(446448))

@@ -59,12 +59,12 @@ Partial Module ReportBuilder
             Else
                 ZalroRel.General.LKE(StringTable.StringTable.GetString(447020) & filePath & StringTable.StringTable.GetString(447072))
             End If
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(35))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(35))
             pictureCount = pictureCount + 1
             If width <> StringTable.StringTable.GetString(447118) Then
                 ZalroRel.General.LKE(StringTable.StringTable.GetString(447132))
                 If width <> StringTable.StringTable.GetString(447166) Then ZalroRel.General.LKE(StringTable.StringTable.GetString(447180) & width & StringTable.StringTable.GetString(447262) & height & StringTable.StringTable.GetString(447298))
-                ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(35))
+                ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(35))
                 ZalroRel.General.LKE(StringTable.StringTable.GetString(447312))
             End If
             On Error GoTo 0

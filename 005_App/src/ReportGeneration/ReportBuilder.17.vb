@@ -473,9 +473,9 @@ haveAllDescLines:
                 End If
                 ' The timeout from FloatTable(33) is in force for the next command only;
                 ' FloatTable(34) applies to the commands after it.
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
                 General.LKE(StringTable.StringTable.GetString(451196))
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
                 General.LKE(StringTable.StringTable.GetString(451224))
                 General.LKE(StringTable.StringTable.GetString(451258))
                 ' This extra closing command is written when ShortSlotsA(11) is 1 or more than 50

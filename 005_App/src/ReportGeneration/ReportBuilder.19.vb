@@ -856,9 +856,9 @@ Partial Friend Module ReportBuilder
 
         ' The line that follows is written under the timeout from FloatTable(33). Everything after
         ' it runs under FloatTable(34).
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
         General.LKE(StrTable.GetString(458040))
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
         General.LKE(StrTable.GetString(458068))
         General.LKE(StrTable.GetString(458102))
         General.LKE(StrTable.GetString(458138))

@@ -400,10 +400,10 @@ Partial Module ReportBuilder
                         ' Advances to the next group of tests. Once all of the phase's tests are
                         ' used, the next pass gets testsOnLine = 0 and leaves the loop.
                         firstTest = firstTest + testsOnLine
-                        Call DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(5))
+                        Call DiagnosticLog.WaitSeconds(StaticTables.FloatTable(5))
                         ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343650))
                         ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343678))
-                        Call DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(6))
+                        Call DiagnosticLog.WaitSeconds(StaticTables.FloatTable(6))
                         ZalroRel.General.LKE(StringTable.StringTable.GetResourceText(343712))
                         ' This extra write happens only when GroupCount exceeds 100.
                         If ReportHelpers.GroupCount > 100 Then

@@ -262,7 +262,7 @@ Partial Module ReportBuilder
                             Else
                                 command = StringTable.StringTable.GetString(348390) & imagePath & StringTable.StringTable.GetString(348442) : LKE(command)
                             End If
-                            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(35)) : imageCounter = imageCounter + 1
+                            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(35)) : imageCounter = imageCounter + 1
                             ' The size and caption commands are sent unless widthText holds the
                             ' string-table marker and there is no caption.
                             If Not widthText = StringTable.StringTable.GetString(348488) Or Not captionText = "" Then
@@ -273,7 +273,7 @@ Partial Module ReportBuilder
                                     command = StringTable.StringTable.GetString(348550) & widthText & StringTable.StringTable.GetString(348632) & heightText & StringTable.StringTable.GetString(348668) : LKE(command)
                                 End If
                                 If captionText <> "" Then command = StringTable.StringTable.GetString(348682) & captionText & StringTable.StringTable.GetString(348724) : LKE(command)
-                                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(35)) : command = StringTable.StringTable.GetString(348744) : LKE(command)
+                                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(35)) : command = StringTable.StringTable.GetString(348744) : LKE(command)
                             End If
                             On Error GoTo 0
                         End If
@@ -377,7 +377,7 @@ Partial Module ReportBuilder
                     Else
                         command = StringTable.StringTable.GetString(349218) & imagePath & StringTable.StringTable.GetString(349270) : LKE(command)
                     End If
-                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(35))
+                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(35))
 
                     If Not widthText = StringTable.StringTable.GetString(349316) Or Not captionText = "" Then
                         'No image insert, but, there is text
@@ -387,7 +387,7 @@ Partial Module ReportBuilder
                             command = StringTable.StringTable.GetString(349378) & widthText & StringTable.StringTable.GetString(349460) & heightText & StringTable.StringTable.GetString(349496) : LKE(command)
                         End If
                         If captionText <> "" Then command = StringTable.StringTable.GetString(349510) & captionText & StringTable.StringTable.GetString(349552) : LKE(command)
-                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(35)) : command = StringTable.StringTable.GetString(349572) : LKE(command)
+                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(35)) : command = StringTable.StringTable.GetString(349572) : LKE(command)
                     End If
 
                     On Error GoTo 0

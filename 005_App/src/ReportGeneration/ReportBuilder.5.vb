@@ -1017,7 +1017,7 @@ Partial Module ReportBuilder
                                 General.LKE(GetString(352816) & photoPath & GetString(352868))
                             End If
 
-                            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                             If Not General.gbInsertPictureError Then
                                 If scaleText <> "" Then
@@ -1025,7 +1025,7 @@ Partial Module ReportBuilder
 
                                     General.LKE((GetString(352948) & scaleText & GetString(353004) & scaleText & GetString(353038)))
 
-                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                                     General.LKE(GetString(353048))
                                 End If
@@ -1039,7 +1039,7 @@ Partial Module ReportBuilder
 
                                     General.LKE((GetString(353112) & imageHeight & GetString(353194) & imageWidth & GetString(353230)))
 
-                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                                     General.LKE(GetString(353244))
                                 End If
@@ -1200,7 +1200,7 @@ Partial Module ReportBuilder
                                         General.LKE(GetString(353902) & barName & GetString(353952))
                                         General.LKE(GetString(353998))
                                         ReportHelpers.ProcessInputText(barText & MessageBuilder.GetDisplayName(490), textWritten)
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
                                         General.LKE(GetString(354098) & barName & GetString(354144))
                                     End If
                                 End If
@@ -1379,11 +1379,11 @@ Partial Module ReportBuilder
                 Next
             Next
 
-            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(23))
+            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(23))
 
             General.LKE(GetString(354640))
 
-            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(24))
+            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(24))
 
             General.LKE(GetString(354668))
 

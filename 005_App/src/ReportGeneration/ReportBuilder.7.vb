@@ -369,14 +369,14 @@ Namespace ReportGeneration
 
                                             ' The timeout from FloatTable(22) is set before each
                                             ' group of commands that may take time.
-                                            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(22))
+                                            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(22))
 
                                             If x_Controlemoment <> "" Then
                                                 x_Temp = StringTable.StringTable.GetString(391816)
                                                 General.LKE(x_Temp)
                                                 x_Temp = StringTable.StringTable.GetString(391850) + x_Controlemoment + StringTable.StringTable.GetString(391906) + x_Controlemoment + StringTable.StringTable.GetString(391940)
                                                 General.LKE(x_Temp)
-                                                ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(22))
+                                                ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(22))
                                                 x_Temp = StringTable.StringTable.GetString(391950)
                                                 General.LKE(x_Temp)
                                             End If
@@ -388,7 +388,7 @@ Namespace ReportGeneration
                                                 General.LKE(x_Temp)
                                                 x_Temp = StringTable.StringTable.GetString(392014) + temp4 + StringTable.StringTable.GetString(392096) + x_DvzControle + StringTable.StringTable.GetString(392132)
                                                 General.LKE(x_Temp)
-                                                ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(22))
+                                                ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(22))
                                                 x_Temp = StringTable.StringTable.GetString(392146)
                                                 General.LKE(x_Temp)
                                             End If
@@ -489,10 +489,10 @@ Namespace ReportGeneration
                 End If
 
                 ' The closing commands use their own timeouts, FloatTable(23) and FloatTable(24).
-                ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(23))
+                ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(23))
                 x_Temp = StringTable.StringTable.GetString(392688)
                 General.LKE(x_Temp)
-                ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(24))
+                ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(24))
                 x_Temp = StringTable.StringTable.GetString(392716)
                 General.LKE(x_Temp)
 

@@ -169,12 +169,12 @@ Namespace ReportGeneration
 
                 ' The two timeout settings are set one before each of the next two lines.
                 ' Reordering these calls changes which line is written under which setting.
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(11))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(11))
 
                 Str1 = StringTable.StringTable.GetString(394272)
                 ZalroRel.General.LKE(Str1)
 
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(12))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(12))
 
                 Str1 = StringTable.StringTable.GetString(394300)
                 ZalroRel.General.LKE(Str1)

@@ -526,9 +526,9 @@ Namespace ReportGeneration
                 If Not (clientClientGroup = "") Then
                     LKE("<if:ReportJobs><NOT NULL><where:ReportJobs.LabNumber=='" & clientClientGroup & "'>")
                 End If
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
                 LKE("<start:QREPORTS>")
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
                 LKE("<end:QREPORTS>")
                 LKE("<end:ClientACNum2>")
                 If StaticTables.ShortSlotsA(11) = 1 Or ReportHelpers.GroupCount > 50 Then

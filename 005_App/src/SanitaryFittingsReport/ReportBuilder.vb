@@ -283,10 +283,10 @@ Module ReportBuilder
                 End If
             Next
             If maxCount > 1 Then
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
                 message = "stortbakjes van 1 eenheid."
                 General.LKE(message)
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
                 message = "STATIEBAKKEN  VAN 1 eenheid."
                 General.LKE(message)
             End If
@@ -888,10 +888,10 @@ Module ReportBuilder
             Next
 
             If limitCount > 1 Then
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(33))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(33))
                 lineText = "Aantal kranen is niet toereikend."
                 General.LKE(lineText)
-                DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(34))
+                DiagnosticLog.WaitSeconds(StaticTables.FloatTable(34))
                 lineText = "Het aantal wasbekkens mag toch niet hoger zijn dan 2 maal het aantal kranen."
                 General.LKE(lineText)
             End If

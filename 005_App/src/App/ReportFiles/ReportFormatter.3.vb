@@ -218,10 +218,10 @@ Namespace App.ReportFiles
 
             ' A timeout is set before each of the first two closing lines, taken from FloatTable
             ' entries 1 and 2.
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(1))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(1))
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273206))
 
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(2))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(2))
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273234))
 
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273268))
