@@ -195,12 +195,12 @@ Namespace AsbestosReport
 
 					' Four candidate files across two folders are checked in this order, and the
 					' first one that exists is used.
-					If AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548588)) Then
-						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548634))
+					If AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.ConfigDir) & StringTable.StringTable.GetString(548588)) Then
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.ConfigDir) & StringTable.StringTable.GetString(548634))
 					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548680)) Then
 						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548726))
-					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548772)) Then
-						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError) & StringTable.StringTable.GetString(548808))
+					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.ConfigDir) & StringTable.StringTable.GetString(548772)) Then
+						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.ConfigDir) & StringTable.StringTable.GetString(548808))
 					ElseIf AsbestosReportTools.ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548844)) Then
 						App.IniFile.IniFileAccess.SetFilePath(ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus) & StringTable.StringTable.GetString(548880))
 					Else

@@ -588,9 +588,9 @@ Friend Module ReportHelpers
         End If
 
 
-        If Not enabled And SystemHelper.FileExists(FolderPaths.LastError & StringTable.StringTable.GetString(28730)) Then
+        If Not enabled And SystemHelper.FileExists(FolderPaths.ConfigDir & StringTable.StringTable.GetString(28730)) Then
             enabled = True
-            IniFileAccess.SetFilePath(FolderPaths.LastError & StringTable.StringTable.GetString(28778))
+            IniFileAccess.SetFilePath(FolderPaths.ConfigDir & StringTable.StringTable.GetString(28778))
         End If
 
 

@@ -14,7 +14,7 @@ Namespace ReportDiagnostics
             ' with an exception.
             On Error Resume Next
 
-            FileOpen(ReportHelpers.lognummer, ZalroRel.General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", OpenMode.Append, OpenAccess.Default, OpenShare.Default)
+            FileOpen(ReportHelpers.lognummer, ZalroRel.General.ProperPath(FolderPaths.ConfigDir) & "Logverslag.wed", OpenMode.Append, OpenAccess.Default, OpenShare.Default)
             PrintLine(ReportHelpers.lognummer, Now & " - " & o)
             FileClose(ReportHelpers.lognummer)
 

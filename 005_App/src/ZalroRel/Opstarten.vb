@@ -153,9 +153,9 @@ Public Module Opstarten
         ' the new Omega.dat.
         C1 = False
 
-        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.BackupPath)
         IniFileAccess.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
-        IniFileAccess.WriteValueChecked("Installatie", "Omega", FolderPaths.LastError)
+        IniFileAccess.WriteValueChecked("Installatie", "Omega", FolderPaths.ConfigDir)
         IniFileAccess.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
         IniFileAccess.WriteValueChecked("Installatie", "ReportDirectory", "")
         If StaticTables.TextValueEA = "Ja" Then
@@ -174,7 +174,7 @@ Public Module Opstarten
         ' the first run does not stop the copy.
         iError = 0
         On Error GoTo Err_Intern
-        ' Works in PendingStatus when Omega.dat exists there, otherwise in LastError. The existing
+        ' Works in PendingStatus when Omega.dat exists there, otherwise in ConfigDir. The existing
         ' Omega.dat is backed up before it is deleted and replaced by the template.
         If Dir$(FolderPaths.PendingStatus & "Omega.dat", vbNormal) <> "" Then
             Kill(FolderPaths.PendingStatus & "Omega.bak")
@@ -188,15 +188,15 @@ Public Module Opstarten
                 FileCopy(FolderPaths.PendingStatus & "Std.dat", FolderPaths.PendingStatus & "Omega.dat")
             End If
         Else
-            Kill(FolderPaths.LastError & "Omega.bak")
+            Kill(FolderPaths.ConfigDir & "Omega.bak")
             iError = 0
-            FileCopy(FolderPaths.LastError & "Omega.dat", FolderPaths.LastError & "Omega.bak")
-            If iError <> 0 And Dir$(FolderPaths.LastError & "Omega.dat", vbNormal) <> "" Then Exit Sub
-            Kill(FolderPaths.LastError & "Omega.dat")
+            FileCopy(FolderPaths.ConfigDir & "Omega.dat", FolderPaths.ConfigDir & "Omega.bak")
+            If iError <> 0 And Dir$(FolderPaths.ConfigDir & "Omega.dat", vbNormal) <> "" Then Exit Sub
+            Kill(FolderPaths.ConfigDir & "Omega.dat")
             If C1 Then
-                FileCopy(FolderPaths.LastError & "B92.dat", FolderPaths.LastError & "Omega.dat")
+                FileCopy(FolderPaths.ConfigDir & "B92.dat", FolderPaths.ConfigDir & "Omega.dat")
             Else
-                FileCopy(FolderPaths.LastError & "Std.dat", FolderPaths.LastError & "Omega.dat")
+                FileCopy(FolderPaths.ConfigDir & "Std.dat", FolderPaths.ConfigDir & "Omega.dat")
             End If
         End If
         On Error GoTo 0
@@ -221,7 +221,7 @@ Public Sub OpenDataDump()
     ReportHelpers.IsProcessing = True
     ReportHelpers.lognummer = 50
     iError = 0
-    bestaat = ReportHelpers.SystemHelper.FileOrDirExists(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed")
+    bestaat = ReportHelpers.SystemHelper.FileOrDirExists(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag.wed")
 
     If bestaat = False Then
         iError = 1
@@ -232,15 +232,15 @@ Public Sub OpenDataDump()
     ' Counts down so each older copy is moved up before it is overwritten, e.g. 9 to 10, then 8 to
     ' 9. At most ten numbered generations are kept.
     For i = 10 To 2 Step -1
-        ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i - 1) & ".wed", General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i) & ".wed")
+        ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag" & CStr(i - 1) & ".wed", General.ProperPath(FolderPaths.ConfigDir) & "Logverslag" & CStr(i) & ".wed")
     Next
 
     ' The current log is copied, not moved, so later entries keep appending to it.
-    ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", General.ProperPath(FolderPaths.LastError) & "Logverslag1.wed")
+    ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag.wed", General.ProperPath(FolderPaths.ConfigDir) & "Logverslag1.wed")
 
     ' A missing error.log is not an error.
     On Error Resume Next
-    Kill(General.ProperPath(FolderPaths.LastError) & "error.log")
+    Kill(General.ProperPath(FolderPaths.ConfigDir) & "error.log")
     On Error GoTo 0
 
 Exit Sub

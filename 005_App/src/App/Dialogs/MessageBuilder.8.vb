@@ -651,8 +651,8 @@ Partial Module MessageBuilder
 		' The data folder is chosen by probing for a file, and the first folder is used only when
 		' that file is present there. When neither probe finds its file, the second folder is used
 		' all the same.
-		If Dir(App.Folders.FolderPaths.LastError & StringTable.StringTable.GetString(266794), vbNormal) <> "" Then
-			folder = ZalroRel.General.ProperPath(App.Folders.FolderPaths.LastError)
+		If Dir(App.Folders.FolderPaths.ConfigDir & StringTable.StringTable.GetString(266794), vbNormal) <> "" Then
+			folder = ZalroRel.General.ProperPath(App.Folders.FolderPaths.ConfigDir)
 		ElseIf Dir(App.Folders.FolderPaths.PendingStatus & StringTable.StringTable.GetString(266824), vbNormal) <> "" Then
 			folder = ZalroRel.General.ProperPath(App.Folders.FolderPaths.PendingStatus)
 		Else

@@ -29,9 +29,9 @@ Partial Module FolderPaths
         ' document as lines (ProcessInputText's report kind 29184).
         StaticTables.ReportType = UseTranslations
         StaticTables.ReportKind = StringTable.StringTable.GetString(29184)
-        ' The module-level LastError holds the incoming database argument; the branches below
+        ' The module-level ConfigDir holds the incoming database argument; the branches below
         ' split it and leave only the folder part in it.
-        LastError = DATABASEfile
+        ConfigDir = DATABASEfile
 
         ReportHelpers.LastResult.Header = ""
         ReportHelpers.LastResult.Message = ""
@@ -64,7 +64,7 @@ Partial Module FolderPaths
 
         ConfigFileReader.ResolveDecimalMarker(StaticTables.TextValueGI, StaticTables.ObjectSlotDB)
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49094))
-        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49124) & LastError)
+        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49124) & ConfigDir)
 
         StaticTables.FlagC = False
 
@@ -74,13 +74,13 @@ Partial Module FolderPaths
         IsEnabled = False
         If ExportSelected = StringTable.StringTable.VertaalTekst(49220) Or ExportSelected = StringTable.StringTable.VertaalTekst(49232) Then
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49244))
-            ' Fields 2 to 4 must be read before the next assignment to LastError, which replaces
+            ' Fields 2 to 4 must be read before the next assignment to ConfigDir, which replaces
             ' the whole delimited text with field 1.
-            StaticTables.TextValueHG = ZalroRel.General.GetField(LastError, "2")
-            InstallPath = ZalroRel.General.GetField(LastError, "3")
+            StaticTables.TextValueHG = ZalroRel.General.GetField(ConfigDir, "2")
+            InstallPath = ZalroRel.General.GetField(ConfigDir, "3")
             If InstallPath = "" Then InstallPath = StringTable.StringTable.VertaalTekst(49284)
 
-            BackupPath = ZalroRel.General.GetField(LastError, "4")
+            BackupPath = ZalroRel.General.GetField(ConfigDir, "4")
             If BackupPath = "" Then BackupPath = StringTable.StringTable.VertaalTekst(49312)
 
             ' IsEnabled is True only for this one ExportSelected value; it later decides whether
@@ -91,31 +91,31 @@ Partial Module FolderPaths
             End If
 
 
-            LastError = ZalroRel.General.GetField(LastError, "1")
+            ConfigDir = ZalroRel.General.GetField(ConfigDir, "1")
 
 
             StaticTables.TextValueHH = StringTable.StringTable.VertaalTekst(49352)
             StaticTables.FlagC = True
         Else
 
-            If Len(LastError) >= 4 And UCase(Right(LastError, 4)) = StringTable.StringTable.VertaalTekst(49358) Then
+            If Len(ConfigDir) >= 4 And UCase(Right(ConfigDir, 4)) = StringTable.StringTable.VertaalTekst(49358) Then
 
                 If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49370))
                 ' Pos points just past the last separator; with the separator at 10, Mid takes the
-                ' name from 11 and Left(LastError, 9) keeps the folder without its trailing
+                ' name from 11 and Left(ConfigDir, 9) keeps the folder without its trailing
                 ' separator.
-                Pos = InStrRev(LastError, StringTable.StringTable.VertaalTekst(49390)) + 1
-                StaticTables.TextValueHG = Mid$(LastError, Pos)
+                Pos = InStrRev(ConfigDir, StringTable.StringTable.VertaalTekst(49390)) + 1
+                StaticTables.TextValueHG = Mid$(ConfigDir, Pos)
                 StaticTables.TextValueHH = StringTable.StringTable.VertaalTekst(49396)
-                LastError = Left(LastError, Pos - 2)
+                ConfigDir = Left(ConfigDir, Pos - 2)
                 StaticTables.ObjectSlotDC = False
                 StaticTables.ObjectSlotDD = False
                 If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49402))
-            ElseIf Len(LastError) >= 4 And UCase(Right(LastError, 1)) = StringTable.StringTable.VertaalTekst(49432) Then
+            ElseIf Len(ConfigDir) >= 4 And UCase(Right(ConfigDir, 1)) = StringTable.StringTable.VertaalTekst(49432) Then
 
                 If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49438))
-                Pos = InStrRev(LastError, StringTable.StringTable.VertaalTekst(49458)) + 1
-                StaticTables.TextValueHG = Mid$(LastError, Pos)
+                Pos = InStrRev(ConfigDir, StringTable.StringTable.VertaalTekst(49458)) + 1
+                StaticTables.TextValueHG = Mid$(ConfigDir, Pos)
                 ' For a name of length 12, characters 10 and 11 are tested here and below; the
                 ' name needs at least three characters for these positions to exist.
                 If Mid$(StaticTables.TextValueHG, Len(StaticTables.TextValueHG) - 2, 1) = StringTable.StringTable.VertaalTekst(49464) Then
@@ -134,7 +134,7 @@ Partial Module FolderPaths
                 Mid(StaticTables.TextValueHG, Len(StaticTables.TextValueHG) - 2) = StringTable.StringTable.VertaalTekst(49476)
 
                 StaticTables.TextValueHH = StringTable.StringTable.VertaalTekst(49486)
-                LastError = Left(LastError, Pos - 2)
+                ConfigDir = Left(ConfigDir, Pos - 2)
                 If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49492))
             Else
                 If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49522))
@@ -149,7 +149,7 @@ Partial Module FolderPaths
         ' A malformed path makes Dir raise; with Resume Next TempText stays empty, so the path is
         ' then treated as missing.
         On Error Resume Next
-        TempText = Dir(LastError, FileAttribute.Directory) 'Path of file exists ...
+        TempText = Dir(ConfigDir, FileAttribute.Directory) 'Path of file exists ...
         On Error GoTo 0
 
         ' When the folder is missing, only the message is set and none of the loading below runs.
@@ -164,7 +164,7 @@ Partial Module FolderPaths
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49816) & Now)
 
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49838) & ReportHelpers.PendingText)
-            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49858) & LastError)
+            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49858) & ConfigDir)
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49890) & StaticTables.TextValueHH & StringTable.StringTable.VertaalTekst(49918) & StaticTables.TextValueHG & StringTable.StringTable.VertaalTekst(49948) & CStr(StaticTables.ObjectSlotDD) & StringTable.StringTable.VertaalTekst(49980) & CStr(StaticTables.ObjectSlotDC))
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50012) & InstallPath)
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50046) & BackupPath)
@@ -196,18 +196,18 @@ Partial Module FolderPaths
 
             J = 0
 
-            If Left(LastError, 2) <> StringTable.StringTable.VertaalTekst(50214) Then
+            If Left(ConfigDir, 2) <> StringTable.StringTable.VertaalTekst(50214) Then
                 ' L0 sets J to 1 and resumes at the next line, so a failure in ChDrive or ChDir
                 ' leaves J nonzero and the application exits.
                 On Error GoTo L0
-                ChDrive(LastError)
-                ChDir(LastError)
+                ChDrive(ConfigDir)
+                ChDir(ConfigDir)
                 On Error GoTo 0
 
                 If J <> 0 Then
 
 
-                    MessageBuilder.ShowSoftwareError(145, LastError, "", "")
+                    MessageBuilder.ShowSoftwareError(145, ConfigDir, "", "")
                     ReportHelpers.ExitApplication()
                 End If
             End If
@@ -307,8 +307,8 @@ ReadError:
         Dim MainDir, TempText, DataLine As String
 
         On Error Resume Next
-        ChDrive(LastError)
-        ChDir(LastError)
+        ChDrive(ConfigDir)
+        ChDir(ConfigDir)
         On Error GoTo 0
 
 
@@ -331,9 +331,9 @@ ReadError:
 
         ' If the first line fails to parse as a number, SourceFile keeps the default set
         ' above.
-        If ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50382)) Then
+        If ReportHelpers.SystemHelper.FileExists(ZalroRel.General.ProperPath(ConfigDir) & StringTable.StringTable.VertaalTekst(50382)) Then
             On Error Resume Next
-            FileOpen(1, ZalroRel.General.ProperPath(LastError) & StringTable.StringTable.VertaalTekst(50400), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            FileOpen(1, ZalroRel.General.ProperPath(ConfigDir) & StringTable.StringTable.VertaalTekst(50400), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
             TempText = LineInput(1)
             FileClose(1)
             If TempText <> "" Then

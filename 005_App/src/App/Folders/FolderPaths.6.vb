@@ -34,18 +34,18 @@ Partial Module FolderPaths
         Dim entryText As String
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(58786))
-        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(LastError) & BackupPath)
+        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & BackupPath)
 
-        If Dir(ProperPath(LastError) & BackupPath, FileAttribute.Normal) = "" Then
+        If Dir(ProperPath(ConfigDir) & BackupPath, FileAttribute.Normal) = "" Then
             needsInit = True
         Else
-            IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+            IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
             ' When IsEnabled is off, a settings file with no value under this key counts as
             ' unusable. It is deleted and rebuilt from the project file.
             If Not IsEnabled Then
                 storedValue = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(58822), StringTable.StringTable.GetString(58848), "")
                 If storedValue = "" Then
-                    Kill(ProperPath(LastError) & BackupPath)
+                    Kill(ProperPath(ConfigDir) & BackupPath)
                     needsInit = True
                 End If
             End If
@@ -59,7 +59,7 @@ Partial Module FolderPaths
             On Error GoTo ErrorHandler
             ' If opening the project file fails, the handler sets errorFlag, and the whole rebuild
             ' is skipped.
-            FileOpen(1, ProperPath(LastError) & StringTable.StringTable.GetString(58890), OpenMode.Input, _
+            FileOpen(1, ProperPath(ConfigDir) & StringTable.StringTable.GetString(58890), OpenMode.Input, _
                      OpenAccess.Read, OpenShare.Shared)
             On Error GoTo 0
             If errorFlag = 0 Then
@@ -125,9 +125,9 @@ Partial Module FolderPaths
 
                 ' In the branch where the settings file was missing, its path was never set above,
                 ' so it must be set before writing.
-                IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+                IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(58958), StringTable.StringTable.GetString(58984), ReportHelpers.DefaultOutputPath)
-                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59002), StringTable.StringTable.GetString(59028), LastError)
+                IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59002), StringTable.StringTable.GetString(59028), ConfigDir)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59060), StringTable.StringTable.GetString(59086), StaticTables.TextValueAD)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59112), StringTable.StringTable.GetString(59124), StaticTables.TextValueX)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59140), StringTable.StringTable.GetString(59152), "")
@@ -147,14 +147,14 @@ Partial Module FolderPaths
         ' Checked again because the rebuild only runs when the project file opens. If the settings
         ' file is still absent, the user chooses between creating the default configuration
         ' (Yes) and stopping.
-        If Dir(ProperPath(LastError) & BackupPath, FileAttribute.Normal) = "" Then
-            If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), LastError, "") = MsgBoxResult.Yes Then
+        If Dir(ProperPath(ConfigDir) & BackupPath, FileAttribute.Normal) = "" Then
+            If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), ConfigDir, "") = MsgBoxResult.Yes Then
                 ZalroRel.Opstarten.MaakConfiguratieAan()
-                ' Drive and folder changes are best effort. If LastError is not a usable path, the
+                ' Drive and folder changes are best effort. If ConfigDir is not a usable path, the
                 ' current directory stays unchanged.
                 On Error Resume Next
-                ChDrive(LastError)
-                ChDir(LastError)
+                ChDrive(ConfigDir)
+                ChDir(ConfigDir)
                 On Error GoTo 0
             Else
                 ReportBuilder.ShowMessage(StringTable.StringTable.GetString(59388), MsgBoxStyle.Exclamation, Nothing)
@@ -163,9 +163,9 @@ Partial Module FolderPaths
         End If
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59588))
-        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(LastError) & BackupPath)
+        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & BackupPath)
 
-        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59616))
 
@@ -180,8 +180,8 @@ Partial Module FolderPaths
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59696) & ReportHelpers.DefaultOutputPath)
 
-        ' If the key is missing, the LastError folder is used.
-        PendingStatus = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59756), StringTable.StringTable.GetString(59782), LastError))
+        ' If the key is missing, the ConfigDir folder is used.
+        PendingStatus = ProperPath(IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59756), StringTable.StringTable.GetString(59782), ConfigDir))
         LocalAppDataPath = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(59814), StringTable.StringTable.GetString(59840), "")
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59874))
@@ -235,7 +235,7 @@ Partial Module FolderPaths
         StaticTables.TextValueEB = StringTable.StringTable.GetString(60320)
         StaticTables.TextValueEC = StringTable.StringTable.GetString(60328)
 
-        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
         ' These three are cleared first because each read below passes the current value as its
         ' default. Without this, a missing key would keep the value from an earlier call instead
         ' of yielding an empty string.
@@ -257,7 +257,7 @@ Partial Module FolderPaths
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(60790))
 
-        IniFileAccess.SetFilePath(ProperPath(LastError) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
         ReportHelpers.LayoutOptionA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60818), StringTable.StringTable.GetString(60836), ReportHelpers.LayoutOptionA)
         ReportHelpers.LayoutOptionB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60848), StringTable.StringTable.GetString(60866), ReportHelpers.LayoutOptionB)
         ReportHelpers.LayoutOptionC = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60880), StringTable.StringTable.GetString(60898), ReportHelpers.LayoutOptionC)
@@ -338,14 +338,14 @@ Partial Module FolderPaths
         ' entry count.
         StaticTables.ShortSlotA = 0
         ReDim StaticTables.KeyValueTable(StaticTables.ShortSlotA)
-        If ReportHelpers.SystemHelper.FileExists(ProperPath(LastError) & StringTable.StringTable.GetString(61346)) Or ReportHelpers.SystemHelper.FileExists(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61400)) Then
+        If ReportHelpers.SystemHelper.FileExists(ProperPath(ConfigDir) & StringTable.StringTable.GetString(61346)) Or ReportHelpers.SystemHelper.FileExists(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61400)) Then
             savedIniPath = IniFileAccess.GetFilePath()
-            ' The file in the PendingStatus folder takes precedence over the one in the LastError
+            ' The file in the PendingStatus folder takes precedence over the one in the ConfigDir
             ' folder.
             If ReportHelpers.SystemHelper.FileExists(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61454)) Then
                 IniFileAccess.SetFilePath(ProperPath(PendingStatus) & StringTable.StringTable.GetString(61508))
             Else
-                IniFileAccess.SetFilePath(LastError & StringTable.StringTable.GetString(61562))
+                IniFileAccess.SetFilePath(ConfigDir & StringTable.StringTable.GetString(61562))
             End If
             entryNumber = 0
             ' Entries are read under numbered keys 1, 2, 3 and so on. The first empty name ends

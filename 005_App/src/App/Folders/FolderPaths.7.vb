@@ -2,17 +2,17 @@ Namespace App.Folders
 Partial Module FolderPaths
 #Region "For Reading and Copying multiple pictures for Asbestos Numbered Pictures Report"
     ''' <summary>
-    ''' Looks in PendingStatus first, then LastError; if neither has the file, it still returns the
-    ''' LastError path, which may not exist.
+    ''' Looks in PendingStatus first, then ConfigDir; if neither has the file, it still returns the
+    ''' ConfigDir path, which may not exist.
     ''' </summary>
     Public Function ResolveFilePath(ByRef o As String) As String
         If InStr(o, StringTable.StringTable.GetString(61760)) > 0 Then Return o 'if already have denoter intact, return the string
         If Dir(PendingStatus & o) <> "" Then
             Return ZalroRel.General.ProperPath(PendingStatus) & o
-        ElseIf Dir(LastError & StringTable.StringTable.GetString(61768) & o) <> "" Then
-            Return ZalroRel.General.ProperPath(LastError) & o
+        ElseIf Dir(ConfigDir & StringTable.StringTable.GetString(61768) & o) <> "" Then
+            Return ZalroRel.General.ProperPath(ConfigDir) & o
         Else
-            Return ZalroRel.General.ProperPath(LastError) & o
+            Return ZalroRel.General.ProperPath(ConfigDir) & o
         End If
     End Function
 #End Region

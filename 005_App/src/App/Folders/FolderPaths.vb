@@ -28,7 +28,7 @@ Partial Module FolderPaths
     Public InstallPath As String
     Public BackupPath As String
     Public IsEnabled As Boolean
-    Public LastError As String
+    Public ConfigDir As String
     Public IsReady As Boolean = False
 End Module
 End Namespace
