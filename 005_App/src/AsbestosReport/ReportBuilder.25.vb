@@ -39,7 +39,7 @@ Namespace AsbestosReport
 
             newFileName = StringTable.StringTable.GetString(549514) & Format(Now, StringTable.StringTable.GetString(549528)) & StringTable.StringTable.GetString(549564)
 
-            commandLine = ZalroRel.General.ProperPath(AsbestosReportTools.ReportHelpers.ReportTitle) & StringTable.StringTable.GetString(549576)
+            commandLine = ZalroRel.General.ProperPath(AsbestosReportTools.ReportHelpers.ProgramDir) & StringTable.StringTable.GetString(549576)
             commandLine &= StringTable.StringTable.GetString(549616)
             commandLine = commandLine & App.Folders.FolderPaths.PendingStatus & StringTable.StringTable.GetString(549664)
             ' Source and target both resolve under the same default output path.

@@ -415,7 +415,7 @@ Friend Module ReportHelpers
     Public MessageTexts() As String
     Public MessageStatus As Short
 
-    Public ReportTitle As String
+    Public ProgramDir As String
     Public IsProcessing As Boolean
     Public ProcessStep As Int16
     Public LastError As String

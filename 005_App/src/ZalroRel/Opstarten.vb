@@ -21,7 +21,7 @@ Public Module Opstarten
         ' Repeats until a folder is accepted; an empty choice or missing temp and report
         ' directories end the setup instead.
         Do
-            q = ReportHelpers.ReportTitle
+            q = ReportHelpers.ProgramDir
 
             ' Trailing backslash is stripped because paths below are built by appending
             ' "\Omega\...".
@@ -114,7 +114,7 @@ Public Module Opstarten
 
         ' Repeats until a folder that can be entered is chosen; an empty choice ends the setup.
         Do
-            q = ReportHelpers.ReportTitle
+            q = ReportHelpers.ProgramDir
 
             If Right$(Trim$(q), 1) = "\" Then
                 q = Left$(Trim$(q), Len(q) - 1)

@@ -57,7 +57,7 @@ Partial Module FolderPaths
 
 
         ReportHelpers.PendingText = My.Application.Info.Version.Major & StringTable.StringTable.VertaalTekst(49044) & My.Application.Info.Version.Minor & StringTable.StringTable.VertaalTekst(49050) & My.Application.Info.Version.Revision
-        ReportHelpers.ReportTitle = My.Application.Info.DirectoryPath
+        ReportHelpers.ProgramDir = My.Application.Info.DirectoryPath
 
         ReportHelpers.LastError = StringTable.StringTable.VertaalTekst(49056)
         Call ApplyDefaults()
@@ -168,8 +168,8 @@ Partial Module FolderPaths
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49890) & StaticTables.TextValueHH & StringTable.StringTable.VertaalTekst(49918) & StaticTables.TextValueHG & StringTable.StringTable.VertaalTekst(49948) & CStr(StaticTables.ObjectSlotDD) & StringTable.StringTable.VertaalTekst(49980) & CStr(StaticTables.ObjectSlotDC))
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50012) & InstallPath)
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50046) & BackupPath)
-            ReportHelpers.ReportTitle = My.Application.Info.DirectoryPath
-            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50082) & ReportHelpers.ReportTitle)
+            ReportHelpers.ProgramDir = My.Application.Info.DirectoryPath
+            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50082) & ReportHelpers.ProgramDir)
 
             InitializeReportState()
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50108))
@@ -182,8 +182,8 @@ Partial Module FolderPaths
             If StaticTables.TextValueHH = StringTable.StringTable.VertaalTekst(50192) Then
             Else
                 On Error Resume Next
-                ChDrive(ReportHelpers.ReportTitle)
-                ChDir(ReportHelpers.ReportTitle)
+                ChDrive(ReportHelpers.ProgramDir)
+                ChDir(ReportHelpers.ProgramDir)
                 On Error GoTo 0
 
                 ' The current folder is saved here so that it can be restored further down under
