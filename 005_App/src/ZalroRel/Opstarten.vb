@@ -153,7 +153,7 @@ Public Module Opstarten
         ' the new Omega.dat.
         C1 = False
 
-        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.BackupPath)
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.SettingsFileName)
         IniFileAccess.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
         IniFileAccess.WriteValueChecked("Installatie", "Omega", FolderPaths.ConfigDir)
         IniFileAccess.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)

@@ -444,14 +444,14 @@ MEF:
         StaticTables.ShortSlotY = 0
         giTellerFotoNummer = 0
         ' The ini path must be set before Language4 is read on the next line.
-        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.BackupPath)
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.SettingsFileName)
 
         OLD_LANGUAGE4 = IniFileAccess.ReadValueChecked(ralvoriaASB.Language4, ralvoriaASB.LanguageFile, "")
         If ReportHelpers.IsProcessing Then
             DiagnosticLog.WriteLogEntry("AANMAAKRAPPORT: " & OLD_LANGUAGE4)
         End If
         If ReportHelpers.IsProcessing Then
-            DiagnosticLog.WriteLogEntry("AANMAAKRAPPORT: " & General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.BackupPath)
+            DiagnosticLog.WriteLogEntry("AANMAAKRAPPORT: " & General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.SettingsFileName)
         End If
 
         RECCODE = ""

@@ -69,7 +69,7 @@ Partial Module FolderPaths
         StaticTables.FlagC = False
 
         InstallPath = StringTable.StringTable.VertaalTekst(49164)
-        BackupPath = StringTable.StringTable.VertaalTekst(49192)
+        SettingsFileName = StringTable.StringTable.VertaalTekst(49192)
 
         IsEnabled = False
         If ExportSelected = StringTable.StringTable.VertaalTekst(49220) Or ExportSelected = StringTable.StringTable.VertaalTekst(49232) Then
@@ -80,8 +80,8 @@ Partial Module FolderPaths
             InstallPath = ZalroRel.General.GetField(ConfigDir, "3")
             If InstallPath = "" Then InstallPath = StringTable.StringTable.VertaalTekst(49284)
 
-            BackupPath = ZalroRel.General.GetField(ConfigDir, "4")
-            If BackupPath = "" Then BackupPath = StringTable.StringTable.VertaalTekst(49312)
+            SettingsFileName = ZalroRel.General.GetField(ConfigDir, "4")
+            If SettingsFileName = "" Then SettingsFileName = StringTable.StringTable.VertaalTekst(49312)
 
             ' IsEnabled is True only for this one ExportSelected value; it later decides whether
             ' DefaultOutputPath is rebuilt.
@@ -167,7 +167,7 @@ Partial Module FolderPaths
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49858) & ConfigDir)
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(49890) & StaticTables.TextValueHH & StringTable.StringTable.VertaalTekst(49918) & StaticTables.TextValueHG & StringTable.StringTable.VertaalTekst(49948) & CStr(StaticTables.ObjectSlotDD) & StringTable.StringTable.VertaalTekst(49980) & CStr(StaticTables.ObjectSlotDC))
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50012) & InstallPath)
-            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50046) & BackupPath)
+            If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50046) & SettingsFileName)
             ReportHelpers.ProgramDir = My.Application.Info.DirectoryPath
             If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.VertaalTekst(50082) & ReportHelpers.ProgramDir)
 

@@ -34,18 +34,18 @@ Partial Module FolderPaths
         Dim entryText As String
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(58786))
-        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & BackupPath)
+        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & SettingsFileName)
 
-        If Dir(ProperPath(ConfigDir) & BackupPath, FileAttribute.Normal) = "" Then
+        If Dir(ProperPath(ConfigDir) & SettingsFileName, FileAttribute.Normal) = "" Then
             needsInit = True
         Else
-            IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
+            IniFileAccess.SetFilePath(ProperPath(ConfigDir) & SettingsFileName)
             ' When IsEnabled is off, a settings file with no value under this key counts as
             ' unusable. It is deleted and rebuilt from the project file.
             If Not IsEnabled Then
                 storedValue = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(58822), StringTable.StringTable.GetString(58848), "")
                 If storedValue = "" Then
-                    Kill(ProperPath(ConfigDir) & BackupPath)
+                    Kill(ProperPath(ConfigDir) & SettingsFileName)
                     needsInit = True
                 End If
             End If
@@ -125,7 +125,7 @@ Partial Module FolderPaths
 
                 ' In the branch where the settings file was missing, its path was never set above,
                 ' so it must be set before writing.
-                IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
+                IniFileAccess.SetFilePath(ProperPath(ConfigDir) & SettingsFileName)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(58958), StringTable.StringTable.GetString(58984), ReportHelpers.DefaultOutputPath)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59002), StringTable.StringTable.GetString(59028), ConfigDir)
                 IniFileAccess.WriteValueChecked(StringTable.StringTable.GetString(59060), StringTable.StringTable.GetString(59086), StaticTables.TextValueAD)
@@ -147,7 +147,7 @@ Partial Module FolderPaths
         ' Checked again because the rebuild only runs when the project file opens. If the settings
         ' file is still absent, the user chooses between creating the default configuration
         ' (Yes) and stopping.
-        If Dir(ProperPath(ConfigDir) & BackupPath, FileAttribute.Normal) = "" Then
+        If Dir(ProperPath(ConfigDir) & SettingsFileName, FileAttribute.Normal) = "" Then
             If MessageBuilder.ShowDialog(CommonAppDataFolder, StringTable.StringTable.GetString(59364), ConfigDir, "") = MsgBoxResult.Yes Then
                 ZalroRel.Opstarten.MaakConfiguratieAan()
                 ' Drive and folder changes are best effort. If ConfigDir is not a usable path, the
@@ -163,9 +163,9 @@ Partial Module FolderPaths
         End If
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59588))
-        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & BackupPath)
+        If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(ProperPath(ConfigDir) & SettingsFileName)
 
-        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & SettingsFileName)
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(59616))
 
@@ -235,7 +235,7 @@ Partial Module FolderPaths
         StaticTables.TextValueEB = StringTable.StringTable.GetString(60320)
         StaticTables.TextValueEC = StringTable.StringTable.GetString(60328)
 
-        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & SettingsFileName)
         ' These three are cleared first because each read below passes the current value as its
         ' default. Without this, a missing key would keep the value from an earlier call instead
         ' of yielding an empty string.
@@ -257,7 +257,7 @@ Partial Module FolderPaths
 
         If ReportHelpers.IsProcessing Then DiagnosticLog.WriteLogEntry(StringTable.StringTable.GetString(60790))
 
-        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & BackupPath)
+        IniFileAccess.SetFilePath(ProperPath(ConfigDir) & SettingsFileName)
         ReportHelpers.LayoutOptionA = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60818), StringTable.StringTable.GetString(60836), ReportHelpers.LayoutOptionA)
         ReportHelpers.LayoutOptionB = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60848), StringTable.StringTable.GetString(60866), ReportHelpers.LayoutOptionB)
         ReportHelpers.LayoutOptionC = IniFileAccess.ReadValueChecked(StringTable.StringTable.GetString(60880), StringTable.StringTable.GetString(60898), ReportHelpers.LayoutOptionC)

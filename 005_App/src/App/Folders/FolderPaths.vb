@@ -26,7 +26,7 @@ Partial Module FolderPaths
     Public ItemCount As Short
     Public ValueList() As String
     Public InstallPath As String
-    Public BackupPath As String
+    Public SettingsFileName As String
     Public IsEnabled As Boolean
     Public ConfigDir As String
     Public IsReady As Boolean = False

@@ -109,7 +109,7 @@ Partial Module ReportFormatter
 					bgSer(13) = ""
 				End If
 			End If
-			IniFileAccess.SetFilePath(ProperPath(FolderPaths.ConfigDir) & FolderPaths.BackupPath)
+			IniFileAccess.SetFilePath(ProperPath(FolderPaths.ConfigDir) & FolderPaths.SettingsFileName)
 			clsDebug = "Rapport"
 			gsString2 = "Uitvoerpad"
 			gsString = ""
