@@ -71,28 +71,28 @@ Module StaticTables
         Dim SecondText As String
     End Structure
 
-    Public Structure WideRecord
+    Public Structure STARTUPINFO
         Dim cb As Integer
-        Dim TextA As String
-        Dim TextB As String
-        Dim TextC As String
-        Dim NumberA As Integer
-        Dim NumberB As Integer
-        Dim NumberC As Integer
-        Dim NumberD As Integer
-        Dim NumberE As Integer
-        Dim NumberF As Integer
-        Dim NumberG As Integer
+        Dim lpReserved As String
+        Dim lpDesktop As String
+        Dim lpTitle As String
+        Dim dwX As Integer
+        Dim dwY As Integer
+        Dim dwXSize As Integer
+        Dim dwYSize As Integer
+        Dim dwXCountChars As Integer
+        Dim dwYCountChars As Integer
+        Dim dwFillAttribute As Integer
         Dim dwFlags As Integer
         ''' <summary>
         ''' Short fields hold -32,768 to 32,767 only; assigning a larger Integer to them overflows.
         ''' </summary>
-        Dim ShortA As Short
-        Dim ShortB As Short
-        Dim NumberI As Integer
-        Dim NumberJ As Integer
-        Dim NumberK As Integer
-        Dim NumberL As Integer
+        Dim wShowWindow As Short
+        Dim cbReserved2 As Short
+        Dim lpReserved2 As Integer
+        Dim hStdInput As Integer
+        Dim hStdOutput As Integer
+        Dim hStdError As Integer
     End Structure
 
     Public Structure ExtendedRecord
@@ -138,11 +138,11 @@ Module StaticTables
         Dim EntryValue As String
     End Structure
 
-    Public Structure IntQuad
+    Public Structure PROCESS_INFORMATION
         Dim hProcess As Integer
         Dim hThread As Integer
-        Dim ValueC As Integer
-        Dim ValueD As Integer
+        Dim dwProcessId As Integer
+        Dim dwThreadId As Integer
     End Structure
 
     ''' <summary>

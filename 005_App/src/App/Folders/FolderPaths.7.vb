@@ -18,9 +18,9 @@ Partial Module FolderPaths
 #End Region
 #Region "Misc. Functions"
     Public Function ParseRecord(ByRef o As String) As Integer
-        Dim proc As LookupTables.StaticTables.IntQuad
+        Dim proc As LookupTables.StaticTables.PROCESS_INFORMATION
         Dim ret As Integer
-        Dim start As LookupTables.StaticTables.WideRecord
+        Dim start As LookupTables.StaticTables.STARTUPINFO
         ' The API needs cb set to the structure's size before the call.
         start.cb = Len(start)
         start.dwFlags = 0
