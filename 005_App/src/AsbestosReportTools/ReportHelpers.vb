@@ -418,7 +418,7 @@ Friend Module ReportHelpers
     Public ProgramDir As String
     Public IsProcessing As Boolean
     Public ProcessStep As Int16
-    Public LastError As String
+    Public SoftwareName As String
     Public LastResult As ZalroRel_Functions.result
 
     ''' <summary>

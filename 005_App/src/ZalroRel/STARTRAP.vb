@@ -230,7 +230,7 @@ Partial Module STARTRAP
             If Not (Left(RUBRIEK(3), 1) = ralvoriaASB.VISUALINSP) And Not (Left(RUBRIEK(3), 1) = ralvoriaASB.IntactVelsaviaCont) Then
                 For I = 1 To ReportHelpers.GroupCount Step 1
                     If Trim(StaticTables.TextSlotsBT(I + 1)) = "" And StaticTables.TextSlotsBU(I + 1) < 0 Then
-                        ReportTexts.ReportBuilder.ShowMessage(MessageBuilder.GetDisplayName(277) & " bij item " & ReportHelpers.Labels(I) & ".", MsgBoxStyle.Information, ReportHelpers.LastError)
+                        ReportTexts.ReportBuilder.ShowMessage(MessageBuilder.GetDisplayName(277) & " bij item " & ReportHelpers.Labels(I) & ".", MsgBoxStyle.Information, ReportHelpers.SoftwareName)
                         Application.DoEvents()
                         GoTo MEF
                     End If
@@ -349,37 +349,37 @@ Partial Module STARTRAP
             If Trim(StaticTables.TextValueBN) = "" Then
                 ' A Yes answer counts as a failure and stops the caller. No lets the run continue
                 ' with IERR still 0.
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 217 Or ICODE2 = 218 Then '**** Bewaren e-bemonsteringslijst
             If Trim(StaticTables.TextValueBS) = "" Then
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Mustnosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Mustnosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 219 Then '**** Bewaren inspcodeerbare rubriek
             If Trim(StaticTables.TextValueBR) = "" Then
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 220 Then '**** Bewaren foto
             If Trim(StaticTables.TextValueBU) = "" Then
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 221 Or ICODE2 = 222 Or ICODE2 = 337 Then '**** Bewaren teksten
             If Trim(StaticTables.TextValueBO) = "" Then
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If
         ElseIf ICODE2 = 223 Then '**** Bewaren voorbereiding
             If Trim(StaticTables.TextValueBV) = "" Then
-                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.LastError) = MsgBoxResult.Yes Then
+                If ReportTexts.ReportBuilder.ShowMessage(ralvoriaASB.Nosave, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ReportHelpers.SoftwareName) = MsgBoxResult.Yes Then
                     GoTo MEF
                 End If
             End If

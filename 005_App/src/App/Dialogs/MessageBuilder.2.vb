@@ -151,14 +151,14 @@ Partial Module MessageBuilder
 
         ElseIf MessageID = 210 Then
             If ReportHelpers.Language = Texts.GetString(129492) Then
-                ' ReportHelpers.LastError is read at the moment of the call, so it must already
+                ' ReportHelpers.SoftwareName is read at the moment of the call, so it must already
                 ' hold the error text before message 210 is requested. Only this first wording
                 ' includes it.
-                ReturnData.Description = Texts.GetString(129500) & Arg1 & Texts.GetString(129588) & ReportHelpers.LastError & Texts.GetString(129624)
+                ReturnData.Description = Texts.GetString(129500) & Arg1 & Texts.GetString(129588) & ReportHelpers.SoftwareName & Texts.GetString(129624)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(129728)
             ElseIf ReportHelpers.Language = Texts.GetString(129746) Then
-                ' This wording takes Arg1 but not LastError, so the two languages give different
+                ' This wording takes Arg1 but not SoftwareName, so the two languages give different
                 ' detail for the same ID.
                 ReturnData.Description = Texts.GetString(129754) & Arg1 & Texts.GetString(129838)
                 ReturnData.Order = 0
@@ -325,14 +325,14 @@ Partial Module MessageBuilder
 
         ElseIf MessageID = 225 Then
             If ReportHelpers.Language = Texts.GetString(134006) Then
-                ' LastError appears twice in this wording and only once in the other one. The same
+                ' SoftwareName appears twice in this wording and only once in the other one. The same
                 ' current value is inserted both times, since nothing between the two reads
                 ' changes it.
-                ReturnData.Description = ReportHelpers.LastError & Texts.GetString(134014) & Arg1 & Texts.GetString(134088) & ReportHelpers.LastError & Texts.GetString(134144) & Arg2 & Texts.GetString(134298)
+                ReturnData.Description = ReportHelpers.SoftwareName & Texts.GetString(134014) & Arg1 & Texts.GetString(134088) & ReportHelpers.SoftwareName & Texts.GetString(134144) & Arg2 & Texts.GetString(134298)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(134646)
             ElseIf ReportHelpers.Language = Texts.GetString(134664) Then
-                ReturnData.Description = ReportHelpers.LastError & Texts.GetString(134672) & Arg1 & Texts.GetString(134748) & Arg2 & Texts.GetString(134974)
+                ReturnData.Description = ReportHelpers.SoftwareName & Texts.GetString(134672) & Arg1 & Texts.GetString(134748) & Arg2 & Texts.GetString(134974)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(135298)
             End If
@@ -350,9 +350,9 @@ Partial Module MessageBuilder
 
         ElseIf MessageID = 227 Then
             If ReportHelpers.Language = Texts.GetString(135542) Then
-                ' LastError is read when the function is called, so it must be set before the
+                ' SoftwareName is read when the function is called, so it must be set before the
                 ' request. Only the first wording of 227 and 228 includes it.
-                ReturnData.Description = Texts.GetString(135550) & ReportHelpers.LastError & Texts.GetString(135720)
+                ReturnData.Description = Texts.GetString(135550) & ReportHelpers.SoftwareName & Texts.GetString(135720)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(135882)
             ElseIf ReportHelpers.Language = Texts.GetString(135900) Then
@@ -363,7 +363,7 @@ Partial Module MessageBuilder
 
         ElseIf MessageID = 228 Then
             If ReportHelpers.Language = Texts.GetString(136256) Then
-                ReturnData.Description = Texts.GetString(136264) & ReportHelpers.LastError & Texts.GetString(136314)
+                ReturnData.Description = Texts.GetString(136264) & ReportHelpers.SoftwareName & Texts.GetString(136314)
                 ReturnData.Order = 0
                 ReturnData.Name = Texts.GetString(136418)
             ElseIf ReportHelpers.Language = Texts.GetString(136436) Then
@@ -374,9 +374,9 @@ Partial Module MessageBuilder
 
         ElseIf MessageID = 229 Then
             If ReportHelpers.Language = Texts.GetString(136610) Then
-                ' Both inserted copies show the same LastError value. The other wording of 229
+                ' Both inserted copies show the same SoftwareName value. The other wording of 229
                 ' uses neither copy and no argument.
-                ReturnData.Description = Texts.GetString(136618) & ReportHelpers.LastError & Texts.GetString(136630) & ReportHelpers.LastError & Texts.GetString(136780)
+                ReturnData.Description = Texts.GetString(136618) & ReportHelpers.SoftwareName & Texts.GetString(136630) & ReportHelpers.SoftwareName & Texts.GetString(136780)
                 ReturnData.Order = 48
                 ReturnData.Name = Texts.GetString(136804)
             ElseIf ReportHelpers.Language = Texts.GetString(136822) Then

@@ -382,10 +382,10 @@ Partial Module MessageBuilder
 
             If ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(162054) Then
 
-                ' The text includes ReportHelpers.LastError as it stands at the moment of the
+                ' The text includes ReportHelpers.SoftwareName as it stands at the moment of the
                 ' call, so it must be set before this runs. The other branch for this code does
                 ' not use it.
-                y.Description = StringTable.StringTable.GetString(162062) + ReportHelpers.LastError _
+                y.Description = StringTable.StringTable.GetString(162062) + ReportHelpers.SoftwareName _
                     + StringTable.StringTable.GetString(162112)
 
                 y.Order = MsgBoxStyle.Exclamation
@@ -432,9 +432,9 @@ Partial Module MessageBuilder
 
             If ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(163308) Then
 
-                ' As with code 361, only this branch reads ReportHelpers.LastError, here between
+                ' As with code 361, only this branch reads ReportHelpers.SoftwareName, here between
                 ' two table strings.
-                y.Description = StringTable.StringTable.GetString(163316) + ReportHelpers.LastError _
+                y.Description = StringTable.StringTable.GetString(163316) + ReportHelpers.SoftwareName _
                     + StringTable.StringTable.GetString(163504)
 
                 y.Order = MsgBoxStyle.Exclamation
@@ -480,9 +480,9 @@ Partial Module MessageBuilder
                 y.Description = StringTable.StringTable.GetString(165776)
                 y.Order = MsgBoxStyle.Exclamation
                 ' From here the heading is not a table string but the current
-                ' ReportHelpers.LastError. A stale or empty value there shows up directly as the
+                ' ReportHelpers.SoftwareName. A stale or empty value there shows up directly as the
                 ' heading.
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 367 Then
@@ -490,16 +490,16 @@ Partial Module MessageBuilder
             If ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(165860) Then
 
                 ' For codes 367 to 369 and 375 to 383, both branches take the heading from
-                ' ReportHelpers.LastError.
+                ' ReportHelpers.SoftwareName.
                 y.Description = StringTable.StringTable.GetString(165868)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(166088) Then
 
                 y.Description = StringTable.StringTable.GetString(166096)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 368 Then
@@ -508,13 +508,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(166188)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(166448) Then
 
                 y.Description = StringTable.StringTable.GetString(166456)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 369 Then
@@ -523,13 +523,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(166548)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(166654) Then
 
                 y.Description = StringTable.StringTable.GetString(166662)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 370 Then
@@ -539,13 +539,13 @@ Partial Module MessageBuilder
                 ' v starts the text, and the table string is appended after it.
                 y.Description = v + StringTable.StringTable.GetString(166754)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(166798) Then
 
                 y.Description = StringTable.StringTable.GetString(166806)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 371 Then
@@ -620,13 +620,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(168976)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169074) Then
 
                 y.Description = StringTable.StringTable.GetString(169082)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 376 Then
@@ -635,13 +635,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(169174)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169276) Then
 
                 y.Description = StringTable.StringTable.GetString(169284)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 377 Then
@@ -650,13 +650,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(169376)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169470) Then
 
                 y.Description = StringTable.StringTable.GetString(169478)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 378 Then
@@ -665,13 +665,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(169528)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169668) Then
 
                 y.Description = StringTable.StringTable.GetString(169676)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 379 Then
@@ -680,13 +680,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(169726)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169910) Then
 
                 y.Description = StringTable.StringTable.GetString(169918)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 380 Then
@@ -697,13 +697,13 @@ Partial Module MessageBuilder
                 ' Nothing v gives an empty paragraph.
                 y.Description = v
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(169968) Then
 
                 y.Description = StringTable.StringTable.GetString(169976)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 381 Then
@@ -712,13 +712,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(170026) + v + StringTable.StringTable.GetString(170056)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(170186) Then
 
                 y.Description = StringTable.StringTable.GetString(170194)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 382 Then
@@ -729,13 +729,13 @@ Partial Module MessageBuilder
                 ' Code 382 is the only one that uses MsgBoxStyle.Information (64) instead of
                 ' Exclamation.
                 y.Order = MsgBoxStyle.Information
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(170372) Then
 
                 y.Description = StringTable.StringTable.GetString(170380)
                 y.Order = MsgBoxStyle.Information
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         ElseIf o = 383 Then
@@ -744,13 +744,13 @@ Partial Module MessageBuilder
 
                 y.Description = StringTable.StringTable.GetString(170430)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             ElseIf ReportHelpers.CurrentPrefix = StringTable.StringTable.GetString(170748) Then
 
                 y.Description = StringTable.StringTable.GetString(170756)
                 y.Order = MsgBoxStyle.Exclamation
-                y.Name = ReportHelpers.LastError
+                y.Name = ReportHelpers.SoftwareName
 
             End If
         End If

@@ -64,10 +64,10 @@ Partial Module MessageBuilder
                 parts(0) = StringTable.StringTable.GetString(172564)
                 parts(1) = text1
                 parts(2) = StringTable.StringTable.GetString(172598)
-                ' LastError is read while the prompt is built, so it must already hold the text to
+                ' SoftwareName is read while the prompt is built, so it must already hold the text to
                 ' report when this is called. The second language's prompt for this id shows text1
-                ' but not LastError.
-                parts(3) = ReportHelpers.LastError
+                ' but not SoftwareName.
+                parts(3) = ReportHelpers.SoftwareName
                 parts(4) = StringTable.StringTable.GetString(172676)
                 result = ReportBuilder.ShowMessage(parts(0) & parts(1) & parts(2) & parts(3) & parts(4), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing)
             ElseIf ReportHelpers.LanguageMode = StringTable.StringTable.GetString(172748) Then
@@ -131,9 +131,9 @@ Partial Module MessageBuilder
             End If
         ElseIf messageId = 15 Then
             If ReportHelpers.LanguageMode = StringTable.StringTable.GetString(176664) Then
-                ' Only the first language's prompt includes LastError; the second shows fixed
+                ' Only the first language's prompt includes SoftwareName; the second shows fixed
                 ' text. Ids 15 to 19 pass YesNo with no icon flag, unlike the ids before them.
-                result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(176672) & ReportHelpers.LastError & StringTable.StringTable.GetString(176684), MsgBoxStyle.YesNo, Nothing)
+                result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(176672) & ReportHelpers.SoftwareName & StringTable.StringTable.GetString(176684), MsgBoxStyle.YesNo, Nothing)
             ElseIf ReportHelpers.LanguageMode = StringTable.StringTable.GetString(176892) Then
                 result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(176900), MsgBoxStyle.YesNo, Nothing)
             End If
@@ -225,8 +225,8 @@ Partial Module MessageBuilder
             If ReportHelpers.LanguageMode = StringTable.StringTable.GetString(179990) Then
                 ' For ids 24 and 25, only the second language adds the Critical flag; the first
                 ' passes YesNo Or Question. Only the first language's prompt here includes
-                ' LastError.
-                result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(179998) & ReportHelpers.LastError & StringTable.StringTable.GetString(180102), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing)
+                ' SoftwareName.
+                result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(179998) & ReportHelpers.SoftwareName & StringTable.StringTable.GetString(180102), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing)
             ElseIf ReportHelpers.LanguageMode = StringTable.StringTable.GetString(180156) Then
                 result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(180164), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing)
             End If
@@ -258,11 +258,11 @@ Partial Module MessageBuilder
             If ReportHelpers.LanguageMode = StringTable.StringTable.GetString(181948) Then
                 ReDim parts(4)
                 parts(0) = StringTable.StringTable.GetString(181956)
-                ' The install path and LastError are both inserted here. The second language's
+                ' The install path and SoftwareName are both inserted here. The second language's
                 ' prompt for this id shows neither of them.
                 parts(1) = FolderPaths.InstallPath
                 parts(2) = StringTable.StringTable.GetString(182040)
-                parts(3) = ReportHelpers.LastError
+                parts(3) = ReportHelpers.SoftwareName
                 parts(4) = StringTable.StringTable.GetString(182068)
                 result = ReportBuilder.ShowMessage(parts(0) & parts(1) & parts(2) & parts(3) & parts(4), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing)
             ElseIf ReportHelpers.LanguageMode = StringTable.StringTable.GetString(182128) Then
@@ -282,19 +282,19 @@ Partial Module MessageBuilder
                 parts(0) = StringTable.StringTable.GetString(182554)
                 parts(1) = text1
                 parts(2) = StringTable.StringTable.GetString(182582)
-                ' LastError is placed at indices 3, 7 and 9, so it is read three times for this
+                ' SoftwareName is placed at indices 3, 7 and 9, so it is read three times for this
                 ' one prompt. text1 and text2 sit at indices 1 and 5.
-                parts(3) = ReportHelpers.LastError
+                parts(3) = ReportHelpers.SoftwareName
                 parts(4) = StringTable.StringTable.GetString(182768)
                 parts(5) = text2
                 parts(6) = StringTable.StringTable.GetString(182884)
-                parts(7) = ReportHelpers.LastError
+                parts(7) = ReportHelpers.SoftwareName
                 parts(8) = StringTable.StringTable.GetString(183032)
-                parts(9) = ReportHelpers.LastError
+                parts(9) = ReportHelpers.SoftwareName
                 parts(10) = StringTable.StringTable.GetString(183106)
                 result = ReportBuilder.ShowMessage(parts(0) & parts(1) & parts(2) & parts(3) & parts(4) & parts(5) & parts(6) & parts(7) & parts(8) & parts(9) & parts(10), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing)
             ElseIf ReportHelpers.LanguageMode = StringTable.StringTable.GetString(183222) Then
-                ' The second language's prompt is fixed text without text1, text2 or LastError,
+                ' The second language's prompt is fixed text without text1, text2 or SoftwareName,
                 ' and it passes no Critical flag.
                 result = ReportBuilder.ShowMessage(StringTable.StringTable.GetString(183230), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing)
             End If

@@ -59,7 +59,7 @@ Partial Module FolderPaths
         ReportHelpers.PendingText = My.Application.Info.Version.Major & StringTable.StringTable.VertaalTekst(49044) & My.Application.Info.Version.Minor & StringTable.StringTable.VertaalTekst(49050) & My.Application.Info.Version.Revision
         ReportHelpers.ProgramDir = My.Application.Info.DirectoryPath
 
-        ReportHelpers.LastError = StringTable.StringTable.VertaalTekst(49056)
+        ReportHelpers.SoftwareName = StringTable.StringTable.VertaalTekst(49056)
         Call ApplyDefaults()
 
         ConfigFileReader.ResolveDecimalMarker(StaticTables.TextValueGI, StaticTables.ObjectSlotDB)
@@ -155,7 +155,7 @@ Partial Module FolderPaths
         ' When the folder is missing, only the message is set and none of the loading below runs.
         If TempText = "" Then
             ReportHelpers.LastResult.Message = StringTable.StringTable.VertaalTekst(49548)
-            ReportHelpers.LastResult.Header = ReportHelpers.LastError
+            ReportHelpers.LastResult.Header = ReportHelpers.SoftwareName
             ReportHelpers.LastResult.Btn = MsgBoxStyle.Information
         Else
 
@@ -256,11 +256,11 @@ Partial Module FolderPaths
             ' On failure a message box is shown, and the function returns the cleared result set
             ' at the start.
             If AsbestosFunctionsHelper.TryInitialize(PendingStatus) = False Then
-                MsgBox(ConfigFileReader.GeneralFunctions.SetText(3, MessageBuilder.GetDisplayName(3), StringTable.StringTable.VertaalTekst(50586)), MsgBoxStyle.Exclamation, ReportHelpers.LastError)
+                MsgBox(ConfigFileReader.GeneralFunctions.SetText(3, MessageBuilder.GetDisplayName(3), StringTable.StringTable.VertaalTekst(50586)), MsgBoxStyle.Exclamation, ReportHelpers.SoftwareName)
                 Exit Function
             End If
 
-            AsbestosFunctionsHelper.Functions.SoftwareName = ReportHelpers.LastError
+            AsbestosFunctionsHelper.Functions.SoftwareName = ReportHelpers.SoftwareName
 
             AsbestosFunctionsHelper.Functions.DirTabTipKeyboard = ""
 
