@@ -19,9 +19,9 @@ Partial Module ReportBuilder
         End If
 
 
-        ' Runs only while nothing has matched; ErrorCode is the name count, indexed from 1.
-        If IsBlocked = True And App.Folders.FolderPaths.ErrorCode > 0 Then
-            For V = 1 To App.Folders.FolderPaths.ErrorCode
+        ' Runs only while nothing has matched; FolderNameCount is the name count, indexed from 1.
+        If IsBlocked = True And App.Folders.FolderPaths.FolderNameCount > 0 Then
+            For V = 1 To App.Folders.FolderPaths.FolderNameCount
                 If LCase$(LookupTables.StaticTables.WideRowsA(o).FolderName) = LCase$(App.Folders.FolderPaths.FolderNames(V)) Then
                     IsBlocked = False
                     Exit For

@@ -344,10 +344,10 @@ ReadError:
             On Error GoTo 0
         End If
 
-        ' ErrorCode and ItemCount are counts; both arrays are sized count + 1 and filled from
+        ' FolderNameCount and ItemCount are counts; both arrays are sized count + 1 and filled from
         ' index 1, so index 0 is never used.
-        ErrorCode = 0
-        ReDim FolderNames(ErrorCode)
+        FolderNameCount = 0
+        ReDim FolderNames(FolderNameCount)
         ItemCount = 0
         ReDim ValueList(ItemCount)
         With ReportHelpers.SystemHelper
@@ -358,15 +358,15 @@ ReadError:
                 Call IniFileAccess.SetFilePath(ResolveFilePath(StringTable.StringTable.VertaalTekst(50458)))
                 Counter = 0
                 ' Keys are read with suffixes 1, 2, 3 and so on until a value is empty. If
-                ' suffixes 1 to 3 exist and 4 does not, ErrorCode is 3, and any key after a
+                ' suffixes 1 to 3 exist and 4 does not, FolderNameCount is 3, and any key after a
                 ' gap is never read.
                 Do
                     Counter = Counter + 1
                     TempText = IniFileAccess.ReadValueChecked(StringTable.StringTable.VertaalTekst(50498), StringTable.StringTable.VertaalTekst(50526) & Counter, "")
                     If TempText = "" Then Exit Do
-                    ErrorCode = ErrorCode + 1
-                    ReDim Preserve FolderNames(ErrorCode)
-                    FolderNames(ErrorCode) = TempText
+                    FolderNameCount = FolderNameCount + 1
+                    ReDim Preserve FolderNames(FolderNameCount)
+                    FolderNames(FolderNameCount) = TempText
                 Loop
                 Counter = 0
                 Do

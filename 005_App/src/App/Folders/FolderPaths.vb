@@ -21,7 +21,7 @@ Partial Module FolderPaths
     Public LocalAppDataPath As String
     Public CommonAppDataPath As String
     Public ResourceText As String = ""
-    Public ErrorCode As Short
+    Public FolderNameCount As Short
     Public FolderNames() As String
     Public ItemCount As Short
     Public ValueList() As String
