@@ -10,7 +10,7 @@ Partial Public Class Algemeen
     ''' Writes one Bloo8 row per inspector for lsProjectcode after removing that project's rows. It
     ''' returns an empty text on success or when not activated, and otherwise a message built from
     ''' TEKSTEN, which must reach at least index 3444. pnDetermineMethod: 0 takes the method from
-    ''' the settings, 1 forces method 1, and 2 leaves PendingCounter79 as it is.
+    ''' the settings, 1 forces method 1, and 2 leaves AssessmentMethod as it is.
     ''' </summary>
     Public Function BepaalEnSchrijfBlootstellingsregistratie(ByVal liNr14Records As Integer, ByVal ls14records() As String, ByVal liRecords As Integer, ByVal lsRecords() As String, ByVal lsDirDatabase As String, ByVal lsRegel0 As String, ByVal lsProjectcode As String, ByVal TEKSTEN() As String, ByRef Voortgang As RALVORIA.General.Voortgang, ByVal psDirConfigCentraal As String, ByVal psDirConfig As String, ByVal giNrAnalyseProjecten As Integer, ByVal psAnalyseProjecten() As DefAnalyseprojecten1, ByVal giNrAnalyseMonsters As Integer, ByVal psAnalyseMonsters() As DefAnalysemonsters1, ByVal giNrAnalyseResultaten As Integer, ByVal psAnalyseResultaten() As DefAnalyseResultaten1, Optional ByVal pnDetermineMethod As Integer = 0) As String
         '0 = Bepaal wat "1" of "2"
@@ -118,25 +118,25 @@ Partial Public Class Algemeen
         If pnDetermineMethod <> 0 And pnDetermineMethod <> 1 And pnDetermineMethod <> 2 Then
             pnDetermineMethod = 0
         End If
-        ' With 0, this block takes PendingCounter79 from the method setting, and falls back to "1",
+        ' With 0, this block takes AssessmentMethod from the method setting, and falls back to "1",
         ' both locally and in the shared setting, only when that setting is not "1" or "2".
         If pnDetermineMethod = 0 Then 'Bepaal wat
             If lsAssessmentmethod <> "1" And lsAssessmentmethod <> "2" Then
-                PendingCounter79 = 1
+                AssessmentMethod = 1
                 lsBlootstellingMethodeBepalen = "1"
                 lsAssessmentmethod = "1"
             Else
-                PendingCounter79 = 1
-                Integer.TryParse(lsAssessmentmethod, PendingCounter79)
+                AssessmentMethod = 1
+                Integer.TryParse(lsAssessmentmethod, AssessmentMethod)
             End If
         Else
             If pnDetermineMethod = 1 Then
-                PendingCounter79 = 1
+                AssessmentMethod = 1
             End If
         End If
 
         ' The analysis arrays are taken over only for method 2.
-        If PendingCounter79 = 2 Then
+        If AssessmentMethod = 2 Then
             AnalyseProjects = psAnalyseProjecten
             AnalyseMonsters = psAnalyseMonsters
             AnalyseResults = psAnalyseResultaten
@@ -288,108 +288,108 @@ Partial Public Class Algemeen
                         ' This runs before any count is written to the row.
                         CalculateExposureTotals()
                         ' Every third column from the first takes a group count, Group6 down to
-                        ' Group1, each in the order Other, MatchA, MatchB, MatchC. The other
-                        ' columns take the PendingCounter whose number is the column's position.
-                        ' So column 1 gets Group6OtherCount, columns 2 and 3 get PendingCounter02
-                        ' and 03, column 4 gets Group6MatchACount, and column 70 gets
+                        ' Group1, each in the order Other, MatchA, MatchB, MatchC. The two
+                        ' columns after a count take its factor and product, columns 73 to 78 the totals.
+                        ' So column 1 gets Group6OtherCount, columns 2 and 3 get Group6OtherFactor
+                        ' and Group6OtherProduct, column 4 gets Group6MatchACount, and column 70 gets
                         ' Group1MatchCCount. Keep this pattern when adding or moving a column,
                         ' because the column names do not describe the counters.
                         AddFieldInt(DbRegel, "BEDRIJVEN_LOCATIE", Group6OtherCount.ToString)
-                        AddFieldInt(DbRegel, "ADRES1", PendingCounter02.ToString)
-                        AddFieldInt(DbRegel, "ADRES2", PendingCounter03.ToString)
+                        AddFieldInt(DbRegel, "ADRES1", Group6OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "ADRES2", Group6OtherProduct.ToString)
                         AddFieldInt(DbRegel, "ADRES3", Group6MatchACount.ToString)
-                        AddFieldInt(DbRegel, "POSTCODE", PendingCounter05.ToString)
-                        AddFieldInt(DbRegel, "PLAATS", PendingCounter06.ToString)
+                        AddFieldInt(DbRegel, "POSTCODE", Group6MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "PLAATS", Group6MatchAProduct.ToString)
                         AddFieldInt(DbRegel, "AFDELING", Group6MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "ACTIVITEIT", PendingCounter08.ToString)
-                        AddFieldInt(DbRegel, "CODENUMMER", PendingCounter09.ToString)
+                        AddFieldInt(DbRegel, "ACTIVITEIT", Group6MatchBFactor.ToString)
+                        AddFieldInt(DbRegel, "CODENUMMER", Group6MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "MONSTERID", Group6MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "ONDERZOEK", PendingCounter11.ToString)
-                        AddFieldInt(DbRegel, "BLOOSTELDE_WERKNEMER", PendingCounter12.ToString)
+                        AddFieldInt(DbRegel, "ONDERZOEK", Group6MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "BLOOSTELDE_WERKNEMER", Group6MatchCProduct.ToString)
                         AddFieldInt(DbRegel, "RUIMTE_OF_LOCATIE", Group5OtherCount.ToString)
-                        AddFieldInt(DbRegel, "MONSTERPOMP_IN_POMP_UIT", PendingCounter14.ToString)
-                        AddFieldInt(DbRegel, "OPPERVLAKTE_VLEK_M2", PendingCounter15.ToString)
+                        AddFieldInt(DbRegel, "MONSTERPOMP_IN_POMP_UIT", Group5OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "OPPERVLAKTE_VLEK_M2", Group5OtherProduct.ToString)
                         AddFieldInt(DbRegel, "NIET_HECHTGEBONDEN", Group5MatchACount.ToString)
-                        AddFieldInt(DbRegel, "CONCENTRATIE_IN_PERCENTAGES", PendingCounter17.ToString)
-                        AddFieldInt(DbRegel, "PRODUCTSTOFFEN", PendingCounter18.ToString)
+                        AddFieldInt(DbRegel, "CONCENTRATIE_IN_PERCENTAGES", Group5MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "PRODUCTSTOFFEN", Group5MatchAProduct.ToString)
                         AddFieldInt(DbRegel, "DOSIS_PER_STOF", Group5MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "MINIMUM_MAXIMUM_FREQUENTIE", PendingCounter20.ToString)
-                        AddFieldInt(DbRegel, "MET_VENTILATIE", PendingCounter21.ToString)
+                        AddFieldInt(DbRegel, "MINIMUM_MAXIMUM_FREQUENTIE", Group5MatchBFactor.ToString)
+                        AddFieldInt(DbRegel, "MET_VENTILATIE", Group5MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "VENTILATIECODE", Group5MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "MONSTERNEMING_AANTAL_DAGEN", PendingCounter23.ToString)
-                        AddFieldInt(DbRegel, "AANTAL_DOEL_BLOOT2_REGISTRATIES", PendingCounter24.ToString)
+                        AddFieldInt(DbRegel, "MONSTERNEMING_AANTAL_DAGEN", Group5MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "AANTAL_DOEL_BLOOT2_REGISTRATIES", Group5MatchCProduct.ToString)
                         AddFieldInt(DbRegel, "GECALCULEERD_RISICO", Group4OtherCount.ToString)
-                        AddFieldInt(DbRegel, "KANS_OP_OPNAME_STOF_IN_LICHAAM", PendingCounter26.ToString)
-                        AddFieldInt(DbRegel, "GECONFIRMEERD_RISICO", PendingCounter27.ToString)
+                        AddFieldInt(DbRegel, "KANS_OP_OPNAME_STOF_IN_LICHAAM", Group4OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "GECONFIRMEERD_RISICO", Group4OtherProduct.ToString)
                         AddFieldInt(DbRegel, "UITSLUITSEL_OP_IRRITATIE_VAN_SLIJMVLIEZEN", Group4MatchACount.ToString)
-                        AddFieldInt(DbRegel, "UITSLUITSEL_OP_UV_STRALING", PendingCounter29.ToString)
-                        AddFieldInt(DbRegel, "UITSLUITSEL_OP_CONTACT_MET_VLEZELS", PendingCounter30.ToString)
+                        AddFieldInt(DbRegel, "UITSLUITSEL_OP_UV_STRALING", Group4MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "UITSLUITSEL_OP_CONTACT_MET_VLEZELS", Group4MatchAProduct.ToString)
                         AddFieldInt(DbRegel, "BIJZONDERHEDEN_IN_GECONFIRMEERD_BEOORDELINGSNIVEAU", Group4MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "CONFIRMATIE_OPPERVLAKKE", PendingCounter32.ToString)
-                        AddFieldInt(DbRegel, "ANDERE_OPPERVLAKTE_CONTAMINANTEN", PendingCounter33.ToString)
+                        AddFieldInt(DbRegel, "CONFIRMATIE_OPPERVLAKKE", Group4MatchBFactor.ToString)
+                        AddFieldInt(DbRegel, "ANDERE_OPPERVLAKTE_CONTAMINANTEN", Group4MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "BEOORDELINGSNIVEAU", Group4MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "UITSTOOT", PendingCounter35.ToString)
-                        AddFieldInt(DbRegel, "VERSPREIDING", PendingCounter36.ToString)
+                        AddFieldInt(DbRegel, "UITSTOOT", Group4MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "VERSPREIDING", Group4MatchCProduct.ToString)
                         AddFieldInt(DbRegel, "GECONFIRMEERD_RISICO_VASTE_STOF", Group3OtherCount.ToString)
-                        AddFieldInt(DbRegel, "GEVOEL_VERSPREIDEN", PendingCounter38.ToString)
-                        AddFieldInt(DbRegel, "MATERIAALKWALITEIT", PendingCounter39.ToString)
+                        AddFieldInt(DbRegel, "GEVOEL_VERSPREIDEN", Group3OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "MATERIAALKWALITEIT", Group3OtherProduct.ToString)
                         AddFieldInt(DbRegel, "VASTE_STOF_VORM", Group3MatchACount.ToString)
-                        AddFieldInt(DbRegel, "HANDELING", PendingCounter41.ToString)
-                        AddFieldInt(DbRegel, "HANTERING", PendingCounter42.ToString)
+                        AddFieldInt(DbRegel, "HANDELING", Group3MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "HANTERING", Group3MatchAProduct.ToString)
                         AddFieldInt(DbRegel, "WERK", Group3MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "LOKALE_REGELGEVING", PendingCounter44.ToString)
-                        AddFieldInt(DbRegel, "BLOOTSTELLINGSNIVEAU", PendingCounter45.ToString)
+                        AddFieldInt(DbRegel, "LOKALE_REGELGEVING", Group3MatchBFactor.ToString)
+                        AddFieldInt(DbRegel, "BLOOTSTELLINGSNIVEAU", Group3MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "HOEVEELHEID", Group3MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "AANGEBRACHT", PendingCounter47.ToString)
-                        AddFieldInt(DbRegel, "BLOOTSTELLINGSWIJZE", PendingCounter48.ToString)
+                        AddFieldInt(DbRegel, "AANGEBRACHT", Group3MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "BLOOTSTELLINGSWIJZE", Group3MatchCProduct.ToString)
                         AddFieldInt(DbRegel, "WERKPLEK_BEOORDELING_VAN", Group2OtherCount.ToString)
-                        AddFieldInt(DbRegel, "EFFECT", PendingCounter50.ToString)
-                        AddFieldInt(DbRegel, "AANWEZIG_IN_ALS_STOF_DOOR_AFBRAAK", PendingCounter51.ToString)
+                        AddFieldInt(DbRegel, "EFFECT", Group2OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "AANWEZIG_IN_ALS_STOF_DOOR_AFBRAAK", Group2OtherProduct.ToString)
                         AddFieldInt(DbRegel, "FORMULERING_RISICO_BEOORDELING", Group2MatchACount.ToString)
-                        AddFieldInt(DbRegel, "ONTSTEKING_VERSPREIDING_TEGENGEHOUDEN_WANNEER_VOOR_KOMT", PendingCounter53.ToString)
-                        AddFieldInt(DbRegel, "OMVANG_WATERSCHADE", PendingCounter54.ToString)
+                        AddFieldInt(DbRegel, "ONTSTEKING_VERSPREIDING_TEGENGEHOUDEN_WANNEER_VOOR_KOMT", Group2MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "OMVANG_WATERSCHADE", Group2MatchAProduct.ToString)
                         AddFieldInt(DbRegel, "Motivering", Group2MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "Datum_1", PendingCounter56.ToString)
-                        AddFieldInt(DbRegel, "Gastarieven__", PendingCounter57.ToString)
+                        AddFieldInt(DbRegel, "Datum_1", Group2MatchBFactor.ToString)
+                        AddFieldInt(DbRegel, "Gastarieven__", Group2MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "Isolatiemateriaal_verwijderd__", Group2MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "Wat_voor_schade", PendingCounter59.ToString)
-                        AddFieldInt(DbRegel, "Rookdichtheid__", PendingCounter60.ToString)
+                        AddFieldInt(DbRegel, "Wat_voor_schade", Group2MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "Rookdichtheid__", Group2MatchCProduct.ToString)
                         AddFieldInt(DbRegel, "Sporen_van_zonlicht__", Group1OtherCount.ToString)
-                        AddFieldInt(DbRegel, "Kleef_verf_slechte_verfkwaliteit_", PendingCounter62.ToString)
-                        AddFieldInt(DbRegel, "Is_het_materiaal_in_het_verleden_geschilderd_", PendingCounter63.ToString)
+                        AddFieldInt(DbRegel, "Kleef_verf_slechte_verfkwaliteit_", Group1OtherFactor.ToString)
+                        AddFieldInt(DbRegel, "Is_het_materiaal_in_het_verleden_geschilderd_", Group1OtherProduct.ToString)
                         AddFieldInt(DbRegel, "SLOTScheuren", Group1MatchACount.ToString)
-                        AddFieldInt(DbRegel, "SLOTMateriaalkwaliteit", PendingCounter65.ToString)
-                        AddFieldInt(DbRegel, "SLOIn_het_verleden_geschonden", PendingCounter66.ToString)
+                        AddFieldInt(DbRegel, "SLOTMateriaalkwaliteit", Group1MatchAFactor.ToString)
+                        AddFieldInt(DbRegel, "SLOIn_het_verleden_geschonden", Group1MatchAProduct.ToString)
                         'Aanvullende BEOORD
                         AddFieldInt(DbRegel, "BEOORD3", Group1MatchBCount.ToString)
-                        AddFieldInt(DbRegel, "BEOORD4", PendingCounter68.ToString)
+                        AddFieldInt(DbRegel, "BEOORD4", Group1MatchBFactor.ToString)
                         'Aanvullende KLEEF
-                        AddFieldInt(DbRegel, "Voldoende", PendingCounter69.ToString)
+                        AddFieldInt(DbRegel, "Voldoende", Group1MatchBProduct.ToString)
                         AddFieldInt(DbRegel, "Onderdelen_dicht", Group1MatchCCount.ToString)
-                        AddFieldInt(DbRegel, "Monstername", PendingCounter71.ToString)
-                        AddFieldInt(DbRegel, "KleurHoeveelheid", PendingCounter72.ToString)
-                        AddFieldInt(DbRegel, "ASSESS_VLOEROPPERVLAKTE", PendingCounter73.ToString)
-                        AddFieldInt(DbRegel, "AssessmentDekking_celkleed", PendingCounter74.ToString)
-                        AddFieldInt(DbRegel, "ASSESS_Ander", PendingCounter75.ToString)
-                        AddFieldInt(DbRegel, "Doelgroep", PendingCounter76.ToString)
-                        AddFieldInt(DbRegel, "Aantal_ruimten_gevloerd", PendingCounter77.ToString)
-                        AddFieldInt(DbRegel, "PCB", PendingCounter78.ToString)
-                        ' For method 2, unless the caller forced method 1, PendingCounter79
+                        AddFieldInt(DbRegel, "Monstername", Group1MatchCFactor.ToString)
+                        AddFieldInt(DbRegel, "KleurHoeveelheid", Group1MatchCProduct.ToString)
+                        AddFieldInt(DbRegel, "ASSESS_VLOEROPPERVLAKTE", Groups4To6ProductTotal.ToString)
+                        AddFieldInt(DbRegel, "AssessmentDekking_celkleed", Groups1To3ProductTotal.ToString)
+                        AddFieldInt(DbRegel, "ASSESS_Ander", ProductTotal.ToString)
+                        AddFieldInt(DbRegel, "Doelgroep", Groups4To6CountTotal.ToString)
+                        AddFieldInt(DbRegel, "Aantal_ruimten_gevloerd", Groups1To3CountTotal.ToString)
+                        AddFieldInt(DbRegel, "PCB", CountTotal.ToString)
+                        ' For method 2, unless the caller forced method 1, AssessmentMethod
                         ' briefly takes the inspector's record number from InspectionEntries,
                         ' looked up by the inspector text.
                         If CDbl(lsAssessmentmethod) = 2 And Not pnDetermineMethod = 1 Then
                             lsMeetwaarde = lsInspecteurs(liInspecteur)
                             If InspectionEntries.Contains(lsMeetwaarde) Then
                                 loRecord = CType(InspectionEntries(lsMeetwaarde), AnalysisRecord)
-                                Integer.TryParse(CStr(loRecord.Number), PendingCounter79)
+                                Integer.TryParse(CStr(loRecord.Number), AssessmentMethod)
                             End If
                         End If
 
                         AddFieldInt(DbRegel, "SOORTENLIJST", lsLogPath)
-                        ' PendingCounter79 is set back to the method number, so the record number
+                        ' AssessmentMethod is set back to the method number, so the record number
                         ' does not outlive this row.
                         If CDbl(lsAssessmentmethod) = 2 And Not pnDetermineMethod = 1 Then
-                            Integer.TryParse(lsAssessmentmethod, PendingCounter79)
+                            Integer.TryParse(lsAssessmentmethod, AssessmentMethod)
                         End If
                         DataSet.Tables(0).Rows.Add(DbRegel)
                     Catch ex As Exception

@@ -770,15 +770,15 @@ Partial Public Class Hoofdmenu
                                     ' The stored password is decrypted. If decryption returns
                                     ' "ERROR", the stored value is used unchanged, so both
                                     ' encrypted and unencrypted entries work.
-                                    Dim sDP7992 As String = ftppwdAanbodbestand
-                                    If sDP7992 <> "" Then
-                                        Dim stekst As String = sDP7992
+                                    Dim sWachtwoord As String = ftppwdAanbodbestand
+                                    If sWachtwoord <> "" Then
+                                        Dim stekst As String = sWachtwoord
                                         InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
-                                        sDP7992 = Trim(OntsleutelTekst(sDP7992))
-                                        If sDP7992 = "ERROR" Then
-                                            sDP7992 = stekst
+                                        sWachtwoord = Trim(OntsleutelTekst(sWachtwoord))
+                                        If sWachtwoord = "ERROR" Then
+                                            sWachtwoord = stekst
                                         End If
-                                        ftppwdAanbodbestand = sDP7992
+                                        ftppwdAanbodbestand = sWachtwoord
                                     End If
 
                                     ' The FTP refresh needs path, user and password all non-empty.
@@ -788,8 +788,8 @@ Partial Public Class Hoofdmenu
 
                                         vrg.ProgressFormChange(TEKST(3425), TEKST(3429) & " " & sLaboratorium)
 
-                                        Dim aanbodBestand1995 As New IxdeRa.Aanbodbestand
-                                        With aanbodBestand1995
+                                        Dim loAanbodBestand As New IxdeRa.Aanbodbestand
+                                        With loAanbodBestand
                                             Try
                                                 .Laboratoriumnaam = sLaboratorium
                                                 .DirConfigCentraal = gsDirConfigCentraal
@@ -813,10 +813,10 @@ Partial Public Class Hoofdmenu
                                                 ' "OK" persists the timestamp the object now holds.
                                                 ' Any other result, or an exception, is ignored, and
                                                 ' the existing offer file is still queued below.
-                                                Dim resultaat1995 As String = aanbodBestand1995.HaalAanbodBestandOp("CHECK")
-                                                If resultaat1995 = "NODOWNLOAD" Then
+                                                Dim sResultaat As String = loAanbodBestand.HaalAanbodBestandOp("CHECK")
+                                                If sResultaat = "NODOWNLOAD" Then
                                                 Else
-                                                    If resultaat1995 = "OK" Then
+                                                    If sResultaat = "OK" Then
                                                         ' The timestamp is written to the ini that was read,
                                                         ' which is the local one when it exists.
                                                         iniF2.WriteString("Laboratorium" & iIndexLogin.ToString, "AanbodbestandDateTimeStamp", .AanbodBestandDateTimeStamp)

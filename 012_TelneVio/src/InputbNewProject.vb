@@ -7,7 +7,7 @@ Public Class InputbNewProject
 
     End Sub
 
-    Private Sub Inputb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InputbNewProject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tooltiptekst As New ToolTip
         Me.Height = 185
         Me.Width = 746
@@ -306,7 +306,7 @@ Public Class InputbNewProject
             If Not Me.lblArchieflocatiePad.Text = "" Then Me.txtArchieflocatie.Text = ProperPath(gsRALVORIAAsbestos.ReplaceSpecialCodesInFolderNames(Me.lblArchieflocatiePad.Text, Me.txtNaamproject.Text)) & Me.txtNaamproject.Text.Trim & "\"
         End If
 
-        ' This condition must match the one in Inputb_Load that shows the archive row.
+        ' This condition must match the one in InputbNewProject_Load that shows the archive row.
         If gbModusVoorbereiding AndAlso gsRALVORIAAlgemeen.ArchiveerAlternatieveLocatieModus = "2" Then
             Me.btnArchieflocatie.Enabled = False
             If Not Me.txtNaamproject.Text = "" Then Me.btnArchieflocatie.Enabled = True
@@ -423,14 +423,14 @@ Public Class InputbNewProject
 
 
 
-        Dim iniFileWIN8 As iniFile = Nothing
+        Dim iniFileAutoNummering As iniFile = Nothing
         Try
-            iniFileWIN8 = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
+            iniFileAutoNummering = New iniFile(CheckCfgMap("ConfigAutoNummering.ini"))
         Catch ex As Exception
 
         End Try
 
-        Dim autonummering As String = iniFileWIN8.GetAppSetting("Projectcode", "Active", "0")
+        Dim autonummering As String = iniFileAutoNummering.GetAppSetting("Projectcode", "Active", "0")
         If autonummering = "1" Then
             Dim newinvestigationplan As Integer = gsRALVORIAAsbestos.NietReagerenOpzetChangeIndex
             Dim projectnumbernew As Integer = -1
@@ -465,7 +465,7 @@ Public Class InputbNewProject
                 'bij mogelijk change
                 autonummering = "0"
                 Try
-                    autonummering = iniFileWIN8.GetAppSetting("Projectcode", "UniqueNumberAutoNumbering", "0")
+                    autonummering = iniFileAutoNummering.GetAppSetting("Projectcode", "UniqueNumberAutoNumbering", "0")
                 Catch ex As Exception
 
                 End Try
@@ -726,7 +726,7 @@ Public Class InputbNewProject
             End If
 
         Else
-            ' The offset is one because item 0 is the default entry added in Inputb_Load, and
+            ' The offset is one because item 0 is the default entry added in InputbNewProject_Load, and
             ' templates follow from index 1.
             lblOpslaglocatiePad.Text = gsRALVORIAAlgemeen.SaveLocationSjabloonPath(geselecteerditem - 1)
             lblArchieflocatiePad.Text = gsRALVORIAAlgemeen.SaveLocationSjabloonPathArchive(geselecteerditem - 1)

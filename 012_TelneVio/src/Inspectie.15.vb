@@ -268,8 +268,7 @@ Partial Public Class Inspectie
         ' GetDirectoryName returns the parent folder unless the path ends with a separator, so
         ' gsDirUitwisselmapFotos must end with one or the wrong folder is scanned. The same holds
         ' for gsDirProjectAktueel, which file names are simply appended to.
-        Dim lsPath As String = System.IO.Path.GetDirectoryName(gsDirUitwisselmapFotos)
-        Dim dirInfo As New System.IO.DirectoryInfo(lsPath)
+        Dim dirInfo As New System.IO.DirectoryInfo(System.IO.Path.GetDirectoryName(gsDirUitwisselmapFotos))
 
         Dim fileInfo() As System.IO.FileInfo
         'Nieuwe namen gebruiken Monsters, Research/Notities
@@ -296,9 +295,9 @@ Partial Public Class Inspectie
                     For liIndex As Integer = 1 To 10
                         Try
                             'Kijk of Pictures toegankelijk zijn
-                            Dim lsFP1 As Integer = FreeFile()
-                            FileOpen(lsFP1, fileInfo(liInd).FullName, OpenMode.Input)
-                            FileClose(lsFP1)
+                            Dim liBestand As Integer = FreeFile()
+                            FileOpen(liBestand, fileInfo(liInd).FullName, OpenMode.Input)
+                            FileClose(liBestand)
                             lbCopyResult = True
                             Exit For
                         Catch ex As Exception

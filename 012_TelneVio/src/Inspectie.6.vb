@@ -168,7 +168,7 @@ Partial Public Class Inspectie
         ' Each checked name is followed by "#", so the result ends in a separator. Two names give
         ' "A#B#", and none gives "".
         If lstPlanningUitvoerenDoor.CheckedItems.Count > 0 Then
-            iCnt2 = CInt(lstPlanningUitvoerenDoor.CheckedItems.Count)
+            iCnt2 = lstPlanningUitvoerenDoor.CheckedItems.Count
             For iNr = 1 To iCnt2
                 gsPlanningUitvoerenDoor = gsPlanningUitvoerenDoor & lstPlanningUitvoerenDoor.CheckedItems(iNr - 1).ToString & "#"
             Next
@@ -186,7 +186,7 @@ Partial Public Class Inspectie
         If lstTimewaxAddReportDateTimeDoor.CheckedItems.Count > 0 Then
             ' This loop reuses iNr from the planning loop. Each loop sets it from 1, so nothing
             ' carries over between them.
-            Dim iCnt As Integer = CInt(lstTimewaxAddReportDateTimeDoor.CheckedItems.Count)
+            Dim iCnt As Integer = lstTimewaxAddReportDateTimeDoor.CheckedItems.Count
             For iNr = 1 To iCnt
                 gsTimewaxAddReportDateTimeDoor = gsTimewaxAddReportDateTimeDoor & lstTimewaxAddReportDateTimeDoor.CheckedItems(iNr - 1).ToString & "#"
             Next
@@ -400,7 +400,7 @@ Partial Public Class Inspectie
         ' The list is built through SelectedIndices into Items, in selected-index order. Like the
         ' other lists, each entry ends in "#".
         If lstRemediationConlcusionNotInspected.SelectedIndices.Count > 0 Then
-            iCntDelScheurScharnier = CInt(lstRemediationConlcusionNotInspected.SelectedIndices.Count)
+            iCntDelScheurScharnier = lstRemediationConlcusionNotInspected.SelectedIndices.Count
             For iNrDelScheurScharnier = 1 To iCntDelScheurScharnier
                 gsRemediationNotInspectedItems = gsRemediationNotInspectedItems & lstRemediationConlcusionNotInspected.Items(lstRemediationConlcusionNotInspected.SelectedIndices(iNrDelScheurScharnier - 1)).ToString & "#"
             Next
@@ -502,7 +502,7 @@ Partial Public Class Inspectie
         With lstOverzichtItems
             Dim iCntSelect, iSelectNr As Integer
             If .SelectedItems.Count > 0 Then
-                iCntSelect = CInt(.SelectedItems.Count)
+                iCntSelect = .SelectedItems.Count
                 For iSelectNr = 1 To iCntSelect
                     giNrItemsAandacht = giNrItemsAandacht + 1
                     ReDim Preserve gsItemsAandacht(giNrItemsAandacht)

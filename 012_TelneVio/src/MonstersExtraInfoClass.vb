@@ -91,14 +91,14 @@ Public Class MonstersExtraInfoClass
                 If liTmp < liMinimum Then
                     Dim lsMessage As String = Opstarten.TEKST(4566).Replace("NNN", liMinimum.ToString)
 
-                    Dim frmMessageIgnore1 As New frmMessageIgnore()
-                    frmMessageIgnore1.Message = lsMessage
-                    frmMessageIgnore1.Text = gsSoftwareNaam
-                    frmMessageIgnore1.checkboxText = "Schakel deze controle uit voor dit Monster."
-                    frmMessageIgnore1.ShowDialog()
+                    Dim lfrmMessageIgnore As New frmMessageIgnore()
+                    lfrmMessageIgnore.Message = lsMessage
+                    lfrmMessageIgnore.Text = gsSoftwareNaam
+                    lfrmMessageIgnore.checkboxText = "Schakel deze controle uit voor dit Monster."
+                    lfrmMessageIgnore.ShowDialog()
 
-                    Dim Result As Boolean = frmMessageIgnore1.IgnoreSet
-                    frmMessageIgnore1.Dispose()
+                    Dim Result As Boolean = lfrmMessageIgnore.IgnoreSet
+                    lfrmMessageIgnore.Dispose()
                     If Result = True Then
                         lsDisableCommitmentFoto = "1"
                     Else
@@ -117,7 +117,7 @@ Public Class MonstersExtraInfoClass
     ''' Sets the captions, fills the photo panel, resets the change flag and then evaluates the save
     ''' button for the initial contents.
     ''' </summary>
-    Private Sub CreateNewObjectClass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MonstersExtraInfoClass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
         Application.DoEvents()
         Me.Icon = frmHoofdmenu.Icon
@@ -299,7 +299,7 @@ Public Class MonstersExtraInfoClass
                                 For liTeller As Integer = 1 To liNrRecords
                                     ' A record matches when it starts with "18|", the sample index
                                     ' and the image file name, compared without case.
-                                    If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+                                    If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                                         Dim lsMonsterFotos As String
                                         lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                                         ' The trailing separator is dropped before the fourth
@@ -340,7 +340,7 @@ Public Class MonstersExtraInfoClass
         Dim lsMonsterFotos As String
         Dim liNrRecords As Integer = lstMonsterFotos.Items.Count
         For liTeller As Integer = 1 To liNrRecords
-            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                 lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                 lsMonsterFotos = lsMonsterFotos.Substring(0, lsMonsterFotos.Length - 1)
                 If objchk.Checked Then
@@ -379,7 +379,7 @@ Public Class MonstersExtraInfoClass
                         For j As Integer = 0 To objPanelFout.Controls.Count - 1
                             ' The in-report checkbox of another panel is found by its text
                             ' matching TEKSTEN(83), compared without case.
-                            If objPanelFout.Controls(j).Text.ToString.ToLower = TEKSTEN(83).ToLower Then
+                            If objPanelFout.Controls(j).Text.ToLower = TEKSTEN(83).ToLower Then
                                 Dim objchkFout As CheckBox = objPanelFout.Controls(j)
                                 objchkFout.Checked = lbChecked
                                 Exit For
@@ -409,7 +409,7 @@ Public Class MonstersExtraInfoClass
         Dim lsMonsterFotos As String
         Dim liNrRecords As Integer = lstMonsterFotos.Items.Count
         For liTeller As Integer = 1 To liNrRecords
-            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(CStr("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToString.ToLower) = True Then
+            If lstMonsterFotos.Items(liTeller - 1).ToString.ToLower.StartsWith(("18|" & lblUniekeIndex14RecordMonsterVeld19.Text & "|" & lsThumbnailFullPath & "|").ToLower) = True Then
                 lsMonsterFotos = lstMonsterFotos.Items(liTeller - 1).ToString
                 lsMonsterFotos = lsMonsterFotos.Substring(0, lsMonsterFotos.Length - 1)
                 SetField(lsMonsterFotos, 4, objTextbox.Text)

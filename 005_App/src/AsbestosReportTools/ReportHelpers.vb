@@ -415,10 +415,10 @@ Friend Module ReportHelpers
     Public MessageTexts() As String
     Public MessageStatus As Short
 
-    Public ReportTitle As String
+    Public ProgramDir As String
     Public IsProcessing As Boolean
     Public ProcessStep As Int16
-    Public LastError As String
+    Public SoftwareName As String
     Public LastResult As ZalroRel_Functions.result
 
     ''' <summary>
@@ -576,21 +576,21 @@ Friend Module ReportHelpers
     ''' </summary>
     Public Function CheckIniOption(ByRef keyName As String) As Boolean
         Dim enabled As Boolean = False
-        ' IniFile2's path is shared state, so the current path is saved here and restored before
+        ' IniFileAccess's path is shared state, so the current path is saved here and restored before
         ' returning.
-        Dim previousFile As String = IniFile2.GetFilePath()
+        Dim previousFile As String = IniFileAccess.GetFilePath()
         Dim value, sectionName, defaultValue As String
 
         ' The first location wins. The second is checked only when the first file is absent.
         If SystemHelper.FileExists(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28634)) Then
             enabled = True
-            IniFile2.SetFilePath(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28682))
+            IniFileAccess.SetFilePath(FolderPaths.PendingStatus & StringTable.StringTable.GetString(28682))
         End If
 
 
-        If Not enabled And SystemHelper.FileExists(FolderPaths.LastError & StringTable.StringTable.GetString(28730)) Then
+        If Not enabled And SystemHelper.FileExists(FolderPaths.ConfigDir & StringTable.StringTable.GetString(28730)) Then
             enabled = True
-            IniFile2.SetFilePath(FolderPaths.LastError & StringTable.StringTable.GetString(28778))
+            IniFileAccess.SetFilePath(FolderPaths.ConfigDir & StringTable.StringTable.GetString(28778))
         End If
 
 
@@ -598,7 +598,7 @@ Friend Module ReportHelpers
         If enabled Then
             sectionName = StringTable.StringTable.GetString(28826)
             defaultValue = StringTable.StringTable.GetString(28838)
-            value = IniFile2.ReadValueChecked(keyName, sectionName, defaultValue)
+            value = IniFileAccess.ReadValueChecked(keyName, sectionName, defaultValue)
             If value = StringTable.StringTable.GetString(28844) Then
                 enabled = False
             Else
@@ -607,9 +607,9 @@ Friend Module ReportHelpers
         End If
 
 
-        ' Restored on every normal return. An exception above would leave IniFile2 pointing at the
+        ' Restored on every normal return. An exception above would leave IniFileAccess pointing at the
         ' option file.
-        IniFile2.SetFilePath(previousFile)
+        IniFileAccess.SetFilePath(previousFile)
 
         Return enabled
     End Function
@@ -662,7 +662,7 @@ Friend Module ReportHelpers
         System.Windows.Forms.Application.DoEvents()
 
         ' FloatTable(29) supplies the diagnostic timeout in seconds.
-        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(29))
+        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(29))
 
         System.Windows.Forms.Application.DoEvents()
         ' From here an error in Application.Exit also lands in HandleError and is skipped.
@@ -1076,19 +1076,19 @@ RestartScan:
 
                                 ' The timeout is set before the keystrokes and again around the
                                 ' command, using ObjectSlotBT and ObjectSlotBS.
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBT))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBT))
 
                                 ' Two slot characters in a row leave an empty segment, and this
                                 ' check skips sending it.
                                 If position > segmentStart Then
                                     SendKeystrokes(Mid(filtered, segmentStart, position - segmentStart), sendWait)
                                 End If
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBS))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBS))
 
                                 part = StringTable.StringTable.GetString(32720) & character & StringTable.StringTable.GetString(32742)
 
                                 Call General.LKE(part)
-                                DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBS))
+                                DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBS))
 
                                 segmentStart = CShort(position + 1)
 
@@ -1105,7 +1105,7 @@ RestartScan:
                         SendKeystrokes(Mid(filtered, segmentStart), sendWait)
                     End If
 
-                    DiagnosticLog.SetTimeoutSeconds(CSng(StaticTables.ObjectSlotBU))
+                    DiagnosticLog.WaitSeconds(CSng(StaticTables.ObjectSlotBU))
                 End If
             Else
                 ' For other report kinds the whole filtered string goes out as keystrokes in one
@@ -1851,7 +1851,7 @@ FileError:
     Public Function ToTwipsX(ByRef pixels As Integer) As Double
         ' The DPI comes from VoortgangRapportfrm, so that form must be available when this is
         ' called.
-        Return pixels * 1440 / Algemeen2.VoortgangRapportfrm.CreateGraphics().DpiX
+        Return pixels * 1440 / RapportVoortgang.VoortgangRapportfrm.CreateGraphics().DpiX
     End Function
 
 
@@ -1860,7 +1860,7 @@ FileError:
     ''' </summary>
     Public Function ToTwipsY(ByRef pixels As Integer) As Double
 
-        Return pixels * 1440 / Algemeen2.VoortgangRapportfrm.CreateGraphics().DpiY
+        Return pixels * 1440 / RapportVoortgang.VoortgangRapportfrm.CreateGraphics().DpiY
     End Function
 
 End Module

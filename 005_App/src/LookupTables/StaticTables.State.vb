@@ -18,7 +18,7 @@ Partial Module StaticTables
     Public CountDS As Integer
     Public EmphasisFlag As Boolean
     Public eovequfSEC As String
-    Public F3MejfC2ok As Integer
+    Public TextSlotsBXCount As Integer
     Public FileOptionFlag As Boolean
     Public FormatFlag As Boolean
     Public HeaderFlag As Boolean
@@ -26,7 +26,7 @@ Partial Module StaticTables
     Public LotCount As Short
     Public mBOKY2dAtb() As String
     Public NewLinesFlag As Boolean
-    Public NkImbkL7o8 As Boolean
+    Public SendWaitFlag As Boolean
     Public OptionalText As String
     Public OutputFlag As Boolean
     Public OutputMode As String
@@ -43,7 +43,7 @@ Partial Module StaticTables
     Public ReportType As String
     Public RowLines(20) As String
     Public SchemeCode As String
-    Public Sd2xpONSAK As Integer
+    Public TextSlotsDSCount As Integer
     Public SearchName As String
     Public SecondLineCount As Integer
     Public StatusFlag As Boolean

@@ -524,13 +524,13 @@ Partial Module ReportBuilder
             ' two photos. Errors from the range settings are skipped.
             If STARTRAP.giTelOleVoortgang > -1 And photoCount > 2 Then
                 On Error Resume Next
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Minimum = 0
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = photoCount
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = 0
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Minimum = 0
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = photoCount
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = 0
                 On Error GoTo 0
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                 Application.DoEvents()
-                Algemeen2.VoortgangRapportfrm.BringToFront()
+                RapportVoortgang.VoortgangRapportfrm.BringToFront()
             End If
             printedCount = 0
 
@@ -820,12 +820,12 @@ Partial Module ReportBuilder
                             On Error Resume Next
                             ' Maximum is raised when the printed count passes it, so that Value
                             ' stays within range.
-                            If Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum < printedCount Then Algemeen2.VoortgangRapportfrm.ProgressBar2.Maximum = printedCount
-                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Value = printedCount
+                            If RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum < printedCount Then RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Maximum = printedCount
+                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Value = printedCount
                             On Error GoTo 0
-                            Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = True
+                            RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = True
                             Application.DoEvents()
-                            Algemeen2.VoortgangRapportfrm.BringToFront()
+                            RapportVoortgang.VoortgangRapportfrm.BringToFront()
                         End If
 
                         ' These two position values put the caption above the picture. Any other
@@ -1017,7 +1017,7 @@ Partial Module ReportBuilder
                                 General.LKE(GetString(352816) & photoPath & GetString(352868))
                             End If
 
-                            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                             If Not General.gbInsertPictureError Then
                                 If scaleText <> "" Then
@@ -1025,7 +1025,7 @@ Partial Module ReportBuilder
 
                                     General.LKE((GetString(352948) & scaleText & GetString(353004) & scaleText & GetString(353038)))
 
-                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                                     General.LKE(GetString(353048))
                                 End If
@@ -1039,7 +1039,7 @@ Partial Module ReportBuilder
 
                                     General.LKE((GetString(353112) & imageHeight & GetString(353194) & imageWidth & GetString(353230)))
 
-                                    DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                    DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
 
                                     General.LKE(GetString(353244))
                                 End If
@@ -1200,7 +1200,7 @@ Partial Module ReportBuilder
                                         General.LKE(GetString(353902) & barName & GetString(353952))
                                         General.LKE(GetString(353998))
                                         ReportHelpers.ProcessInputText(barText & MessageBuilder.GetDisplayName(490), textWritten)
-                                        DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(22))
+                                        DiagnosticLog.WaitSeconds(StaticTables.FloatTable(22))
                                         General.LKE(GetString(354098) & barName & GetString(354144))
                                     End If
                                 End If
@@ -1379,11 +1379,11 @@ Partial Module ReportBuilder
                 Next
             Next
 
-            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(23))
+            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(23))
 
             General.LKE(GetString(354640))
 
-            DiagnosticLog.SetTimeoutSeconds(StaticTables.FloatTable(24))
+            DiagnosticLog.WaitSeconds(StaticTables.FloatTable(24))
 
             General.LKE(GetString(354668))
 
@@ -1391,9 +1391,9 @@ Partial Module ReportBuilder
 
             ' Hides the bar under the same condition that showed it.
             If STARTRAP.giTelOleVoortgang > -1 And photoCount > 2 Then
-                Algemeen2.VoortgangRapportfrm.ProgressBar2.Visible = False
+                RapportVoortgang.VoortgangRapportfrm.ProgressBar2.Visible = False
                 Application.DoEvents()
-                Algemeen2.VoortgangRapportfrm.BringToFront()
+                RapportVoortgang.VoortgangRapportfrm.BringToFront()
             End If
         Else
             ' archiveText is upper-cased before the comparison. An empty value falls back to
@@ -1402,7 +1402,7 @@ Partial Module ReportBuilder
                 If Trim(archiveText) <> "" Then
                     ReportHelpers.ProcessInputText(Trim(archiveText) & GetString(354744), textWritten)
                 Else
-                    ReportHelpers.ProcessInputText((MessageBuilder.ResolveStatusText(CStr(775)) & GetString(354750)), textWritten)
+                    ReportHelpers.ProcessInputText((MessageBuilder.ResolveStatusText("775") & GetString(354750)), textWritten)
                 End If
             End If
         End If

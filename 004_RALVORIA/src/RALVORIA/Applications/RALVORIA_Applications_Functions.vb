@@ -109,17 +109,16 @@ Partial Public Class RALVORIA_Applications_Functions
                     .GetProgramVersionLabel().Text = ProgramVersion
                     .GetProgramVersionLabel().Visible = True
                 End If
-                Dim pictureBox1 As PictureBox = .GetTopIconPictureBox()
-                pictureBox1.Visible = False
+                Dim picTopIcon As PictureBox = .GetTopIconPictureBox()
+                picTopIcon.Visible = False
                 Try
                     If Not IsNothing(Image) Then
-                        pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
+                        picTopIcon.BackgroundImageLayout = ImageLayout.Stretch
                         ' Scales the picture to the box size. For example, an 800x600 image in a
                         ' 64x64 box becomes a 64x64 copy.
-                        Dim resized As Bitmap = New Bitmap(CType(Image, Image), pictureBox1.Width, pictureBox1.Height)
-                        pictureBox1.Image = resized
-                        pictureBox1.BackgroundImageLayout = ImageLayout.Stretch
-                        pictureBox1.Visible = True
+                        picTopIcon.Image = New Bitmap(Image, picTopIcon.Width, picTopIcon.Height)
+                        picTopIcon.BackgroundImageLayout = ImageLayout.Stretch
+                        picTopIcon.Visible = True
                         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageSucess")
                     Else
                         If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageNotSet")
@@ -127,7 +126,7 @@ Partial Public Class RALVORIA_Applications_Functions
                 Catch ex As Exception
                     If AppState.LogFilePath <> "" Then AppState.DataFieldReader.ToLog("SplashScreenBackgroundImageProblem " & ex.Message)
                 End Try
-                pictureBox1 = Nothing
+                picTopIcon = Nothing
                 .GetBadgePictureBox().Visible = False
                 ' The badge is shown only when the folder holds one of the two files. The png file
                 ' is used when both exist.
@@ -141,7 +140,7 @@ Partial Public Class RALVORIA_Applications_Functions
                         End If
                         Dim pb As PictureBox = .GetBadgePictureBox()
                         ' Copies the file image at its own size, and the box is resized to match.
-                        Dim resized As Bitmap = New Bitmap(CType(bimgTmp, Image), bimgTmp.Width, bimgTmp.Height)
+                        Dim resized As Bitmap = New Bitmap(bimgTmp, bimgTmp.Width, bimgTmp.Height)
                         pb.Width = bimgTmp.Width
                         pb.Height = bimgTmp.Height
                         bimgTmp.Dispose()

@@ -1,6 +1,6 @@
 Imports AsbestosReportTools
 Imports LookupTables
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Configuration
     Partial Module ConfigFileReader
@@ -294,7 +294,7 @@ Namespace App.Configuration
             End If
 
             StaticTables.TextValueGK = ""
-            MSOWP0iVC()
+            WriteSpecFile()
 
             ' This exit keeps normal flow from falling into the error handler below.
             Exit Sub

@@ -6,7 +6,7 @@ Imports RALVORIA.General.Globals_DBAdmin
 Imports RALVORIA.Asbestos.Globals_DBAdmin
 Imports LookupTables
 Imports AsbestosReportTools
-Imports ReportGeneration2
+Imports ReportTexts
 
 Namespace App.Configuration
 Partial Module ConfigFileReader
@@ -388,7 +388,7 @@ Partial Module ConfigFileReader
         End If
 
         StaticTables.TextValueGK = ""
-        MSOWP0iVC()
+        WriteSpecFile()
 
         Exit Sub
 ' This label is reached only through an error raised while the handler is active. The Exit Sub

@@ -2,25 +2,25 @@ Namespace App.Folders
 Partial Module FolderPaths
 #Region "For Reading and Copying multiple pictures for Asbestos Numbered Pictures Report"
     ''' <summary>
-    ''' Looks in PendingStatus first, then LastError; if neither has the file, it still returns the
-    ''' LastError path, which may not exist.
+    ''' Looks in PendingStatus first, then ConfigDir; if neither has the file, it still returns the
+    ''' ConfigDir path, which may not exist.
     ''' </summary>
     Public Function ResolveFilePath(ByRef o As String) As String
         If InStr(o, StringTable.StringTable.GetString(61760)) > 0 Then Return o 'if already have denoter intact, return the string
         If Dir(PendingStatus & o) <> "" Then
             Return ZalroRel.General.ProperPath(PendingStatus) & o
-        ElseIf Dir(LastError & StringTable.StringTable.GetString(61768) & o) <> "" Then
-            Return ZalroRel.General.ProperPath(LastError) & o
+        ElseIf Dir(ConfigDir & StringTable.StringTable.GetString(61768) & o) <> "" Then
+            Return ZalroRel.General.ProperPath(ConfigDir) & o
         Else
-            Return ZalroRel.General.ProperPath(LastError) & o
+            Return ZalroRel.General.ProperPath(ConfigDir) & o
         End If
     End Function
 #End Region
 #Region "Misc. Functions"
     Public Function ParseRecord(ByRef o As String) As Integer
-        Dim proc As LookupTables.StaticTables.IntQuad
+        Dim proc As LookupTables.StaticTables.PROCESS_INFORMATION
         Dim ret As Integer
-        Dim start As LookupTables.StaticTables.WideRecord
+        Dim start As LookupTables.StaticTables.STARTUPINFO
         ' The API needs cb set to the structure's size before the call.
         start.cb = Len(start)
         start.dwFlags = 0

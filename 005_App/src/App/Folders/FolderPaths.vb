@@ -21,14 +21,14 @@ Partial Module FolderPaths
     Public LocalAppDataPath As String
     Public CommonAppDataPath As String
     Public ResourceText As String = ""
-    Public ErrorCode As Short
+    Public FolderNameCount As Short
     Public FolderNames() As String
     Public ItemCount As Short
     Public ValueList() As String
     Public InstallPath As String
-    Public BackupPath As String
+    Public SettingsFileName As String
     Public IsEnabled As Boolean
-    Public LastError As String
+    Public ConfigDir As String
     Public IsReady As Boolean = False
 End Module
 End Namespace

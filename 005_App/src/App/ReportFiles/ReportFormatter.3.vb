@@ -133,8 +133,7 @@ Namespace App.ReportFiles
                 ShowNotice()
             End If
 
-            Dim StatusText As String = App.Dialogs.MessageBuilder.ResolveStatusText(CStr(285))
-            AsbestosReportTools.ReportHelpers.ProcessInputText(StatusText, LastCount)
+            AsbestosReportTools.ReportHelpers.ProcessInputText(App.Dialogs.MessageBuilder.ResolveStatusText("285"), LastCount)
             ShowNotice()
 
             Address = ""
@@ -219,10 +218,10 @@ Namespace App.ReportFiles
 
             ' A timeout is set before each of the first two closing lines, taken from FloatTable
             ' entries 1 and 2.
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(1))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(1))
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273206))
 
-            ReportDiagnostics.DiagnosticLog.SetTimeoutSeconds(LookupTables.StaticTables.FloatTable(2))
+            ReportDiagnostics.DiagnosticLog.WaitSeconds(LookupTables.StaticTables.FloatTable(2))
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273234))
 
             ZalroRel.General.LKE(StringTable.StringTable.GetString(273268))

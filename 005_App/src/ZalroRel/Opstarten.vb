@@ -2,35 +2,10 @@ Imports AsbestosReportTools
 Imports LookupTables
 Imports App.IniFile
 Imports App.Folders
-Imports ReportGeneration2
+Imports ReportTexts
 
-Namespace ReportDiagnostics
-    Module DiagnosticLog
-        ''' <summary>
-        ''' Appends one timestamped line to Logverslag.wed, but only while IsProcessing is set. Any
-        ''' open or write error is ignored, so a lost entry gives no signal.
-        ''' </summary>
-        Public Sub WriteLogEntry(ByRef o As String)
-            If ReportHelpers.IsProcessing = False Then Exit Sub
-
-            ' Errors stay suppressed until FileClose, so a failed open never leaves the caller
-            ' with an exception.
-            On Error Resume Next
-
-            FileOpen(ReportHelpers.lognummer, ZalroRel.General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", OpenMode.Append, OpenAccess.Default, OpenShare.Default)
-            PrintLine(ReportHelpers.lognummer, Now & " - " & o)
-            FileClose(ReportHelpers.lognummer)
-
-            On Error GoTo 0
-        End Sub
-        Public Sub SetTimeoutSeconds(ByVal o As Single)
-            ' Seconds to milliseconds, e.g. 1.5 becomes 1500.
-            ReportHelpers.Sleep(CInt(o * 1000))
-        End Sub
-    End Module
-End Namespace
 Namespace ZalroRel
-Public Module Global4
+Public Module Opstarten
 
     Public Sub MaakConfiguratieAan()
         Dim q As String
@@ -46,7 +21,7 @@ Public Module Global4
         ' Repeats until a folder is accepted; an empty choice or missing temp and report
         ' directories end the setup instead.
         Do
-            q = ReportHelpers.ReportTitle
+            q = ReportHelpers.ProgramDir
 
             ' Trailing backslash is stripped because paths below are built by appending
             ' "\Omega\...".
@@ -89,7 +64,7 @@ Public Module Global4
                 StaticTables.TextValueY = ""
                 StaticTables.TextValueEB = ""
 
-                ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+                ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation" & vbCrLf & vbCrLf & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
             Else
                 StaticTables.TextValueX = ""
                 StaticTables.TextValueEA = ""
@@ -139,7 +114,7 @@ Public Module Global4
 
         ' Repeats until a folder that can be entered is chosen; an empty choice ends the setup.
         Do
-            q = ReportHelpers.ReportTitle
+            q = ReportHelpers.ProgramDir
 
             If Right$(Trim$(q), 1) = "\" Then
                 q = Left$(Trim$(q), Len(q) - 1)
@@ -166,7 +141,7 @@ Public Module Global4
                 On Error GoTo 0
 
                 If iError <> 0 Then
-                    ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
+                    ReportBuilder.ShowMessage("De door jou opgegeven directory '" & Tekst & "' is niet vindbaar op dit werkstation." & vbCrLf & vbCrLf & "Probeer opnieuw.", MsgBoxStyle.Exclamation, Nothing)
                 Else
                     ReportHelpers.DefaultOutputPath = Tekst & "\AvtData\"
                     Exit Do
@@ -178,19 +153,19 @@ Public Module Global4
         ' the new Omega.dat.
         C1 = False
 
-        IniFile2.SetFilePath(General.ProperPath(FolderPaths.LastError) & FolderPaths.BackupPath)
-        IniFile2.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
-        IniFile2.WriteValueChecked("Installatie", "Omega", FolderPaths.LastError)
-        IniFile2.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
-        IniFile2.WriteValueChecked("Installatie", "ReportDirectory", "")
+        IniFileAccess.SetFilePath(General.ProperPath(FolderPaths.ConfigDir) & FolderPaths.SettingsFileName)
+        IniFileAccess.WriteValueChecked("Installatie", "Old", ReportHelpers.DefaultOutputPath)
+        IniFileAccess.WriteValueChecked("Installatie", "Omega", FolderPaths.ConfigDir)
+        IniFileAccess.WriteValueChecked("Installatie", "WindowsTemp", StaticTables.TextValueX)
+        IniFileAccess.WriteValueChecked("Installatie", "ReportDirectory", "")
         If StaticTables.TextValueEA = "Ja" Then
-            IniFile2.WriteValueChecked("Installatie", "B92", "Ja")
+            IniFileAccess.WriteValueChecked("Installatie", "B92", "Ja")
             C1 = True
         End If
-        IniFile2.WriteValueChecked("Installatie", "Data", StaticTables.TextValueY)
-        IniFile2.WriteValueChecked("Installatie", "DataDirectory", "")
+        IniFileAccess.WriteValueChecked("Installatie", "Data", StaticTables.TextValueY)
+        IniFileAccess.WriteValueChecked("Installatie", "DataDirectory", "")
         If StaticTables.TextValueEB = "Ja" Then
-            IniFile2.WriteValueChecked("Installatie", "B92Data", "Ja")
+            IniFileAccess.WriteValueChecked("Installatie", "B92Data", "Ja")
             C1 = True
         End If
 
@@ -199,7 +174,7 @@ Public Module Global4
         ' the first run does not stop the copy.
         iError = 0
         On Error GoTo Err_Intern
-        ' Works in PendingStatus when Omega.dat exists there, otherwise in LastError. The existing
+        ' Works in PendingStatus when Omega.dat exists there, otherwise in ConfigDir. The existing
         ' Omega.dat is backed up before it is deleted and replaced by the template.
         If Dir$(FolderPaths.PendingStatus & "Omega.dat", vbNormal) <> "" Then
             Kill(FolderPaths.PendingStatus & "Omega.bak")
@@ -213,15 +188,15 @@ Public Module Global4
                 FileCopy(FolderPaths.PendingStatus & "Std.dat", FolderPaths.PendingStatus & "Omega.dat")
             End If
         Else
-            Kill(FolderPaths.LastError & "Omega.bak")
+            Kill(FolderPaths.ConfigDir & "Omega.bak")
             iError = 0
-            FileCopy(FolderPaths.LastError & "Omega.dat", FolderPaths.LastError & "Omega.bak")
-            If iError <> 0 And Dir$(FolderPaths.LastError & "Omega.dat", vbNormal) <> "" Then Exit Sub
-            Kill(FolderPaths.LastError & "Omega.dat")
+            FileCopy(FolderPaths.ConfigDir & "Omega.dat", FolderPaths.ConfigDir & "Omega.bak")
+            If iError <> 0 And Dir$(FolderPaths.ConfigDir & "Omega.dat", vbNormal) <> "" Then Exit Sub
+            Kill(FolderPaths.ConfigDir & "Omega.dat")
             If C1 Then
-                FileCopy(FolderPaths.LastError & "B92.dat", FolderPaths.LastError & "Omega.dat")
+                FileCopy(FolderPaths.ConfigDir & "B92.dat", FolderPaths.ConfigDir & "Omega.dat")
             Else
-                FileCopy(FolderPaths.LastError & "Std.dat", FolderPaths.LastError & "Omega.dat")
+                FileCopy(FolderPaths.ConfigDir & "Std.dat", FolderPaths.ConfigDir & "Omega.dat")
             End If
         End If
         On Error GoTo 0
@@ -246,7 +221,7 @@ Public Sub OpenDataDump()
     ReportHelpers.IsProcessing = True
     ReportHelpers.lognummer = 50
     iError = 0
-    bestaat = ReportHelpers.SystemHelper.FileOrDirExists(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed")
+    bestaat = ReportHelpers.SystemHelper.FileOrDirExists(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag.wed")
 
     If bestaat = False Then
         iError = 1
@@ -257,15 +232,15 @@ Public Sub OpenDataDump()
     ' Counts down so each older copy is moved up before it is overwritten, e.g. 9 to 10, then 8 to
     ' 9. At most ten numbered generations are kept.
     For i = 10 To 2 Step -1
-        ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i - 1) & ".wed", General.ProperPath(FolderPaths.LastError) & "Logverslag" & CStr(i) & ".wed")
+        ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag" & CStr(i - 1) & ".wed", General.ProperPath(FolderPaths.ConfigDir) & "Logverslag" & CStr(i) & ".wed")
     Next
 
     ' The current log is copied, not moved, so later entries keep appending to it.
-    ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.LastError) & "Logverslag.wed", General.ProperPath(FolderPaths.LastError) & "Logverslag1.wed")
+    ReportHelpers.SystemHelper.CopyFile(General.ProperPath(FolderPaths.ConfigDir) & "Logverslag.wed", General.ProperPath(FolderPaths.ConfigDir) & "Logverslag1.wed")
 
     ' A missing error.log is not an error.
     On Error Resume Next
-    Kill(General.ProperPath(FolderPaths.LastError) & "error.log")
+    Kill(General.ProperPath(FolderPaths.ConfigDir) & "error.log")
     On Error GoTo 0
 
 Exit Sub
