@@ -235,9 +235,8 @@ Partial Module ConfigFileReader
          StaticTables.TextSlotsBT(1) = StaticTables.TextSlotsBT(1) & TextResources.StringTable.GetString(6456) + LineIn
       End While
 
-      ' FileGet reads binary values that sit between text lines. The type of the target variable
-      ' sets how many bytes are read, so changing a target's type changes where every later line
-      ' starts.
+      ' Input reads the values that sit between text lines, each up to a comma or the end of its
+      ' line.
       Input(t, StaticTables.TextSlotsBU(1)) ' real property tenement
       Input(t, LoopCounter) ' Building or Premises Address Details database record number
       ' The record number packs two values. The first digit goes to ShortSlotJ and the remaining
