@@ -25,7 +25,7 @@ Namespace Reporting
         Private ReadOnly msRoot As String = Path.Combine(Path.GetTempPath, "reporting_" & Guid.NewGuid.ToString("N")) & "/"
         Private ReadOnly msConfig As String = msRoot & "config\"
         Private ReadOnly msProject As String = msRoot & "projecten\RAPLINDE\"
-        Private ReadOnly msASB As String = msProject & "RAPLINDE.ASB"
+        Private msASB As String = msProject & "RAPLINDE.ASB"
         Private ReadOnly msCurrentDirectory As String = Directory.GetCurrentDirectory
 
         Public Sub New()
@@ -110,6 +110,18 @@ Namespace Reporting
             Dim lsDocument As String = MaakRapport()
             Assert.Contains("Inventarisatie Linde", lsDocument)
             Assert.DoesNotContain("Ruimten", lsDocument)
+        End Sub
+
+        ''' <summary>
+        ''' A project file named without its folder, in the current folder: the data file's name
+        ''' has no separator, and the report is made beside it.
+        ''' </summary>
+        <Fact>
+        Public Sub AProjectFileNamedWithoutItsFolderIsReportedToo()
+            File.Copy(msASB, "RAPLINDE.ASB")
+            msASB = "RAPLINDE.ASB"
+            MaakRapport()
+            Assert.Contains("Inventarisatie Linde", File.ReadAllText("Inventarisatierapport.doc"))
         End Sub
 
         ''' <summary>

@@ -437,9 +437,9 @@ L0:
         StaticTables.TextValueAG = StaticTables.TextValueHG
         StaticTables.TextValueBA = StaticTables.TextValueHG
         ' Pos is the position of the last separator; Mid with length Pos - 1 keeps only the
-        ' text before it.
+        ' text before it, and nothing of a name without a separator (Pos 0).
         Pos = InStrRev(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50754))
-        StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, 1, Pos - 1)
+        StaticTables.TextValueBA = Mid(StaticTables.TextValueBA, 1, Math.Max(Pos - 1, 0))
 
         StaticTables.TextValueBA = Replace(StaticTables.TextValueBA, StringTable.StringTable.VertaalTekst(50760), StringTable.StringTable.VertaalTekst(50766), 1, -1)
 
