@@ -37,18 +37,17 @@ Partial Module ReportBuilder
         Dim wa As Short
         Dim catstyle As String
         Dim strconcat As String
-        ' This read indexes InvestigationPlans without the CurrentIndex > -1 check used elsewhere,
-        ' so CurrentIndex must already point at a plan.
-        If Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
+        ' Like the flag branch below, the plan is read only when CurrentIndex points at one.
+        If ConfigFileReader.CurrentIndex > -1 AndAlso Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
             If l1 = "" Or l1 = "" Then l1 = ""
         End If
         If Not l2 = "" Then l2 = ""
         If l1 = "" Then
             strconcat = ""
             strconcat = ""
-            ' Unguarded index as well. A plan with a Pre2017 value uses its ShortDescription as
-            ' is, and the flag-driven category list is skipped.
-            If Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
+            ' A plan with a Pre2017 value uses its ShortDescription as is, and the flag-driven
+            ' category list is skipped. Without a plan (CurrentIndex -1) the flag branch runs.
+            If ConfigFileReader.CurrentIndex > -1 AndAlso Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
                 strconcat = AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).ShortDescription
                 ' rowcount = -1 records that the opening LKE call has run. Because the test
                 ' requires rowcount = 0, only the first block that writes output opens it during
@@ -271,8 +270,7 @@ Partial Module ReportBuilder
             End If
         ElseIf l1 = "" Then
             strconcat = ""
-            ' Only this branch checks CurrentIndex before reading Pre2017. With -1 it builds the
-            ' text from the flags instead.
+            ' With CurrentIndex -1 it builds the text from the flags instead.
             If ConfigFileReader.CurrentIndex > -1 AndAlso Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
                 strconcat = AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).ShortDescription
             Else
@@ -536,9 +534,8 @@ Partial Module ReportBuilder
             If Trim(l2) = "" Then l2 = ""
             strconcat = ""
             strconcat = ""
-            ' Unguarded index again. CurrentIndex must be valid whenever execution falls through
-            ' to this final branch.
-            If Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
+            ' As in the branches above, without a plan (CurrentIndex -1) the flags decide.
+            If ConfigFileReader.CurrentIndex > -1 AndAlso Not AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).Pre2017 = "" Then
                 strconcat = AsbestosFunctionsHelper.InvestigationPlans(ConfigFileReader.CurrentIndex).ShortDescription
                 If rowcount = 0 And Not l2 = "" Then
                     ZalroRel.General.LKE("")
