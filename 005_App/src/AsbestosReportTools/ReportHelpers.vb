@@ -825,10 +825,13 @@ RestartScan:
                         GoTo RestartScan
                     End If
 
+                    ' These two match the tail of the text: it is cut off, and the text before it
+                    ' is scanned again, so it is sent after this part.
                     If Mid(text, index + Len(StringTable.StringTable.GetString(29876))) = StringTable.StringTable.GetString(29894) Then
                         partCount = CShort(partCount + 1)
                         ReDim Preserve parts(partCount)
                         parts(partCount) = StringTable.StringTable.GetString(29912)
+                        text = Left(text, index + Len(StringTable.StringTable.GetString(29876)) - 1)
                         GoTo RestartScan
                     End If
 
@@ -836,6 +839,7 @@ RestartScan:
                         partCount = CShort(partCount + 1)
                         ReDim Preserve parts(partCount)
                         parts(partCount) = StringTable.StringTable.GetString(29972)
+                        text = Left(text, index + Len(StringTable.StringTable.GetString(29940)) - 1)
                         GoTo RestartScan
                     End If
 
