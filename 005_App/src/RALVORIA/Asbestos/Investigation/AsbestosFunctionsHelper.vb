@@ -133,7 +133,7 @@ Partial Module AsbestosFunctionsHelper
                             End If
                         End If
 
-                        If summary.ToLower.IndexOf("<p>" + text.ToLower + "</p>") = -1 Then summary = summary + text + "<p>"
+                        If summary.ToLower.IndexOf("<p>" + text.ToLower + "</p>") = -1 Then summary = summary + "<p>" + text + "</p>"
                     End If
                 Next
             End While
