@@ -140,8 +140,8 @@ Partial Module AsbestosFunctionsHelper
 
             If summary <> "" Then
                 If titleStyle = "standaardtitels" Then
-                    If summary.StartsWith("<p>") Then summary = summary.Substring(1)
-                    If summary.EndsWith("</p>") Then summary = summary.Substring(0, summary.Length - 1)
+                    If summary.StartsWith("<p>") Then summary = summary.Substring(3)
+                    If summary.EndsWith("</p>") Then summary = summary.Substring(0, summary.Length - 4)
 
                     summary = summary.Replace("</p>", "</br>")
                 Else
