@@ -178,7 +178,7 @@ Partial Public Class Algemeen
                 liBackupFilePath = ProperPath(lioFiles(liBackupFileIndex - 1).Directory.FullName)
 
                 On Error Resume Next
-                If File.Exists(liBackupFilePath + liBackupFileName) = True Then File.Delete(lioFiles(liBackupFileIndex - 1).FullName)
+                If File.Exists(liBackupFilePath + liBackupFileName) = True Then File.Delete(liBackupFilePath + liBackupFileName)
                 File.Copy(lioFiles(liBackupFileIndex - 1).FullName, liBackupFilePath + liBackupFileName, True)
 
                 ' Removing the save file keeps the next run from finding and restoring it again.

@@ -101,6 +101,23 @@ Namespace MelleRiaTests
             Assert.Equal("OK|002", loAlgemeen.BepaalWaardeBlootstellingsregistratieProject(1, {"", "14|B1|1|"}, 1, lsKeys, lsData, Nothing))
         End Sub
 
+        ' After a disk restore a save file replaces the file it was saved from; No in the question
+        ' skips the dated copy of the project file.
+        <Fact>
+        Public Sub RestoreSaveBestandenPutsTheSaveInPlaceOfItsFile()
+            Dim lsDir As String = Folder("project")
+            File.WriteAllText(lsDir & "Kantoor.vel", "project")
+            File.WriteAllText(lsDir & "Kantoor_1.vel", "oud")
+            File.WriteAllText(lsDir & "Kantoor_1.velb", "bewaard")
+            Using lTimer As New Windows.Forms.Timer With {.Interval = 100}
+                AddHandler lTimer.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")?.Controls.OfType(Of Windows.Forms.Button).First(Function(b) b.Text = "No").PerformClick()
+                lTimer.Start()
+                Assert.Equal("", NewAlgemeen().RestoreSaveBestanden(lsDir, "Kantoor.vel", "velb"))
+            End Using
+            Assert.Equal("bewaard", File.ReadAllText(lsDir & "Kantoor_1.vel"))
+            Assert.False(File.Exists(lsDir & "Kantoor_1.velb"))
+        End Sub
+
         <Fact>
         Public Sub ValdatesRebuildsDatesInSystemOrder()
             ' The day, month and year order is taken from the culture's own date of 12/31/1997.
