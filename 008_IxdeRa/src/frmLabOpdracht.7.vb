@@ -506,7 +506,7 @@ Partial Public Class frmLabOpdracht
         End If
 
         loDSschema.WriteXml(_remark & lsXMLFile)
-        lsTekst = lsXMLFileMap.Substring(lsXMLFileMap.LastIndexOf("\LaboratoriumCommunicatie_") + 9)
+        lsTekst = lsXMLFileMap.Substring(lsXMLFileMap.LastIndexOf("\LaboratoriumCommunicatie_") + 1)
         lsTekst = lsTekst.Substring(0, lsTekst.LastIndexOf(".schema"))
         Dim liError As Integer = 0
 
