@@ -603,7 +603,7 @@ Public Class AnalyseResultatenDetect
             Dim liOptelling As Integer = 0
             Do While (System.IO.File.Exists(lokStrDirProjectAktueel + lsBestandsNaam + lsOptelling + ".pdf"))
                 Try
-                    System.IO.File.Delete(lokStrDirProjectAktueel + lsBestandsNaam + ".pdf")
+                    System.IO.File.Delete(lokStrDirProjectAktueel + lsBestandsNaam + lsOptelling + ".pdf")
                 Catch
                     ' Only a failed delete moves on to a numbered name: "-1", "-2" and so on.
                     liOptelling = liOptelling + 1
