@@ -372,7 +372,7 @@ Partial Public Class BRABEVIO_Export
                             VerstuurMeldingVoorOpdracht = SetExternFault("Melding even naar LAVS kijken msg - ER3012", VerstuurMeldingVoorOpdracht, "")
                             VerstuurMeldingVoorOpdracht.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                             Exit Do
-                        ElseIf lOpvragen.StatusBericht.ToUpper = "ONTVANGEN" Or lOpvragen.StatusBericht.ToUpper = "BEZIG MET VERWERKEN" Then
+                        Else ' ONTVANGEN, BEZIG MET VERWERKEN or any other status: still waiting
                             lWacht = lWacht + 1
                             If lWacht >= 6 Then
                                 VerstuurMeldingVoorOpdracht = SetExternFault("Melding even naar LAVS kijken msg - ER3013", VerstuurMeldingVoorOpdracht, "")

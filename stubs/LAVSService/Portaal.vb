@@ -41,6 +41,12 @@ Public Class Portaal
         End Sub
     End Class
 
+    ''' <summary>
+    ''' When set, the status that statusOpvraging reports for every message, as the register does
+    ''' while it is still working on them.
+    ''' </summary>
+    Public BerichtStatus As String
+
     Private ReadOnly moListener As New HttpListener
     Private ReadOnly moSlot As New Object
     Private miNummer As Integer
@@ -109,7 +115,7 @@ Public Class Portaal
             Case "StatusOpvragingRequest"
                 Dim lsBericht As String = Veld(poVraag, "berichtIdentificatie")
                 If Not moBerichten.ContainsKey(lsBericht) Then Throw New LAVSFout("Onbekende berichtidentificatie " & lsBericht)
-                Return Antwoord(poVraag, "StatusOpvragingResponse", New XElement(P + "status", moBerichten(lsBericht)))
+                Return Antwoord(poVraag, "StatusOpvragingResponse", New XElement(P + "status", If(BerichtStatus, moBerichten(lsBericht))))
 
             Case "OpdrachtActieRequest"
                 Dim lbGelukt As Boolean = loZaak IsNot Nothing AndAlso Overgang(loZaak, Veld(poVraag, "activiteit"), Veld(poVraag, "toelichtingOpdrachtnemer"))

@@ -165,6 +165,27 @@ Namespace LAVS
             Assert.Empty(mOmgeving.Portaal.ZaakMeldingen(lsZaak))
         End Sub
 
+        ''' <summary>
+        ''' A notification that the register is still working on (INBEHANDELING) is reported as not
+        ''' yet processed once the status queries run out.
+        ''' </summary>
+        <Fact>
+        Public Sub NotificationStillInProgressIsReportedSo()
+            Dim loExport As BRABEVIO_Export = mOmgeving.Export()
+            loExport.ZaaknummerOpdracht = mOmgeving.AangenomenZaak()
+            loExport.MeldingInventarisatieStart = "20250301090000000"
+            loExport.MeldingInventarisatieEind = "20250301170000000"
+            loExport.MeldingAantalDIA = "1"
+            mOmgeving.Portaal.BerichtStatus = "INBEHANDELING"
+            Try
+                Dim loMelding = Threading.Tasks.Task.Run(Function() loExport.VerstuurMeldingVoorOpdracht(""))
+                Assert.True(loMelding.Wait(30000))
+                Assert.Equal({"OKMaarStatusNogOpVerwerkenOfOntvangen", "INBEHANDELING"}, {loMelding.Result.Resultaat.ToString, loMelding.Result.StatusBericht})
+            Finally
+                mOmgeving.Portaal.BerichtStatus = Nothing
+            End Try
+        End Sub
+
     End Class
 
 End Namespace
