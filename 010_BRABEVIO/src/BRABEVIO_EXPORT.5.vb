@@ -218,7 +218,7 @@ Partial Public Class BRABEVIO_Export
                                     objResultaat.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                                     Exit Do
 
-                                ElseIf objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22264) Or objResultaatstatus.StatusBericht.ToUpper = Helper.vertaling(22286) Then
+                                Else ' texts 22264 and 22286 or any other status: still waiting
                                     tday = tday + 1
                                     If tday >= 6 Then
                                         objResultaat = SetExternFault(Helper.vertaling(22308), objResultaat, "")

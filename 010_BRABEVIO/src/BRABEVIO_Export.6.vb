@@ -431,8 +431,7 @@ Partial Public Class BRABEVIO_Export
                     System.Threading.Thread.Sleep(50)
                 End If
                 Do
-                    ' Status replies that are not OK, and statuses other than the four handled
-                    ' here, neither advance the counter nor pause.
+                    ' Status replies that are not OK neither advance the counter nor pause.
                     Dim loStatusOpvragenExport As StructureRetourResultaat = StatusOpvraging()
                     If loStatusOpvragenExport.Resultaat = EnumResultaatBerichten.OK Then
                         ExporteerResultatenInventarisatieZaak.StatusBericht = loStatusOpvragenExport.StatusBericht
@@ -451,9 +450,9 @@ Partial Public Class BRABEVIO_Export
                             ' specific code and not whatever SetExternFault put in Resultaat.
                             ExporteerResultatenInventarisatieZaak.Resultaat = EnumResultaatBerichten.OKMaarStatusNietSuccesvolVerwerktDoorLAVS
                             Exit Do
-                        ElseIf loStatusOpvragenExport.StatusBericht.ToUpper = "ONTVANGEN" Or loStatusOpvragenExport.StatusBericht.ToUpper = "INBEHANDELING" Then
+                        Else ' ONTVANGEN, INBEHANDELING or any other status: still waiting
                             iCounterOpvragingen = iCounterOpvragingen + 1
-                            ' The counter only advances on ONTVANGEN and INBEHANDELING replies.
+                            ' The counter advances on every status but the three above.
                             ' The 60th such reply ends polling, after 59 pauses of 500 ms each,
                             ' about 29.5 seconds in all.
                             If iCounterOpvragingen >= 60 Then 'na 30 seconden stoppen met opvragen
