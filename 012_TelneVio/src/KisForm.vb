@@ -278,7 +278,7 @@ Fout1:
     ''' and widths from the three settings strings, rebuilds the search-field list and restores the
     ''' previous sort.
     ''' </summary>
-    Public Sub LoadDbKIS(ByVal lsDbSource As String, ByVal lsLastSelected As String, ByVal IERR As Integer)
+    Public Sub LoadDbKIS(ByVal lsDbSource As String, ByVal lsLastSelected As String, ByRef IERR As Integer)
         Dim cnKIS As New OleDbConnection
         If gbModusVoorbereiding = False And gbSetAlternativeFontInventarisatie = True Then
             frmKis.grdKlanten.Font = gfFontInventarisatieGrid

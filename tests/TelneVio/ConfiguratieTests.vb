@@ -141,6 +141,24 @@ Namespace TelneVioTests
             Assert.Equal(0, liFinalizerLayouts)
         End Sub
 
+        ''' <summary>The register whose database has gone since the start says so and closes.</summary>
+        <Fact>
+        Public Sub RegisterWithoutItsDatabaseCloses()
+            File.Delete(gsKISDatabase)
+            Using lTimer As New Timer With {.Interval = 100, .Enabled = True}
+                AddHandler lTimer.Tick, Sub() If frmKis.Visible Then Kies(frmKis, "tstrpMnQuit")
+                WhenShown(Of Configuratie)(Sub(loConfig)
+                                               loConfig.TabControl1.SelectedTab = loConfig.TabDiversen
+                                               loConfig.btnKIS2.PerformClick()
+                                               loConfig.btnOK.PerformClick()
+                                           End Sub)
+                Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            End Using
+
+            Assert.Equal(2, Meldingen.Count)
+            Assert.StartsWith("De database is niet te openen!", Meldingen(1))
+        End Sub
+
         ''' <summary>
         ''' A client's standard note deleted in the register's notes dialog, the second of two with
         ''' one title, leaves the first and the other clients' notes in NotitieAfsprakenBedrijven.dat,
