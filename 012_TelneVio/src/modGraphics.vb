@@ -9,13 +9,15 @@ Module modGraphics
         'images
         Dim lPhoto As Image
         Dim lOverlay As Image
+        ' Each image is copied while its file is open: an image read from a stream needs that
+        ' stream for as long as it is drawn or saved.
         'load Photo
         Dim fs As New System.IO.FileStream(PhotoFile, IO.FileMode.Open, IO.FileAccess.Read)
-        lPhoto = Image.FromStream(fs)
+        lPhoto = New Bitmap(Image.FromStream(fs))
         fs.Close()
         'load Overlay
         fs = New IO.FileStream(OverlayFile, IO.FileMode.Open, IO.FileAccess.Read)
-        lOverlay = Image.FromStream(fs)
+        lOverlay = New Bitmap(Image.FromStream(fs))
         fs.Close()
 
         'create new image with the size of the overlay
