@@ -244,7 +244,7 @@ Public Class KisForm
                 If lerr = 0 Then
                     Dim imageSource As Image
                     Using ms As New System.IO.MemoryStream(imageData)
-                        imageSource = Image.FromStream(ms)
+                        imageSource = New Bitmap(Image.FromStream(ms))
                     End Using
                     Dim breedte As Integer
                     Dim hoogte As Integer
@@ -982,7 +982,7 @@ Afronden:
                     Dim imageData As Byte() = DirectCast(grdKlanten.Item("Logo", lirow).Value, [Byte]())
                     Dim imageSource As Image
                     Using ms As New System.IO.MemoryStream(imageData)
-                        imageSource = Image.FromStream(ms)
+                        imageSource = New Bitmap(Image.FromStream(ms))
                     End Using
                     Dim breedte As Integer
                     Dim hoogte As Integer
