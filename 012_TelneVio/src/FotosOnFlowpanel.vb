@@ -424,10 +424,11 @@ Module FotosOnFlowpanel
 
         Dim fs As FileStream = Nothing
         Try
-            ' Reads the image through its own stream, closed straight after. A failure is only
-            ' logged, and the box keeps whatever Load put there.
+            ' Reads a copy of the image through its own stream, closed straight after (an image
+            ' read from a stream needs it while drawn). A failure is only logged, and the box keeps
+            ' whatever Load put there.
             fs = New FileStream(lsFileShow, FileMode.Open, IO.FileAccess.Read)
-            lvPictureBox.Image = System.Drawing.Image.FromStream(fs)
+            lvPictureBox.Image = New Bitmap(System.Drawing.Image.FromStream(fs))
             fs.Close()
         Catch ex As System.Exception
             If gbMakeDataDump Then ToDump("CreatePictureboxAndButtons C: error: " + ex.Message)
