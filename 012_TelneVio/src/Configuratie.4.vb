@@ -628,7 +628,13 @@ uitstandaardnotities:
             txtKopDatabaseAccessBestand.Text = oIniFile.GetString("General", "Database", "")
             txtKopDatabaseOracleDatasource.Text = oIniFile.GetString("General", "OracleDataSource", "")
             txtKopDatabaseOracleLogin.Text = oIniFile.GetString("General", "OracleUser", "")
-            txtKopDatabaseOraclePassword.Text = oIniFile.GetString("General", "OraclePassword", "")
+            ' The passwords are stored encrypted. When decryption gives "ERROR", the stored value
+            ' is used as it is, so a password kept in plain text still reads.
+            Opstarten.InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
+            sSave = oIniFile.GetString("General", "OraclePassword", "")
+            sDatum = Opstarten.OntsleutelTekst(sSave)
+            If sDatum = "ERROR" Then sDatum = sSave
+            txtKopDatabaseOraclePassword.Text = sDatum
             txtKopDatabaseSQLServer.Text = oIniFile.GetString("General", "SQLServerDataSource", "")
             txtKopDatabaseSQLDatabase.Text = oIniFile.GetString("General", "SQLServerDatabase", "")
             ' Only "1" selects a SQL Server login. Anything else selects Windows login.
@@ -639,7 +645,10 @@ uitstandaardnotities:
                 optKopDatabaseSQLTypeLoginWindows.Checked = True
             End If
             txtKopDatabaseSQLLogin.Text = oIniFile.GetString("General", "SQLServerLogin", "")
-            txtKopDatabaseSQLPassword.Text = oIniFile.GetString("General", "SQLServerPassword", "")
+            sSave = oIniFile.GetString("General", "SQLServerPassword", "")
+            sDatum = Opstarten.OntsleutelTekst(sSave)
+            If sDatum = "ERROR" Then sDatum = sSave
+            txtKopDatabaseSQLPassword.Text = sDatum
             txtKopDatabaseDSN.Text = oIniFile.GetString("General", "ODBCDSN", "")
         End If
         '-------------------------------------------------------------------------------------------------------

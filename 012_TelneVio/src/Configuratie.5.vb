@@ -740,7 +740,10 @@ Partial Public Class Configuratie
 
             lIniFile.WriteString("General", "OracleDataSource", txtKopDatabaseOracleDatasource.Text)
             lIniFile.WriteString("General", "OracleUser", txtKopDatabaseOracleLogin.Text)
-            lIniFile.WriteString("General", "OraclePassword", txtKopDatabaseOraclePassword.Text)
+            ' The passwords are encrypted as the FTP passwords are; Configuratie_Load also reads a
+            ' plain one.
+            InitialiseerKeyEnIV("ENCRYPTION_KEY_PLACEHOLDER")
+            lIniFile.WriteString("General", "OraclePassword", VersleutelTekst(txtKopDatabaseOraclePassword.Text))
 
             lIniFile.WriteString("General", "SQLServerDataSource", txtKopDatabaseSQLServer.Text)
             lIniFile.WriteString("General", "SQLServerDatabase", txtKopDatabaseSQLDatabase.Text)
@@ -751,7 +754,7 @@ Partial Public Class Configuratie
             End If
             lIniFile.WriteString("General", "SQLServerLoginType", lsValue)
             lIniFile.WriteString("General", "SQLServerLogin", txtKopDatabaseSQLLogin.Text)
-            lIniFile.WriteString("General", "SQLServerPassword", txtKopDatabaseSQLPassword.Text)
+            lIniFile.WriteString("General", "SQLServerPassword", VersleutelTekst(txtKopDatabaseSQLPassword.Text))
 
             lIniFile.WriteString("General", "ODBCDSN", txtKopDatabaseDSN.Text)
 

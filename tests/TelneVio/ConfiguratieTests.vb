@@ -60,6 +60,30 @@ Namespace TelneVioTests
         End Sub
 
         ''' <summary>
+        ''' The own project database's passwords are kept encrypted in KoppelEigenProjectdatabase.ini
+        ''' and read back as typed; one kept in plain text reads as well.
+        ''' </summary>
+        <Fact>
+        Public Sub OwnDatabasePasswordsAreKeptEncrypted()
+            gsProjectNieuwEigenDatabase = "1" ' the module, as the licence's user field turns it on
+            Dim lsIni As String = gsDirConfigCentraal & "KoppelEigenProjectdatabase.ini"
+            Call New RALVORIA.General.iniFile(lsIni).WriteString("General", "OraclePassword", "Oracle12")
+            Dim lsGelezen As New List(Of String)
+            For Each lsSQL As String In {"Welkom12", Nothing}
+                WhenShown(Of Configuratie)(Sub(loForm)
+                                               lsGelezen.AddRange({loForm.txtKopDatabaseOraclePassword.Text, loForm.txtKopDatabaseSQLPassword.Text})
+                                               If lsSQL IsNot Nothing Then loForm.txtKopDatabaseSQLPassword.Text = lsSQL
+                                               loForm.btnOK.PerformClick()
+                                           End Sub)
+                Kies(Hoofdmenu(), "mnConfigConfiguratie")
+            Next
+
+            Assert.Equal({"Oracle12", "", "Oracle12", "Welkom12"}, lsGelezen)
+            Assert.DoesNotContain("Oracle12", File.ReadAllText(lsIni))
+            Assert.DoesNotContain("Welkom12", File.ReadAllText(lsIni))
+        End Sub
+
+        ''' <summary>
         ''' A new inspector (the last entry of the list) is refused without a name; with one it is
         ''' a line of INSPECTEURS.DAT and an item of the klaarzetten menus.
         ''' </summary>
