@@ -82,6 +82,9 @@ Partial Public Class Hoofdmenu
           If .txtNaamproject.Text.Trim = "" Then
             Continue Do
           End If
+          ' So does a plan text that names none of the plans offered: the inspection form and the
+          ' project file need a plan.
+          If .cmbOnderzoekOpzet.FindStringExact(.cmbOnderzoekOpzet.Text) < 0 Then Continue Do
           sNewProjectName = .txtNaamproject.Text
           sNewProjectName = sNewProjectName.Trim
           Do

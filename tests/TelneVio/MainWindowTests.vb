@@ -46,6 +46,24 @@ Namespace TelneVioTests
         End Sub
 
         <Fact>
+        Public Sub NewProjectWithoutAPlanAsksForOneAgain()
+            Dim lbOpnieuw As Boolean = False
+            WhenShown(Of InputbNewProject)(Sub(loForm)
+                                               loForm.txtNaamproject.Text = "P-2024-015"
+                                               loForm.cmbOnderzoekOpzet.Text = ""
+                                               loForm.btnOK.PerformClick()
+                                               WhenShown(Of InputbNewProject)(Sub(loOpnieuw)
+                                                                                  lbOpnieuw = True
+                                                                                  loOpnieuw.btnCancel.PerformClick()
+                                                                              End Sub)
+                                           End Sub)
+            Hoofdmenu().btnNieuw.PerformClick()
+
+            Assert.True(lbOpnieuw)
+            Assert.Empty(Codes(frmHoofdmenu.grdvProjects))
+        End Sub
+
+        <Fact>
         Public Sub NewProjectFolderTakesTheCleanedCode()
             NieuwProject("ASB/2025:7")
             Assert.Equal({"ASB20257"}, Codes(frmHoofdmenu.grdvProjects))
