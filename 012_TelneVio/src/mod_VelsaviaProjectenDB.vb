@@ -477,6 +477,7 @@ Module mod_VelsaviaProjectenDB
                 ' extension.
                 lsyriLinrProjectCode = lscmpfile.Substring(0, lscmpfile.Length - 4)
             End If
+            gsProjnaam = lsyriLinrProjectCode
         Else
             ' Requires a selected row. CurrentRow is Nothing otherwise, and this line throws.
             Dim iRowindexToSelect = frmHoofdmenu.grdvProjects.CurrentRow.Index
