@@ -478,6 +478,7 @@ Module mod_VelsaviaProjectenDB
                 lsyriLinrProjectCode = lscmpfile.Substring(0, lscmpfile.Length - 4)
             End If
             gsProjnaam = lsyriLinrProjectCode
+            gsDirProjectAktueel = lscmppath
         Else
             ' Requires a selected row. CurrentRow is Nothing otherwise, and this line throws.
             Dim iRowindexToSelect = frmHoofdmenu.grdvProjects.CurrentRow.Index
