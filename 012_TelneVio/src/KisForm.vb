@@ -244,7 +244,7 @@ Public Class KisForm
                 If lerr = 0 Then
                     Dim imageSource As Image
                     Using ms As New System.IO.MemoryStream(imageData)
-                        imageSource = Image.FromStream(ms)
+                        imageSource = New Bitmap(Image.FromStream(ms))
                     End Using
                     Dim breedte As Integer
                     Dim hoogte As Integer
@@ -278,7 +278,7 @@ Fout1:
     ''' and widths from the three settings strings, rebuilds the search-field list and restores the
     ''' previous sort.
     ''' </summary>
-    Public Sub LoadDbKIS(ByVal lsDbSource As String, ByVal lsLastSelected As String, ByVal IERR As Integer)
+    Public Sub LoadDbKIS(ByVal lsDbSource As String, ByVal lsLastSelected As String, ByRef IERR As Integer)
         Dim cnKIS As New OleDbConnection
         If gbModusVoorbereiding = False And gbSetAlternativeFontInventarisatie = True Then
             frmKis.grdKlanten.Font = gfFontInventarisatieGrid
@@ -982,7 +982,7 @@ Afronden:
                     Dim imageData As Byte() = DirectCast(grdKlanten.Item("Logo", lirow).Value, [Byte]())
                     Dim imageSource As Image
                     Using ms As New System.IO.MemoryStream(imageData)
-                        imageSource = Image.FromStream(ms)
+                        imageSource = New Bitmap(Image.FromStream(ms))
                     End Using
                     Dim breedte As Integer
                     Dim hoogte As Integer

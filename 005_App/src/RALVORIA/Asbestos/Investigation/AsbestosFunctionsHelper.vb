@@ -133,15 +133,15 @@ Partial Module AsbestosFunctionsHelper
                             End If
                         End If
 
-                        If summary.ToLower.IndexOf("<p>" + text.ToLower + "</p>") = -1 Then summary = summary + text + "<p>"
+                        If summary.ToLower.IndexOf("<p>" + text.ToLower + "</p>") = -1 Then summary = summary + "<p>" + text + "</p>"
                     End If
                 Next
             End While
 
             If summary <> "" Then
                 If titleStyle = "standaardtitels" Then
-                    If summary.StartsWith("<p>") Then summary = summary.Substring(1)
-                    If summary.EndsWith("</p>") Then summary = summary.Substring(0, summary.Length - 1)
+                    If summary.StartsWith("<p>") Then summary = summary.Substring(3)
+                    If summary.EndsWith("</p>") Then summary = summary.Substring(0, summary.Length - 4)
 
                     summary = summary.Replace("</p>", "</br>")
                 Else
