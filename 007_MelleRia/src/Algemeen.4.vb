@@ -168,22 +168,23 @@ Partial Public Class Algemeen
             lsMeldingsformulierOrdernummer = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6454), Loader.ResourceLoader.DecryptString(6492), Loader.ResourceLoader.DecryptString(6532))
             lsShowMeldingFormulierNaLAVSMelding = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6538), Loader.ResourceLoader.DecryptString(6576), Loader.ResourceLoader.DecryptString(6646))
             lsMeldingsformulierDIAAantalIpvNamen = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6652), Loader.ResourceLoader.DecryptString(6690), Loader.ResourceLoader.DecryptString(6720))
-            ' Each exposure value goes through CInt, so an empty or non-numeric entry throws. The
-            ' catch then skips every later assignment in this block, including the method check.
-            ' Those fields keep their earlier values: empty, or the default method from above.
+            ' A missing or empty exposure entry stays empty, which callers report as not configured;
+            ' a filled one goes through CInt, so a non-numeric entry throws. The catch then skips
+            ' every later assignment in this block, including the method check. Those fields keep
+            ' their earlier values: empty, or the default method from above.
             Try
-                lsBlootstellingHechtgebondenMateriaal = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6726), Loader.ResourceLoader.DecryptString(6756), "")).ToString
-                lsBlootstellingHechtgebondenLucht = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6830), Loader.ResourceLoader.DecryptString(6860), "")).ToString
-                lsBlootstellingHechtgebondenKleef = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6926), Loader.ResourceLoader.DecryptString(6956), "")).ToString
-                lsBlootstellingHechtgebondenVeeg = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7022), Loader.ResourceLoader.DecryptString(7052), "")).ToString
-                lsBlootstellingNietHechtgebondenMateriaal = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7116), Loader.ResourceLoader.DecryptString(7146), "")).ToString
-                lsBlootstellingNietHechtgebondenLucht = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7228), Loader.ResourceLoader.DecryptString(7258), "")).ToString
-                lsBlootstellingNietHechtgebondenKleef = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7332), Loader.ResourceLoader.DecryptString(7362), "")).ToString
-                lsBlootstellingNietHechtgebondenVeeg = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7436), Loader.ResourceLoader.DecryptString(7466), "")).ToString
-                lsBlootstellingOnbekendMateriaal = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7538), Loader.ResourceLoader.DecryptString(7568), "")).ToString
-                lsBlootstellingOnbekendLucht = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7632), Loader.ResourceLoader.DecryptString(7662), "")).ToString
-                lsBlootstellingOnbekendKleef = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7718), Loader.ResourceLoader.DecryptString(7748), "")).ToString
-                lsBlootstellingOnbekendVeeg = CInt(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7804), Loader.ResourceLoader.DecryptString(7834), "")).ToString
+                lsBlootstellingHechtgebondenMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6726), Loader.ResourceLoader.DecryptString(6756), "") : If lsBlootstellingHechtgebondenMateriaal <> "" Then lsBlootstellingHechtgebondenMateriaal = CInt(lsBlootstellingHechtgebondenMateriaal).ToString
+                lsBlootstellingHechtgebondenLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6830), Loader.ResourceLoader.DecryptString(6860), "") : If lsBlootstellingHechtgebondenLucht <> "" Then lsBlootstellingHechtgebondenLucht = CInt(lsBlootstellingHechtgebondenLucht).ToString
+                lsBlootstellingHechtgebondenKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6926), Loader.ResourceLoader.DecryptString(6956), "") : If lsBlootstellingHechtgebondenKleef <> "" Then lsBlootstellingHechtgebondenKleef = CInt(lsBlootstellingHechtgebondenKleef).ToString
+                lsBlootstellingHechtgebondenVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7022), Loader.ResourceLoader.DecryptString(7052), "") : If lsBlootstellingHechtgebondenVeeg <> "" Then lsBlootstellingHechtgebondenVeeg = CInt(lsBlootstellingHechtgebondenVeeg).ToString
+                lsBlootstellingNietHechtgebondenMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7116), Loader.ResourceLoader.DecryptString(7146), "") : If lsBlootstellingNietHechtgebondenMateriaal <> "" Then lsBlootstellingNietHechtgebondenMateriaal = CInt(lsBlootstellingNietHechtgebondenMateriaal).ToString
+                lsBlootstellingNietHechtgebondenLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7228), Loader.ResourceLoader.DecryptString(7258), "") : If lsBlootstellingNietHechtgebondenLucht <> "" Then lsBlootstellingNietHechtgebondenLucht = CInt(lsBlootstellingNietHechtgebondenLucht).ToString
+                lsBlootstellingNietHechtgebondenKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7332), Loader.ResourceLoader.DecryptString(7362), "") : If lsBlootstellingNietHechtgebondenKleef <> "" Then lsBlootstellingNietHechtgebondenKleef = CInt(lsBlootstellingNietHechtgebondenKleef).ToString
+                lsBlootstellingNietHechtgebondenVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7436), Loader.ResourceLoader.DecryptString(7466), "") : If lsBlootstellingNietHechtgebondenVeeg <> "" Then lsBlootstellingNietHechtgebondenVeeg = CInt(lsBlootstellingNietHechtgebondenVeeg).ToString
+                lsBlootstellingOnbekendMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7538), Loader.ResourceLoader.DecryptString(7568), "") : If lsBlootstellingOnbekendMateriaal <> "" Then lsBlootstellingOnbekendMateriaal = CInt(lsBlootstellingOnbekendMateriaal).ToString
+                lsBlootstellingOnbekendLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7632), Loader.ResourceLoader.DecryptString(7662), "") : If lsBlootstellingOnbekendLucht <> "" Then lsBlootstellingOnbekendLucht = CInt(lsBlootstellingOnbekendLucht).ToString
+                lsBlootstellingOnbekendKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7718), Loader.ResourceLoader.DecryptString(7748), "") : If lsBlootstellingOnbekendKleef <> "" Then lsBlootstellingOnbekendKleef = CInt(lsBlootstellingOnbekendKleef).ToString
+                lsBlootstellingOnbekendVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7804), Loader.ResourceLoader.DecryptString(7834), "") : If lsBlootstellingOnbekendVeeg <> "" Then lsBlootstellingOnbekendVeeg = CInt(lsBlootstellingOnbekendVeeg).ToString
                 lsBlootstellingMethodeBepalen = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7888), Loader.ResourceLoader.DecryptString(7918), "")
                 ' An empty method is replaced by the default and written back to the file, so the
                 ' next read finds an explicit value.
