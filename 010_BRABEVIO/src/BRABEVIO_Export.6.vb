@@ -76,9 +76,11 @@ Partial Public Class BRABEVIO_Export
                 .geenBronnen = False
             End If
 
-            ' The laboratory fields are filled only when at least one sample exists.
+            ' The laboratory goes with at least one sample; without samples the reason that no
+            ' laboratory applies goes instead.
             If Me.aantalBronMonsters > 0 Then
                 .laboratorium = Me.lsLaboratoriumKenmerk
+            Else
                 .redenLaboratorium = "niet_van_toepassing_bij_geen_bronbemonstering"
             End If
 

@@ -124,6 +124,16 @@ Namespace LAVS
         End Sub
 
         <Fact>
+        Public Sub InventoryWithoutSamplesSendsWhyNoLaboratory()
+            Dim lsZaak As String = mOmgeving.AangenomenZaak()
+            Dim loExport As BRABEVIO_Export = mOmgeving.Export()
+            loExport.ZaaknummerOpdracht = lsZaak
+            Assert.Equal(BRABEVIO_Export.EnumResultaatBerichten.OK, loExport.ExporteerResultatenInventarisatieZaak(False, Nothing).Resultaat)
+            Dim loVerzonden As XElement = mOmgeving.Portaal.ZaakGegevens(lsZaak).Single
+            Assert.Equal({"niet_van_toepassing_bij_geen_bronbemonstering"}, loVerzonden.Descendants.Where(Function(e) e.Name.LocalName = "redenLaboratorium").Select(Function(e) e.Value).ToArray)
+        End Sub
+
+        <Fact>
         Public Sub InventoryOfACaseNotAcceptedIsNotProcessed()
             Dim lsZaak As String = ""
             mOmgeving.NieuwProject(lsZaak)
