@@ -26,6 +26,14 @@ Namespace Report
             Assert.Equal("Licentiecode", lResult.Header)
         End Sub
 
+        ''' <summary>A list of contractors of which none is configured gives no summary, not a bare heading.</summary>
+        <Fact>
+        Public Sub AFieldListWithoutAConfiguredEntryGivesNoSummary()
+            App.Configuration.ConfigFileReader.GeneralFunctions = New RALVORIA.General.RALVORIA_General_Functions("ACTIVATION-CODE-PLACEHOLDER", False)
+            App.Configuration.ConfigFileReader.LineCount = 0
+            Assert.Equal("", RALVORIA.Asbestos.Investigation.AsbestosFunctionsHelper.BuildFieldSummary("Asbestverwijdering BV|Sloop BV|", "uitv"))
+        End Sub
+
     End Class
 
 End Namespace

@@ -138,7 +138,7 @@ Partial Module AsbestosFunctionsHelper
                 Next
             End While
 
-            If summary <> "" Then
+            If summary <> "<p>Overige Uitvoerders:</p>" Then
                 If titleStyle = "standaardtitels" Then
                     If summary.StartsWith("<p>") Then summary = summary.Substring(3)
                     If summary.EndsWith("</p>") Then summary = summary.Substring(0, summary.Length - 4)
@@ -150,8 +150,8 @@ Partial Module AsbestosFunctionsHelper
             End If
         End If
 
-        ' When fieldList is empty the heading is still unchanged, and it is cleared here so the
-        ' caller gets an empty string.
+        ' When fieldList is empty or none of its entries matched, the heading is still unchanged,
+        ' and it is cleared here so the caller gets an empty string.
         If summary = "<p>Overige Uitvoerders:</p>" Then summary = ""
 
         Return summary
