@@ -1847,7 +1847,7 @@ FileError:
     ''' The keys go to whichever window has focus at the time.
     ''' </summary>
     Public Sub SendKeystrokes(ByVal keystrokes As String, ByVal wait As Boolean)
-        My.Computer.Keyboard.SendKeys(keystrokes)
+        My.Computer.Keyboard.SendKeys(keystrokes, wait)
     End Sub
     ''' <summary>
     ''' Converts pixels to twips at 1440 twips per inch. At 96 dpi, 100 pixels give 1500 twips.
