@@ -206,8 +206,9 @@ Public Class KisForm
                     If System.IO.File.Exists(imgfilename) Then
                         lerr = 0
                         On Error GoTo Fout1
-                        ' Image.FromFile keeps the file open for as long as the Image exists.
-                        Dim img As Image = Image.FromFile(imgfilename)
+                        ' The file is read into memory, so it is not held open while the logo is
+                        ' shown and SaveLogo can replace or delete it.
+                        Dim img As Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(imgfilename)))
                         On Error Resume Next
                         If lerr = 0 Then
                             Dim breedte As Integer
@@ -951,7 +952,7 @@ Afronden:
                         lerr = 0
                         Dim imageSource As Image
                         Try
-                            imageSource = Image.FromFile(imgfilename)
+                            imageSource = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(imgfilename)))
                         Catch ex As Exception
                             lerr = 1
                         End Try
