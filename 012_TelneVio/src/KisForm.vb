@@ -1212,13 +1212,13 @@ repeat:
                     End If
                 Next i
                 lsBedrijfsnaam &= "_" & lsID & lstype
-                ' The folder is created with a rule giving Everyone full control, inherited by
-                ' subfolders and files, so logos written by one Windows user can be replaced by
-                ' another.
+                ' The folder is created with a rule giving Everyone (named by its well-known SID,
+                ' which every Windows language resolves) full control, inherited by subfolders and
+                ' files, so logos written by one Windows user can be replaced by another.
                 If Not System.IO.Directory.Exists(imgpath) Then
                     Try
                         Dim rsDir As New DirectorySecurity
-                        Dim _accRule As New FileSystemAccessRule("Everyone", FileSystemRights.FullControl, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.None, AccessControlType.Allow)
+                        Dim _accRule As New FileSystemAccessRule(New System.Security.Principal.SecurityIdentifier(System.Security.Principal.WellKnownSidType.WorldSid, Nothing), FileSystemRights.FullControl, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.None, AccessControlType.Allow)
                         rsDir.AddAccessRule(_accRule)
                         System.IO.Directory.CreateDirectory(imgpath, rsDir)
                     Catch ex As Exception
