@@ -483,9 +483,11 @@ Module mod_VelsaviaProjectenDB
             ' Requires a selected row. CurrentRow is Nothing otherwise, and this line throws.
             Dim iRowindexToSelect = frmHoofdmenu.grdvProjects.CurrentRow.Index
             gsProjnaam = frmHoofdmenu.grdvProjects("Projectcode", iRowindexToSelect).Value
-            ' In grid mode the project folder is derived from the project code under gsDirProject.
+            ' In grid mode the project folder and file name are derived from the project code, the
+            ' folder under gsDirProject.
             gsDirProjectAktueel = ProperPath(gsDirProject) & gsProjnaam & "\"
             lscmppath = gsDirProjectAktueel
+            lscmpfile = gsProjnaam & "." & gsASBExtension
         End If
 
         gsDirArchiefLocatieAktueel = meldingCLOUD
