@@ -370,7 +370,7 @@ Module mod_VelsaviaProjectenDB
     End Function
 
     Public Sub SaveASBToDB(sender As Inspectie)
-        ' Any exception ends the save silently. The caller gets no signal that the save failed.
+        ' Any exception ends the save with the message of a failed project write.
         Try
             ' Makes sure both arrays exist with at least slot 0 before FillASBstructures reads
             ' them.
@@ -418,12 +418,14 @@ Module mod_VelsaviaProjectenDB
             lsDBInfo.stopSQL()
 
             ' Dropping the reference makes the next progress event create a new progress form.
-            lvVoortgang.Hide()
+            If IsNothing(lvVoortgang) = False Then
+                lvVoortgang.Hide()
+            End If
             lvVoortgang = Nothing
 
 
         Catch ex As Exception
-
+            MsgBox(TEKST(247) & " (" & ex.Message & ")", MsgBoxStyle.Critical, gsSoftwareNaam)
         End Try
 
     End Sub
