@@ -343,8 +343,8 @@ Module mod_VelsaviaProjectenDB
         Catch ex As Exception
         End Try
         Try
-            lpDef.LAVSZaaknummer = ""
-            lpDef.LAVSZaaknummer = Trim$(Left$(gsLAVSProjectcode.Trim, 50)).ToUpper.Trim
+            lpDef.LAVSProjectcode = ""
+            lpDef.LAVSProjectcode = Trim$(Left$(gsLAVSProjectcode.Trim, 50)).ToUpper.Trim
         Catch ex As Exception
         End Try
         Try

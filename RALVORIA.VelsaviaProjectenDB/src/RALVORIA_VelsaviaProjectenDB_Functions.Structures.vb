@@ -25,6 +25,7 @@ Partial Public Class RALVORIA_VelsaviaProjectenDB_Functions
         Dim APRFile As String
         Dim APRFileLocation As String
         Dim LAVSZaaknummer As String
+        Dim LAVSProjectcode As String
         Dim NEN2991 As String
     End Structure
 

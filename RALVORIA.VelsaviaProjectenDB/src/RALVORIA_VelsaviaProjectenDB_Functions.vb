@@ -82,7 +82,7 @@ Partial Public Class RALVORIA_VelsaviaProjectenDB_Functions
 
 #Region "Projectenlijst"
 
-    Private Shared ReadOnly ListColumns() As String = {"ProjectCode", "Type", "Status", "Inspecteur", "Opdrachtgever", "Locatie", "Plaatsnaam", "InvPlan", "InvPlanCode", "Complex", "Pre2017", "Archief", "ArchiefFolder", "AsbFile", "AsbFileLocation", "LAVSZaaknummer", "NEN2991"}
+    Private Shared ReadOnly ListColumns() As String = {"ProjectCode", "Type", "Status", "Inspecteur", "Opdrachtgever", "Locatie", "Plaatsnaam", "InvPlan", "InvPlanCode", "Complex", "Pre2017", "Archief", "ArchiefFolder", "AsbFile", "AsbFileLocation", "LAVSZaaknummer", "LAVSProjectcode", "NEN2991"}
 
     ''' <summary>
     ''' Adds the project to the list, or updates its row when the project code is there already
@@ -97,7 +97,7 @@ Partial Public Class RALVORIA_VelsaviaProjectenDB_Functions
                         String.Join(", ", ListColumns.Select(Function(c, i) "@p" & i)) & ") ON DUPLICATE KEY UPDATE " &
                         String.Join(", ", ListColumns.Skip(1).Select(Function(c) c & "=VALUES(" & c & ")")),
                         .ProjectCode, .Type, .Status, .Inspecteur, .Opdrachtgever, .Locatie, .Plaatsnaam, .InvPlan, .InvPlanCode, .Complex,
-                        .Pre2017, .Archief, .ArchiefFolder, .APRFile, .APRFileLocation, .LAVSZaaknummer, .NEN2991).ExecuteNonQuery()
+                        .Pre2017, .Archief, .ArchiefFolder, .APRFile, .APRFileLocation, .LAVSZaaknummer, .LAVSProjectcode, .NEN2991).ExecuteNonQuery()
             End With
         Catch ex As Exception
             RaiseError("SaveNewProjecttoCloud", ex.Message)

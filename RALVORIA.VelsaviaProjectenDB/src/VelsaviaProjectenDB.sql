@@ -7,9 +7,11 @@ CREATE TABLE IF NOT EXISTS inventarisaties (
   Type VARCHAR(255), Inspecteur VARCHAR(255), Opdrachtgever VARCHAR(255), Locatie VARCHAR(255),
   Plaatsnaam VARCHAR(255), InvPlanCode VARCHAR(255), Pre2017 VARCHAR(255), Archief VARCHAR(255) NOT NULL DEFAULT '0',
   ArchiefFolder TEXT, AsbFile VARCHAR(255), AsbFileLocation TEXT, LAVSZaaknummer VARCHAR(255), NEN2991 VARCHAR(255),
-  VerzondenOp VARCHAR(255), VerzondenAan VARCHAR(255),
+  VerzondenOp VARCHAR(255), VerzondenAan VARCHAR(255), LAVSProjectcode VARCHAR(255),
   UNIQUE KEY (ProjectCode)
 ) DEFAULT CHARSET=utf8mb4;
+-- A list made before it had the column.
+ALTER TABLE inventarisaties ADD COLUMN IF NOT EXISTS LAVSProjectcode VARCHAR(255);
 
 CREATE TABLE IF NOT EXISTS project (
   ProjectID INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
