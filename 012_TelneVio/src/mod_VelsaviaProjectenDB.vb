@@ -1029,7 +1029,7 @@ Module mod_VelsaviaProjectenDB
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 13, s.DateSample)
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 14, s.Time)
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 15, s.BarcodePacking)
-                gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 15, s.PackingMaterial)
+                gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 16, s.PackingMaterial)
 
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 17, Boolean2String(s.ActiveMetering))
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 2, s.Code2)
