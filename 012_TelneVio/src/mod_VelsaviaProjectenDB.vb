@@ -2031,7 +2031,7 @@ Module mod_VelsaviaProjectenDB
             s.SampleCode = GetField(r, 4) & " "
         End If
         s.Code2 = GetField(r, 2) : s.DescriptionMaterial = GetField(r, 7) : s.Remarks = GetField(r, 8) : s.DegreeOfAdherence = GetField(r, 9)
-        s.DateSample = GetField(r, 13) : s.Time = GetField(r, 14) : s.PackingMaterial = GetField(r, 15) : s.BarcodePacking = GetField(r, 15)
+        s.DateSample = GetField(r, 13) : s.Time = GetField(r, 14) : s.PackingMaterial = GetField(r, 16) : s.BarcodePacking = GetField(r, 15)
         s.ActiveMetering = GetField(r, 17) = "1" : s.Code19 = GetField(r, 19) : s.Code20 = GetField(r, 20) : s.Code21 = GetField(r, 21)
         s.DateTimeStampEnd = GetField(r, 23) : s.FlowStart = GetField(r, 29) : s.FlowEnd = GetField(r, 30)
         Return s

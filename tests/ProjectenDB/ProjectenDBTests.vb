@@ -131,6 +131,39 @@ Namespace ProjectenDB
             Assert.Empty(lp.SourceTemplates)
         End Sub
 
+        ' As SaveASBToDB builds the project and LoadASBFromDB fills the globals again; only the
+        ' library's activation code is the test's.
+        Private Function SavedAndLoaded() As APRDataStructure_TOTAL
+            TelneVio.gsProjnaam = msCode
+            TelneVio.gbComplex = False
+            Dim liNr As Integer
+            Dim lsRecords(0) As String
+            Save(TelneVio.FillASBstructures(Nothing, liNr, lsRecords, "", "", Nothing))
+            Dim lDB = Started(False)
+            Dim lp As APRDataStructure_TOTAL = lDB.GetLastVersionProject(msCode)
+            lDB.stopSQL()
+            Assert.Empty(mErrors)
+            Return lp
+        End Function
+
+        <Fact>
+        Public Sub SampleKeepsItsPackingBarcodeAndPackingMaterial()
+            Dim lbOK As Boolean
+            TelneVio.gsRALVORIAGeneral = New RALVORIA.General.RALVORIA_General_Functions("ACTIVATION-CODE-PLACEHOLDER", lbOK)
+            TelneVio.NFLDS = 2
+            TelneVio.KEYFLD = {"", "1", "2"}
+            TelneVio.FLDS = {"", "Keuken|", "B1|" & New String("|"c, 35) & "7|"}
+            TelneVio.giNr14Records = 1
+            TelneVio.gs14Records = {"", "14|7|1|M1|" & New String("|"c, 10) & "V-0042|Zak|0|"}
+            TelneVio.giNr5Records = 0
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            TelneVio.giNr14Records = 0
+            TelneVio.FillSubLocationsVariables(lp)
+            Assert.Equal("V-0042", TelneVio.GetField(TelneVio.gs14Records(1), 15))
+            Assert.Equal("Zak", TelneVio.GetField(TelneVio.gs14Records(1), 16))
+        End Sub
+
         <Fact>
         Public Sub ProjectListIsLoadedForTheMainWindowOneRowPerProject()
             Dim lDB = Started(True)
