@@ -819,7 +819,7 @@ Module mod_VelsaviaProjectenDB
             SetField(gs5Records(cnt), 3, s.IDOrg)
 
             SetField(gs5Records(cnt), 6, s.NameInspector)
-            SetField(gs5Records(cnt), 71, s.ShortCode)
+            SetField(gs5Records(cnt), 70, s.ShortCode)
             SetField(gs5Records(cnt), 48, s.FunctionOfSource)
             SetField(gs5Records(cnt), 49, Boolean2String(s.ConcernsTechnicalInstallation))
             SetField(gs5Records(cnt), 50, s.YearOfConstruction)
