@@ -2062,7 +2062,7 @@ Module mod_VelsaviaProjectenDB
         s.ProposalApproach = GetField(r, 58) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
         s.RUBR64 = GetField(r, 64) : s.RUBR65 = GetField(r, 65) : s.RUBR66 = GetField(r, 66) : s.RUBR68 = GetField(r, 68)
         s.RUBR69 = GetField(r, 69) : s.RUBR70 = GetField(r, 70)
-        s.ShortCode = GetField(r, 71) : s.ProposalDemarcationArea = GetField(r, 71)
+        s.ShortCode = GetField(r, 70) : s.ProposalDemarcationArea = GetField(r, 71)
         s.QuantityMethodOfDetermining = GetField(r, 72) : s.StatusInComplex = GetField(r, 73) : s.RiskClassRemark = GetField(r, 74)
         s.WaardeGebruiktVoorBRLRisicobeoordeling = GetField(r, 75) : s.RUBR75 = GetField(r, 75) : s.RUBR76 = GetField(r, 76)
         s.Samples = New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample() {}

@@ -165,6 +165,20 @@ Namespace ProjectenDB
         End Sub
 
         <Fact>
+        Public Sub MatrixSourceKeepsItsShortCodeAndAreaToDemarcate()
+            TelneVio.NFLDS = 0
+            TelneVio.giNr14Records = 0
+            TelneVio.giNr5Records = 1
+            TelneVio.gs5Records = {"", "5|A1|3|" & New String("|"c, 66) & "K1|Noordgevel|2|"}
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            Assert.Equal("K1", Assert.Single(lp.SourcesMatrix).ShortCode)
+            TelneVio.FillSourcesMatrixVariables(lp)
+            Assert.Equal("K1", TelneVio.GetField(TelneVio.gs5Records(1), 70))
+            Assert.Equal("Noordgevel", TelneVio.GetField(TelneVio.gs5Records(1), 71))
+        End Sub
+
+        <Fact>
         Public Sub ProjectListIsLoadedForTheMainWindowOneRowPerProject()
             Dim lDB = Started(True)
             lDB.SaveNewProjecttoCloud(ListEntry(msCode, "Eerst"))
