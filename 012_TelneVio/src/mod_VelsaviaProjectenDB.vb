@@ -219,7 +219,7 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 5, INSPECTEUR)
                 SetField(FLDS(NFLDS), 6, DATUMINS)
 
-                SetField(FLDS(NFLDS), 12, r.TypeOfAttaching)
+                SetField(FLDS(NFLDS), 13, r.TypeOfAttaching)
 
                 SetField(FLDS(NFLDS), 15, r.TypeOfAsbestos)
                 SetField(FLDS(NFLDS), 16, r.KindOfAsbestos)
@@ -228,7 +228,7 @@ Module mod_VelsaviaProjectenDB
 
                 SetField(FLDS(NFLDS), 19, r.TypeOfRemediation)
 
-                SetField(FLDS(NFLDS), 24, r.QuantityNumber)
+                SetField(FLDS(NFLDS), 27, r.QuantityNumber)
                 SetField(FLDS(NFLDS), 25, r.QuantityValue)
                 SetField(FLDS(NFLDS), 26, r.QuantityDimension)
 
@@ -966,7 +966,7 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 5, INSPECTEUR)
                 SetField(FLDS(NFLDS), 6, DATUMINS)
 
-                SetField(FLDS(NFLDS), 12, r.TypeOfAttaching)
+                SetField(FLDS(NFLDS), 13, r.TypeOfAttaching)
 
                 SetField(FLDS(NFLDS), 15, r.TypeOfAsbestos)
                 SetField(FLDS(NFLDS), 16, r.KindOfAsbestos)
@@ -975,7 +975,7 @@ Module mod_VelsaviaProjectenDB
 
                 SetField(FLDS(NFLDS), 19, r.TypeOfRemediation)
 
-                SetField(FLDS(NFLDS), 24, r.QuantityNumber)
+                SetField(FLDS(NFLDS), 27, r.QuantityNumber)
                 SetField(FLDS(NFLDS), 25, r.QuantityValue)
                 SetField(FLDS(NFLDS), 26, r.QuantityDimension)
 
@@ -983,9 +983,9 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 37, r.IDOrg)
 
                 SetField(FLDS(NFLDS), 40, r.SourceNumber)
-                SetField(FLDS(NFLDS), 50, r.YearOfConstruction)
-                SetField(FLDS(NFLDS), 59, r.Floor)
-                SetField(FLDS(NFLDS), 63, r.Barcode)
+                SetField(FLDS(NFLDS), 49, r.YearOfConstruction)
+                SetField(FLDS(NFLDS), 58, r.Floor)
+                SetField(FLDS(NFLDS), 62, r.Barcode)
 
                 FillSamplesVariables(r.Samples)
 
