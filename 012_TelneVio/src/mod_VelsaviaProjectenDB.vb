@@ -1975,11 +1975,11 @@ Module mod_VelsaviaProjectenDB
             ElseIf KEYFLD(i) = "2" AndAlso Not IsNothing(lRoomSources) Then
                 Dim s As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source
                 s.Name = GetField(r, 1) : s.Description = GetField(r, 2) : s.MainGroup = GetField(r, 3) : s.Aspect = GetField(r, 4)
-                s.TypeOfAttaching = GetField(r, 12) : s.TypeOfAsbestos = GetField(r, 15) : s.KindOfAsbestos = GetField(r, 16)
+                s.TypeOfAttaching = GetField(r, 13) : s.TypeOfAsbestos = GetField(r, 15) : s.KindOfAsbestos = GetField(r, 16)
                 s.SurfaceStructure = GetField(r, 17) : s.SurfaceCondition = GetField(r, 18) : s.TypeOfRemediation = GetField(r, 19)
-                s.QuantityNumber = GetField(r, 24) : s.QuantityValue = GetField(r, 25) : s.QuantityDimension = GetField(r, 26)
+                s.QuantityNumber = GetField(r, 27) : s.QuantityValue = GetField(r, 25) : s.QuantityDimension = GetField(r, 26)
                 s.RiskClass = GetField(r, 28) : s.IDOrg = GetField(r, 37) : s.SourceNumber = GetField(r, 40)
-                s.YearOfConstruction = GetField(r, 50) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
+                s.YearOfConstruction = GetField(r, 49) : s.Floor = GetField(r, 58) : s.Barcode = GetField(r, 62)
                 Dim lSamples As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample)
                 For j As Integer = 1 To giNr14Records
                     If s.IDOrg <> "" AndAlso GetField(gs14Records(j), 2) = s.IDOrg Then lSamples.Add(SampleUitRecord(gs14Records(j)))

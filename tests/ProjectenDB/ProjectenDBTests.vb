@@ -178,6 +178,25 @@ Namespace ProjectenDB
             Assert.Equal("Noordgevel", TelneVio.GetField(TelneVio.gs5Records(1), 71))
         End Sub
 
+        ' Fixing 13, count 27, year 49, floor 58 and barcode 62, where FillBrongegevens reads them.
+        <Fact>
+        Public Sub SourceKeepsItsFixingCountYearFloorAndBarcode()
+            TelneVio.NFLDS = 2
+            TelneVio.KEYFLD = {"", "1", "2"}
+            TelneVio.FLDS = {"", "Keuken|", "B1|" & New String("|"c, 10) & "Goed|Geschroefd|" & New String("|"c, 10) & "1|12|m2|3|" & New String("|"c, 9) & "7|" & New String("|"c, 11) & "1968|1|" & New String("|"c, 7) & "Zolder|" & New String("|"c, 3) & "BR-0815|1|"}
+            TelneVio.giNr14Records = 0
+            TelneVio.giNr5Records = 0
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            TelneVio.FillSubLocationsVariables(lp)
+            Dim lsBron As String = TelneVio.FLDS(2)
+            Assert.Equal("Geschroefd", TelneVio.GetField(lsBron, 13))
+            Assert.Equal("3", TelneVio.GetField(lsBron, 27))
+            Assert.Equal("1968", TelneVio.GetField(lsBron, 49))
+            Assert.Equal("Zolder", TelneVio.GetField(lsBron, 58))
+            Assert.Equal("BR-0815", TelneVio.GetField(lsBron, 62))
+        End Sub
+
         <Fact>
         Public Sub ProjectListIsLoadedForTheMainWindowOneRowPerProject()
             Dim lDB = Started(True)
