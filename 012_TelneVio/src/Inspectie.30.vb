@@ -129,7 +129,7 @@ Partial Public Class Inspectie
         SetNodesDisabledComplex(Me)
     End Sub
 
-    ' Zet de status van een adres (veld 14 van record 3) of van een bron op een adres (veld 78
+    ' Zet de status van een adres (veld 14 van record 3) of van een bron op een adres (veld 73
     ' van record 5) uit het gekozen menu-item, "StatusAdres|n|r,g,b" of "StatusRuimteBron|n|r,g,b",
     ' voor de cel die gekozen is in het overzicht.
     Private Sub ZetComplexStatus(ByVal sender As Object, ByVal lbAdres As Boolean)
@@ -142,7 +142,7 @@ Partial Public Class Inspectie
         ElseIf loCel.ColumnIndex > 0 Then
             Dim lsBron As String = GetField(FLDS(CInt(GetField(CStr(dgvComplexInventory.Columns(loCel.ColumnIndex).Tag), 1))), 37)
             For li5 As Integer = 1 To giNr5Records
-                If gs5Records(li5).StartsWith("5|" & GetField(gs3Records(liAdres), 13) & "|" & lsBron & "|") Then SetField(gs5Records(li5), 78, GetField(lsTag, 2))
+                If gs5Records(li5).StartsWith("5|" & GetField(gs3Records(liAdres), 13) & "|" & lsBron & "|") Then SetField(gs5Records(li5), 73, GetField(lsTag, 2))
             Next
         End If
         Dim lsKleur() As String = GetField(lsTag, 3).Split(","c)
