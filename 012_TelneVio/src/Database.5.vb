@@ -201,7 +201,7 @@ Partial Module Database
         If Opstarten.gsToplaagInspectie <> "1" And Opstarten.gsToplaagInspectie <> "0" Then Opstarten.gsToplaagInspectie = "0"
 
         ' The selected investigation plan is derived from header fields 56 and 57 together with
-        ' the complex flag and the inventory type.
+        ' the inventory type; the complex flag is set from field 57.
         Opstarten.giInvestigationPlanSelected = Opstarten.gsRALVORIAAsbestos.GetInvestigationPlanSelected(Opstarten.VELDEN0(56), Opstarten.VELDEN0(57), Opstarten.gbComplex, General_2017.giNrInvestigationPlans, General_2017.gsInvestigationPlan, Opstarten.TYPESINV)
 
         ' Older files stored the house number inside the street field. When field 58 is empty, the

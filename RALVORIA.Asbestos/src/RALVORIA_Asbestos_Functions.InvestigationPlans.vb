@@ -88,11 +88,13 @@ Partial Public Class RALVORIA_Asbestos_Functions
 
     ''' <summary>
     ''' The plan of a project from its header fields 56 (the plan's UniqueID, or "AddDef" when no
-    ''' plan was chosen) and 57 (sub project). Without an ID the project predates the plans, and
+    ''' plan was chosen) and 57 ("1" for a complex). Without an ID the project predates the plans, and
     ''' its inventory type A or B picks the PRE2017TYPEA or PRE2017TYPEB plan. "AddDef", or an ID
     ''' that is no longer configured, gives the first current plan. -1 only when there are none.
+    ''' IsComplex tells the caller whether field 57 marks a complex.
     ''' </summary>
-    Public Function GetInvestigationPlanSelected(ByVal PlanID As String, ByVal SubProject As String, ByVal IsComplex As Boolean, ByVal NrInvestigationPlans As Integer, ByVal InvestigationPlans() As InvestigationPlan, ByVal TypeInventarisatie As String) As Integer
+    Public Function GetInvestigationPlanSelected(ByVal PlanID As String, ByVal SubProject As String, ByRef IsComplex As Boolean, ByVal NrInvestigationPlans As Integer, ByVal InvestigationPlans() As InvestigationPlan, ByVal TypeInventarisatie As String) As Integer
+        IsComplex = (SubProject = "1")
         If NrInvestigationPlans < 1 Then Return -1
         PlanID = If(PlanID, "").Trim
         If PlanID <> "" AndAlso PlanID.ToLower <> "adddef" Then

@@ -166,6 +166,25 @@ Namespace OleDbTests
                    End Sub)
         End Sub
 
+        ' A complex written to its file (header field 57 "1") opens again as a complex.
+        <Fact>
+        Public Sub ComplexProjectFileIsReadBackAsComplex()
+            Binnen(Sub()
+                       Opstarten()
+                       gbComplex = True
+                       gs4Records = "4|De Hof|Hofweg 1||Utrecht|"
+                       gsASBFilenaam = gsDirProject & gsProjnaam & ".ASB"
+                       SchrijfASB(gsASBFilenaam, "")
+                       LockAsbFile("UNLOCK", gsASBFilenaam)
+                       EmptyGlobalVariables(True)
+                       Dim liStatus As Short
+                       READASBASC(liStatus, gsASBFilenaam, False)
+                       Assert.Equal(0, liStatus)
+                       Assert.Equal("4|De Hof|Hofweg 1||Utrecht|", gs4Records)
+                       Assert.True(gbComplex)
+                   End Sub)
+        End Sub
+
     End Class
 
 End Namespace
