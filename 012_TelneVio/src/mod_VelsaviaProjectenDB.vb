@@ -1928,6 +1928,8 @@ Module mod_VelsaviaProjectenDB
             c.ID = i.ToString : c.Index = GetField(gs6Records(i), 2) : c.Name = GetField(gs6Records(i), 3)
             lSubComplex.Add(c)
         Next
+        ' The load reads the addresses once per subcomplex, so a project without one hands on one.
+        If lSubComplex.Count = 0 Then lSubComplex.Add(New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubComplex With {.ID = "1"})
         p.lsAPRDataSubComplex = lSubComplex.ToArray
 
         ' Element 0 is not read back; a complex has one element per address, a single project one.
