@@ -219,7 +219,7 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 5, INSPECTEUR)
                 SetField(FLDS(NFLDS), 6, DATUMINS)
 
-                SetField(FLDS(NFLDS), 12, r.TypeOfAttaching)
+                SetField(FLDS(NFLDS), 13, r.TypeOfAttaching)
 
                 SetField(FLDS(NFLDS), 15, r.TypeOfAsbestos)
                 SetField(FLDS(NFLDS), 16, r.KindOfAsbestos)
@@ -228,7 +228,7 @@ Module mod_VelsaviaProjectenDB
 
                 SetField(FLDS(NFLDS), 19, r.TypeOfRemediation)
 
-                SetField(FLDS(NFLDS), 24, r.QuantityNumber)
+                SetField(FLDS(NFLDS), 27, r.QuantityNumber)
                 SetField(FLDS(NFLDS), 25, r.QuantityValue)
                 SetField(FLDS(NFLDS), 26, r.QuantityDimension)
 
@@ -343,8 +343,8 @@ Module mod_VelsaviaProjectenDB
         Catch ex As Exception
         End Try
         Try
-            lpDef.LAVSZaaknummer = ""
-            lpDef.LAVSZaaknummer = Trim$(Left$(gsLAVSProjectcode.Trim, 50)).ToUpper.Trim
+            lpDef.LAVSProjectcode = ""
+            lpDef.LAVSProjectcode = Trim$(Left$(gsLAVSProjectcode.Trim, 50)).ToUpper.Trim
         Catch ex As Exception
         End Try
         Try
@@ -370,7 +370,7 @@ Module mod_VelsaviaProjectenDB
     End Function
 
     Public Sub SaveASBToDB(sender As Inspectie)
-        ' Any exception ends the save silently. The caller gets no signal that the save failed.
+        ' Any exception ends the save with the message of a failed project write.
         Try
             ' Makes sure both arrays exist with at least slot 0 before FillASBstructures reads
             ' them.
@@ -418,12 +418,14 @@ Module mod_VelsaviaProjectenDB
             lsDBInfo.stopSQL()
 
             ' Dropping the reference makes the next progress event create a new progress form.
-            lvVoortgang.Hide()
+            If IsNothing(lvVoortgang) = False Then
+                lvVoortgang.Hide()
+            End If
             lvVoortgang = Nothing
 
 
         Catch ex As Exception
-
+            MsgBox(TEKST(247) & " (" & ex.Message & ")", MsgBoxStyle.Critical, gsSoftwareNaam)
         End Try
 
     End Sub
@@ -483,9 +485,11 @@ Module mod_VelsaviaProjectenDB
             ' Requires a selected row. CurrentRow is Nothing otherwise, and this line throws.
             Dim iRowindexToSelect = frmHoofdmenu.grdvProjects.CurrentRow.Index
             gsProjnaam = frmHoofdmenu.grdvProjects("Projectcode", iRowindexToSelect).Value
-            ' In grid mode the project folder is derived from the project code under gsDirProject.
+            ' In grid mode the project folder and file name are derived from the project code, the
+            ' folder under gsDirProject.
             gsDirProjectAktueel = ProperPath(gsDirProject) & gsProjnaam & "\"
             lscmppath = gsDirProjectAktueel
+            lscmpfile = gsProjnaam & "." & gsASBExtension
         End If
 
         gsDirArchiefLocatieAktueel = meldingCLOUD
@@ -815,7 +819,7 @@ Module mod_VelsaviaProjectenDB
             SetField(gs5Records(cnt), 3, s.IDOrg)
 
             SetField(gs5Records(cnt), 6, s.NameInspector)
-            SetField(gs5Records(cnt), 71, s.ShortCode)
+            SetField(gs5Records(cnt), 70, s.ShortCode)
             SetField(gs5Records(cnt), 48, s.FunctionOfSource)
             SetField(gs5Records(cnt), 49, Boolean2String(s.ConcernsTechnicalInstallation))
             SetField(gs5Records(cnt), 50, s.YearOfConstruction)
@@ -962,7 +966,7 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 5, INSPECTEUR)
                 SetField(FLDS(NFLDS), 6, DATUMINS)
 
-                SetField(FLDS(NFLDS), 12, r.TypeOfAttaching)
+                SetField(FLDS(NFLDS), 13, r.TypeOfAttaching)
 
                 SetField(FLDS(NFLDS), 15, r.TypeOfAsbestos)
                 SetField(FLDS(NFLDS), 16, r.KindOfAsbestos)
@@ -971,7 +975,7 @@ Module mod_VelsaviaProjectenDB
 
                 SetField(FLDS(NFLDS), 19, r.TypeOfRemediation)
 
-                SetField(FLDS(NFLDS), 24, r.QuantityNumber)
+                SetField(FLDS(NFLDS), 27, r.QuantityNumber)
                 SetField(FLDS(NFLDS), 25, r.QuantityValue)
                 SetField(FLDS(NFLDS), 26, r.QuantityDimension)
 
@@ -979,9 +983,9 @@ Module mod_VelsaviaProjectenDB
                 SetField(FLDS(NFLDS), 37, r.IDOrg)
 
                 SetField(FLDS(NFLDS), 40, r.SourceNumber)
-                SetField(FLDS(NFLDS), 50, r.YearOfConstruction)
-                SetField(FLDS(NFLDS), 59, r.Floor)
-                SetField(FLDS(NFLDS), 63, r.Barcode)
+                SetField(FLDS(NFLDS), 49, r.YearOfConstruction)
+                SetField(FLDS(NFLDS), 58, r.Floor)
+                SetField(FLDS(NFLDS), 62, r.Barcode)
 
                 FillSamplesVariables(r.Samples)
 
@@ -1025,7 +1029,7 @@ Module mod_VelsaviaProjectenDB
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 13, s.DateSample)
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 14, s.Time)
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 15, s.BarcodePacking)
-                gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 15, s.PackingMaterial)
+                gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 16, s.PackingMaterial)
 
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 17, Boolean2String(s.ActiveMetering))
                 gsRALVORIAGeneral.SetField(gs14Records(giNr14Records), 2, s.Code2)
@@ -1924,6 +1928,8 @@ Module mod_VelsaviaProjectenDB
             c.ID = i.ToString : c.Index = GetField(gs6Records(i), 2) : c.Name = GetField(gs6Records(i), 3)
             lSubComplex.Add(c)
         Next
+        ' The load reads the addresses once per subcomplex, so a project without one hands on one.
+        If lSubComplex.Count = 0 Then lSubComplex.Add(New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_SubComplex With {.ID = "1"})
         p.lsAPRDataSubComplex = lSubComplex.ToArray
 
         ' Element 0 is not read back; a complex has one element per address, a single project one.
@@ -1971,11 +1977,11 @@ Module mod_VelsaviaProjectenDB
             ElseIf KEYFLD(i) = "2" AndAlso Not IsNothing(lRoomSources) Then
                 Dim s As New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Source
                 s.Name = GetField(r, 1) : s.Description = GetField(r, 2) : s.MainGroup = GetField(r, 3) : s.Aspect = GetField(r, 4)
-                s.TypeOfAttaching = GetField(r, 12) : s.TypeOfAsbestos = GetField(r, 15) : s.KindOfAsbestos = GetField(r, 16)
+                s.TypeOfAttaching = GetField(r, 13) : s.TypeOfAsbestos = GetField(r, 15) : s.KindOfAsbestos = GetField(r, 16)
                 s.SurfaceStructure = GetField(r, 17) : s.SurfaceCondition = GetField(r, 18) : s.TypeOfRemediation = GetField(r, 19)
-                s.QuantityNumber = GetField(r, 24) : s.QuantityValue = GetField(r, 25) : s.QuantityDimension = GetField(r, 26)
+                s.QuantityNumber = GetField(r, 27) : s.QuantityValue = GetField(r, 25) : s.QuantityDimension = GetField(r, 26)
                 s.RiskClass = GetField(r, 28) : s.IDOrg = GetField(r, 37) : s.SourceNumber = GetField(r, 40)
-                s.YearOfConstruction = GetField(r, 50) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
+                s.YearOfConstruction = GetField(r, 49) : s.Floor = GetField(r, 58) : s.Barcode = GetField(r, 62)
                 Dim lSamples As New List(Of RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample)
                 For j As Integer = 1 To giNr14Records
                     If s.IDOrg <> "" AndAlso GetField(gs14Records(j), 2) = s.IDOrg Then lSamples.Add(SampleUitRecord(gs14Records(j)))
@@ -2027,7 +2033,7 @@ Module mod_VelsaviaProjectenDB
             s.SampleCode = GetField(r, 4) & " "
         End If
         s.Code2 = GetField(r, 2) : s.DescriptionMaterial = GetField(r, 7) : s.Remarks = GetField(r, 8) : s.DegreeOfAdherence = GetField(r, 9)
-        s.DateSample = GetField(r, 13) : s.Time = GetField(r, 14) : s.PackingMaterial = GetField(r, 15) : s.BarcodePacking = GetField(r, 15)
+        s.DateSample = GetField(r, 13) : s.Time = GetField(r, 14) : s.PackingMaterial = GetField(r, 16) : s.BarcodePacking = GetField(r, 15)
         s.ActiveMetering = GetField(r, 17) = "1" : s.Code19 = GetField(r, 19) : s.Code20 = GetField(r, 20) : s.Code21 = GetField(r, 21)
         s.DateTimeStampEnd = GetField(r, 23) : s.FlowStart = GetField(r, 29) : s.FlowEnd = GetField(r, 30)
         Return s
@@ -2058,7 +2064,7 @@ Module mod_VelsaviaProjectenDB
         s.ProposalApproach = GetField(r, 58) : s.Floor = GetField(r, 59) : s.Barcode = GetField(r, 63)
         s.RUBR64 = GetField(r, 64) : s.RUBR65 = GetField(r, 65) : s.RUBR66 = GetField(r, 66) : s.RUBR68 = GetField(r, 68)
         s.RUBR69 = GetField(r, 69) : s.RUBR70 = GetField(r, 70)
-        s.ShortCode = GetField(r, 71) : s.ProposalDemarcationArea = GetField(r, 71)
+        s.ShortCode = GetField(r, 70) : s.ProposalDemarcationArea = GetField(r, 71)
         s.QuantityMethodOfDetermining = GetField(r, 72) : s.StatusInComplex = GetField(r, 73) : s.RiskClassRemark = GetField(r, 74)
         s.WaardeGebruiktVoorBRLRisicobeoordeling = GetField(r, 75) : s.RUBR75 = GetField(r, 75) : s.RUBR76 = GetField(r, 76)
         s.Samples = New RALVORIA_VelsaviaProjectenDB_Functions.APRDataStructure_Sample() {}

@@ -131,6 +131,72 @@ Namespace ProjectenDB
             Assert.Empty(lp.SourceTemplates)
         End Sub
 
+        ' As SaveASBToDB builds the project and LoadASBFromDB fills the globals again; only the
+        ' library's activation code is the test's.
+        Private Function SavedAndLoaded() As APRDataStructure_TOTAL
+            TelneVio.gsProjnaam = msCode
+            TelneVio.gbComplex = False
+            Dim liNr As Integer
+            Dim lsRecords(0) As String
+            Save(TelneVio.FillASBstructures(Nothing, liNr, lsRecords, "", "", Nothing))
+            Dim lDB = Started(False)
+            Dim lp As APRDataStructure_TOTAL = lDB.GetLastVersionProject(msCode)
+            lDB.stopSQL()
+            Assert.Empty(mErrors)
+            Return lp
+        End Function
+
+        <Fact>
+        Public Sub SampleKeepsItsPackingBarcodeAndPackingMaterial()
+            Dim lbOK As Boolean
+            TelneVio.gsRALVORIAGeneral = New RALVORIA.General.RALVORIA_General_Functions("ACTIVATION-CODE-PLACEHOLDER", lbOK)
+            TelneVio.NFLDS = 2
+            TelneVio.KEYFLD = {"", "1", "2"}
+            TelneVio.FLDS = {"", "Keuken|", "B1|" & New String("|"c, 35) & "7|"}
+            TelneVio.giNr14Records = 1
+            TelneVio.gs14Records = {"", "14|7|1|M1|" & New String("|"c, 10) & "V-0042|Zak|0|"}
+            TelneVio.giNr5Records = 0
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            TelneVio.giNr14Records = 0
+            TelneVio.FillSubLocationsVariables(lp)
+            Assert.Equal("V-0042", TelneVio.GetField(TelneVio.gs14Records(1), 15))
+            Assert.Equal("Zak", TelneVio.GetField(TelneVio.gs14Records(1), 16))
+        End Sub
+
+        <Fact>
+        Public Sub MatrixSourceKeepsItsShortCodeAndAreaToDemarcate()
+            TelneVio.NFLDS = 0
+            TelneVio.giNr14Records = 0
+            TelneVio.giNr5Records = 1
+            TelneVio.gs5Records = {"", "5|A1|3|" & New String("|"c, 66) & "K1|Noordgevel|2|"}
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            Assert.Equal("K1", Assert.Single(lp.SourcesMatrix).ShortCode)
+            TelneVio.FillSourcesMatrixVariables(lp)
+            Assert.Equal("K1", TelneVio.GetField(TelneVio.gs5Records(1), 70))
+            Assert.Equal("Noordgevel", TelneVio.GetField(TelneVio.gs5Records(1), 71))
+        End Sub
+
+        ' Fixing 13, count 27, year 49, floor 58 and barcode 62, where FillBrongegevens reads them.
+        <Fact>
+        Public Sub SourceKeepsItsFixingCountYearFloorAndBarcode()
+            TelneVio.NFLDS = 2
+            TelneVio.KEYFLD = {"", "1", "2"}
+            TelneVio.FLDS = {"", "Keuken|", "B1|" & New String("|"c, 10) & "Goed|Geschroefd|" & New String("|"c, 10) & "1|12|m2|3|" & New String("|"c, 9) & "7|" & New String("|"c, 11) & "1968|1|" & New String("|"c, 7) & "Zolder|" & New String("|"c, 3) & "BR-0815|1|"}
+            TelneVio.giNr14Records = 0
+            TelneVio.giNr5Records = 0
+            Dim lp As APRDataStructure_TOTAL = SavedAndLoaded()
+
+            TelneVio.FillSubLocationsVariables(lp)
+            Dim lsBron As String = TelneVio.FLDS(2)
+            Assert.Equal("Geschroefd", TelneVio.GetField(lsBron, 13))
+            Assert.Equal("3", TelneVio.GetField(lsBron, 27))
+            Assert.Equal("1968", TelneVio.GetField(lsBron, 49))
+            Assert.Equal("Zolder", TelneVio.GetField(lsBron, 58))
+            Assert.Equal("BR-0815", TelneVio.GetField(lsBron, 62))
+        End Sub
+
         <Fact>
         Public Sub ProjectListIsLoadedForTheMainWindowOneRowPerProject()
             Dim lDB = Started(True)
