@@ -173,18 +173,18 @@ Partial Public Class Algemeen
             ' every later assignment in this block, including the method check. Those fields keep
             ' their earlier values: empty, or the default method from above.
             Try
-                lsBlootstellingHechtgebondenMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6726), Loader.ResourceLoader.DecryptString(6756), "") : If lsBlootstellingHechtgebondenMateriaal <> "" Then lsBlootstellingHechtgebondenMateriaal = CInt(lsBlootstellingHechtgebondenMateriaal).ToString
-                lsBlootstellingHechtgebondenLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6830), Loader.ResourceLoader.DecryptString(6860), "") : If lsBlootstellingHechtgebondenLucht <> "" Then lsBlootstellingHechtgebondenLucht = CInt(lsBlootstellingHechtgebondenLucht).ToString
-                lsBlootstellingHechtgebondenKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6926), Loader.ResourceLoader.DecryptString(6956), "") : If lsBlootstellingHechtgebondenKleef <> "" Then lsBlootstellingHechtgebondenKleef = CInt(lsBlootstellingHechtgebondenKleef).ToString
-                lsBlootstellingHechtgebondenVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7022), Loader.ResourceLoader.DecryptString(7052), "") : If lsBlootstellingHechtgebondenVeeg <> "" Then lsBlootstellingHechtgebondenVeeg = CInt(lsBlootstellingHechtgebondenVeeg).ToString
-                lsBlootstellingNietHechtgebondenMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7116), Loader.ResourceLoader.DecryptString(7146), "") : If lsBlootstellingNietHechtgebondenMateriaal <> "" Then lsBlootstellingNietHechtgebondenMateriaal = CInt(lsBlootstellingNietHechtgebondenMateriaal).ToString
-                lsBlootstellingNietHechtgebondenLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7228), Loader.ResourceLoader.DecryptString(7258), "") : If lsBlootstellingNietHechtgebondenLucht <> "" Then lsBlootstellingNietHechtgebondenLucht = CInt(lsBlootstellingNietHechtgebondenLucht).ToString
-                lsBlootstellingNietHechtgebondenKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7332), Loader.ResourceLoader.DecryptString(7362), "") : If lsBlootstellingNietHechtgebondenKleef <> "" Then lsBlootstellingNietHechtgebondenKleef = CInt(lsBlootstellingNietHechtgebondenKleef).ToString
-                lsBlootstellingNietHechtgebondenVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7436), Loader.ResourceLoader.DecryptString(7466), "") : If lsBlootstellingNietHechtgebondenVeeg <> "" Then lsBlootstellingNietHechtgebondenVeeg = CInt(lsBlootstellingNietHechtgebondenVeeg).ToString
-                lsBlootstellingOnbekendMateriaal = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7538), Loader.ResourceLoader.DecryptString(7568), "") : If lsBlootstellingOnbekendMateriaal <> "" Then lsBlootstellingOnbekendMateriaal = CInt(lsBlootstellingOnbekendMateriaal).ToString
-                lsBlootstellingOnbekendLucht = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7632), Loader.ResourceLoader.DecryptString(7662), "") : If lsBlootstellingOnbekendLucht <> "" Then lsBlootstellingOnbekendLucht = CInt(lsBlootstellingOnbekendLucht).ToString
-                lsBlootstellingOnbekendKleef = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7718), Loader.ResourceLoader.DecryptString(7748), "") : If lsBlootstellingOnbekendKleef <> "" Then lsBlootstellingOnbekendKleef = CInt(lsBlootstellingOnbekendKleef).ToString
-                lsBlootstellingOnbekendVeeg = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7804), Loader.ResourceLoader.DecryptString(7834), "") : If lsBlootstellingOnbekendVeeg <> "" Then lsBlootstellingOnbekendVeeg = CInt(lsBlootstellingOnbekendVeeg).ToString
+                lsBlootstellingHechtgebondenMateriaal = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6726), Loader.ResourceLoader.DecryptString(6756), ""))
+                lsBlootstellingHechtgebondenLucht = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6830), Loader.ResourceLoader.DecryptString(6860), ""))
+                lsBlootstellingHechtgebondenKleef = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(6926), Loader.ResourceLoader.DecryptString(6956), ""))
+                lsBlootstellingHechtgebondenVeeg = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7022), Loader.ResourceLoader.DecryptString(7052), ""))
+                lsBlootstellingNietHechtgebondenMateriaal = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7116), Loader.ResourceLoader.DecryptString(7146), ""))
+                lsBlootstellingNietHechtgebondenLucht = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7228), Loader.ResourceLoader.DecryptString(7258), ""))
+                lsBlootstellingNietHechtgebondenKleef = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7332), Loader.ResourceLoader.DecryptString(7362), ""))
+                lsBlootstellingNietHechtgebondenVeeg = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7436), Loader.ResourceLoader.DecryptString(7466), ""))
+                lsBlootstellingOnbekendMateriaal = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7538), Loader.ResourceLoader.DecryptString(7568), ""))
+                lsBlootstellingOnbekendLucht = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7632), Loader.ResourceLoader.DecryptString(7662), ""))
+                lsBlootstellingOnbekendKleef = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7718), Loader.ResourceLoader.DecryptString(7748), ""))
+                lsBlootstellingOnbekendVeeg = GetalOfLeeg(lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7804), Loader.ResourceLoader.DecryptString(7834), ""))
                 lsBlootstellingMethodeBepalen = lio.GetAppSetting(Loader.ResourceLoader.DecryptString(7888), Loader.ResourceLoader.DecryptString(7918), "")
                 ' An empty method is replaced by the default and written back to the file, so the
                 ' next read finds an explicit value.
@@ -263,6 +263,12 @@ Partial Public Class Algemeen
         End Try
 
     End Sub
+
+    ' An exposure value as a whole number, or "" when the entry is missing or empty.
+    Private Function GetalOfLeeg(ByVal lsWaarde As String) As String
+        If lsWaarde = "" Then Return ""
+        Return CInt(lsWaarde).ToString
+    End Function
 
 
 #End Region
